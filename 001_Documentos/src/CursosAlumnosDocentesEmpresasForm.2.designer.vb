@@ -1,0 +1,67 @@
+Partial Class CursosAlumnosDocentesEmpresasForm
+    Inherits Recursos.Comun.ControlUX.GalvaraFormBusqueda
+
+    Friend WithEvents uxToolStripContainer As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents uxMenuGridAlumnos As Recursos.MenuGrid
+    Friend WithEvents uxToolStripCurso As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonEnviosDocumentacion As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonSalidaDocumentacionSolicitante As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripEmpresas As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonEmpresasCurso As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonEmpresasPlan As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripAlumnos As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonAsignarAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonModificarAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonModificarAlumnoCurso As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonEliminarAlumnoCurso As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonEstadoFinalAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonEstadoFinalTodosAlumnos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonBloqueoAlumnoCurso As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonBloqueoAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonBloqueoTodosAlumnos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxgrdAlumnos As System.Windows.Forms.DataGridView
+    Friend WithEvents uxgrdEmpresas As System.Windows.Forms.DataGridView
+    Friend WithEvents uxgrdDocentes As System.Windows.Forms.DataGridView
+    Friend WithEvents uxgrdCurso As System.Windows.Forms.DataGridView
+    Friend WithEvents uxgbxEstadoDocumentacionCurso As System.Windows.Forms.GroupBox
+    Friend WithEvents uxlblEnviada As System.Windows.Forms.Label
+    Friend WithEvents uxlblMedioEnviada As System.Windows.Forms.Label
+    Friend WithEvents uxlblNoEnviada As System.Windows.Forms.Label
+    Friend WithEvents uxgbxAlumno As System.Windows.Forms.GroupBox
+    Friend WithEvents uxlblEntregaDiploma As System.Windows.Forms.Label
+    Friend WithEvents uxlblAutonomo As System.Windows.Forms.Label
+    Friend WithEvents uxgbxInspeccionInem As System.Windows.Forms.GroupBox
+    Friend WithEvents uxlblInspeccionInem As System.Windows.Forms.Label
+    Friend WithEvents uxMenuGridCurso As Recursos.MenuGrid
+    Friend WithEvents uxMenuGridDocentes As Recursos.MenuGrid
+    Friend WithEvents uxMenuGridEmpresas As Recursos.MenuGrid
+    Friend WithEvents uxToolStripGeneral As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripInspecciones As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonDocumentacionAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionTodosAlumnos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionCurso As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonVisualizadorDocumentacionAlumno As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionElearning As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionEmpresa As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionDocente As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonDocumentacionTodasEmpresas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UXToolStripButtonInspeccionTelrivel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonInspeccionInem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripDocentes As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonModificarDocente As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonAsignarDocente As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxColumnIdEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnNombreEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnDocIdentificacionEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnDomicilioEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnCpEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnPoblacionEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnNombreProvinciaConvocatoria As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnTelefonoEmpresa As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnIdCurso As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnNombreAño As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnCodigoPlan As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnCodigoAccion As System.Windows.Forms.DataGridViewTextBoxColumn
+
+End Class

@@ -1,0 +1,63 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FiltroText
+    Inherits FiltroBase
+
+    'UserControl reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.uxtxtFiltro = New Recursos.TextBoxI
+        Me.uxpnlControles.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'uxpnlControles
+        '
+        Me.uxpnlControles.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxpnlControles.BackColor = System.Drawing.Color.Transparent
+        Me.uxpnlControles.Controls.Add(Me.uxtxtFiltro)
+        '
+        'uxchkFiltro
+        '
+        Me.uxchkFiltro.BackColor = System.Drawing.Color.Transparent
+        Me.uxchkFiltro.UseVisualStyleBackColor = False
+        '
+        'uxtxtFiltro
+        '
+        Me.uxtxtFiltro.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxtxtFiltro.ColorFoco = System.Drawing.Color.LightCyan
+        Me.uxtxtFiltro.Location = New System.Drawing.Point(0, 1)
+        Me.uxtxtFiltro.Name = "uxtxtFiltro"
+        Me.uxtxtFiltro.Size = New System.Drawing.Size(139, 20)
+        Me.uxtxtFiltro.TabIndex = 0
+        Me.uxtxtFiltro.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
+        Me.uxtxtFiltro.Visible = False
+        '
+        'FiltroText
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.Name = "FiltroText"
+        Me.uxpnlControles.ResumeLayout(False)
+        Me.uxpnlControles.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents uxtxtFiltro As Recursos.TextBoxI
+End Class

@@ -1,0 +1,70 @@
+Partial Class LabelTreeViewBuscar
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.uxtxtFiltro = New Recursos.TextBoxI
+        Me.uxbtnBuscar = New System.Windows.Forms.Button
+        Me.uxpnlControles.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'uxpnlControles
+        '
+        Me.uxpnlControles.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or (System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right)), System.Windows.Forms.AnchorStyles)
+        Me.uxpnlControles.BackColor = System.Drawing.Color.Transparent
+        Me.uxpnlControles.Controls.Add(Me.uxbtnBuscar)
+        Me.uxpnlControles.Controls.Add(Me.uxtxtFiltro)
+        '
+        'uxlblEtiqueta
+        '
+        Me.uxlblEtiqueta.BackColor = System.Drawing.Color.Transparent
+        Me.uxlblEtiqueta.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        '
+        'uxtxtFiltro
+        '
+        Me.uxtxtFiltro.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxtxtFiltro.ColorFoco = System.Drawing.Color.LightCyan
+        Me.uxtxtFiltro.Location = New System.Drawing.Point(0, 1)
+        Me.uxtxtFiltro.Name = "uxtxtFiltro"
+        Me.uxtxtFiltro.Size = New System.Drawing.Size(115, 20)
+        Me.uxtxtFiltro.TabIndex = 0
+        Me.uxtxtFiltro.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
+        '
+        'uxbtnBuscar
+        '
+        Me.uxbtnBuscar.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxbtnBuscar.Location = New System.Drawing.Point(116, 1)
+        Me.uxbtnBuscar.Name = "uxbtnBuscar"
+        Me.uxbtnBuscar.Size = New System.Drawing.Size(23, 21)
+        Me.uxbtnBuscar.TabIndex = 1
+        Me.uxbtnBuscar.Tag = "Buscar16"
+        Me.uxbtnBuscar.UseVisualStyleBackColor = True
+        '
+        'LabelBuscar
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.Name = "LabelBuscar"
+        Me.uxpnlControles.ResumeLayout(False)
+        Me.uxpnlControles.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Protected WithEvents uxtxtFiltro As Recursos.TextBoxI
+    Protected WithEvents uxbtnBuscar As System.Windows.Forms.Button
+
+End Class

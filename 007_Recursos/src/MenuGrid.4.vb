@@ -1,0 +1,866 @@
+Imports Recursos.Comun.ControlUX
+
+Imports System.Data.OleDb
+Imports System.Data.SqlClient
+Imports Recursos.Comun
+
+Partial Public Class MenuGrid
+    Inherits ContextMenuStrip
+
+#Region "Eventos"
+
+#End Region
+
+#Region "Métodos redefinibles"
+
+#End Region
+
+#Region "Métodos públicos"
+
+#End Region
+
+#Region "Métodos privados"
+
+#Region "Nuevo"
+
+    Private Sub MenuGrid_InsertarElementosOrdenacionChanged(sender As Object, e As System.EventArgs) Handles Me.InsertarElementosOrdenacionChanged
+
+
+        Try
+            If bInsertarElementosOrdenacion = True Then
+                ' Ascending and Descending are shown or hidden for each column on right click,
+                ' depending on its SortMode.
+                myMenuOrdenar = New ToolStripMenuItem
+                myMenuOrdenar.Text = "Ordenar"
+                myMenuOrdenar.Image = CType(GLOBAL_ResourceManager.GetObject("OrdenarAsc16"), Image)
+                Me.myMenuApariencia.DropDownItems.Add(myMenuOrdenar)
+
+                myMenuOrdenarAsc = New ToolStripMenuItem
+                myMenuOrdenarAsc.Text = "Ascendente"
+                myMenuOrdenarAsc.Image = CType(GLOBAL_ResourceManager.GetObject("OrdenarAsc16"), Image)
+                myMenuOrdenar.DropDownItems.Add(myMenuOrdenarAsc)
+
+                myMenuOrdenarDesc = New ToolStripMenuItem
+                myMenuOrdenarDesc.Text = "Descendente"
+                myMenuOrdenarDesc.Image = CType(GLOBAL_ResourceManager.GetObject("OrdenarDesc16"), Image)
+                myMenuOrdenar.DropDownItems.Add(myMenuOrdenarDesc)
+
+                myMenuOrdenarConfig = New ToolStripMenuItem
+                myMenuOrdenarConfig.Text = "Configurable"
+                myMenuOrdenarConfig.Image = CType(GLOBAL_ResourceManager.GetObject("Configurar16"), Image)
+                myMenuOrdenar.DropDownItems.Add(myMenuOrdenarConfig)
+
+
+                ' The flag is set once all items exist and before the event is raised, so
+                ' handlers of ElementosOrdenacionCreados see it as True.
+                bInsertadosElementosOrdenacion = True
+
+                RaiseEvent ElementosOrdenacionCreados(Me, New System.EventArgs)
+            Else
+                Me.Items.Remove(myMenuOrdenarAsc)
+                Me.Items.Remove(myMenuOrdenarDesc)
+                Me.Items.Remove(myMenuOrdenarConfig)
+
+                bInsertadosElementosOrdenacion = False
+
+                RaiseEvent ElementosOrdenacionEliminados(Me, New System.EventArgs)
+            End If
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' This lets callers resync after changing the source themselves. The handler ignores
+    ''' sender and e, so passing Nothing is fine.
+    ''' </summary>
+    Public Sub DataSourceChanged()
+
+        myDataGridView_DataSourceChanged(Nothing, Nothing)
+
+    End Sub
+
+    Private Sub myDataGridView_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles myDataGridView.DataSourceChanged
+
+        Try
+
+            ' Guard against re-entry: work done below can raise DataSourceChanged again, and
+            ' the nested call is ignored while the flag is set.
+            If bModificandoDataSource = False Then
+
+                bModificandoDataSource = True
+
+                myDataSource = myDataGridView.DataSource
+                myDataTable = TryCast(myDataSource, DataTable)
+
+                If Not myDataTable Is Nothing Then
+                    ' Ids are added before the copy, so myDataTableTodo carries them too.
+                    ' Swapping these two steps would leave the copy without ids.
+                    AñadirIdsEnTabla(myDataTable)
+
+                    ' añadimos ids. sólo a la data Table
+                    myDataTableTodo = myDataTable.Copy
+
+                End If
+
+                ' eliminamos el ordenamiento
+                Dim col As DataGridViewColumn
+                ' A newly bound source is not sorted by header clicks, so every glyph is
+                ' cleared. Otherwise the next header click would toggle from a stale
+                ' direction.
+                For Each col In myDataGridView.Columns
+
+                    col.HeaderCell.SortGlyphDirection = SortOrder.None
+
+                Next
+
+
+                bModificandoDataSource = False
+
+            End If
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+    End Sub
+
+    Private Sub myDataGridView_HandleCreated(ByVal sender As Object, ByVal e As System.EventArgs) Handles myDataGridView.HandleCreated
+
+        Try
+            ' The owning form is resolved once the grid has a handle, which is when it belongs
+            ' to a window tree and FindForm can find it.
+            Me.Form = Me.Grid.FindForm
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+
+    End Sub
+
+    Private Sub myDataGridView_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles myDataGridView.CellMouseDown
+
+        Try
+            ' Si la columna no está en la lista de columnas ocultas obligatorias
+            ' ni está en la lista de las columnas no deseables ocultas ( las columnas cuyo nombre contega una cadena
+            ' que se pasa por parámetro
+            ' en el menú, que se pueden mostrar
+
+
+            If e.Button = System.Windows.Forms.MouseButtons.Right AndAlso Me.bInsertarElementosBase = True AndAlso e.ColumnIndex >= 0 Then
+
+                ' obtenemos la celda y el registro actual y sus contenidos
+                ' para caso de haber seleccionado sólo filas
+                If e.RowIndex >= 0 Then
+
+                    myCeldaActual = Me.myDataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                    myRegistroActual = myDataGridView.Rows(e.RowIndex)
+                Else
+                    myCeldaActual = Nothing
+                    myRegistroActual = Nothing
+                End If
+
+
+                myColumnaActual = Me.myDataGridView.Columns(e.ColumnIndex)
+
+                myMenuAutoajustarCabecera.Text = "Cabecera columna: " & myColumnaActual.HeaderText
+                myMenuAutoajustarValores.Text = "Valores columna: " & myColumnaActual.HeaderText
+                myMenuAutoajustarCabeceraValores.Text = "Cabecera y valores columna: " & myColumnaActual.HeaderText
+
+                ' Comprobamos si dejamos ordenar esta columna
+                If Not myMenuOrdenarAsc Is Nothing AndAlso Not myMenuOrdenarDesc Is Nothing Then
+
+                    If myColumnaActual.SortMode = DataGridViewColumnSortMode.NotSortable Then
+
+                        myMenuOrdenarAsc.Visible = False
+                        myMenuOrdenarDesc.Visible = False
+                    Else
+                        myMenuOrdenarAsc.Visible = True
+                        myMenuOrdenarDesc.Visible = True
+                    End If
+                End If
+
+                ' When filtering is allowed but the source is neither a DataTable nor a
+                ' DataView, the filter items keep whatever visibility they had after the
+                ' previous click.
+                If Me.bMostrarOpcionesFiltrado = False Then
+
+
+                    myMenuFiltrarPintar.Visible = False
+                    myMenuFiltrarPorValor.Visible = False
+                    myMenuFiltrarSeleccion.Visible = False
+                    myMenuMostrarTodo.Visible = False
+
+                ElseIf TypeOf myDataSource Is DataTable OrElse TypeOf myDataSource Is DataView Then
+
+
+                    myMenuFiltrarPintar.Visible = True
+                    myMenuFiltrarPorValor.Visible = True
+                    myMenuFiltrarSeleccion.Visible = True
+                    myMenuMostrarTodo.Visible = True
+
+                End If
+
+                ' calculamos algunas cifras sobre las filas seleccionadas, si las hubiera
+                If myDataGridView.SelectedCells.Count <> 0 Then
+
+                    ComprobarRealizarLlamada(e)
+
+                    Me.myMenuPintarCeldasSeleccionadas.Visible = True
+
+                    CalculaValoresCeldasSeleccionadas()
+
+                End If
+
+                If myColumnaActual.Frozen = True Then
+                    Me.myMenuBloquear.Text = "Desbloquear columna"
+                Else
+                    Me.myMenuBloquear.Text = "Bloquear columna"
+                End If
+
+                ' si no tiene multilínea, ponemos el texto correspondiente
+                If myColumnaActual.DefaultCellStyle.WrapMode <> DataGridViewTriState.True Then
+                    Me.myMenuColumnaMultipleSimple.Text = "Multilínea columna seleccionada"
+                Else
+                    Me.myMenuColumnaMultipleSimple.Text = "Línea única columna seleccionada"
+
+                End If
+
+                ' definimos si se crean elementos
+                ' galvara form búsqueda
+                Dim frmBusqueda As Comun.ControlUX.GalvaraFormBusqueda
+                ' Only one of the two casts can succeed for a given form, and on any other
+                ' form both give Nothing.
+                frmBusqueda = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda)
+                ' galvara form búsqueda
+                Dim frmBusqueda20 As Comun.ControlUX.GalvaraFormBusqueda20
+                frmBusqueda20 = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda20)
+
+                ' Por defecto ahora la generación será dinámica y sólo al pulsar
+                ' SE CRE 20080335 Se añade comprobacion del formato
+                If Not frmBusqueda20 Is Nothing AndAlso GLOBAL_IdAplicacionDistribucion <> 4 AndAlso GLOBAL_IdAplicacionDistribucion <> 5 Then
+
+                    CargarMenuAgrupados(True)
+                    CargarMenuInformesGenerados(True)
+                    CargarMenuExportacionesUsuario(True)
+
+                Else
+
+
+                    ' si pertenece al formulario de búsqueda 2.0
+                    If Not frmBusqueda20 Is Nothing Then
+
+                        ' para cada uno de los menús que hay que crear dinámicamente, dejamos sólo el evento 
+                        ' grid_mouseenter para que se cree el evento allí y accedemos al formulario el menos nº de veces
+
+                        ' conectamos los eventos
+                        RemoveHandler myMenuAgrupar.Click, AddressOf myMenuAgrupar_Click
+                        ' Removing before adding keeps exactly one handler attached, however
+                        ' many right clicks happen. AddHandler alone would stack handlers and
+                        ' run the click once per earlier right click.
+                        AddHandler myMenuAgrupar.Click, AddressOf myMenuAgrupar_Click
+
+                        RemoveHandler myMenuExportacionesUsuario.Click, AddressOf myMenuExportacionesUsuario_Click
+                        AddHandler myMenuExportacionesUsuario.Click, AddressOf myMenuExportacionesUsuario_Click
+
+                    Else
+
+                        CargarMenuAgrupados(True)
+
+                        CargarMenuExportacionesUsuario(True)
+
+                    End If
+
+                    RemoveHandler myMenuInformeGenerado.Click, AddressOf myMenuInformeGenerado_Click
+                    AddHandler myMenuInformeGenerado.Click, AddressOf myMenuInformeGenerado_Click
+
+                End If
+
+                ' Si se está ejecutando dentro del generador de envios
+                ' cargaremos los nuevos menús
+                If Not myFormularioBusqueda20 Is Nothing Then
+
+                    ' Según si el operador tiene acceso al generador de envíos
+
+                    If Declaraciones.GLOBAL_GeneradorEnviosActivo = True Then
+
+                        CargarMenuEnvios()
+
+                    End If
+
+
+                End If
+
+
+                ' vaciamos el menú de mostrar columnas ocultas
+                myMenuMostrarColumnasOcultas.DropDownItems.Clear()
+                Me.CargaMostrarColumnasOcultas()
+
+                Dim bNumerico As Boolean
+                Dim sFormatoNumerico As String
+                Dim nDecimales As Integer
+
+                ' 20100607. Determinamos si hay que poner el número de decimales
+                ' comenzamos a partir de la cadena que define el formato numérico, al ser muy modificable hay que
+                ' ir probando
+                sFormatoNumerico = Me.myColumnaActual.DefaultCellStyle.Format
+
+                ' The format is parsed by stripping every N and reading what is left as the
+                ' decimal count. For example, "N2" leaves "2", so nDecimales is 2. A bare "N"
+                ' leaves an empty string, so nDecimales stays 0. Any other leftover text, such
+                ' as a suffix, makes CInt throw; the outer Catch logs it and the rest of this
+                ' menu setup is skipped.
+                If sFormatoNumerico.Contains("N") Then
+                    sFormatoNumerico = sFormatoNumerico.Replace("N", String.Empty)
+
+                    If Not String.IsNullOrEmpty(sFormatoNumerico) Then
+
+                        nDecimales = CInt(sFormatoNumerico.Replace("N", String.Empty))
+
+                    End If
+
+                    bNumerico = True
+
+                Else
+                    ' si la propiedad formato de la columna actual se ha obviado, al ser una vista
+                    ' dinámica, directamente miramos el primer valor de la columna
+                    If myDataGridView.RowCount > 0 AndAlso IsNumeric(myDataGridView.Rows(0).Cells(myColumnaActual.Name).Value) Then
+
+                        bNumerico = True
+
+                    End If
+                End If
+
+                If bNumerico Then
+
+                    ' 20100305. Si es numérica, ponemos el nº de decimales
+                    Me.myMenuDecimales.Visible = True
+
+                    ' The percentage option is not offered on a column whose name already
+                    ' contains "-Porcentaje-".
+                    If bMostrarOpcionAñadirPorcentaje AndAlso Not myColumnaActual.Name.Contains("-Porcentaje-") Then
+                        Me.myMenuAñadirPorcentaje.Visible = True
+                    End If
+
+                    Me.myMenuDecimalesIntroduccion.TextBox.Text = CStr(nDecimales)
+                Else
+                    Me.myMenuDecimales.Visible = False
+                    Me.myMenuAñadirPorcentaje.Visible = False
+
+                End If
+
+                ' Filters are loaded for a 2.0 search form unless its data access is
+                ' Personalizado, and for any form held in myFormularioBusqueda.
+                If (Not myFormularioBusqueda20 Is Nothing AndAlso myFormularioBusqueda20.TipoAccesoDatos <> TipoAccesoDatosFormulario.Personalizado) OrElse Not myFormularioBusqueda Is Nothing Then
+                    ' cargamos administrador de filtros seleccionados
+
+                    ' para filtrado dinámico
+                    CargarMenuFiltros()
+
+                End If
+
+
+            End If
+
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+
+    End Sub
+
+    Private Sub myDataGridView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles myDataGridView.MouseDown
+
+        Try
+            If e.Button = Windows.Forms.MouseButtons.Right Then
+
+                ' 20090915
+                ' creamos el handle de manera executiva para tener disponible la propiedad this.Invokerequired, de este
+                ' modo controlamos que el menú de acciones no retrase la apertura de este menú
+                If Me.IsHandleCreated = False Then
+
+                    Me.CreateHandle()
+
+                End If
+
+                ' The form's actions menu is merged in at most once, when integration is
+                ' requested and has not yet been done.
+                If bIntegrarMenuAcciones And Not bIntegradoMenuAcciones Then
+
+
+                    CreaMenuFormulario()
+
+
+                End If
+
+
+                ' The point is in grid coordinates, so the menu opens at the pointer.
+                Me.Show(Me.myDataGridView, New Point(e.X, e.Y))
+
+
+            End If
+
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Private Sub myDataGridView_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles myDataGridView.ColumnHeaderMouseClick
+
+        If bColumnasOrdenables = True Then
+
+
+            ' seleccionamos la cabecera por saber que ha pulsado la columna
+            ' si el índice es positivo es porque ha pulsado sobre una columna
+            If e.ColumnIndex > -1 Then
+
+                ' si tiene nombre de columna, es una real ( sólo puede ser por ser virtual
+                ' al llevar el origen de datos una cadena)
+                If myDataGridView.Columns(e.ColumnIndex).DataPropertyName <> String.Empty AndAlso myDataGridView.Columns(e.ColumnIndex).SortMode = DataGridViewColumnSortMode.Programmatic Then
+
+                    ' tenemos que comprobar el estado del sortedglyphdirection, reaccionar según veamos que es ascendente o descendente
+                    ' dependiendo del valor que tenga en el momento del click
+                    Select Case myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection
+
+                        ' si está vacío o está descendente
+                        Case SortOrder.None, SortOrder.Descending
+
+                            ' ASC
+                            ManejarVistaDeDatos(String.Empty, "[" & myDataGridView.Columns(e.ColumnIndex).DataPropertyName & "] ASC")
+                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Ascending
+
+                            ' si ahora está ascendente
+                            ' DESC 
+                        Case Else
+                            ManejarVistaDeDatos(String.Empty, "[" & myDataGridView.Columns(e.ColumnIndex).DataPropertyName & "] DESC")
+                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Descending
+
+                    End Select
+                End If
+
+            End If
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Se crean los menús dinámicamente para optimizar la velocidad de carga
+    ''' </summary>
+    ''' <remarks></remarks>
+    Private Sub myMenuAgrupar_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAgrupar.MouseEnter
+
+        ' The flag makes the loading run only on the first hover. On a 2.0 form with
+        ' distribution 4 or 5, only the click handler is wired, so the menu is built when it
+        ' is clicked.
+        If bCargarAgrupados Then
+            ' definimos si se crean elementos
+            ' galvara form búsqueda
+            Dim frmBusqueda20 As Comun.ControlUX.GalvaraFormBusqueda20
+            frmBusqueda20 = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda20)
+
+            If Not frmBusqueda20 Is Nothing AndAlso GLOBAL_IdAplicacionDistribucion <> 4 AndAlso GLOBAL_IdAplicacionDistribucion <> 5 Then
+                CargarMenuAgrupados(True)
+
+            ElseIf frmBusqueda20 Is Nothing Then
+
+
+                ' Por defecto ahora la generación será dinámica y sólo al pulsar
+
+                ' SE CRE 20080306
+                CargarMenuAgrupados(True)
+
+                ' conectamos los eventos
+            Else
+
+                ' para cada uno de los menús que hay que crear dinámicamente, dejamos sólo el evento 
+                ' grid_mouseenter para que se cree el evento allí y accedemos al formulario el menos nº de veces
+
+
+                RemoveHandler myMenuAgrupar.Click, AddressOf myMenuAgrupar_Click
+                AddHandler myMenuAgrupar.Click, AddressOf myMenuAgrupar_Click
+
+            End If
+
+            bCargarAgrupados = False
+        End If
+
+    End Sub
+
+    Private Sub myMenuInformeGenerado_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuInformeGenerado.MouseEnter
+
+        If bCargarInformes Then
+
+            ' definimos si se crean elementos
+            ' galvara form búsqueda
+            Dim frmBusqueda20 As Comun.ControlUX.GalvaraFormBusqueda20
+            frmBusqueda20 = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda20)
+            ' si pertenece al formulario de búsqueda 2.0
+            If Not frmBusqueda20 Is Nothing AndAlso frmBusqueda20.TipoAccesoDatos <> TipoAccesoDatosFormulario.Personalizado Then
+                CargarMenuInformesGenerados(True)
+
+
+                ' conectamos los eventos
+            Else
+                ' para cada uno de los menús que hay que crear dinámicamente, dejamos sólo el evento 
+                ' grid_mouseenter para que se cree el evento allí y accedemos al formulario el menos nº de veces
+                RemoveHandler myMenuInformeGenerado.Click, AddressOf myMenuInformeGenerado_Click
+                AddHandler myMenuInformeGenerado.Click, AddressOf myMenuInformeGenerado_Click
+
+
+            End If
+
+
+            bCargarInformes = False
+
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' This runs on hover over the parent Filtrar menu, so the by-value list exists before its
+    ''' submenu opens. It is loaded only once.
+    ''' </summary>
+    Private Sub myMenuFiltrarPorValor_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuFiltrar.MouseEnter
+
+        If bCargarFiltrarPorValor Then
+
+            CargaFiltrarPorValor()
+
+            bCargarFiltrarPorValor = False
+
+        End If
+
+    End Sub
+
+    Private Sub myMenuExportacionesUsuario_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuExportacionesUsuario.MouseEnter
+
+
+        If bCargarExportacionesUsuario Then
+            ' definimos si se crean elementos
+            ' galvara form búsqueda
+            Dim frmBusqueda20 As Comun.ControlUX.GalvaraFormBusqueda20
+            frmBusqueda20 = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda20)
+
+            If Not frmBusqueda20 Is Nothing AndAlso GLOBAL_IdAplicacionDistribucion <> 4 AndAlso GLOBAL_IdAplicacionDistribucion <> 5 Then
+                CargarMenuExportacionesUsuario(True)
+
+            ElseIf frmBusqueda20 Is Nothing Then
+
+
+                ' Por defecto ahora la generación será dinámica y sólo al pulsar
+
+                ' SE CRE 20080306
+                CargarMenuExportacionesUsuario(True)
+
+                ' conectamos los eventos
+            Else
+
+                ' para cada uno de los menús que hay que crear dinámicamente, dejamos sólo el evento 
+                ' grid_mouseenter para que se cree el evento allí y accedemos al formulario el menos nº de veces
+
+
+                RemoveHandler myMenuExportacionesUsuario.Click, AddressOf myMenuExportacionesUsuario_Click
+                AddHandler myMenuExportacionesUsuario.Click, AddressOf myMenuExportacionesUsuario_Click
+
+            End If
+
+            bCargarExportacionesUsuario = False
+        End If
+
+
+    End Sub
+
+    ''' <summary>
+    ''' Maximiza el formulario
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Public Overridable Sub myMenuAmpliar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAmpliar.Click
+
+        Try
+            If Not myForm Is Nothing Then
+
+                myForm.WindowState = FormWindowState.Maximized
+
+            End If
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarTodoCabecera_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarTodoCabecera.Click
+
+        Try
+            Dim colAjustar As DataGridViewColumn
+
+            ' Layout is suspended so the grid lays itself out once, after all columns have
+            ' been processed.
+            myDataGridView.SuspendLayout()
+
+            For Each colAjustar In myDataGridView.Columns
+
+                If colAjustar.Visible Then
+
+                    FormatoRapidoGrid(myDataGridView, DataGridViewAutoSizeColumnsMode.ColumnHeader, DataGridViewColumnSortMode.Automatic)
+
+
+                End If
+
+
+            Next
+            myDataGridView.ResumeLayout()
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarTodoCabeceraValores_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarTodoCabeceraValores.Click
+        Try
+            Dim colAjustar As DataGridViewColumn
+
+            myDataGridView.SuspendLayout()
+
+            For Each colAjustar In myDataGridView.Columns
+
+                If colAjustar.Visible = True Then
+
+                    FormatoRapidoGrid(myDataGridView, DataGridViewAutoSizeColumnsMode.DisplayedCells, DataGridViewColumnSortMode.Automatic)
+
+                End If
+
+
+            Next
+            myDataGridView.ResumeLayout()
+
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarTodoValores_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarTodoValores.Click
+
+        Try
+            Dim colAjustar As DataGridViewColumn
+
+            myDataGridView.SuspendLayout()
+
+            For Each colAjustar In myDataGridView.Columns
+
+                If colAjustar.Visible Then
+
+
+                    FormatoRapidoGrid(myDataGridView, DataGridViewAutoSizeColumnsMode.DisplayedCellsExceptHeader, DataGridViewColumnSortMode.Automatic)
+
+
+                End If
+
+
+            Next
+            myDataGridView.ResumeLayout()
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarCabecera_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarCabecera.Click
+        Try
+            myDataGridView.SuspendLayout()
+
+            ' Removing Fill sizing comes first, before the column gets its own AutoSizeMode.
+            QuitaAutoSizeFill()
+
+            myColumnaActual.Resizable = DataGridViewTriState.True
+            myColumnaActual.AutoSizeMode = DataGridViewAutoSizeColumnMode.ColumnHeader
+
+            myDataGridView.ResumeLayout()
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarValores_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarValores.Click
+
+        Try
+            myDataGridView.SuspendLayout()
+
+            QuitaAutoSizeFill()
+
+            myColumnaActual.Resizable = DataGridViewTriState.True
+            myColumnaActual.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCellsExceptHeader
+
+            myDataGridView.ResumeLayout()
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuAutoajustarCabeceraValores_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAutoajustarCabeceraValores.Click
+
+        Try
+            myDataGridView.SuspendLayout()
+
+            QuitaAutoSizeFill()
+
+            myColumnaActual.Resizable = DataGridViewTriState.True
+            myColumnaActual.AutoSizeMode = DataGridViewAutoSizeColumnMode.DisplayedCells
+
+
+            myDataGridView.ResumeLayout()
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuAyuda_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuAyuda.Click
+
+        Try
+            GLOBAL_ContenedorHerramientas.EtiquetaActiva = GLOBAL_EtiquetaAyuda
+            GLOBAL_ContenedorHerramientas.Desplegado = True
+
+            ' If FormularioAsignado is not a NavegadorForm, the cast throws and is logged, and
+            ' the help page is not opened.
+            CType(GLOBAL_EtiquetaAyuda.FormularioAsignado, NavegadorForm).Navegar(GLOBAL_Ruta & "\Ayuda\MenuGrid.html")
+
+
+        Catch ex As Exception
+
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuCopiarCelda_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuCopiarCelda.Click
+
+        Try
+            ' On the header row myCeldaActual is Nothing, and a DBNull value makes CStr throw.
+            ' Either way the Catch logs it and nothing is copied.
+            My.Computer.Clipboard.SetText(CStr(myCeldaActual.Value))
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuCopiarSeleccion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuCopiarSeleccion.Click
+
+        Try
+            ' The count check keeps GetClipboardContent from running with nothing selected.
+            If myDataGridView.GetCellCount(DataGridViewElementStates.Selected) > 0 Then
+
+                ' Copia el contenido del DataGridView al Portapapeles
+                Dim myClipBkp As DataGridViewClipboardCopyMode
+                ' The grid's copy mode is saved and restored, so its own Ctrl+C behaviour is
+                ' unchanged after this copy.
+                myClipBkp = myDataGridView.ClipboardCopyMode
+
+                myDataGridView.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+                Clipboard.SetDataObject(myDataGridView.GetClipboardContent())
+                myDataGridView.ClipboardCopyMode = myClipBkp
+
+            End If
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+    End Sub
+
+    Public Overridable Sub myMenuCopiarSeleccionCabeceras_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuCopiarSeleccionCabeceras.Click
+
+        Try
+            If myDataGridView.GetCellCount(DataGridViewElementStates.Selected) > 0 Then
+
+                ' Copia el contenido del DataGridView al Portapapeles
+                Dim myClipBkp As DataGridViewClipboardCopyMode
+                myClipBkp = myDataGridView.ClipboardCopyMode
+
+                myDataGridView.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableAlwaysIncludeHeaderText
+                Clipboard.SetDataObject(myDataGridView.GetClipboardContent())
+                myDataGridView.ClipboardCopyMode = myClipBkp
+
+            End If
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+
+        End Try
+
+    End Sub
+
+    Public Overridable Sub myMenuExportarExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuExportarExcel.Click
+
+        ' The export runs through ThreadBasico bound to the form, so the menu returns at once.
+        ' The tooltip covers the wait for DuracionToolTipExportarAExcel.
+        Me.myThreadExportarAExcel = New Comun.Threads.ThreadBasico(Me.myForm, New Comun.Threads.TareaBasica(AddressOf Me.ExportarAExcel))
+        Me.myThreadExportarAExcel.Inicia()
+
+        myToolTipExportarAExcel = New System.Windows.Forms.ToolTip
+
+        myToolTipExportarAExcel.ToolTipIcon = ToolTipIcon.Info
+        myToolTipExportarAExcel.Active = True
+        myToolTipExportarAExcel.ShowAlways = True
+        myToolTipExportarAExcel.UseAnimation = True
+        myToolTipExportarAExcel.UseFading = True
+        myToolTipExportarAExcel.ToolTipTitle = "Se está generando el archivo"
+
+        myToolTipExportarAExcel.Show("Por favor espere mientras se genera el archivo ...", Me.myForm, New Point(Me.myDataGridView.Location.X + 20, Me.myDataGridView.Location.Y + MaxKeys), Me.DuracionToolTipExportarAExcel)
+
+    End Sub
+
+    Public Overridable Sub myMenuExportarExcelSinFormato_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuExportarExcelSinFormato.Click
+
+        Dim sCarpeta As String
+
+        ' obtenemos el archivo CSV
+
+        sCarpeta = ExportarACsv(False, False)
+
+        ' si se ha generado el archivo CSV, lo convertimos a Excel
+
+        If Len(sCarpeta) > 0 Then
+
+            ConvertirCsvEnExcel(sCarpeta)
+
+        End If
+
+    End Sub
+
+
+    Public Overridable Sub myMenuExportarCsv_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuExportarCsv.Click
+        ExportarACsv(True, True)
+
+    End Sub
+
+    ''' <summary>
+    ''' This is wired to myMenuGeneradorInformesAntiguo.Click.
+    ''' </summary>
+    Public Overridable Sub myMenuExportarCrystalReports_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles myMenuGeneradorInformesAntiguo.Click
+        GenerarInforme()
+
+    End Sub
+
+#End Region
+
+#End Region
+End Class
