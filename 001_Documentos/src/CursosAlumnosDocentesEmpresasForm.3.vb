@@ -191,7 +191,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
                 Busqueda()
             End If
-            InicializaFormulario(Me, VersionFormulario.PruebaInicial)
+            InicializaFormulario(Me, VersionFormulario.Version10)
             ' This is set last inside the Try, so if any earlier step throws, the flag stays
             ' False.
             bFormularioCargado = True
@@ -213,7 +213,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
 
                 myDataTableEmpresas = Datos.Select("up_fx_EmpresasConvocatorias_Select", "@IdCurso", iIdCurso)
-                CargaGrid(myDataTableEmpresas, uxgrdEmpresas, True, MetodoFormato.Completo)
+                CargaGrid(myDataTableEmpresas, uxgrdEmpresas, True, MetodoFormato.Nuevo)
 
             Else
                 ' Other modes fetch the one row for this course and company and append it to the
@@ -249,7 +249,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
 
                 myDataTableDocentes = Datos.Select("up_fx_DocentesCurso_Select", "@IdCurso", iIdCurso)
-                CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.Completo)
+                CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.Nuevo)
             Else
                 Dim myDatatable As DataTable
                 ' Only the teacher-course id is passed here, not the course id, so iIdDocenteCurso
@@ -283,7 +283,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
                 ' Select al cargar formulario
                 myDataTableAlumnos = Datos.Select("up_fx_AlumnosCurso_Select", "@IdCurso", iIdCurso)
-                CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.Completo)
+                CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.Nuevo)
             Else
                 Dim myDatatable As DataTable
                 ' Only the student-course id is passed here. If it matches nothing, Rows(0) throws

@@ -220,7 +220,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             ' may take a moment to appear.
             Me.Cursor = Cursors.AppStarting
 
-            MuestraFormulario(Aplicacion.BrataFen, "frmconsultainpeccion")
+            MuestraFormulario(Aplicacion.Telrivel, "frmconsultainpeccion")
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
@@ -246,9 +246,9 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             ' An "inem" value of 0 means the course has no inspection yet, so the query form
             ' opens. Any other value is passed as the id of the inspection to open.
             If CInt(myDataTable.Rows(0).Item("inem")) = 0 Then
-                MuestraFormulario(Aplicacion.BrataFen, "frmconsultainem")
+                MuestraFormulario(Aplicacion.Telrivel, "frmconsultainem")
             Else
-                MuestraFormulario(Aplicacion.BrataFen, "frmanainspeccioninem", CInt(myDataTable.Rows(0).Item("inem")))
+                MuestraFormulario(Aplicacion.Telrivel, "frmanainspeccioninem", CInt(myDataTable.Rows(0).Item("inem")))
             End If
 
             Me.Cursor = Cursors.Default
@@ -261,7 +261,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     Private Sub EmpresasCurso(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Try
-            MuestraFormulario(Aplicacion.BrataFen, "frmempresascurso", IdCurso)
+            MuestraFormulario(Aplicacion.Telrivel, "frmempresascurso", IdCurso)
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
@@ -272,7 +272,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     Private Sub EmpresasPlan(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Try
-            MuestraFormulario(Aplicacion.BrataFen, "frmempresaplan", IdCurso)
+            MuestraFormulario(Aplicacion.Telrivel, "frmempresaplan", IdCurso)
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
@@ -298,7 +298,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
                     ' The key is IdAlumnoCurso, the student's enrolment in this course, not
                     ' IdAlumno.
-                    MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmfinalu", myCallFormHelperFrmFinAlu, CInt(myDataRow("IdAlumnoCurso")))
+                    MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmfinalu", myCallFormHelperFrmFinAlu, CInt(myDataRow("IdAlumnoCurso")))
 
                 End If
 
@@ -325,7 +325,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                     ' All students of the course are finalised through one form keyed by the
                     ' course id. Its own helper keeps its callback apart from the single-student
                     ' one.
-                    MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmfinalizartodos", myCallFormHelperFrmFinalizarTodos, IdCurso)
+                    MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmfinalizartodos", myCallFormHelperFrmFinalizarTodos, IdCurso)
 
                 End If
 
@@ -347,7 +347,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Modificación")
             Else
                 ' Both ids are passed: the enrolment (idalumnocurso) and the student (IdAlumno).
-                MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmDocumentosAdjuntos", CInt(myDataRow("idalumnocurso")), CInt(myDataRow("IdAlumno")))
+                MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmDocumentosAdjuntos", CInt(myDataRow("idalumnocurso")), CInt(myDataRow("IdAlumno")))
             End If
 
         Catch ex As Exception
@@ -369,7 +369,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
                     GuardarDatos()
 
-                    MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmasignaalumnocurso", myCallFormHelperFrmAsignaAlumnoCurso, CInt(myDataRow("IdCurso")))
+                    MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmasignaalumnocurso", myCallFormHelperFrmAsignaAlumnoCurso, CInt(myDataRow("IdCurso")))
 
                 End If
 
@@ -396,7 +396,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
                     GuardarDatos()
 
-                    MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "Frmalumnos", myCallFormHelperFrmAlumnos, CInt(myDataRow("IdAlumno")))
+                    MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "Frmalumnos", myCallFormHelperFrmAlumnos, CInt(myDataRow("IdAlumno")))
                     ' The helper is mapped to the student id being edited. Dictionary.Add throws
                     ' on a key already present, so this helper can hold only one pending id at a
                     ' time. A second Add before the entry is removed ends in the Catch.
@@ -464,7 +464,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Modificación")
             Else
 
-                MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmasignaalumnocursomodi", myCallFormHelperFrmAsignaAlumnoCursoModi, CInt(myDataRow("IdAlumnoCurso")), IdCurso)
+                MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmasignaalumnocursomodi", myCallFormHelperFrmAsignaAlumnoCursoModi, CInt(myDataRow("IdAlumnoCurso")), IdCurso)
 
             End If
 
@@ -481,7 +481,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
                 GuardarDatos()
 
-                MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmasignadocentecurso", myCallFormHelperFrmAsignaDocenteCurso, iIdCurso)
+                MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmasignadocentecurso", myCallFormHelperFrmAsignaDocenteCurso, iIdCurso)
 
             End If
 
@@ -505,7 +505,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
                     GuardarDatos()
 
-                    MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmdocentesmodi", myCallFormHelperFrmDocentesModi, CInt(myDataRow("IdDocente")))
+                    MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmdocentesmodi", myCallFormHelperFrmDocentesModi, CInt(myDataRow("IdDocente")))
                     ' Same rule as for students: one pending teacher id per helper, and a
                     ' duplicate Add throws.
                     myListaIds.Add(myCallFormHelperFrmDocentesModi, CInt(myDataRow("IdDocente")))
@@ -528,7 +528,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If myDataRow Is Nothing Then
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Modificación")
             Else
-                MuestraFormulario(Compatibilidad.Aplicacion.BrataFen, "frmControlCPP", myCallFormHelperFrmControlCPP, IdCurso)
+                MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmControlCPP", myCallFormHelperFrmControlCPP, IdCurso)
             End If
 
         Catch ex As Exception

@@ -985,7 +985,7 @@ Partial Class CursosAlumnosDocentesEmpresasForm
         Me.uxtxtCodigoBarras.Size = New System.Drawing.Size(174, 40)
         Me.uxtxtCodigoBarras.TabIndex = 0
         Me.uxtxtCodigoBarras.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxToolStripCurso
         '

@@ -894,8 +894,8 @@ Partial Public Class DocumentacionAlumnosForm
         Me.uxfltEmailAlumno.Size = New System.Drawing.Size(149, 24)
         Me.uxfltEmailAlumno.TabIndex = 58
         Me.uxfltEmailAlumno.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltEmailAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.PatronComillas
-        Me.uxfltEmailAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Cadena
+        Me.uxfltEmailAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Contiene
+        Me.uxfltEmailAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltTipoEnvioDioploma
         '

@@ -58,7 +58,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltCIFEmpresa.CheckBox.Text = "CIF empresa"
         Me.uxfltCIFEmpresa.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltCIFEmpresa.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltCIFEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltCIFEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltCIFEmpresa.Location = New System.Drawing.Point(342, 234)
         Me.uxfltCIFEmpresa.MargenPanelControles = -25
         Me.uxfltCIFEmpresa.Margin = New System.Windows.Forms.Padding(0)
@@ -69,7 +69,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltCIFEmpresa.TabIndex = 10
         Me.uxfltCIFEmpresa.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.uxfltCIFEmpresa.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Igual
-        Me.uxfltCIFEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Ninguno
+        Me.uxfltCIFEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltIdTipoEstadoCertificacionCurso
         '
@@ -85,7 +85,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltIdTipoEstadoCertificacionCurso.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoEstadoCertificacionCurso.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoEstadoCertificacionCurso.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoEstadoCertificacionCurso.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltIdTipoEstadoCertificacionCurso.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltIdTipoEstadoCertificacionCurso.Location = New System.Drawing.Point(470, 258)
         Me.uxfltIdTipoEstadoCertificacionCurso.MargenPanelControles = 0
         Me.uxfltIdTipoEstadoCertificacionCurso.Margin = New System.Windows.Forms.Padding(0)
@@ -113,7 +113,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltIdTipoEstadoFinalPlan.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoEstadoFinalPlan.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoEstadoFinalPlan.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoEstadoFinalPlan.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltIdTipoEstadoFinalPlan.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltIdTipoEstadoFinalPlan.Location = New System.Drawing.Point(253, 258)
         Me.uxfltIdTipoEstadoFinalPlan.MargenPanelControles = 8
         Me.uxfltIdTipoEstadoFinalPlan.Margin = New System.Windows.Forms.Padding(0)
@@ -141,7 +141,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltIdTipoCustodiaPlan.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoCustodiaPlan.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoCustodiaPlan.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoCustodiaPlan.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltIdTipoCustodiaPlan.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltIdTipoCustodiaPlan.Location = New System.Drawing.Point(8, 258)
         Me.uxfltIdTipoCustodiaPlan.MargenPanelControles = -20
         Me.uxfltIdTipoCustodiaPlan.Margin = New System.Windows.Forms.Padding(0)
@@ -171,7 +171,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltMedioConicimiento.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltMedioConicimiento.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltMedioConicimiento.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxfltMedioConicimiento.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltMedioConicimiento.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltMedioConicimiento.Location = New System.Drawing.Point(902, 231)
         Me.uxfltMedioConicimiento.MargenPanelControles = -30
         Me.uxfltMedioConicimiento.Margin = New System.Windows.Forms.Padding(0)
@@ -210,7 +210,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltServicioCambio.CustomTable.Add(CustomTableRow20)
         Me.uxfltServicioCambio.CustomTable.Add(CustomTableRow30)
         Me.uxfltServicioCambio.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltServicioCambio.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltServicioCambio.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltServicioCambio.GenerarParametros = False
         Me.uxfltServicioCambio.Location = New System.Drawing.Point(661, 182)
         Me.uxfltServicioCambio.MargenPanelControles = -30
@@ -238,7 +238,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltCodigoBarras.CheckBox.Text = "C.B."
         Me.uxfltCodigoBarras.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltCodigoBarras.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltCodigoBarras.Estilo = Recursos.FiltroBase.EstiloControl.UnControl
+        Me.uxfltCodigoBarras.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltCodigoBarras.Location = New System.Drawing.Point(648, 107)
         Me.uxfltCodigoBarras.MargenPanelControles = -70
         Me.uxfltCodigoBarras.Margin = New System.Windows.Forms.Padding(0)
@@ -249,7 +249,7 @@ Partial Class DocumentacionAlumnosForm
         Me.uxfltCodigoBarras.TabIndex = 15
         Me.uxfltCodigoBarras.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
         Me.uxfltCodigoBarras.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Igual
-        Me.uxfltCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Ninguno
+        Me.uxfltCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxpckFechaDescargaDiplomaDesde
         '

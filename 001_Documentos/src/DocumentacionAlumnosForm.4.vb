@@ -40,7 +40,7 @@ Partial Public Class DocumentacionAlumnosForm
 
             ' A new parameter set is built only when the query thread is stopped. Otherwise the
             ' previous parameters are left in place, and Ejecuta below is still called.
-            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Stopped Then
+            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Parado Then
 
                 'Crear el diccionario de búsqueda
                 PThreadConsulta = New GestorParametros
@@ -143,7 +143,7 @@ Partial Public Class DocumentacionAlumnosForm
                 End If
                 If uxchkNif.Checked Then
                     PThreadConsulta.Add("@Nif", uxtxtNif.Text)
-                    CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, uxchkNif, uxtxtNif, CadenaArgs.MantenerCaracteresEspeciales)
+                    CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, uxchkNif, uxtxtNif, CadenaArgs.Igual)
                 End If
                 If uxchkAluCaptado.Checked Then
                     PThreadConsulta.Add("@AlumnoCaptado", CInt(uxcmbIAluCaptado.SelectedValue))

@@ -79,7 +79,7 @@ Partial Public Class DocumentacionAlumnosForm
             gp.Add("@IdAlumnoCurso", iIdAlumnoCurso)
             myDataTableEmpresas = Datos.Select("up_fx_DocumentacionAlumnosConsulta_Select_Empresa", gp)
 
-            CargaGrid(myDataTableEmpresas, uxgrdEmpresas, True, MetodoFormato.Rapido)
+            CargaGrid(myDataTableEmpresas, uxgrdEmpresas, True, MetodoFormato.Nuevo)
 
             ' Item 3 of uxlstDatosMostrar switches on the pivot documentation columns. Items 0, 1,
             ' 2 and 4 control column groups in OcultaColumnasGridAlumnos.
@@ -216,7 +216,7 @@ Partial Public Class DocumentacionAlumnosForm
         End If
 
         uxgrdAlumnos.DataSource = Nothing
-        CargaGrid(myDataTable, uxgrdAlumnos, True, MetodoFormato.Rapido)
+        CargaGrid(myDataTable, uxgrdAlumnos, True, MetodoFormato.Nuevo)
 
         FormatoRapidoGrid(uxgrdAlumnos, DataGridViewAutoSizeColumnsMode.AllCells)
 
@@ -248,9 +248,9 @@ Partial Public Class DocumentacionAlumnosForm
                 End If
                 ' A null certification state is read as 0 before it is compared.
                 If CInt(IsNullOrNothing(row.Cells(uxColumnIdTipoEstadoCertificacionCurso.Name).Value, 0)) = CInt(Tipos.EstadosCertificacionCurso.CursoNoCertificado) Then
-                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, uxlblCursoNoCertificado.BackColor, TipoColor.Fondo)
+                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, uxlblCursoNoCertificado.BackColor, TipoColor.ColorFondo)
                 ElseIf CInt(IsNullOrNothing(row.Cells(uxColumnIdTipoEstadoCertificacionCurso.Name).Value, 0)) = CInt(Tipos.EstadosCertificacionCurso.CursoCertificado) Then
-                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, uxlblCursoCertificado.BackColor, TipoColor.Fondo)
+                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, uxlblCursoCertificado.BackColor, TipoColor.ColorFondo)
                     ' The NIF cell is coloured after PintarFilaGrid, so this colour wins if the
                     ' NIF column falls inside the painted range.
                     If CInt(row.Cells(uxColumnAluFinalizado.Index).Value) = EstadosFinales.CertificadoOficial _
@@ -260,7 +260,7 @@ Partial Public Class DocumentacionAlumnosForm
                         row.Cells(uxColumnNifAlumno.Index).Style.BackColor = uxlblAlumnoCertificado.BackColor
                     End If
                 Else
-                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, Color.White, TipoColor.Fondo)
+                    PintarFilaGrid(row, uxColumnNombreAno.Index, uxColumnCodCurso.Index, Color.White, TipoColor.ColorFondo)
                 End If
 
 

@@ -13,8 +13,6 @@ Partial Public Class DocumentacionAlumnosForm
 
 #Region "Propiedades"
 
-    Public Property IdAlumno() As Integer
-
 #End Region
 
 #Region "Funciones"
@@ -156,7 +154,7 @@ Partial Public Class DocumentacionAlumnosForm
         End If
     End Sub
 
-    Private Sub myCallFormHelperFrmAlumnoCursoEstadoFinal_ProcesoCerrado(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub myCallFormHelperFrmAlumnoCursoEstadoFinal_ProcesoCerrado(ByVal sender As Object, ByVal e As System.EventArgs) Handles myCallFormHelperFrmAlumnoCursoEstadoFinal.ProcesoCerrado
 
         For Each myDataRow As DataRow In CogeListaRegistrosSeleccionados(uxgrdAlumnos)
 
@@ -174,7 +172,7 @@ Partial Public Class DocumentacionAlumnosForm
 
     End Sub
 
-    Private Sub myCallFormHelperFrmAlumnos_ProcesoCerrado(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub myCallFormHelperFrmAlumnos_ProcesoCerrado(ByVal sender As Object, ByVal e As System.EventArgs) Handles myCallFormHelperFrmAlumnos.ProcesoCerrado
         If uxgrdAlumnos.InvokeRequired Then
             uxgrdAlumnos.Invoke(New ActualizarDatosAlumnoDelegate(AddressOf ActualizarDatosAlumno))
         Else
@@ -338,7 +336,7 @@ Partial Public Class DocumentacionAlumnosForm
         PintaGridAlumnos()
     End Sub
 
-    Private Sub CombinarPdf(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CombinarPdf(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxToolStripButtonCombinarPdf.Click
 
         Dim frmDocumentacionSeleccionaPropietarios As New DocumentacionSeleccionaPropietariosModiForm()
 
@@ -428,7 +426,7 @@ Partial Public Class DocumentacionAlumnosForm
     ''' Sets every selected, non-empty document cell to the state of the clicked button, after the
     ''' password check passes.
     ''' </summary>
-    Private Sub MarcarSeleccionadoComo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MarcarSeleccionadoComo(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxToolStripButtonAlumnosTodaSeleccionadaRecibida.Click, uxToolStripButtonAlumnosTodaSeleccionadaOk.Click, uxToolStripButtonAlumnosTodaSeleccionadaNoRequerida.Click, uxToolStripButtonAlumnosTodaSeleccionadaKoReclamada.Click, uxToolStripButtonAlumnosTodaSeleccionadaKoPendienteReclamar.Click, uxToolStripButtonAlumnosTodaSeleccionadaNoRecibida.Click
 
         Dim frm As New ContrasenaForm
 

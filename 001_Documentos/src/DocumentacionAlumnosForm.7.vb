@@ -230,7 +230,7 @@ Partial Public Class DocumentacionAlumnosForm
         Dim myRegistro As DataRow = SelectRegistro("up_ArbolConsulta_Tipos_Select", "@IdTipo", myNodo.Tipo.IdTipo)
 
         If (myRegistro IsNot Nothing) Then
-            AcoplarFormularioAControl(myPanel_Arriba, myFormArchivos_Arriba)
+            AcoplarFormularioAControl((myPanel_Arriba), (myFormArchivos_Arriba))
             myFormArchivos_Arriba.PropiedadesDatos.IdTipoPropietario = IsNullOrNothing(myRegistro("IdTipoPropietarioArchivo"), 0)
             myFormArchivos_Arriba.PropiedadesDatos.IdPropietario = myNodo.Id
             myFormArchivos_Arriba.PropiedadesDatos.NombrePropietario = myNodo.Nombre
@@ -244,7 +244,7 @@ Partial Public Class DocumentacionAlumnosForm
         myRegistro = SelectRegistro("up_fx_AlumnosCurso_Select", myGestor)
 
         If (myRegistro IsNot Nothing) Then
-            AcoplarFormularioAControl(myPanel_Centro, myFormArchivos_Centro)
+            AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
             ' Enrolment files are owned by IdAlumnoCurso with owner type 15. The top panel's owner
             ' type comes from the tree type lookup instead.
             myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 15

@@ -72,7 +72,7 @@ Partial Class DocumentacionAsignacionForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "CarpetaAzulLupa16"
         Me.Text = "Añadir / modificar documentacion"
-        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.SoloInsercion
+        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Heredar
         MenuGridRowTool1.Control = Nothing
         MenuGridRowTool1.Texto = "Guarda los cambios realizados."
         MenuGridRowTool2.Control = Nothing

@@ -119,7 +119,7 @@ Public Class DocumentacionAsignacionForm
 
         ' Dock first, then set the owner, then call PostInicializacion so the load uses the new
         ' owner.
-        AcoplarFormularioAControl(myPanel_Up, myFormArchivos_Up)
+        AcoplarFormularioAControl((myPanel_Up), (myFormArchivos_Up))
         myFormArchivos_Up.PropiedadesDatos.IdTipoPropietario = 11
         myFormArchivos_Up.PropiedadesDatos.IdPropietario = Id
         myFormArchivos_Up.PropiedadesDatos.NombrePropietario = NombreId
@@ -140,7 +140,7 @@ Public Class DocumentacionAsignacionForm
         myPanel_Up.Text = "Archivos del alumno " & NombreId
         myPanel_Down.Text = "Archivos del " & NombreId & "/Curso"
 
-        AcoplarFormularioAControl(myPanel_Up, myFormArchivos_Up)
+        AcoplarFormularioAControl((myPanel_Up), (myFormArchivos_Up))
         myFormArchivos_Up.PropiedadesDatos.IdTipoPropietario = 12
         myFormArchivos_Up.PropiedadesDatos.IdPropietario = Id
         myFormArchivos_Up.PropiedadesDatos.NombrePropietario = NombreId
@@ -153,7 +153,7 @@ Public Class DocumentacionAsignacionForm
         ' empty under its title.
         Dim dr As DataRow = SelectRegistro("up_fx_AlumnosCurso_Select", gp)
         If dr IsNot Nothing Then
-            AcoplarFormularioAControl(myPanel_Down, myFormArchivos_Down)
+            AcoplarFormularioAControl((myPanel_Down), (myFormArchivos_Down))
             myFormArchivos_Down.PropiedadesDatos.IdTipoPropietario = 15
             ' A null enrolment id becomes owner 0.
             myFormArchivos_Down.PropiedadesDatos.IdPropietario = CInt(IsNullOrNothing(dr("IdAlumnoCurso"), 0))
@@ -183,7 +183,7 @@ Public Class DocumentacionAsignacionForm
         myPanel_Up.Text = "Archivos del docente " & NombreId
         myPanel_Down.Text = "Archivos del docente " & NombreId & "/Curso"
 
-        AcoplarFormularioAControl(myPanel_Up, myFormArchivos_Up)
+        AcoplarFormularioAControl((myPanel_Up), (myFormArchivos_Up))
         myFormArchivos_Up.PropiedadesDatos.IdTipoPropietario = 13
         myFormArchivos_Up.PropiedadesDatos.IdPropietario = Id
         myFormArchivos_Up.PropiedadesDatos.NombrePropietario = NombreId
@@ -194,7 +194,7 @@ Public Class DocumentacionAsignacionForm
         gp.Add("@IdCurso", IdCurso)
         Dim dr As DataRow = SelectRegistro("up_fx_DocentesCurso_Select", gp)
         If dr IsNot Nothing Then
-            AcoplarFormularioAControl(myPanel_Down, myFormArchivos_Down)
+            AcoplarFormularioAControl((myPanel_Down), (myFormArchivos_Down))
             myFormArchivos_Down.PropiedadesDatos.IdTipoPropietario = 16
             myFormArchivos_Down.PropiedadesDatos.IdPropietario = CInt(IsNullOrNothing(dr("IdDocenteCurso"), 0))
             myFormArchivos_Down.PropiedadesDatos.NombrePropietario = NombreId
@@ -218,7 +218,7 @@ Public Class DocumentacionAsignacionForm
         myPanel_Up.Text = "Archivos de la empresa " & NombreId
         myPanel_Down.Text = "Archivos de la empresa " & NombreId & "/Curso"
 
-        AcoplarFormularioAControl(myPanel_Up, myFormArchivos_Up)
+        AcoplarFormularioAControl((myPanel_Up), (myFormArchivos_Up))
         myFormArchivos_Up.PropiedadesDatos.IdTipoPropietario = 17
         myFormArchivos_Up.PropiedadesDatos.IdPropietario = Id
         myFormArchivos_Up.PropiedadesDatos.NombrePropietario = NombreId
@@ -229,7 +229,7 @@ Public Class DocumentacionAsignacionForm
         gp.Add("@IdCurso", IdCurso)
         Dim dr As DataRow = SelectRegistro("up_fx_Empresas_Cursos_Archivos_Select", gp)
         If dr IsNot Nothing Then
-            AcoplarFormularioAControl(myPanel_Down, myFormArchivos_Down)
+            AcoplarFormularioAControl((myPanel_Down), (myFormArchivos_Down))
             myFormArchivos_Down.PropiedadesDatos.IdTipoPropietario = 18
             myFormArchivos_Down.PropiedadesDatos.IdPropietario = CInt(IsNullOrNothing(dr("IdEmpresaCurso"), 0))
             myFormArchivos_Down.PropiedadesDatos.NombrePropietario = NombreId

@@ -263,7 +263,7 @@ Public Class DocumentacionEnvioAlumnoCursoForm
         Try
             ' Parameters are built only while the thread has not started. Later searches rerun
             ' with the parameters already assigned.
-            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.SinIniciar Then
+            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Parado Then
                 GestorParametros = New GestorParametros
 
                 ' The progress bar starts at 10 while the query is prepared.
@@ -300,7 +300,7 @@ Public Class DocumentacionEnvioAlumnoCursoForm
             Cursor = Cursors.WaitCursor()
 
             'Obtenemos los datos del registro recién insertado
-            Dim myTable As DataTable = [Select](ProcSelect, NombreId, CStr(id))
+            Dim myTable As DataTable = Datos.Select(ProcSelect, NombreId, CStr(id))
 
             'Si el data source no estuviera ligado...
             If myDataTable.Rows.Count = 0 Then
@@ -324,7 +324,7 @@ Public Class DocumentacionEnvioAlumnoCursoForm
             'Obtenemos los datos del registro modificado.
             '   >>> (Esta manera me parece más rápida que llamar a un procedimiento para que actualice
             '   >>> la fila seleccionada)
-            Dim myTable As DataTable = [Select](ProcSelect, NombreId, CStr(actualizaFila(NombreIdRegistro)))
+            Dim myTable As DataTable = Datos.Select(ProcSelect, NombreId, CStr(actualizaFila(NombreIdRegistro)))
 
             'Cargamos los datos del registro en el grid.
             FormateaDataTable(myTable, uxgrdEnvios)

@@ -162,7 +162,7 @@ Public Class DocumentacionEnvioCursoPresencialForm
             uxToolStripButtonModificar.Tag = New EventHandler(AddressOf Modificar)
             uxToolStripButtonEliminar.Tag = New EventHandler(AddressOf Eliminar)
             uxToolStripButtonSalir.Tag = New EventHandler(AddressOf Salir)
-            InicializaFormulario(Me, VersionFormulario.Manual)
+            InicializaFormulario(Me, VersionFormulario.Version10)
             Busqueda(sender, e)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
@@ -179,7 +179,7 @@ Public Class DocumentacionEnvioCursoPresencialForm
         Try
             ' Parameters are rebuilt only when the query thread is free, so a running query keeps
             ' the ones it started with.
-            If myThreadConsulta.Estado = Threads.ThreadConsulta.EstadoThread.Libre Then
+            If myThreadConsulta.Estado = Threads.ThreadConsulta.EstadoThread.Parado Then
                 oParam = New Datos.GestorParametros
                 uxToolStripProgressBar.Value = 10
                 InicializaCadenaFiltro(uxToolStripStatusLabelFiltro.Text)

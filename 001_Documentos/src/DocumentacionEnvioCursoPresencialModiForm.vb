@@ -100,7 +100,7 @@ Public Class DocumentacionEnvioCursoPresencialModiForm
             sEstadoCurso = CStr(myDataRowCurso("Estado"))
 
             ' Regla 4
-            If iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Fase2_Concluido) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Justificado) Then
+            If iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Ejecutado) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Justificado) Then
                 ' The justification date can only be edited while the course is in Fase2_Concluido
                 ' or Justificado.
                 uxpckFechaJustificado.Enabled = False
@@ -206,12 +206,12 @@ Public Class DocumentacionEnvioCursoPresencialModiForm
 
             ' Todas las acciones de cambio de estados deben estar en la capa de datos
             ' por si cambian en el futuro las reglas de negocio de transiciones de estados.
-            If (iIdEstadoCurso = CInt(ComunFG.Datos.EstadoCurso.Fase2_Concluido) And uxpckFechaJustificado.Checked) Then
+            If (iIdEstadoCurso = CInt(ComunFG.Datos.EstadoCurso.Ejecutado) And uxpckFechaJustificado.Checked) Then
                 ' Al marcar una Fecha de Justificado, el estado pasa a Justificado
                 ComunFG.Datos.CambiarEstadoCurso(iIdCurso, ComunFG.Datos.EstadoCurso.Justificado)
             ElseIf (iIdEstadoCurso = CInt(ComunFG.Datos.EstadoCurso.Justificado) And Not uxpckFechaJustificado.Checked) Then
                 ' Al desmarcar una Fecha de Justificado, el estado vuelve a F2 Concluido
-                ComunFG.Datos.CambiarEstadoCurso(iIdCurso, ComunFG.Datos.EstadoCurso.Fase2_Concluido)
+                ComunFG.Datos.CambiarEstadoCurso(iIdCurso, ComunFG.Datos.EstadoCurso.Ejecutado)
             End If
 
             ' Id is taken from the saved row before OnFinGuardado and Close, so the new key is
@@ -244,7 +244,7 @@ Public Class DocumentacionEnvioCursoPresencialModiForm
             End If
 
             'Si el estado no es F2 Concluido, Justificado o A facturar, no se puede dar el estado justificado
-            If iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Fase2_Concluido) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Justificado) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.AFacturar) And uxpckFechaJustificado.Checked Then
+            If iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Ejecutado) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.Justificado) And iIdEstadoCurso <> CInt(ComunFG.Datos.EstadoCurso.AFacturar) And uxpckFechaJustificado.Checked Then
                 uxErrorProvider.SetError(uxpckFechaJustificado, "El curso está en estado " & sEstadoCurso & ". No se puede pasar a Justificado.")
                 Validacion = False
             Else

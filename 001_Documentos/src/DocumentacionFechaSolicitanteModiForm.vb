@@ -35,7 +35,7 @@ Public Class DocumentacionFechaSolicitanteModiForm
 
             oGestor.Add(NombreId, Id)
 
-            myDataTable = [Select](ProcSelect, oGestor)
+            myDataTable = Datos.Select(ProcSelect, oGestor)
 
             If (myDataTable.Rows.Count > 0) Then
                 Dim myDataRow As DataRow

@@ -212,8 +212,8 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxcmbRecibido.CustomTable.Add(CustomTableRow2)
         Me.uxcmbRecibido.CustomTable.Add(CustomTableRow3)
         Me.uxcmbRecibido.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbRecibido.Estilo = Recursos.LabelBase.EstiloControl.Estandard
-        Me.uxcmbRecibido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Estandard
+        Me.uxcmbRecibido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbRecibido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbRecibido.FormularioLink = Nothing
         '
         'uxcmbRecibido.Label
@@ -232,7 +232,7 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxcmbRecibido.MiembroMostrar = ""
         Me.uxcmbRecibido.MiembroValor = ""
         Me.uxcmbRecibido.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbRecibido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Inicio
+        Me.uxcmbRecibido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbRecibido.Name = "uxcmbRecibido"
         Me.uxcmbRecibido.NombreCampo = "Recibido"
         Me.uxcmbRecibido.NombreParametro = "@Recibido"
@@ -249,13 +249,13 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxfndDocumentacion.AutoGuardar = False
         Me.uxfndDocumentacion.BackColor = System.Drawing.Color.Transparent
         Me.uxfndDocumentacion.Buscador = True
-        Me.uxfndDocumentacion.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.MismoControl
+        Me.uxfndDocumentacion.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.TodoUnaVez
         Me.uxfndDocumentacion.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfndDocumentacion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfndDocumentacion.ControlEnlazado = Nothing
         Me.uxfndDocumentacion.DataTable = Nothing
-        Me.uxfndDocumentacion.Estilo = Recursos.LabelBase.EstiloControl.Estandard
-        Me.uxfndDocumentacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Estandard
+        Me.uxfndDocumentacion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxfndDocumentacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxfndDocumentacion.Habilitado = True
         Me.uxfndDocumentacion.IgnorarAcentos = False
         '
@@ -286,7 +286,7 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxfndDocumentacion.Size = New System.Drawing.Size(499, 24)
         Me.uxfndDocumentacion.TabIndex = 3
         Me.uxfndDocumentacion.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfndDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Sin_Validacion
+        Me.uxfndDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxcmbTipoSituacion
         '
@@ -296,8 +296,8 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxcmbTipoSituacion.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbTipoSituacion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbTipoSituacion.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbTipoSituacion.Estilo = Recursos.LabelBase.EstiloControl.Estandard
-        Me.uxcmbTipoSituacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Estandard
+        Me.uxcmbTipoSituacion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbTipoSituacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbTipoSituacion.FormularioLink = Nothing
         '
         'uxcmbTipoSituacion.Label
@@ -316,7 +316,7 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.uxcmbTipoSituacion.MiembroMostrar = "Nombre"
         Me.uxcmbTipoSituacion.MiembroValor = "IdTipo"
         Me.uxcmbTipoSituacion.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbTipoSituacion.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Inicio
+        Me.uxcmbTipoSituacion.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbTipoSituacion.Name = "uxcmbTipoSituacion"
         Me.uxcmbTipoSituacion.NombreCampo = "IdTipoSituacion"
         Me.uxcmbTipoSituacion.NombreParametro = "@IdTipoSituacion"
@@ -365,7 +365,7 @@ Partial Class DocumentacionMarcacionAutomaticaModiForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "CheckBoxesAzul16"
         Me.Text = "Añadir / modificar marcación automática de documentación"
-        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.ModificarConPermisos
+        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Heredar
         ToolTipRow1.Control = Me.uxbtnGuardar
         ToolTipRow1.Texto = "Guarda los cambios realizados."
         ToolTipRow2.Control = Me.uxbtnSalir

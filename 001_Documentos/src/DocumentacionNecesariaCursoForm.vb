@@ -95,7 +95,7 @@ Public Class DocumentacionNecesariaCursoForm
             uxToolStripButtonDocumentacionMarcacionAutomatica.Tag = New EventHandler(AddressOf DocumentacionMarcacionAutomatica)
 
             ' Llama al método genérico para inicializar el formulario principal
-            InicializaFormulario(Me, VersionFormulario.DWH)
+            InicializaFormulario(Me, VersionFormulario.Version10)
 
         Catch ex As Exception
             Log(ex, Me)
@@ -154,7 +154,7 @@ Public Class DocumentacionNecesariaCursoForm
     Private Sub Busqueda()
         Dim Parametros As New Recursos.Comun.Datos.GestorParametros
         Try
-            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Valido Then
+            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Parado Then
 
                 ' Replaces the instance created at declaration, so each search starts from an
                 ' empty parameter set.
@@ -494,7 +494,7 @@ Public Class DocumentacionNecesariaCursoForm
                 Cursor = Cursors.WaitCursor
                 ' For a new entry, only this id is fetched, using the same select procedure as the
                 ' search, so the row has the same columns as the search result.
-                Dim table As DataTable = [Select](ProcSelect, NombreId, id)
+                Dim table As DataTable = Recursos.Comun.Datos.Select(ProcSelect, NombreId, id)
                 FormateaDataTable(table, uxgrdDocumentacion)
                 ' Si la primera vez no habia ningun datos
                 If myDataTable.Rows.Count = 0 Then
@@ -512,7 +512,7 @@ Public Class DocumentacionNecesariaCursoForm
             Else
                 ' Modificación
                 Cursor = Cursors.WaitCursor
-                Dim table As DataTable = [Select](ProcSelect, NombreId, row(NombreIdRegistro))
+                Dim table As DataTable = Recursos.Comun.Datos.Select(ProcSelect, NombreId, row(NombreIdRegistro))
                 FormateaDataTable(table, uxgrdDocumentacion)
                 ' Copies every value into the existing row, which keeps its position.
                 ' FormateaDataTable above first makes the fetched table match the grid's columns.

@@ -372,7 +372,7 @@ Partial Class DocumentacionNecesariaCursoModiForm
         Me.uxlstResponsableEntrega.BackColor = System.Drawing.Color.Transparent
         Me.uxlstResponsableEntrega.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxlstResponsableEntrega.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
-        Me.uxlstResponsableEntrega.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Vertical
+        Me.uxlstResponsableEntrega.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxlstResponsableEntrega.Label.AutoSize = True
         Me.uxlstResponsableEntrega.Label.BackColor = System.Drawing.Color.Transparent
         Me.uxlstResponsableEntrega.Label.Font = New System.Drawing.Font("Tahoma", 8.25!)

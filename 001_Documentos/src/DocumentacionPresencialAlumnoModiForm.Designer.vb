@@ -447,8 +447,8 @@ Partial Class DocumentacionPresencialAlumnoModiForm
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.DateChecked = False
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.None
-        Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.Estilo = Recursos.LabelBase.EstiloControl.[Default]
-        Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.UpLeft
+        Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.Label.AutoSize = True
         Me.uxpckFechaDevolucionInformeSolicitudVidaLaboralTSS.Label.BackColor = System.Drawing.Color.Transparent
@@ -477,8 +477,8 @@ Partial Class DocumentacionPresencialAlumnoModiForm
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.DateChecked = False
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.None
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Enabled = False
-        Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Estilo = Recursos.LabelBase.EstiloControl.[Default]
-        Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.UpLeft
+        Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Label.AutoSize = True
         Me.uxpckFechaEnvioInformeSolicitudVidaLaboralTSS.Label.BackColor = System.Drawing.Color.Transparent

@@ -19,7 +19,7 @@ Partial Class DocumentacionPresencialControlDetalleForm
     Friend WithEvents uxToolStripButtonDocentesTodoSi As System.Windows.Forms.ToolStripButton
     Friend WithEvents uxToolStripButtonDocentesTodoNo As System.Windows.Forms.ToolStripButton
     Friend WithEvents uxToolStripButtonDocentesTodoNR As System.Windows.Forms.ToolStripButton
-    Friend WithEvents uxToolStripButtonExcelInformeSolicitudVidalaboralFEHR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonExcelInformeSolicitudVidalaboralCYLAREN As System.Windows.Forms.ToolStripButton
     Friend WithEvents uxToolStripAlumnosSeleccionados As System.Windows.Forms.ToolStrip
     Friend WithEvents uxToolStripButtonAlumnosTodaSeleccionadaRecibida As System.Windows.Forms.ToolStripButton
     Friend WithEvents uxToolStripButtonAlumnosTodaSeleccionadaOk As System.Windows.Forms.ToolStripButton

@@ -282,7 +282,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       ' bFormularioCargado is set and before the grid click handlers are attached.
       Me.Busqueda()
 
-      ControlUX.InicializaFormulario(Me, ControlUX.VersionFormulario.Normal)
+      ControlUX.InicializaFormulario(Me, ControlUX.VersionFormulario.Version10)
 
       ' The observations column wraps over several lines and is then fixed at 250 pixels wide.
       ControlUX.EstablecerColumnaLineaMultiple(Me.uxgrdAlumnos, Me.uxColumnObservacionesDocumentacion)

@@ -76,7 +76,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaVerde16"), System.Drawing.Image)
             myDataTableDocentes.Columns.Add(myColumna)
 
-            CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.COMBOS)
+            CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.Nuevo)
 
             If bGuardadaColumnaDocente = False Then
                 iColumnaDocente = uxgrdDocentes.ColumnCount - 1
@@ -117,7 +117,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), System.Drawing.Image)
             myDataTableAlumnos.Columns.Add(myColumna)
 
-            CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.COMBOS)
+            CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.Nuevo)
 
             If bGuardadaColumnaAlumno = False Then
                 iColumnaAlumno = uxgrdAlumnos.ColumnCount - 1

@@ -21,9 +21,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             ' the catch only logs it. A value of zero opens the query form; any other value is
             ' passed as the id to the inspection form.
             If CType(dt.Rows(0).Item("inem"), Integer) = 0 Then
-                MuestraFormulario(Aplicacion.Documentos, "frmconsultainem")
+                MuestraFormulario(Aplicacion.Telrivel, "frmconsultainem")
             Else
-                MuestraFormulario(Aplicacion.Documentos, "frmanainspeccioninem", CType(dt.Rows(0).Item("inem"), Integer))
+                MuestraFormulario(Aplicacion.Telrivel, "frmanainspeccioninem", CType(dt.Rows(0).Item("inem"), Integer))
             End If
 
             Cursor = Cursors.Default
@@ -38,7 +38,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
     Private Sub EmpresasCurso(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            MuestraFormulario(Aplicacion.Documentos, "frmempresascurso", IdCurso)
+            MuestraFormulario(Aplicacion.Telrivel, "frmempresascurso", IdCurso)
         Catch ex As Exception
             Log(ex, Me)
         End Try
@@ -49,7 +49,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
     Private Sub EmpresasPlan(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            MuestraFormulario(Aplicacion.Documentos, "frmempresaplan", IdCurso)
+            MuestraFormulario(Aplicacion.Telrivel, "frmempresaplan", IdCurso)
         Catch ex As Exception
             Log(ex, Me)
         End Try
@@ -82,7 +82,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                     ' "12,15,20".
                     slIdAlumnoCurso = CreaListaEnteros(uxgrdAlumnos, "IdAlumnoCurso", ",", True)
 
-                    MuestraFormulario(Aplicacion.Documentos, "frmAlumnosCursoEstadoFinalModi", myCallFormHelperFrmFinAlu, slIdAlumnoCurso)
+                    MuestraFormulario(Aplicacion.Telrivel, "frmAlumnosCursoEstadoFinalModi", myCallFormHelperFrmFinAlu, slIdAlumnoCurso)
 
                 End If
             End If
@@ -113,7 +113,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                 ' An empty id list and the course id are sent here instead of a per-student list.
                 ' The helper differs from the single-student call, so the two returns are handled
                 ' separately.
-                MuestraFormulario(Aplicacion.Documentos, "frmAlumnosCursoEstadoFinalModi", myCallFormHelperFrmFinalizarTodos, "", IdCurso)
+                MuestraFormulario(Aplicacion.Telrivel, "frmAlumnosCursoEstadoFinalModi", myCallFormHelperFrmFinalizarTodos, "", IdCurso)
 
             End If
 
@@ -135,7 +135,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             Else
                 ' Unlike the editing actions, pending changes are not checked before this form
                 ' opens.
-                MuestraFormulario(Aplicacion.Documentos, _
+                MuestraFormulario(Aplicacion.Telrivel, _
                                  "frmDocumentosAdjuntos", _
                                  CInt(DataRowAlumnoCurso("idalumnocurso")), _
                                  CInt(DataRowAlumnoCurso("IdAlumno"))
@@ -157,7 +157,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             If Not bCambiosRealizados Then
 
-                MuestraFormulario(Aplicacion.Documentos, "frmasignaalumnocurso", myCallFormHelperFrmAsignaAlumnoCurso, IdCurso)
+                MuestraFormulario(Aplicacion.Telrivel, "frmasignaalumnocurso", myCallFormHelperFrmAsignaAlumnoCurso, IdCurso)
 
             End If
 
@@ -188,7 +188,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 If Not bCambiosRealizados Then
 
-                    MuestraFormulario(Aplicacion.Documentos, "Frmalumnos", myCallFormHelperFrmAlumnos, iIdAlumno)
+                    MuestraFormulario(Aplicacion.Telrivel, "Frmalumnos", myCallFormHelperFrmAlumnos, iIdAlumno)
                     ' The entry is keyed by the helper, so the id can be found again for this
                     ' call. Dictionary.Add throws if the helper is already a key, so the entry
                     ' must be gone before this action runs again.
@@ -266,7 +266,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 If Not bCambiosRealizados Then
 
-                    MuestraFormulario(Aplicacion.Documentos, "frmasignaalumnocursomodi", myCallFormHelperFrmAsignaAlumnoCursoModi, iIdAlumnoCurso, IdCurso)
+                    MuestraFormulario(Aplicacion.Telrivel, "frmasignaalumnocursomodi", myCallFormHelperFrmAsignaAlumnoCursoModi, iIdAlumnoCurso, IdCurso)
 
                 End If
 
@@ -288,7 +288,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             If Not bCambiosRealizados Then
 
-                MuestraFormulario(Aplicacion.Documentos, "frmasignadocentecurso", myCallFormHelperFrmAsignaDocenteCurso, iIdCurso)
+                MuestraFormulario(Aplicacion.Telrivel, "frmasignadocentecurso", myCallFormHelperFrmAsignaDocenteCurso, iIdCurso)
 
             End If
 
@@ -318,7 +318,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 If Not bCambiosRealizados Then
 
-                    MuestraFormulario(Aplicacion.Documentos, "frmdocentesmodi", _
+                    MuestraFormulario(Aplicacion.Telrivel, "frmdocentesmodi", _
                                       myCallFormHelperFrmDocentesModi, iIdDocente)
                     ' Same rule as for students: this helper must not already be a key, or Add
                     ' throws and the catch logs it.
@@ -337,7 +337,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     Private Sub AlumnosControlCCE(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
 
-            MuestraFormulario(Aplicacion.Documentos, _
+            MuestraFormulario(Aplicacion.Telrivel, _
                              "frmControlCPP", myCallFormHelperFrmControlCPP, _
                              IdCurso
             )

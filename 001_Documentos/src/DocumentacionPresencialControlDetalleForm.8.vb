@@ -8,22 +8,6 @@ Imports GeneralFG
 Partial Public Class DocumentacionPresencialControlDetalleForm
     Inherits Recursos.Comun.ControlUX.GalvaraFormBusqueda
 
-    ''' <summary>
-    ''' Shadows hides any base member with the same name. Code that works through the base type does
-    ''' not see this property.
-    ''' </summary>
-    Public Shadows Property IdCurso() As Integer
-        Get
-            Return iIdCurso
-        End Get
-        Set(ByVal Value As Integer)
-            iIdCurso = Value
-        End Set
-    End Property
-
-
-    Private Property myBotonPanelArchivos As ToolStripButton
-
 
     ''' <summary>
     ''' A cell matches only when grid, documentation id and record id are all equal. After a logged
@@ -71,7 +55,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             Dim RegistroActual As DataRow = CogeRegistroActual(uxgrdAlumnos)
 
             If Not RegistroActual Is Nothing Then
-                Call MuestraFormulario(Compatibilidad.Aplicacion.Recursos, "frmanacontrolllamadas", CInt(RegistroActual.Item("IdAlumnoCurso")))
+                Call MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmanacontrolllamadas", CInt(RegistroActual.Item("IdAlumnoCurso")))
             End If
 
         Catch ex As Exception
@@ -81,7 +65,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
     Private Sub TipoLlamadas(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            Call MuestraFormulario(Compatibilidad.Aplicacion.Recursos, "frmTipoLlamadas")
+            Call MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmTipoLlamadas")
 
         Catch ex As Exception
             Log(ex, Me)
@@ -94,7 +78,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             If Not RegistroActual Is Nothing Then
                 ' The call log is opened for the current student's IdAlumnoCurso.
-                Call MuestraFormulario(Compatibilidad.Aplicacion.Recursos, "frmcontroltotalllamadas", CInt(RegistroActual.Item("IdAlumnoCurso")))
+                Call MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmcontroltotalllamadas", CInt(RegistroActual.Item("IdAlumnoCurso")))
             End If
 
         Catch ex As Exception
@@ -218,7 +202,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 #Region "ControlEnvio"
     Private Sub ControlEnvio(sender As Object, e As EventArgs)
         Try
-            MuestraFormulario(Compatibilidad.Aplicacion.Recursos, "frmEnviosMailsSMS_Control")
+            MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmEnviosMailsSMS_Control")
 
         Catch ex As Exception
             Log(ex, Me)
@@ -237,7 +221,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             If Not RegistroActual Is Nothing Then
                 ' This form is given IdAlumno, while the call forms are given IdAlumnoCurso.
-                Call MuestraFormulario(Compatibilidad.Aplicacion.Recursos, "frmEnviosMailsSMS_Control", CInt(RegistroActual.Item("IdAlumno")))
+                Call MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmEnviosMailsSMS_Control", CInt(RegistroActual.Item("IdAlumno")))
             End If
 
         Catch ex As Exception

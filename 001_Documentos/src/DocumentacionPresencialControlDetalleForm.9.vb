@@ -96,7 +96,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                         If Not myDataRow Is Nothing Then
                             Dim myDatosArchivosControl As New Recursos.ModuloArchivos.PropiedadesDatosBusqueda
-                            myDatosArchivosControl.IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosArchivos.DocumentacionPresencialRegistro
+                            myDatosArchivosControl.IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosArchivos.RegistrosDocumentacion
                             myDatosArchivosControl.IdPropietario = myDataRow.Item("IdDocumentacionRegistro")
                             myDatosArchivosControl.NombrePropietario = IsNullOrNothing(myDataRow.Item("DescripcionDocumentacion"), String.Empty)
                             myDatosArchivosControl.IdCampoEspecificoTipoPropietarioArchivosTipos = 2
@@ -213,7 +213,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                             ' DocumentacionPresencialRegistro type, the same pair that
                             ' VerArchivosDocumentacion gives the files form.
                             myParametros.Add("@IdPropietario", myDataRow.Item("IdDocumentacionRegistro"))
-                            myParametros.Add("@IdTipoPropietario", BrataFen.ComunFG.Datos.TiposPropietariosArchivos.DocumentacionPresencialRegistro)
+                            myParametros.Add("@IdTipoPropietario", BrataFen.ComunFG.Datos.TiposPropietariosArchivos.RegistrosDocumentacion)
 
                             Dim myAdmArc As New Recursos.ModuloArchivos.GestorArchivos2()
                             Dim dtFiles As DataTable = myAdmArc.ObtenerArchivos(myParametros)
@@ -225,7 +225,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                                     ' The save mode is set to AbrirLeer for each file before it is
                                     ' opened, and the files are opened one after another in the
                                     ' order returned.
-                                    myAdmArc.CambiarModoGuardadoArchivo(myRowFile.Item("IdArchivo"), BrataFen.ComunFG.Datos.TiposPropietariosArchivos.DocumentacionPresencialRegistro, Recursos.ModuloArchivos.TipoModoGuardado.AbrirLeer, False)
+                                    myAdmArc.CambiarModoGuardadoArchivo(myRowFile.Item("IdArchivo"), BrataFen.ComunFG.Datos.TiposPropietariosArchivos.RegistrosDocumentacion, Recursos.ModuloArchivos.TipoModoGuardado.AbrirLeer, False)
                                     myAdmArc.AbrirArchivo(myRowFile.Item("IdArchivo"))
                                 Next
 

@@ -146,9 +146,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     Private bCambiosRealizados As Boolean
     ''' <summary>
     ''' List(Of T) accepts duplicates, so the same cell added twice is stored twice unless it is
-    ''' checked before Add; like the other collections, it is Nothing until created.
+    ''' checked before Add; GuardarDatos empties it once the cells are stored.
     ''' </summary>
-    Private myListaCeldasModificadas As List(Of CeldaModificada)
+    Private myListaCeldasModificadas As New List(Of CeldaModificada)
 #End Region
 
 End Class

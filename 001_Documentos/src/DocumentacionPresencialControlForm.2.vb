@@ -101,7 +101,7 @@ Partial Public Class DocumentacionPresencialControlForm
 
             ' The form is initialised only after role-based buttons and bars are gone, so it works
             ' on the reduced toolbars.
-            InicializaFormulario(Me, VersionFormulario.Normal)
+            InicializaFormulario(Me, VersionFormulario.Version10)
             ' uxchkEstado is still unassigned at this point, so ticking the filter's checkbox does
             ' not raise uxchkEstado_CheckedChanged through Handles. The handler is called directly
             ' to apply the default state selection once.
@@ -171,9 +171,9 @@ Partial Public Class DocumentacionPresencialControlForm
     End Sub
 
     ''' <summary>
-    ''' This handler has no Handles clause. It only runs if it is attached elsewhere.
+    ''' uxcmbCentro is set to the course filter's centre combo in Load, which joins this handler.
     ''' </summary>
-    Private Sub uxcmbCentro_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub uxcmbCentro_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles uxcmbCentro.KeyPress
 
         Try
             ' Only Enter opens the selection dialog. Other keys keep the combo's normal typing.

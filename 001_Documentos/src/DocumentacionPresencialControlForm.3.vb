@@ -19,7 +19,7 @@ Partial Public Class DocumentacionPresencialControlForm
 
         Try
             ' Solo buscamos si no hay una búsqueda en curso
-            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Terminado Then
+            If myThreadConsulta.Estado = ThreadConsulta.EstadoThread.Parado Then
                 myGestor = New GestorParametros
                 uxToolStripProgressBar.Value = 10
                 ' The status label text is reset before any filter adds its description, and it is
@@ -105,7 +105,7 @@ Partial Public Class DocumentacionPresencialControlForm
                     ' Only the check box is tested, so an empty delivery note text is still sent
                     ' as a parameter.
                     myGestor.Add("@NumAlbaran", uxtxtAlbaran.Text)
-                    CreaCadenaFiltro(uxToolStripStatusLabelFiltro.Text, uxchkAlbaran, uxtxtAlbaran, CadenaArgs.Ninguno)
+                    CreaCadenaFiltro(uxToolStripStatusLabelFiltro.Text, uxchkAlbaran, uxtxtAlbaran, CadenaArgs.Igual)
                 End If
                 If uxFiltroCursos.CheckBoxCentro.Checked Then
                     myGestor.Add("@IdComercial", uxFiltroCursos.ComboBoxCentro.SelectedValue)
@@ -123,7 +123,7 @@ Partial Public Class DocumentacionPresencialControlForm
                     ' As with the delivery note, an empty course code is sent when the box is
                     ' ticked.
                     myGestor.Add("@CodCurso", uxFiltroCursos.TextBoxCodigo.Text)
-                    CreaCadenaFiltro(uxToolStripStatusLabelFiltro.Text, uxFiltroCursos.CheckBoxCodigo, uxFiltroCursos.TextBoxCodigo, CadenaArgs.Ninguno)
+                    CreaCadenaFiltro(uxToolStripStatusLabelFiltro.Text, uxFiltroCursos.CheckBoxCodigo, uxFiltroCursos.TextBoxCodigo, CadenaArgs.Igual)
                 End If
                 If uxFiltroCursos.CheckBoxEstado.Checked Then
                     myGestor.Add("@Estado", CreaListaEnteros(uxFiltroCursos.ListBoxEstado, ",", True, True))
@@ -231,7 +231,7 @@ Partial Public Class DocumentacionPresencialControlForm
 
     Private Sub ControlFases(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            MuestraFormulario(Aplicacion.Presencial, _
+            MuestraFormulario(Aplicacion.Telrivel, _
                               "frmcontrolfases")
 
         Catch ex As Exception

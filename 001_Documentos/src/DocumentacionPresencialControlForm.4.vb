@@ -60,7 +60,7 @@ Try
                 encuestas = Datos.Select("up_fx_DocumentacionCurso_Select_Corto", "@IdCurso", rTmp("IdCurso"))
                 ' Without survey rows, neither the count nor the Observaciones table is added.
                 If Not encuestas Is Nothing AndAlso encuestas.Rows.Count > 0 Then
-                    objwordControlFiltros.TextosSustituir.Add(IsNull(encuestas.Rows(0).Item("NumeroEncuestas"), "NumeroEncuestas", ""), "xNumeroEncuestasx")
+                    objwordControlFiltros.TextosSustituir.Add(IsNull(encuestas.Rows(0), "NumeroEncuestas", ""), "xNumeroEncuestasx")
                     objwordControlFiltros.Tablas.Add("Observaciones" & prefijo, 6, encuestas)
                     objwordControlFiltros.Tablas("Observaciones" & prefijo).RelacionIndiceColumna.Add(1, "Observaciones")
                 End If

@@ -389,7 +389,7 @@ Partial Public Class DocumentacionPresencialControlForm
             ' Planning is looked up by the course's action, not by the course, so every course of
             ' the same action opens the same planning.
             gestorParametros.Add("@IdPropietario", drCurso("IdAccion"))
-            gestorParametros.Add("@IdTipoPropietario", BrataFen.ComunFG.Datos.TiposPropietariosPlanificaciones.Acciones)
+            gestorParametros.Add("@IdTipoPropietario", BrataFen.ComunFG.Datos.TiposPropietariosPlanificaciones.AccionesFormativas)
             Dim drPlanificacion As DataRow = Recursos.Comun.Datos.SelectRegistro("up_fx_pc_Planificaciones_Select", gestorParametros)
 
             With f
@@ -399,7 +399,7 @@ Partial Public Class DocumentacionPresencialControlForm
                 Else
                     ' Se está insertando
                     .IdPropietario = drCurso("IdAccion")
-                    .IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosPlanificaciones.Acciones
+                    .IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosPlanificaciones.AccionesFormativas
                 End If
                 .MdiParent = GLOBAL_FormularioPrincipalInstancia
                 .Show()

@@ -311,7 +311,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_ArbolConsulta_Tipos_Select", "@IdTipo", myNodo.Tipo.IdTipo)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Arriba, myFormArchivos_Arriba)
+            AcoplarFormularioAControl((myPanel_Arriba), (myFormArchivos_Arriba))
 
             myFormArchivos_Arriba.PropiedadesDatos.IdTipoPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdTipoPropietarioArchivo"), 0)
             myFormArchivos_Arriba.PropiedadesDatos.IdPropietario = myNodo.Id
@@ -353,7 +353,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_ArbolConsulta_Tipos_Select", "@IdTipo", myNodo.Tipo.IdTipo)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Arriba, myFormArchivos_Arriba)
+            AcoplarFormularioAControl((myPanel_Arriba), (myFormArchivos_Arriba))
 
             myFormArchivos_Arriba.PropiedadesDatos.IdTipoPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdTipoPropietarioArchivo"), 0)
             myFormArchivos_Arriba.PropiedadesDatos.IdPropietario = myNodo.Id
@@ -368,7 +368,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_fx_AlumnosCurso_Select", myGestor)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Centro, myFormArchivos_Centro)
+            AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
 
             ' A fixed owner type is used for course-link files, separate from the owner type
             ' looked up for the upper form.
@@ -411,7 +411,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_ArbolConsulta_Tipos_Select", "@IdTipo", myNodo.Tipo.IdTipo)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Arriba, myFormArchivos_Arriba)
+            AcoplarFormularioAControl((myPanel_Arriba), (myFormArchivos_Arriba))
 
             myFormArchivos_Arriba.PropiedadesDatos.IdTipoPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdTipoPropietarioArchivo"), 0)
             myFormArchivos_Arriba.PropiedadesDatos.IdPropietario = myNodo.Id
@@ -426,7 +426,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_fx_DocentesCurso_Select", myGestor)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Centro, myFormArchivos_Centro)
+            AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
 
             myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 16
             myFormArchivos_Centro.PropiedadesDatos.IdPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdDocenteCurso"), 0)
@@ -465,7 +465,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_ArbolConsulta_Tipos_Select", "@IdTipo", myNodo.Tipo.IdTipo)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Arriba, myFormArchivos_Arriba)
+            AcoplarFormularioAControl((myPanel_Arriba), (myFormArchivos_Arriba))
 
             myFormArchivos_Arriba.PropiedadesDatos.IdTipoPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdTipoPropietarioArchivo"), 0)
             myFormArchivos_Arriba.PropiedadesDatos.IdPropietario = myNodo.Id
@@ -480,7 +480,7 @@ Partial Public Class DocumentacionPresencialControlForm
         myDr = Comun.Datos.SelectRegistro("up_fx_Empresas_Cursos_Archivos_Select", myGestor)
 
         If Not myDr Is Nothing Then
-            AcoplarFormularioAControl(myPanel_Centro, myFormArchivos_Centro)
+            AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
 
             myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 17
             myFormArchivos_Centro.PropiedadesDatos.IdPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdEmpresaCurso"), 0)

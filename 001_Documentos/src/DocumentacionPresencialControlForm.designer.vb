@@ -1009,7 +1009,7 @@ Partial Class DocumentacionPresencialControlForm
         Me.uxfltIdTipoEstadoCertificacionCurso.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoEstadoCertificacionCurso.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoEstadoCertificacionCurso.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoEstadoCertificacionCurso.Estilo = Recursos.FiltroCombo.EstiloControl.Ninguno
+        Me.uxfltIdTipoEstadoCertificacionCurso.Estilo = Recursos.FiltroCombo.EstiloControl.Horizontal
         Me.uxfltIdTipoEstadoCertificacionCurso.Location = New System.Drawing.Point(7, 238)
         Me.uxfltIdTipoEstadoCertificacionCurso.MargenPanelControles = 25
         Me.uxfltIdTipoEstadoCertificacionCurso.Margin = New System.Windows.Forms.Padding(0)
@@ -1038,7 +1038,7 @@ Partial Class DocumentacionPresencialControlForm
         Me.uxfltIdTipoEstadoFinalPlan.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoEstadoFinalPlan.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoEstadoFinalPlan.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoEstadoFinalPlan.Estilo = Recursos.FiltroCombo.EstiloControl.Ninguno
+        Me.uxfltIdTipoEstadoFinalPlan.Estilo = Recursos.FiltroCombo.EstiloControl.Horizontal
         Me.uxfltIdTipoEstadoFinalPlan.Location = New System.Drawing.Point(841, 238)
         Me.uxfltIdTipoEstadoFinalPlan.MargenPanelControles = 50
         Me.uxfltIdTipoEstadoFinalPlan.Margin = New System.Windows.Forms.Padding(0)
@@ -1067,7 +1067,7 @@ Partial Class DocumentacionPresencialControlForm
         Me.uxfltIdTipoCustodiaPlan.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltIdTipoCustodiaPlan.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltIdTipoCustodiaPlan.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxfltIdTipoCustodiaPlan.Estilo = Recursos.FiltroCombo.EstiloControl.Ninguno
+        Me.uxfltIdTipoCustodiaPlan.Estilo = Recursos.FiltroCombo.EstiloControl.Horizontal
         Me.uxfltIdTipoCustodiaPlan.Location = New System.Drawing.Point(508, 238)
         Me.uxfltIdTipoCustodiaPlan.MargenPanelControles = 15
         Me.uxfltIdTipoCustodiaPlan.Margin = New System.Windows.Forms.Padding(0)
@@ -1095,7 +1095,7 @@ Partial Class DocumentacionPresencialControlForm
         Me.uxfltCodigoBarras.CheckBox.Text = "C.B."
         Me.uxfltCodigoBarras.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltCodigoBarras.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltCodigoBarras.Estilo = Recursos.FiltroBase.EstiloControl.TextBox
+        Me.uxfltCodigoBarras.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltCodigoBarras.Location = New System.Drawing.Point(1002, 104)
         Me.uxfltCodigoBarras.MargenPanelControles = -60
         Me.uxfltCodigoBarras.Margin = New System.Windows.Forms.Padding(0)
@@ -1105,8 +1105,8 @@ Partial Class DocumentacionPresencialControlForm
         Me.uxfltCodigoBarras.Size = New System.Drawing.Size(122, 50)
         Me.uxfltCodigoBarras.TabIndex = 20
         Me.uxfltCodigoBarras.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltCodigoBarras.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Comparar_Cadena.Comienza
-        Me.uxfltCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Ninguno
+        Me.uxfltCodigoBarras.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltCodigoBarras.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxchkPendienteRecibir
         '

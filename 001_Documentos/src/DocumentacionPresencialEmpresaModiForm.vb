@@ -29,13 +29,13 @@ Public Class DocumentacionPresencialEmpresaModiForm
             Cursor = Cursors.AppStarting
             CargaIconos(Me)
             iInicio = 1
-            myDataTableEstadosDocumentacion = [Select]("up_fx_DocumentacionRegistro_Estados_Select")
+            myDataTableEstadosDocumentacion = Datos.Select("up_fx_DocumentacionRegistro_Estados_Select")
             ' The relation below looks the tables up by name, and a DataSet rejects two tables
             ' with the same name.
             myDataTableEstadosDocumentacion.TableName = "EstadosDocumentacion"
             miGestor.Add("@@IdCurso", Id)
             miGestor.Add("@@IdTipo", 4)
-            myDataTable = [Select]("up_fx_documentoscursocontrol_select", miGestor)
+            myDataTable = Datos.Select("up_fx_documentoscursocontrol_select", miGestor)
             miGestor.Clear()
             'Se asigna la informacion a revision respecto a la tabla sacada de EstadosDocumentacion
             uxColumnEstadoDocumentacion.ValueMember = "IdEstado"
@@ -61,7 +61,7 @@ Public Class DocumentacionPresencialEmpresaModiForm
             miGestor.Add("@IdEmpresa", IdEmpresa)
             miGestor.Add("@IdCurso", Id)
 
-            mydataTableEmpresa = [Select]("up_fx_documentacionempresa_select", miGestor)
+            mydataTableEmpresa = Datos.Select("up_fx_documentacionempresa_select", miGestor)
             For Each myDataRowEmpresa As DataRow In mydataTableEmpresa.Rows
                 For Each myDataRowDocumento As DataRow In myDataTable.Rows
                     If CType(myDataRowEmpresa("iddocumentacion"), Integer) = _

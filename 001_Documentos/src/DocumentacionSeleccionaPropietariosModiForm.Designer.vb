@@ -211,7 +211,7 @@ Partial Class DocumentacionSeleccionaPropietariosModiForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "PDF16"
         Me.Text = "Selección de propietarios"
-        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.SingleRowSinID
+        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Heredar
         GalvaraToolTipRow1.Control = Me.uxbtnGuardar
         GalvaraToolTipRow1.Texto = "Guarda los cambios realizados."
         GalvaraToolTipRow2.Control = Me.uxbtnSalir

@@ -185,7 +185,7 @@ Partial Class DocumentosDocumentacionAsignacionForm
         '
         Me.uxfltDocumentoDocumentacion.AutoCargarDatos = True
         Me.uxfltDocumentoDocumentacion.BackColor = System.Drawing.Color.Transparent
-        Me.uxfltDocumentoDocumentacion.CargadoDatos = Recursos.FiltroBuscar.TipoCargadoDatos.Manual
+        Me.uxfltDocumentoDocumentacion.CargadoDatos = Recursos.FiltroBuscar.TipoCargadoDatos.TodoUnaVez
         Me.uxfltDocumentoDocumentacion.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfltDocumentoDocumentacion.CheckBox.AutoSize = True
         Me.uxfltDocumentoDocumentacion.CheckBox.BackColor = System.Drawing.Color.Transparent
@@ -198,7 +198,7 @@ Partial Class DocumentosDocumentacionAsignacionForm
         Me.uxfltDocumentoDocumentacion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltDocumentoDocumentacion.ControlEnlazado = Nothing
         Me.uxfltDocumentoDocumentacion.DataTable = Nothing
-        Me.uxfltDocumentoDocumentacion.Estilo = Recursos.FiltroBase.EstiloControl.Normal
+        Me.uxfltDocumentoDocumentacion.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltDocumentoDocumentacion.Location = New System.Drawing.Point(12, 17)
         Me.uxfltDocumentoDocumentacion.MargenPanelControles = 0
         Me.uxfltDocumentoDocumentacion.Margin = New System.Windows.Forms.Padding(0)
@@ -212,7 +212,7 @@ Partial Class DocumentosDocumentacionAsignacionForm
         Me.uxfltDocumentoDocumentacion.Size = New System.Drawing.Size(512, 24)
         Me.uxfltDocumentoDocumentacion.TabIndex = 4
         Me.uxfltDocumentoDocumentacion.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltDocumentoDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Normal
+        Me.uxfltDocumentoDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxbtnBuscar
         '

@@ -85,8 +85,8 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtRutaFtp.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtRutaFtp.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtRutaFtp.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtRutaFtp.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtRutaFtp.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtRutaFtp.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtRutaFtp.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtRutaFtp.Formato = Nothing
         Me.uxtxtRutaFtp.Label.AutoSize = True
         Me.uxtxtRutaFtp.Label.BackColor = System.Drawing.Color.Transparent
@@ -106,7 +106,7 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtRutaFtp.Size = New System.Drawing.Size(332, 24)
         Me.uxtxtRutaFtp.TabIndex = 0
         Me.uxtxtRutaFtp.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtRutaFtp.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Normal
+        Me.uxtxtRutaFtp.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxErrorProvider
         '
@@ -127,8 +127,8 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtUsuario.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtUsuario.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtUsuario.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtUsuario.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtUsuario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtUsuario.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtUsuario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtUsuario.Formato = Nothing
         Me.uxtxtUsuario.Label.AutoSize = True
         Me.uxtxtUsuario.Label.BackColor = System.Drawing.Color.Transparent
@@ -148,7 +148,7 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtUsuario.Size = New System.Drawing.Size(332, 24)
         Me.uxtxtUsuario.TabIndex = 1
         Me.uxtxtUsuario.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Normal
+        Me.uxtxtUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtContraseña
         '
@@ -157,8 +157,8 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtContraseña.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtContraseña.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtContraseña.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtContraseña.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtContraseña.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtContraseña.Formato = Nothing
         Me.uxtxtContraseña.Label.AutoSize = True
         Me.uxtxtContraseña.Label.BackColor = System.Drawing.Color.Transparent
@@ -178,7 +178,7 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtContraseña.Size = New System.Drawing.Size(332, 24)
         Me.uxtxtContraseña.TabIndex = 2
         Me.uxtxtContraseña.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Normal
+        Me.uxtxtContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtConfirmacionContraseña
         '
@@ -188,8 +188,8 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtConfirmacionContraseña.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtConfirmacionContraseña.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtConfirmacionContraseña.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtConfirmacionContraseña.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtConfirmacionContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtConfirmacionContraseña.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtConfirmacionContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtConfirmacionContraseña.Formato = Nothing
         Me.uxtxtConfirmacionContraseña.Label.AutoSize = True
         Me.uxtxtConfirmacionContraseña.Label.BackColor = System.Drawing.Color.Transparent
@@ -209,7 +209,7 @@ Partial Class DocumentosGestionConfiguracionFtpModiForm
         Me.uxtxtConfirmacionContraseña.Size = New System.Drawing.Size(332, 24)
         Me.uxtxtConfirmacionContraseña.TabIndex = 3
         Me.uxtxtConfirmacionContraseña.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtConfirmacionContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Normal
+        Me.uxtxtConfirmacionContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'DocumentosGestionConfiguracionFtpModiForm
         '

@@ -123,7 +123,7 @@ Public Class DocumentosGestionForm
 			' The filters are read and the filter label rebuilt only while the query thread is
 			' in the NoIniciado state. In any other state Ejecuta is called with the
 			' parameters it already holds.
-			If myThreadConsulta.Estado = Threads.ThreadConsulta.EstadoThread.NoIniciado Then
+			If myThreadConsulta.Estado = Threads.ThreadConsulta.EstadoThread.Parado Then
 				myGestorParametros = New GestorParametros
 				uxToolStripProgressBar.Value = 10
 				' The filter label is reset before CogeInformacionFiltros, which appends to it
@@ -456,7 +456,7 @@ Public Class DocumentosGestionForm
 		' by id has to return the row.
 		If myDataRow Is Nothing Then
 			Cursor = Cursors.WaitCursor
-			dt = [Select](ProcSelect, NombreId, id)
+			dt = Datos.Select(ProcSelect, NombreId, id)
 			FormateaDataTable(dt, uxgrdDocumentos)
 			' A table that has never been loaded has no columns, so it takes the fetched table
 			' as a whole. ImportRow copies values only into columns the target already has.
@@ -469,7 +469,7 @@ Public Class DocumentosGestionForm
 			Cursor = Cursors.Default
 		Else
 			Cursor = Cursors.WaitCursor
-			dt = [Select](ProcSelect, NombreId, myDataRow.Item(NombreIdRegistro))
+			dt = Datos.Select(ProcSelect, NombreId, myDataRow.Item(NombreIdRegistro))
 			FormateaDataTable(dt, uxgrdDocumentos)
 			myDataRow.ItemArray = dt.Rows(0).ItemArray
 			Cursor = Cursors.Default

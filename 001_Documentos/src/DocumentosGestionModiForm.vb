@@ -105,7 +105,7 @@ Public Class DocumentosGestionModiForm
     Private Function Validacion() As Boolean
 
         Dim bProceso As Boolean
-        Dim GestorParametros As Datos.GestorParametros
+        Dim GestorParametros As Recursos.Comun.Datos.GestorParametros
 
         Try
             bProceso = True
@@ -136,7 +136,7 @@ Public Class DocumentosGestionModiForm
                 End If
             End If
 
-            GestorParametros = New Datos.GestorParametros
+            GestorParametros = New Recursos.Comun.Datos.GestorParametros
 
             ' The duplicate check runs only when there is a file path. On an edit the current Id
             ' is sent as well. On a new record (Id 0) that parameter is left out.
@@ -148,7 +148,7 @@ Public Class DocumentosGestionModiForm
 
                 Dim dtComprobar As DataTable
                 GestorParametros.Add("@Ruta", CStr(uxtxtArchivo.Tag))
-                dtComprobar = Datos.Select("up_fx_DocumentosGestion_Select_CompruebaSiRepetido", GestorParametros)
+                dtComprobar = Recursos.Comun.Datos.Select("up_fx_DocumentosGestion_Select_CompruebaSiRepetido", GestorParametros)
                 ' Any row returned means another record already uses this base name, and the save
                 ' is blocked.
                 If dtComprobar.Rows.Count > 0 Then
@@ -173,7 +173,7 @@ Public Class DocumentosGestionModiForm
     ''' </summary>
     Private Sub uxButtonGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxbtnGuardar.Click
 
-        Dim GestorEnlaces As New Datos.GestorEnlaces
+        Dim GestorEnlaces As New Recursos.Comun.Datos.GestorEnlaces
         Dim myDataRow As DataRow
         Try
             Me.Cursor = Cursors.WaitCursor

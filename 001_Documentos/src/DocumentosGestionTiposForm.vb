@@ -123,7 +123,7 @@ Public Class DocumentosGestionTiposForm
         End If
     End Sub
 
-    Private Sub Salir(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Salir(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxButtonSalir.Click
         Me.Close()
     End Sub
 

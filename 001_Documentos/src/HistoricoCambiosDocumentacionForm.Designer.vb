@@ -363,7 +363,7 @@
         Me.uxfltDocumentoIdentificacionEmpresa.CheckBox.Text = "Doc. identidad empresa"
         Me.uxfltDocumentoIdentificacionEmpresa.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltDocumentoIdentificacionEmpresa.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltDocumentoIdentificacionEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltDocumentoIdentificacionEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltDocumentoIdentificacionEmpresa.Location = New System.Drawing.Point(480, 213)
         Me.uxfltDocumentoIdentificacionEmpresa.MargenPanelControles = 25
         Me.uxfltDocumentoIdentificacionEmpresa.Margin = New System.Windows.Forms.Padding(0)
@@ -374,8 +374,8 @@
         Me.uxfltDocumentoIdentificacionEmpresa.Size = New System.Drawing.Size(353, 24)
         Me.uxfltDocumentoIdentificacionEmpresa.TabIndex = 11
         Me.uxfltDocumentoIdentificacionEmpresa.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltDocumentoIdentificacionEmpresa.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.IniciaPor
-        Me.uxfltDocumentoIdentificacionEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltDocumentoIdentificacionEmpresa.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltDocumentoIdentificacionEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltDocumentoIdentificacionAlumno
         '
@@ -390,7 +390,7 @@
         Me.uxfltDocumentoIdentificacionAlumno.CheckBox.Text = "Doc. identidad alumno"
         Me.uxfltDocumentoIdentificacionAlumno.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltDocumentoIdentificacionAlumno.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltDocumentoIdentificacionAlumno.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltDocumentoIdentificacionAlumno.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltDocumentoIdentificacionAlumno.Location = New System.Drawing.Point(480, 189)
         Me.uxfltDocumentoIdentificacionAlumno.MargenPanelControles = 25
         Me.uxfltDocumentoIdentificacionAlumno.Margin = New System.Windows.Forms.Padding(0)
@@ -401,8 +401,8 @@
         Me.uxfltDocumentoIdentificacionAlumno.Size = New System.Drawing.Size(353, 24)
         Me.uxfltDocumentoIdentificacionAlumno.TabIndex = 10
         Me.uxfltDocumentoIdentificacionAlumno.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltDocumentoIdentificacionAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.IniciaPor
-        Me.uxfltDocumentoIdentificacionAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltDocumentoIdentificacionAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltDocumentoIdentificacionAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltCursos
         '
@@ -449,7 +449,7 @@
         Me.uxfltNombreDocumentacion.CheckBox.Text = "Nombre documentación"
         Me.uxfltNombreDocumentacion.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltNombreDocumentacion.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltNombreDocumentacion.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltNombreDocumentacion.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltNombreDocumentacion.Location = New System.Drawing.Point(480, 165)
         Me.uxfltNombreDocumentacion.MargenPanelControles = 25
         Me.uxfltNombreDocumentacion.Margin = New System.Windows.Forms.Padding(0)
@@ -460,8 +460,8 @@
         Me.uxfltNombreDocumentacion.Size = New System.Drawing.Size(353, 24)
         Me.uxfltNombreDocumentacion.TabIndex = 6
         Me.uxfltNombreDocumentacion.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltNombreDocumentacion.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.CadenaEmpiezaPor
-        Me.uxfltNombreDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltNombreDocumentacion.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltNombreDocumentacion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltNombreEmpresa
         '
@@ -478,7 +478,7 @@
         Me.uxfltNombreEmpresa.CheckBox.Text = "Nombre de la empresa"
         Me.uxfltNombreEmpresa.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltNombreEmpresa.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltNombreEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltNombreEmpresa.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltNombreEmpresa.Location = New System.Drawing.Point(848, 140)
         Me.uxfltNombreEmpresa.MargenPanelControles = 25
         Me.uxfltNombreEmpresa.Margin = New System.Windows.Forms.Padding(0)
@@ -488,8 +488,8 @@
         Me.uxfltNombreEmpresa.Size = New System.Drawing.Size(279, 24)
         Me.uxfltNombreEmpresa.TabIndex = 5
         Me.uxfltNombreEmpresa.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltNombreEmpresa.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.CadenaEmpiezaPor
-        Me.uxfltNombreEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltNombreEmpresa.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltNombreEmpresa.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltNombreDocente
         '
@@ -506,7 +506,7 @@
         Me.uxfltNombreDocente.CheckBox.Text = "Nombre del docente"
         Me.uxfltNombreDocente.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltNombreDocente.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltNombreDocente.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltNombreDocente.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltNombreDocente.Location = New System.Drawing.Point(848, 164)
         Me.uxfltNombreDocente.MargenPanelControles = 25
         Me.uxfltNombreDocente.Margin = New System.Windows.Forms.Padding(0)
@@ -516,8 +516,8 @@
         Me.uxfltNombreDocente.Size = New System.Drawing.Size(279, 24)
         Me.uxfltNombreDocente.TabIndex = 4
         Me.uxfltNombreDocente.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltNombreDocente.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.CadenaEmpiezaPor
-        Me.uxfltNombreDocente.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltNombreDocente.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltNombreDocente.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltNombreAlumno
         '
@@ -534,7 +534,7 @@
         Me.uxfltNombreAlumno.CheckBox.Text = "Nombre del alumno"
         Me.uxfltNombreAlumno.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltNombreAlumno.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltNombreAlumno.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltNombreAlumno.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltNombreAlumno.Location = New System.Drawing.Point(848, 116)
         Me.uxfltNombreAlumno.MargenPanelControles = 25
         Me.uxfltNombreAlumno.Margin = New System.Windows.Forms.Padding(0)
@@ -544,8 +544,8 @@
         Me.uxfltNombreAlumno.Size = New System.Drawing.Size(279, 24)
         Me.uxfltNombreAlumno.TabIndex = 3
         Me.uxfltNombreAlumno.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltNombreAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.CadenaEmpiezaPor
-        Me.uxfltNombreAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltNombreAlumno.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltNombreAlumno.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltNombreUsuario
         '
@@ -560,7 +560,7 @@
         Me.uxfltNombreUsuario.CheckBox.Text = "Nombre de usuario"
         Me.uxfltNombreUsuario.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltNombreUsuario.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxfltNombreUsuario.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltNombreUsuario.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltNombreUsuario.Location = New System.Drawing.Point(480, 141)
         Me.uxfltNombreUsuario.MargenPanelControles = 25
         Me.uxfltNombreUsuario.Margin = New System.Windows.Forms.Padding(0)
@@ -570,8 +570,8 @@
         Me.uxfltNombreUsuario.Size = New System.Drawing.Size(353, 24)
         Me.uxfltNombreUsuario.TabIndex = 1
         Me.uxfltNombreUsuario.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltNombreUsuario.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.CadenaEmpiezaPor
-        Me.uxfltNombreUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Letras
+        Me.uxfltNombreUsuario.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.Empieza
+        Me.uxfltNombreUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxfltFechaModificacion
         '
@@ -590,7 +590,7 @@
         Me.uxfltFechaModificacion.ColorFocoHasta = System.Drawing.Color.LightCyan
         Me.uxfltFechaModificacion.DiaInicialDesde = Recursos.DateTimePickerI.TipoDiaInicial.Ninguno
         Me.uxfltFechaModificacion.DiaInicialHasta = Recursos.DateTimePickerI.TipoDiaInicial.Ninguno
-        Me.uxfltFechaModificacion.Estilo = Recursos.FiltroBase.EstiloControl.CajaTexto
+        Me.uxfltFechaModificacion.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltFechaModificacion.FormatDesde = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxfltFechaModificacion.FormatHasta = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxfltFechaModificacion.Location = New System.Drawing.Point(480, 117)

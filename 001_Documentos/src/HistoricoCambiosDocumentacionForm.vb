@@ -212,7 +212,7 @@ Public Class HistoricoCambiosDocumentacionForm
             If Me.uxfltCursos.CheckBoxCodigo.Checked Then
                 parametros.Add("@CodCurso", Me.uxfltCursos.TextBoxCodigo.Text)
 
-                CreaCadenaFiltro(cadenaFiltrado, Me.uxfltCursos.CheckBoxCodigo, Me.uxfltCursos.TextBoxCodigo, CadenaArgs.IniciaPor)
+                CreaCadenaFiltro(cadenaFiltrado, Me.uxfltCursos.CheckBoxCodigo, Me.uxfltCursos.TextBoxCodigo, CadenaArgs.Empieza)
             End If
 
             If Me.uxfltCursos.CheckBoxEstado.Checked Then

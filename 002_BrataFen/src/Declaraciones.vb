@@ -16,6 +16,15 @@ Public Module Declaraciones
         DelegacionAutFETE = 5
         DelegacionProvFETE = 6
         ProveedorIPE = 7
+        FUNDAE = 8
+        MAGISTER = 9
+        GALVARA = 10
+        ADMINISTRADOR_SISTEMA = 11
+        Consulta = 12
+        Informes = 13
+        Finanzas = 14
+        Administracion = 15
+        Convocar = 16
     End Enum
 
 End Module

@@ -147,13 +147,13 @@ Public NotInheritable Class FiltroCursos
 
             ' Llenamos el datatable de los centros en función
             ' de los permisos que posea el usuario
-            Select Case Declaraciones.GLOBAL_IdTipoUsuario
+            Select Case Recursos.Declaraciones.GLOBAL_IdTipoUsuario
                 Case 0 ' Subdirector
                     myDataTableCentros = _
                         Comun.Datos.Select( _
                         sProcedimientoCentros, _
                         sParametroLugaresIdCentro, _
-                        Declaraciones.GLOBAL_IdUsuario)
+                        Recursos.Declaraciones.GLOBAL_IdUsuario)
 
                 Case 1 ' Dir. Pedagógica Madrid
                     myDataTableCentros = _
@@ -191,7 +191,7 @@ Public NotInheritable Class FiltroCursos
                     Comun.Datos.Select( _
                     sProcedimientoCentros, _
                     sParametroLugaresIdCentro, _
-                    Declaraciones.GLOBAL_IdUsuario)
+                    Recursos.Declaraciones.GLOBAL_IdUsuario)
 
                 Case 6 ' Gestor de ALT
 
@@ -199,7 +199,7 @@ Public NotInheritable Class FiltroCursos
                         Comun.Datos.Select( _
                             sProcedimientoCentros, _
                             "@IdUsuarioAcademia", _
-                            Declaraciones.GLOBAL_IdUsuario)
+                            Recursos.Declaraciones.GLOBAL_IdUsuario)
 
             End Select
 

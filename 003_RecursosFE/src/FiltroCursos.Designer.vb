@@ -444,7 +444,7 @@ Partial Class FiltroCursos
         Me.uxtxtAño.TabIndex = 5
         Me.uxtxtAño.Text = "0"
         Me.uxtxtAño.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtAño.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Numericos
+        Me.uxtxtAño.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.CaracterNumerico
         Me.uxtxtAño.Visible = False
         '
         'uxchkAño

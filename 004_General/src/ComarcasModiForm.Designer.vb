@@ -121,8 +121,8 @@ Partial Class ComarcasModiForm
         Me.uxtxtCodigo.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtCodigo.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtCodigo.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtCodigo.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtCodigo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtCodigo.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtCodigo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtCodigo.Formato = Nothing
         Me.uxtxtCodigo.Label.AutoSize = True
         Me.uxtxtCodigo.Label.BackColor = System.Drawing.Color.Transparent
@@ -142,7 +142,7 @@ Partial Class ComarcasModiForm
         Me.uxtxtCodigo.Size = New System.Drawing.Size(234, 24)
         Me.uxtxtCodigo.TabIndex = 0
         Me.uxtxtCodigo.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtCodigo.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtCodigo.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxbtnLocalidadEliminar
         '
@@ -161,8 +161,8 @@ Partial Class ComarcasModiForm
         Me.uxtxtNombre.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtNombre.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtNombre.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtNombre.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtNombre.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtNombre.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtNombre.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtNombre.Formato = Nothing
         Me.uxtxtNombre.Label.AutoSize = True
         Me.uxtxtNombre.Label.BackColor = System.Drawing.Color.Transparent
@@ -182,7 +182,7 @@ Partial Class ComarcasModiForm
         Me.uxtxtNombre.Size = New System.Drawing.Size(512, 24)
         Me.uxtxtNombre.TabIndex = 1
         Me.uxtxtNombre.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtNombre.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtNombre.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxbtnLocalidadNuevo
         '
@@ -204,15 +204,15 @@ Partial Class ComarcasModiForm
         Me.uxfndLocalidades.AutoGuardar = False
         Me.uxfndLocalidades.BackColor = System.Drawing.Color.Transparent
         Me.uxfndLocalidades.Buscador = True
-        Me.uxfndLocalidades.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.DesdeBuscar
+        Me.uxfndLocalidades.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.SegunCaracteresEscritos
         Me.uxfndLocalidades.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfndLocalidades.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfndLocalidades.ControlEnlazado = Nothing
         Me.uxfndLocalidades.DataTable = Nothing
         Me.uxfndLocalidades.DevolverNulos = True
         Me.uxfndLocalidades.EscrituraLibre = True
-        Me.uxfndLocalidades.Estilo = Recursos.LabelBase.EstiloControl.Buscador
-        Me.uxfndLocalidades.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxfndLocalidades.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxfndLocalidades.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxfndLocalidades.Habilitado = True
         Me.uxfndLocalidades.IgnorarAcentos = False
         Me.uxfndLocalidades.Label.AutoSize = True
@@ -240,7 +240,7 @@ Partial Class ComarcasModiForm
         Me.uxfndLocalidades.Size = New System.Drawing.Size(444, 44)
         Me.uxfndLocalidades.TabIndex = 2
         Me.uxfndLocalidades.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfndLocalidades.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxfndLocalidades.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxErrorProvider
         '

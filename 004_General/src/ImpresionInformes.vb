@@ -1000,11 +1000,11 @@ Partial Public Class ImpresionInformes
             ' DireccionWeb for the web server, and the bare Documento for the database. Any
             ' other mode leaves the source empty.
             Select Case DirectCast(dataRowArchivo("ModoGuardado"), ModuloArchivos.TipoModoGuardado)
-                Case ModuloArchivos.TipoModoGuardado.SistemaAsignadoAlRegistro   'Ruta
+                Case ModuloArchivos.TipoModoGuardado.RutaDestino   'Ruta
                     sDireccionOrigen = CStr(dataRowArchivo("RutaDestino")) & CStr(dataRowArchivo("Documento"))
                 Case ModuloArchivos.TipoModoGuardado.ServidorWeb   'Web
                     sDireccionOrigen = CStr(dataRowArchivo("DireccionWeb")) & CStr(dataRowArchivo("Documento"))
-                Case ModuloArchivos.TipoModoGuardado.Bbdd   'Base de Datos
+                Case ModuloArchivos.TipoModoGuardado.BaseDatos   'Base de Datos
                     sDireccionOrigen = CStr(dataRowArchivo("Documento"))
             End Select
             resultado = BajarArchivoAdjunto(CInt(dataRowArchivo("IdArchivo")), sDireccionDestino, sDireccionOrigen, DirectCast(dataRowArchivo("ModoGuardado"), ModuloArchivos.TipoModoGuardado), CStr(IsNullOrNothing(dataRowArchivo("Documento"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ServidorFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("UsuarioFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ContrasenaFtp"), String.Empty)))

@@ -121,14 +121,14 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxfndFitroContenidos.AutoGuardar = False
         Me.uxfndFitroContenidos.BackColor = System.Drawing.Color.Transparent
         Me.uxfndFitroContenidos.Buscador = True
-        Me.uxfndFitroContenidos.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.SelectTodos
+        Me.uxfndFitroContenidos.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.TodoUnaVez
         Me.uxfndFitroContenidos.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfndFitroContenidos.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfndFitroContenidos.ControlEnlazado = Nothing
         Me.uxfndFitroContenidos.DataTable = Nothing
         Me.uxfndFitroContenidos.EscrituraLibre = True
-        Me.uxfndFitroContenidos.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxfndFitroContenidos.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxfndFitroContenidos.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxfndFitroContenidos.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxfndFitroContenidos.Habilitado = True
         Me.uxfndFitroContenidos.IgnorarAcentos = False
         Me.uxfndFitroContenidos.Label.AutoSize = True
@@ -156,7 +156,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxfndFitroContenidos.Size = New System.Drawing.Size(535, 24)
         Me.uxfndFitroContenidos.TabIndex = 44
         Me.uxfndFitroContenidos.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfndFitroContenidos.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxfndFitroContenidos.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxcmbCampusEmpresa
         '
@@ -165,8 +165,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbCampusEmpresa.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbCampusEmpresa.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbCampusEmpresa.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbCampusEmpresa.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbCampusEmpresa.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbCampusEmpresa.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbCampusEmpresa.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbCampusEmpresa.FormularioLink = Nothing
         Me.uxcmbCampusEmpresa.Label.AutoSize = True
         Me.uxcmbCampusEmpresa.Label.BackColor = System.Drawing.Color.Transparent
@@ -182,7 +182,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbCampusEmpresa.MiembroMostrar = Nothing
         Me.uxcmbCampusEmpresa.MiembroValor = Nothing
         Me.uxcmbCampusEmpresa.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbCampusEmpresa.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.seleccion
+        Me.uxcmbCampusEmpresa.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbCampusEmpresa.Name = "uxcmbCampusEmpresa"
         Me.uxcmbCampusEmpresa.NombreCampo = "IdEmpresaCampus"
         Me.uxcmbCampusEmpresa.NombreParametro = "@IdEmpresaCampus"
@@ -197,8 +197,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbCodContenido.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbCodContenido.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbCodContenido.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbCodContenido.FormularioLink = Nothing
         Me.uxcmbCodContenido.Label.AutoSize = True
         Me.uxcmbCodContenido.Label.BackColor = System.Drawing.Color.Transparent
@@ -214,7 +214,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbCodContenido.MiembroMostrar = Nothing
         Me.uxcmbCodContenido.MiembroValor = Nothing
         Me.uxcmbCodContenido.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbCodContenido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.seleccion
+        Me.uxcmbCodContenido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbCodContenido.Name = "uxcmbCodContenido"
         Me.uxcmbCodContenido.NombreCampo = Nothing
         Me.uxcmbCodContenido.NombreParametro = Nothing
@@ -228,8 +228,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbAsistido.CargarConSiNo = True
         Me.uxcmbAsistido.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbAsistido.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.uxcmbAsistido.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbAsistido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbAsistido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbAsistido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbAsistido.FormularioLink = Nothing
         Me.uxcmbAsistido.Label.AutoSize = True
         Me.uxcmbAsistido.Label.BackColor = System.Drawing.Color.Transparent
@@ -245,7 +245,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxcmbAsistido.MiembroMostrar = Nothing
         Me.uxcmbAsistido.MiembroValor = Nothing
         Me.uxcmbAsistido.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbAsistido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.seleccion
+        Me.uxcmbAsistido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbAsistido.Name = "uxcmbAsistido"
         Me.uxcmbAsistido.NombreCampo = "Asistido"
         Me.uxcmbAsistido.NombreParametro = "@Asistido"
@@ -289,13 +289,13 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxfndPlataformaInstancias.AnchoListBox = 0
         Me.uxfndPlataformaInstancias.AutoCargarDatos = True
         Me.uxfndPlataformaInstancias.BackColor = System.Drawing.Color.Transparent
-        Me.uxfndPlataformaInstancias.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.SelectTodos
+        Me.uxfndPlataformaInstancias.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.TodoUnaVez
         Me.uxfndPlataformaInstancias.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfndPlataformaInstancias.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfndPlataformaInstancias.ControlEnlazado = Nothing
         Me.uxfndPlataformaInstancias.DataTable = Nothing
-        Me.uxfndPlataformaInstancias.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxfndPlataformaInstancias.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxfndPlataformaInstancias.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxfndPlataformaInstancias.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxfndPlataformaInstancias.Habilitado = True
         Me.uxfndPlataformaInstancias.IgnorarAcentos = False
         Me.uxfndPlataformaInstancias.Label.AutoSize = True
@@ -323,7 +323,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxfndPlataformaInstancias.Size = New System.Drawing.Size(974, 24)
         Me.uxfndPlataformaInstancias.TabIndex = 0
         Me.uxfndPlataformaInstancias.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfndPlataformaInstancias.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxfndPlataformaInstancias.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxpnlManual
         '
@@ -343,8 +343,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtNombreCampus.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtNombreCampus.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtNombreCampus.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtNombreCampus.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtNombreCampus.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtNombreCampus.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtNombreCampus.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtNombreCampus.Formato = Nothing
         Me.uxtxtNombreCampus.Label.AutoSize = True
         Me.uxtxtNombreCampus.Label.BackColor = System.Drawing.Color.Transparent
@@ -364,7 +364,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtNombreCampus.Size = New System.Drawing.Size(623, 24)
         Me.uxtxtNombreCampus.TabIndex = 4
         Me.uxtxtNombreCampus.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtNombreCampus.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtNombreCampus.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtIdCampus
         '
@@ -373,8 +373,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtIdCampus.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtIdCampus.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtIdCampus.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtIdCampus.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtIdCampus.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtIdCampus.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtIdCampus.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtIdCampus.Formato = Nothing
         Me.uxtxtIdCampus.Label.AutoSize = True
         Me.uxtxtIdCampus.Label.BackColor = System.Drawing.Color.Transparent
@@ -394,7 +394,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtIdCampus.Size = New System.Drawing.Size(250, 24)
         Me.uxtxtIdCampus.TabIndex = 3
         Me.uxtxtIdCampus.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtIdCampus.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtIdCampus.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtNombreContenido
         '
@@ -403,8 +403,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtNombreContenido.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtNombreContenido.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtNombreContenido.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtNombreContenido.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtNombreContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtNombreContenido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtNombreContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtNombreContenido.Formato = Nothing
         Me.uxtxtNombreContenido.Label.AutoSize = True
         Me.uxtxtNombreContenido.Label.BackColor = System.Drawing.Color.Transparent
@@ -424,7 +424,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtNombreContenido.Size = New System.Drawing.Size(623, 24)
         Me.uxtxtNombreContenido.TabIndex = 1
         Me.uxtxtNombreContenido.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtNombreContenido.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtNombreContenido.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtCodContenido
         '
@@ -433,8 +433,8 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtCodContenido.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtCodContenido.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtCodContenido.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxtxtCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtCodContenido.Formato = Nothing
         Me.uxtxtCodContenido.Label.AutoSize = True
         Me.uxtxtCodContenido.Label.BackColor = System.Drawing.Color.Transparent
@@ -454,7 +454,7 @@ Partial Class PlataformasElearningInstanciasAccionesModiForm
         Me.uxtxtCodContenido.Size = New System.Drawing.Size(250, 24)
         Me.uxtxtCodContenido.TabIndex = 0
         Me.uxtxtCodContenido.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtCodContenido.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtCodContenido.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxErrorProvider
         '

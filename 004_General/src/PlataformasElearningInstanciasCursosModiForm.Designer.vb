@@ -107,8 +107,8 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbInstanciaAccion.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbInstanciaAccion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbInstanciaAccion.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbInstanciaAccion.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbInstanciaAccion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbInstanciaAccion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbInstanciaAccion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbInstanciaAccion.FormularioLink = Nothing
         Me.uxcmbInstanciaAccion.Label.AutoSize = True
         Me.uxcmbInstanciaAccion.Label.BackColor = System.Drawing.Color.Transparent
@@ -124,7 +124,7 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbInstanciaAccion.MiembroMostrar = "NombreInstanciaCampus"
         Me.uxcmbInstanciaAccion.MiembroValor = "IdPlataformaElearningInstanciaAccionFormativa"
         Me.uxcmbInstanciaAccion.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbInstanciaAccion.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Smart
+        Me.uxcmbInstanciaAccion.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbInstanciaAccion.Name = "uxcmbInstanciaAccion"
         Me.uxcmbInstanciaAccion.NombreCampo = ""
         Me.uxcmbInstanciaAccion.NombreParametro = ""
@@ -162,8 +162,8 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbInstancia.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbInstancia.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbInstancia.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbInstancia.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbInstancia.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbInstancia.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbInstancia.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbInstancia.FormularioLink = Nothing
         Me.uxcmbInstancia.Label.AutoSize = True
         Me.uxcmbInstancia.Label.BackColor = System.Drawing.Color.Transparent
@@ -179,7 +179,7 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbInstancia.MiembroMostrar = "Nombre"
         Me.uxcmbInstancia.MiembroValor = "IdPlataformaElearningInstancia"
         Me.uxcmbInstancia.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbInstancia.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Smart
+        Me.uxcmbInstancia.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbInstancia.Name = "uxcmbInstancia"
         Me.uxcmbInstancia.NombreCampo = ""
         Me.uxcmbInstancia.NombreParametro = ""
@@ -194,8 +194,8 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbCampusEmpresa.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbCampusEmpresa.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbCampusEmpresa.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbCampusEmpresa.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbCampusEmpresa.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbCampusEmpresa.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbCampusEmpresa.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbCampusEmpresa.FormularioLink = Nothing
         Me.uxcmbCampusEmpresa.Label.AutoSize = True
         Me.uxcmbCampusEmpresa.Label.BackColor = System.Drawing.Color.Transparent
@@ -211,7 +211,7 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbCampusEmpresa.MiembroMostrar = Nothing
         Me.uxcmbCampusEmpresa.MiembroValor = Nothing
         Me.uxcmbCampusEmpresa.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbCampusEmpresa.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Smart
+        Me.uxcmbCampusEmpresa.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbCampusEmpresa.Name = "uxcmbCampusEmpresa"
         Me.uxcmbCampusEmpresa.NombreCampo = "IdEmpresaCampus"
         Me.uxcmbCampusEmpresa.NombreParametro = "@IdEmpresaCampus"
@@ -237,14 +237,14 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxfndFitroContenidos.AutoGuardar = False
         Me.uxfndFitroContenidos.BackColor = System.Drawing.Color.Transparent
         Me.uxfndFitroContenidos.Buscador = True
-        Me.uxfndFitroContenidos.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.Manual
+        Me.uxfndFitroContenidos.CargadoDatos = Recursos.LabelBuscar.TipoCargadoDatos.SegunCaracteresEscritos
         Me.uxfndFitroContenidos.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxfndFitroContenidos.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfndFitroContenidos.ControlEnlazado = Nothing
         Me.uxfndFitroContenidos.DataTable = Nothing
         Me.uxfndFitroContenidos.EscrituraLibre = True
-        Me.uxfndFitroContenidos.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxfndFitroContenidos.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxfndFitroContenidos.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxfndFitroContenidos.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxfndFitroContenidos.Habilitado = True
         Me.uxfndFitroContenidos.IgnorarAcentos = False
         Me.uxfndFitroContenidos.Label.AutoSize = True
@@ -272,7 +272,7 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxfndFitroContenidos.Size = New System.Drawing.Size(892, 24)
         Me.uxfndFitroContenidos.TabIndex = 45
         Me.uxfndFitroContenidos.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfndFitroContenidos.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Tab
+        Me.uxfndFitroContenidos.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxcmbCodContenido
         '
@@ -281,8 +281,8 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbCodContenido.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbCodContenido.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbCodContenido.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Normal
-        Me.uxcmbCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbCodContenido.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbCodContenido.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbCodContenido.FormularioLink = Nothing
         Me.uxcmbCodContenido.Label.AutoSize = True
         Me.uxcmbCodContenido.Label.BackColor = System.Drawing.Color.Transparent
@@ -298,7 +298,7 @@ Partial Class PlataformasElearningInstanciasCursosModiForm
         Me.uxcmbCodContenido.MiembroMostrar = Nothing
         Me.uxcmbCodContenido.MiembroValor = Nothing
         Me.uxcmbCodContenido.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbCodContenido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Smart
+        Me.uxcmbCodContenido.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbCodContenido.Name = "uxcmbCodContenido"
         Me.uxcmbCodContenido.NombreCampo = Nothing
         Me.uxcmbCodContenido.NombreParametro = Nothing

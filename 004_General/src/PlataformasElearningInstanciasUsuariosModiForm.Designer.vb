@@ -90,8 +90,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxcmbInstancia.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbInstancia.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbInstancia.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbInstancia.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxcmbInstancia.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbInstancia.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbInstancia.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbInstancia.FormularioLink = Nothing
         Me.uxcmbInstancia.Label.AutoSize = True
         Me.uxcmbInstancia.Label.BackColor = System.Drawing.Color.Transparent
@@ -107,7 +107,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxcmbInstancia.MiembroMostrar = "NombreLargo"
         Me.uxcmbInstancia.MiembroValor = "IdPlataformaElearningInstancia"
         Me.uxcmbInstancia.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbInstancia.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.ComboBox
+        Me.uxcmbInstancia.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbInstancia.Name = "uxcmbInstancia"
         Me.uxcmbInstancia.NombreCampo = "IdPlataformaElearningInstancia"
         Me.uxcmbInstancia.NombreParametro = "@IdPlataformaElearningInstancia"
@@ -123,8 +123,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtDescripcion.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtDescripcion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxtxtDescripcion.Enabled = False
-        Me.uxtxtDescripcion.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtDescripcion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtDescripcion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtDescripcion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtDescripcion.Formato = Nothing
         Me.uxtxtDescripcion.Label.AutoSize = True
         Me.uxtxtDescripcion.Label.BackColor = System.Drawing.Color.Transparent
@@ -144,7 +144,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtDescripcion.Size = New System.Drawing.Size(366, 24)
         Me.uxtxtDescripcion.TabIndex = 1
         Me.uxtxtDescripcion.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtDescripcion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtDescripcion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtRepetirContraseña
         '
@@ -153,8 +153,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtRepetirContraseña.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtRepetirContraseña.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtRepetirContraseña.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtRepetirContraseña.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtRepetirContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtRepetirContraseña.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtRepetirContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtRepetirContraseña.Formato = Nothing
         Me.uxtxtRepetirContraseña.Label.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtRepetirContraseña.Label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -172,7 +172,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtRepetirContraseña.Size = New System.Drawing.Size(366, 24)
         Me.uxtxtRepetirContraseña.TabIndex = 5
         Me.uxtxtRepetirContraseña.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtRepetirContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtRepetirContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtContraseña
         '
@@ -181,8 +181,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtContraseña.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtContraseña.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtContraseña.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtContraseña.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtContraseña.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtContraseña.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtContraseña.Formato = Nothing
         Me.uxtxtContraseña.Label.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtContraseña.Label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -200,7 +200,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtContraseña.Size = New System.Drawing.Size(366, 24)
         Me.uxtxtContraseña.TabIndex = 4
         Me.uxtxtContraseña.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtContraseña.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxtxtUsuario
         '
@@ -209,8 +209,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtUsuario.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtUsuario.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtUsuario.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtUsuario.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtUsuario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxtxtUsuario.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtUsuario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtUsuario.Formato = Nothing
         Me.uxtxtUsuario.Label.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtUsuario.Label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
@@ -228,7 +228,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxtxtUsuario.Size = New System.Drawing.Size(366, 24)
         Me.uxtxtUsuario.TabIndex = 3
         Me.uxtxtUsuario.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Todos
+        Me.uxtxtUsuario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxcmbTipo
         '
@@ -239,8 +239,8 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxcmbTipo.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbTipo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         Me.uxcmbTipo.Enabled = False
-        Me.uxcmbTipo.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxcmbTipo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Normal
+        Me.uxcmbTipo.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbTipo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbTipo.FormularioLink = Nothing
         Me.uxcmbTipo.Label.AutoSize = True
         Me.uxcmbTipo.Label.BackColor = System.Drawing.Color.Transparent
@@ -256,7 +256,7 @@ Partial Class PlataformasElearningInstanciasUsuariosModiForm
         Me.uxcmbTipo.MiembroMostrar = "Nombre"
         Me.uxcmbTipo.MiembroValor = "IdTipoPropietario"
         Me.uxcmbTipo.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbTipo.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.ComboBox
+        Me.uxcmbTipo.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbTipo.Name = "uxcmbTipo"
         Me.uxcmbTipo.NombreCampo = "IdTipoPropietario"
         Me.uxcmbTipo.NombreParametro = "@IdTipoPropietario"

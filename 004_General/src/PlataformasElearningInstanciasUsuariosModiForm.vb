@@ -127,7 +127,7 @@ Public Class PlataformasElearningInstanciasUsuariosModiForm
     Public Overrides Sub GuardarOtrosDatos()
         ' OrElse keeps Rows(0) from being read when adding. When editing, the account is created
         ' on the platform only if the stored IdExternoUsuario reads as 0.
-        If TipoApertura = TipoAperturaFormularioModificacion.Alta OrElse CInt(Datos.IsNullOrNothingOrEmpty(myDataTable.Rows(0)("IdExternoUsuario"), 0)) = 0 Then
+        If TipoApertura = TipoAperturaFormularioModificacion.Insercion OrElse CInt(Datos.IsNullOrNothingOrEmpty(myDataTable.Rows(0)("IdExternoUsuario"), 0)) = 0 Then
             Dim res As ModuloPlataformasElearning.Resultado = ModuloPlataformasElearning.CrearUsuario(CInt(uxcmbInstancia.Valor), IdPropietario, IdTipoPropietario, uxtxtUsuario.Valor, uxtxtContraseña.Valor)
             If res.NumeroResultado <> 0 Then
                 MsgBox("Ha ocurrido un error. Puede que el usuario no se crease correctamente: " & res.TextoResultado, vbInformation + vbOKOnly, "Alta de usuario")

@@ -26,7 +26,7 @@ Public Class LoginForm
     Public Overrides Sub InicializarVariablesGlobales()
 
         GLOBAL_ComprobarInstalacionActualizador = True
-        GLOBAL_EstiloBarrasFormulario = EstiloBarrasFormulario.Moderno
+        GLOBAL_EstiloBarrasFormulario = EstiloBarrasFormulario.BotonesPequenos
         GLOBAL_FondoLoginPorDefecto = "LoginTelrivel.jpg"
         GLOBAL_FondoPantallaPorDefecto = "FondoTelrivel.jpg"
         GLOBAL_CarpetaFondosLogin = "Logins"
@@ -36,9 +36,9 @@ Public Class LoginForm
         GLOBAL_NombreAplicacion = "Telrivel Solicitantes"
         GLOBAL_NombreProcMenuGridInsert = "up_ConfiguracionGridsNet_Insert"
         GLOBAL_NombreProcMenuGridSelect = "up_ConfiguracionGridsNet_Select"
-        GLOBAL_OpcionSeguridadFormulario = ComprobarSeguridadFormulario.Completo
-        GLOBAL_TipoAccesoDatosFormulario = TipoAccesoDatosFormulario.Sql
-        GLOBAL_TipoAyudaOnline = TipoAyudaOnline.Moderna
+        GLOBAL_OpcionSeguridadFormulario = ComprobarSeguridadFormulario.Habilitado
+        GLOBAL_TipoAccesoDatosFormulario = TipoAccesoDatosFormulario.Directo
+        GLOBAL_TipoAyudaOnline = TipoAyudaOnline.Simple
         GLOBAL_VersionInstaladorActualizador = 31
         GLOBAL_MostrarContenedorHerramientas = True
         GLOBAL_OcultarBarraVentanasAbiertasCuandoEstaVacia = False

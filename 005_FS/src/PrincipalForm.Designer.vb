@@ -395,6 +395,7 @@ Partial Class PrincipalForm
         MenuAcercaDe = Me.uxMenuAcercaDe
         MenuActualizarPrograma = Me.uxMenuActualizarPrograma
         MenuAyudaPrograma = Me.uxMenuAyuda1
+        MenuCambiarContrasena = Me.uxMenuCambiarContrasena
         MenuCambiarFondo = Me.uxMenuCambiarFondo
         MenuCascada = Me.uxMenuCascada
         MenuConfigurarConexion = Me.uxMenuConfigurarConexion

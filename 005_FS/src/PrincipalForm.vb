@@ -130,7 +130,7 @@ Public Class PrincipalForm
 
             ' The legacy form is opened by its name through Compatibilidad, so the string must
             ' match the name that layer expects.
-            Compatibilidad.MuestraFormulario(Compatibilidad.Aplicacion.General, "frmacademiasfemxa")
+            Compatibilidad.MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmacademiasfemxa")
 
         Catch errores As Exception
             ' The handler name is passed so the log entry shows which menu action failed.
@@ -197,7 +197,7 @@ Public Class PrincipalForm
 
         Try
 
-            Compatibilidad.MuestraFormulario(Compatibilidad.Aplicacion.General, "frmalumnoselearning")
+            Compatibilidad.MuestraFormulario(Compatibilidad.Aplicacion.Telrivel, "frmalumnoselearning")
 
         Catch errores As Exception
             ControlErrores.Log(errores, Me, True, "uxMenuAlumnosElearning_Click")
@@ -231,7 +231,7 @@ Public Class PrincipalForm
     Private Sub uxMenuConsultaCursosAccion_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxMenuConsultaCursosAccion.Click
         Try
 
-            Compatibilidad.MuestraFormulario(Aplicacion.General, "frmconsultacursos", 0, 0, GLOBAL_IdIdentidad)
+            Compatibilidad.MuestraFormulario(Aplicacion.Telrivel, "frmconsultacursos", 0, 0, GLOBAL_IdIdentidad)
 
         Catch errores As Exception
             ControlErrores.Log(errores, Me, True, "uxMenuConsultaCursosAccion_Click")

@@ -362,7 +362,7 @@ Partial Class TareasForm
         Me.uxfltAsignadaClientePersonal.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltAsignadaClientePersonal.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltAsignadaClientePersonal.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxfltAsignadaClientePersonal.Estilo = Recursos.FiltroBase.EstiloControl.Busqueda
+        Me.uxfltAsignadaClientePersonal.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltAsignadaClientePersonal.Location = New System.Drawing.Point(4, 67)
         Me.uxfltAsignadaClientePersonal.MargenPanelControles = 0
         Me.uxfltAsignadaClientePersonal.Margin = New System.Windows.Forms.Padding(0)
@@ -388,7 +388,7 @@ Partial Class TareasForm
         Me.uxfltCreadaClientePersonal.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltCreadaClientePersonal.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltCreadaClientePersonal.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxfltCreadaClientePersonal.Estilo = Recursos.FiltroBase.EstiloControl.Busqueda
+        Me.uxfltCreadaClientePersonal.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltCreadaClientePersonal.Location = New System.Drawing.Point(4, 42)
         Me.uxfltCreadaClientePersonal.MargenPanelControles = 0
         Me.uxfltCreadaClientePersonal.Margin = New System.Windows.Forms.Padding(0)
@@ -416,7 +416,7 @@ Partial Class TareasForm
         Me.uxfltFechaCreacion.ColorFocoHasta = System.Drawing.Color.LightCyan
         Me.uxfltFechaCreacion.DiaInicialDesde = Recursos.DateTimePickerI.TipoDiaInicial.Ninguno
         Me.uxfltFechaCreacion.DiaInicialHasta = Recursos.DateTimePickerI.TipoDiaInicial.Ninguno
-        Me.uxfltFechaCreacion.Estilo = Recursos.FiltroBase.EstiloControl.Busqueda
+        Me.uxfltFechaCreacion.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltFechaCreacion.FormatDesde = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxfltFechaCreacion.FormatHasta = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxfltFechaCreacion.Location = New System.Drawing.Point(4, 17)
@@ -613,7 +613,7 @@ Partial Class TareasForm
         Me.uxfltProyecto.CheckBox.UseVisualStyleBackColor = False
         Me.uxfltProyecto.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltProyecto.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxfltProyecto.Estilo = Recursos.FiltroBase.EstiloControl.Busqueda
+        Me.uxfltProyecto.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltProyecto.Location = New System.Drawing.Point(4, 92)
         Me.uxfltProyecto.MargenPanelControles = 0
         Me.uxfltProyecto.Margin = New System.Windows.Forms.Padding(0)

@@ -109,8 +109,8 @@ Partial Class TareasModiForm
         Me.uxcmbFase.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbFase.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbFase.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbFase.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxcmbFase.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxcmbFase.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbFase.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbFase.FormularioLink = Nothing
         Me.uxcmbFase.Label.AutoSize = True
         Me.uxcmbFase.Label.BackColor = System.Drawing.Color.Transparent
@@ -126,7 +126,7 @@ Partial Class TareasModiForm
         Me.uxcmbFase.MiembroMostrar = "CodigoYNombre"
         Me.uxcmbFase.MiembroValor = "IdFase"
         Me.uxcmbFase.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbFase.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.NoElegir
+        Me.uxcmbFase.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbFase.Name = "uxcmbFase"
         Me.uxcmbFase.NombreCampo = "IdFase"
         Me.uxcmbFase.NombreParametro = "@IdFase"
@@ -141,8 +141,8 @@ Partial Class TareasModiForm
         Me.uxtxtComentario.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtComentario.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtComentario.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtComentario.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtComentario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxtxtComentario.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtComentario.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtComentario.Formato = Nothing
         Me.uxtxtComentario.Label.AutoSize = True
         Me.uxtxtComentario.Label.BackColor = System.Drawing.Color.Transparent
@@ -164,7 +164,7 @@ Partial Class TareasModiForm
         Me.uxtxtComentario.Size = New System.Drawing.Size(735, 136)
         Me.uxtxtComentario.TabIndex = 10
         Me.uxtxtComentario.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtComentario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Defecto
+        Me.uxtxtComentario.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         Me.uxtxtComentario.UtilizarCorrectorOrtografico = True
         '
         'uxtxtDescripcion
@@ -175,8 +175,8 @@ Partial Class TareasModiForm
         Me.uxtxtDescripcion.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtDescripcion.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtDescripcion.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtDescripcion.Estilo = Recursos.LabelBase.EstiloControl.TextBox
-        Me.uxtxtDescripcion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxtxtDescripcion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtDescripcion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtDescripcion.Formato = Nothing
         Me.uxtxtDescripcion.Label.AutoSize = True
         Me.uxtxtDescripcion.Label.BackColor = System.Drawing.Color.Transparent
@@ -198,7 +198,7 @@ Partial Class TareasModiForm
         Me.uxtxtDescripcion.Size = New System.Drawing.Size(735, 136)
         Me.uxtxtDescripcion.TabIndex = 9
         Me.uxtxtDescripcion.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtDescripcion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Defecto
+        Me.uxtxtDescripcion.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         Me.uxtxtDescripcion.UtilizarCorrectorOrtografico = True
         '
         'uxpckFechaInicio
@@ -208,8 +208,8 @@ Partial Class TareasModiForm
         Me.uxpckFechaInicio.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFechaInicio.DateChecked = False
         Me.uxpckFechaInicio.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.Auto
-        Me.uxpckFechaInicio.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxpckFechaInicio.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxpckFechaInicio.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaInicio.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaInicio.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaInicio.Label.AutoSize = True
         Me.uxpckFechaInicio.Label.BackColor = System.Drawing.Color.Transparent
@@ -236,8 +236,8 @@ Partial Class TareasModiForm
         Me.uxpckFechaFin.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFechaFin.DateChecked = False
         Me.uxpckFechaFin.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.Auto
-        Me.uxpckFechaFin.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxpckFechaFin.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxpckFechaFin.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaFin.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaFin.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaFin.Label.AutoSize = True
         Me.uxpckFechaFin.Label.BackColor = System.Drawing.Color.Transparent
@@ -264,8 +264,8 @@ Partial Class TareasModiForm
         Me.uxpckFechaComprobacion.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFechaComprobacion.DateChecked = False
         Me.uxpckFechaComprobacion.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.Auto
-        Me.uxpckFechaComprobacion.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxpckFechaComprobacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxpckFechaComprobacion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaComprobacion.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaComprobacion.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaComprobacion.Label.AutoSize = True
         Me.uxpckFechaComprobacion.Label.BackColor = System.Drawing.Color.Transparent
@@ -292,8 +292,8 @@ Partial Class TareasModiForm
         Me.uxcmbAsignadaA.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbAsignadaA.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbAsignadaA.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbAsignadaA.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxcmbAsignadaA.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxcmbAsignadaA.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbAsignadaA.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbAsignadaA.FormularioLink = Nothing
         Me.uxcmbAsignadaA.Label.AutoSize = True
         Me.uxcmbAsignadaA.Label.BackColor = System.Drawing.Color.Transparent
@@ -309,7 +309,7 @@ Partial Class TareasModiForm
         Me.uxcmbAsignadaA.MiembroMostrar = "NombreCompleto"
         Me.uxcmbAsignadaA.MiembroValor = "IdClientePersonal"
         Me.uxcmbAsignadaA.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbAsignadaA.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.NoElegir
+        Me.uxcmbAsignadaA.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbAsignadaA.Name = "uxcmbAsignadaA"
         Me.uxcmbAsignadaA.NombreCampo = "IdAsignadaClientePersonal"
         Me.uxcmbAsignadaA.NombreParametro = "@IdAsignadaClientePersonal"
@@ -325,8 +325,8 @@ Partial Class TareasModiForm
         Me.uxcmbCreadaPor.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbCreadaPor.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbCreadaPor.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbCreadaPor.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxcmbCreadaPor.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxcmbCreadaPor.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbCreadaPor.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbCreadaPor.FormularioLink = Nothing
         Me.uxcmbCreadaPor.Label.AutoSize = True
         Me.uxcmbCreadaPor.Label.BackColor = System.Drawing.Color.Transparent
@@ -342,7 +342,7 @@ Partial Class TareasModiForm
         Me.uxcmbCreadaPor.MiembroMostrar = "NombreCompleto"
         Me.uxcmbCreadaPor.MiembroValor = "IdClientePersonal"
         Me.uxcmbCreadaPor.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbCreadaPor.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.NoElegir
+        Me.uxcmbCreadaPor.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbCreadaPor.Name = "uxcmbCreadaPor"
         Me.uxcmbCreadaPor.NombreCampo = "IdCreadaClientePersonal"
         Me.uxcmbCreadaPor.NombreParametro = "@IdCreadaClientePersonal"
@@ -359,8 +359,8 @@ Partial Class TareasModiForm
         Me.uxcmbTipoTarea.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbTipoTarea.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbTipoTarea.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbTipoTarea.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxcmbTipoTarea.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxcmbTipoTarea.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbTipoTarea.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbTipoTarea.FormularioLink = Nothing
         Me.uxcmbTipoTarea.Label.AutoSize = True
         Me.uxcmbTipoTarea.Label.BackColor = System.Drawing.Color.Transparent
@@ -376,7 +376,7 @@ Partial Class TareasModiForm
         Me.uxcmbTipoTarea.MiembroMostrar = "Nombre"
         Me.uxcmbTipoTarea.MiembroValor = "IdTareaTipo"
         Me.uxcmbTipoTarea.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbTipoTarea.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.NoElegir
+        Me.uxcmbTipoTarea.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbTipoTarea.Name = "uxcmbTipoTarea"
         Me.uxcmbTipoTarea.NombreCampo = "IdTareaTipo"
         Me.uxcmbTipoTarea.NombreParametro = "@IdTareaTipo"
@@ -393,8 +393,8 @@ Partial Class TareasModiForm
         Me.uxcmbProyecto.BackColor = System.Drawing.Color.Transparent
         Me.uxcmbProyecto.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxcmbProyecto.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbProyecto.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxcmbProyecto.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxcmbProyecto.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbProyecto.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbProyecto.FormularioLink = Nothing
         Me.uxcmbProyecto.Label.AutoSize = True
         Me.uxcmbProyecto.Label.BackColor = System.Drawing.Color.Transparent
@@ -410,7 +410,7 @@ Partial Class TareasModiForm
         Me.uxcmbProyecto.MiembroMostrar = "CodigoYNombre"
         Me.uxcmbProyecto.MiembroValor = "IdProyecto"
         Me.uxcmbProyecto.MinimumSize = New System.Drawing.Size(0, 24)
-        Me.uxcmbProyecto.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.NoElegir
+        Me.uxcmbProyecto.ModoSeleccionLista = Recursos.Comun.ControlUX.ModoSeleccionLista.Valor
         Me.uxcmbProyecto.Name = "uxcmbProyecto"
         Me.uxcmbProyecto.NombreCampo = "IdProyecto"
         Me.uxcmbProyecto.NombreParametro = "@IdProyecto"
@@ -423,8 +423,8 @@ Partial Class TareasModiForm
         Me.uxpckFecha.BackColor = System.Drawing.Color.Transparent
         Me.uxpckFecha.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFecha.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.Auto
-        Me.uxpckFecha.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxpckFecha.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxpckFecha.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFecha.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFecha.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFecha.Label.AutoSize = True
         Me.uxpckFecha.Label.BackColor = System.Drawing.Color.Transparent
@@ -477,8 +477,8 @@ Partial Class TareasModiForm
         Me.uxnudHorasReales.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxnudHorasReales.DecimalPlaces = 2
         Me.uxnudHorasReales.Enabled = False
-        Me.uxnudHorasReales.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxnudHorasReales.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxnudHorasReales.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxnudHorasReales.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxnudHorasReales.Increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.uxnudHorasReales.Label.AutoSize = True
         Me.uxnudHorasReales.Label.BackColor = System.Drawing.Color.Transparent
@@ -512,8 +512,8 @@ Partial Class TareasModiForm
         Me.uxnudHorasEstimadas.BackColor = System.Drawing.Color.Transparent
         Me.uxnudHorasEstimadas.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxnudHorasEstimadas.DecimalPlaces = 2
-        Me.uxnudHorasEstimadas.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxnudHorasEstimadas.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxnudHorasEstimadas.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxnudHorasEstimadas.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxnudHorasEstimadas.Increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.uxnudHorasEstimadas.Label.AutoSize = True
         Me.uxnudHorasEstimadas.Label.BackColor = System.Drawing.Color.Transparent
@@ -562,8 +562,8 @@ Partial Class TareasModiForm
         Me.uxpckFechaTiempo.BackColor = System.Drawing.Color.Transparent
         Me.uxpckFechaTiempo.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxpckFechaTiempo.DiaInicial = Recursos.DateTimePickerI.TipoDiaInicial.Auto
-        Me.uxpckFechaTiempo.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxpckFechaTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxpckFechaTiempo.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxpckFechaTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxpckFechaTiempo.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaTiempo.Label.AutoSize = True
         Me.uxpckFechaTiempo.Label.BackColor = System.Drawing.Color.Transparent
@@ -593,8 +593,8 @@ Partial Class TareasModiForm
         Me.uxtxtComentarioTiempo.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtComentarioTiempo.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtComentarioTiempo.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtComentarioTiempo.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxtxtComentarioTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxtxtComentarioTiempo.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtComentarioTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtComentarioTiempo.Formato = Nothing
         Me.uxtxtComentarioTiempo.Label.AutoSize = True
         Me.uxtxtComentarioTiempo.Label.BackColor = System.Drawing.Color.Transparent
@@ -615,7 +615,7 @@ Partial Class TareasModiForm
         Me.uxtxtComentarioTiempo.Size = New System.Drawing.Size(434, 59)
         Me.uxtxtComentarioTiempo.TabIndex = 0
         Me.uxtxtComentarioTiempo.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxtxtComentarioTiempo.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Defecto
+        Me.uxtxtComentarioTiempo.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         Me.uxtxtComentarioTiempo.UtilizarCorrectorOrtografico = True
         '
         'uxnudHorasTiempo
@@ -626,8 +626,8 @@ Partial Class TareasModiForm
         Me.uxnudHorasTiempo.BackColor = System.Drawing.Color.Transparent
         Me.uxnudHorasTiempo.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxnudHorasTiempo.DecimalPlaces = 2
-        Me.uxnudHorasTiempo.Estilo = Recursos.LabelBase.EstiloControl.Auto
-        Me.uxnudHorasTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Auto
+        Me.uxnudHorasTiempo.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxnudHorasTiempo.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxnudHorasTiempo.Increment = New Decimal(New Integer() {1, 0, 0, 0})
         Me.uxnudHorasTiempo.Label.AutoSize = True
         Me.uxnudHorasTiempo.Label.BackColor = System.Drawing.Color.Transparent

@@ -114,25 +114,25 @@ Public Class TareasModiForm
         Try
             Dim result As Boolean = True
 
-            If uxcmbProyecto.ComboBox.CogeRegistroActual Is Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbProyecto.ComboBox) Is Nothing Then
                 uxErrorProvider.SetError(uxcmbProyecto, "Por favor, seleccione el proyecto.")
                 result = False
             Else
                 uxErrorProvider.SetError(uxcmbProyecto, String.Empty)
             End If
-            If uxcmbCreadaPor.ComboBox.CogeRegistroActual Is Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbCreadaPor.ComboBox) Is Nothing Then
                 uxErrorProvider.SetError(uxcmbCreadaPor, "Por favor, seleccione el personal que crea la tarea.")
                 result = False
             Else
                 uxErrorProvider.SetError(uxcmbCreadaPor, String.Empty)
             End If
-            If uxcmbAsignadaA.ComboBox.CogeRegistroActual Is Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbAsignadaA.ComboBox) Is Nothing Then
                 uxErrorProvider.SetError(uxcmbAsignadaA, "Por favor, seleccione el personal al que le asigna la tarea.")
                 result = False
             Else
                 uxErrorProvider.SetError(uxcmbAsignadaA, String.Empty)
             End If
-            If uxcmbTipoTarea.ComboBox.CogeRegistroActual Is Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbTipoTarea.ComboBox) Is Nothing Then
                 uxErrorProvider.SetError(uxcmbTipoTarea, "Por favor, seleccione el tipo de tarea.")
                 result = False
             Else
@@ -201,7 +201,7 @@ Public Class TareasModiForm
 
         Try
             ' Sólo inserta tiempos si se está añadiendo la tarea.
-            If Me.TipoApertura = ControlUX.TipoAperturaFormularioModificacion.Agregar Then
+            If Me.TipoApertura = ControlUX.TipoAperturaFormularioModificacion.Insercion Then
                 ' A time entry is created only for a new task with real hours over 0. It is dated
                 ' on the start date and must pass the same daily-hours check.
                 If uxnudHorasReales.Enabled = True And uxnudHorasReales.Valor > 0 AndAlso ValidarDatosTiempos(uxnudHorasReales.Valor, uxpckFechaInicio.Valor) Then
@@ -235,7 +235,7 @@ Public Class TareasModiForm
             If Declaraciones.GLOBAL_IdTipoUsuario = 3 Then uxcmbCreadaPor.ParametrosSelect.Parametros.Add("@IdSolicitante", Declaraciones.GLOBAL_IdUsuario)
             ' The project filter is applied only when a project is selected; otherwise every
             ' person allowed by the user filter is listed.
-            If uxcmbProyecto.ComboBox.CogeRegistroActual IsNot Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbProyecto.ComboBox) IsNot Nothing Then
                 uxcmbCreadaPor.ParametrosSelect.Parametros.Add("@IdProyecto", uxcmbProyecto.Valor)
             End If
             uxcmbCreadaPor.CargaDatosAhora()
@@ -248,7 +248,7 @@ Public Class TareasModiForm
         Try
             uxcmbAsignadaA.ParametrosSelect.Parametros.Clear()
             If Declaraciones.GLOBAL_IdTipoUsuario = 3 Then uxcmbAsignadaA.ParametrosSelect.Parametros.Add("@IdSolicitante", Declaraciones.GLOBAL_IdUsuario)
-            If uxcmbProyecto.ComboBox.CogeRegistroActual IsNot Nothing Then
+            If ControlUX.CogeRegistroActual(uxcmbProyecto.ComboBox) IsNot Nothing Then
                 uxcmbAsignadaA.ParametrosSelect.Parametros.Add("@IdProyecto", uxcmbProyecto.Valor)
             End If
             uxcmbAsignadaA.CargaDatosAhora()

@@ -340,7 +340,7 @@ Partial Class TareasTiemposForm
         Me.uxfltTarea.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxfltTarea.ControlEnlazado = Nothing
         Me.uxfltTarea.DataTable = Nothing
-        Me.uxfltTarea.Estilo = Recursos.FiltroBase.EstiloControl.Normal
+        Me.uxfltTarea.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
         Me.uxfltTarea.IgnorarAcentos = False
         Me.uxfltTarea.LanzarClickBotonF4 = False
         Me.uxfltTarea.Location = New System.Drawing.Point(14, 17)
@@ -357,7 +357,7 @@ Partial Class TareasTiemposForm
         Me.uxfltTarea.Size = New System.Drawing.Size(452, 24)
         Me.uxfltTarea.TabIndex = 4
         Me.uxfltTarea.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
-        Me.uxfltTarea.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Sin_Asignar
+        Me.uxfltTarea.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
         '
         'uxColumnIdTiempoTarea
         '

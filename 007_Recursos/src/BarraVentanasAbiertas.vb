@@ -4,7 +4,7 @@ Imports Recursos.Comun
 
    
 
-<ComponentModel.ToolboxItem(True)>
+<System.ComponentModel.ToolboxItem(True)>
 Partial Public Class BarraVentanasAbiertas
     Inherits ToolStrip
 

@@ -23,22 +23,22 @@ Partial Class CalcularCoordenadasForm
     'No lo modifique con el editor de código.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim ListaElemento3 As Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow = New Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow()
-        Dim ListaElemento4 As Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow = New Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow()
-        Dim ListaElemento1 As Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow = New Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow()
-        Dim ListaElemento2 As Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow = New Recursos.Comun.ControlBD.ComboBoxI.CustomTableRow()
+        Dim ListaElemento3 As Recursos.ComboBoxI.CustomTableRow = New Recursos.ComboBoxI.CustomTableRow()
+        Dim ListaElemento4 As Recursos.ComboBoxI.CustomTableRow = New Recursos.ComboBoxI.CustomTableRow()
+        Dim ListaElemento1 As Recursos.ComboBoxI.CustomTableRow = New Recursos.ComboBoxI.CustomTableRow()
+        Dim ListaElemento2 As Recursos.ComboBoxI.CustomTableRow = New Recursos.ComboBoxI.CustomTableRow()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.uxcmbLatitud = New Recursos.Comun.ControlUX.LabelCombo()
-        Me.uxtxtSegundosLatitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtMinutosLatitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtGradosLatitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtLatitud = New Recursos.Comun.ControlUX.LabelText()
+        Me.uxcmbLatitud = New Recursos.LabelCombo()
+        Me.uxtxtSegundosLatitud = New Recursos.LabelText()
+        Me.uxtxtMinutosLatitud = New Recursos.LabelText()
+        Me.uxtxtGradosLatitud = New Recursos.LabelText()
+        Me.uxtxtLatitud = New Recursos.LabelText()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.uxcmbLongitud = New Recursos.Comun.ControlUX.LabelCombo()
-        Me.uxtxtSegundosLongitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtMinutosLongitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtGradosLongitud = New Recursos.Comun.ControlUX.LabelText()
-        Me.uxtxtLongitud = New Recursos.Comun.ControlUX.LabelText()
+        Me.uxcmbLongitud = New Recursos.LabelCombo()
+        Me.uxtxtSegundosLongitud = New Recursos.LabelText()
+        Me.uxtxtMinutosLongitud = New Recursos.LabelText()
+        Me.uxtxtGradosLongitud = New Recursos.LabelText()
+        Me.uxtxtLongitud = New Recursos.LabelText()
         Me.uxbtnModificar = New System.Windows.Forms.Button()
         Me.uxbtnSalir = New System.Windows.Forms.Button()
         Me.uxbtnMapaWeb = New System.Windows.Forms.Button()
@@ -73,8 +73,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxcmbLatitud.CustomTable.Add(ListaElemento3)
         Me.uxcmbLatitud.CustomTable.Add(ListaElemento4)
         Me.uxcmbLatitud.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbLatitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxcmbLatitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxcmbLatitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbLatitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbLatitud.FormularioLink = Nothing
         '
         'uxcmbLatitud.Label
@@ -109,8 +109,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtSegundosLatitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtSegundosLatitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtSegundosLatitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtSegundosLatitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtSegundosLatitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtSegundosLatitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtSegundosLatitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtSegundosLatitud.Formato = Nothing
         Me.uxtxtSegundosLatitud.ForzarCero = True
         '
@@ -135,7 +135,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtSegundosLatitud.Size = New System.Drawing.Size(54, 24)
         Me.uxtxtSegundosLatitud.TabIndex = 3
         Me.uxtxtSegundosLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtSegundosLatitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Real
+        Me.uxtxtSegundosLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Real
         Me.uxtxtSegundosLatitud.ValorMaximo = 180
         Me.uxtxtSegundosLatitud.ValorMinimo = 0
         '
@@ -146,8 +146,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLatitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtMinutosLatitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtMinutosLatitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtMinutosLatitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtMinutosLatitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtMinutosLatitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtMinutosLatitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtMinutosLatitud.Formato = Nothing
         Me.uxtxtMinutosLatitud.ForzarCero = True
         '
@@ -172,7 +172,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLatitud.Size = New System.Drawing.Size(41, 24)
         Me.uxtxtMinutosLatitud.TabIndex = 2
         Me.uxtxtMinutosLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtMinutosLatitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Entero
+        Me.uxtxtMinutosLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
         Me.uxtxtMinutosLatitud.ValorMaximo = 180
         Me.uxtxtMinutosLatitud.ValorMinimo = 0
         '
@@ -183,8 +183,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtGradosLatitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtGradosLatitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtGradosLatitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtGradosLatitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtGradosLatitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtGradosLatitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtGradosLatitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtGradosLatitud.Formato = Nothing
         Me.uxtxtGradosLatitud.ForzarCero = True
         '
@@ -209,7 +209,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtGradosLatitud.Size = New System.Drawing.Size(111, 24)
         Me.uxtxtGradosLatitud.TabIndex = 1
         Me.uxtxtGradosLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtGradosLatitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Entero
+        Me.uxtxtGradosLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
         Me.uxtxtGradosLatitud.ValorMaximo = 180
         Me.uxtxtGradosLatitud.ValorMinimo = 0
         '
@@ -221,8 +221,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtLatitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtLatitud.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxtxtLatitud.Decimales = 6
-        Me.uxtxtLatitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtLatitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtLatitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtLatitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtLatitud.Formato = Nothing
         Me.uxtxtLatitud.ForzarCero = True
         '
@@ -247,7 +247,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtLatitud.Size = New System.Drawing.Size(283, 24)
         Me.uxtxtLatitud.TabIndex = 0
         Me.uxtxtLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtLatitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Real
+        Me.uxtxtLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Real
         Me.uxtxtLatitud.ValorMaximo = 180
         Me.uxtxtLatitud.ValorMinimo = -180
         '
@@ -278,8 +278,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxcmbLongitud.CustomTable.Add(ListaElemento1)
         Me.uxcmbLongitud.CustomTable.Add(ListaElemento2)
         Me.uxcmbLongitud.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
-        Me.uxcmbLongitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxcmbLongitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxcmbLongitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxcmbLongitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxcmbLongitud.FormularioLink = Nothing
         '
         'uxcmbLongitud.Label
@@ -314,8 +314,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtSegundosLongitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtSegundosLongitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtSegundosLongitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtSegundosLongitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtSegundosLongitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtSegundosLongitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtSegundosLongitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtSegundosLongitud.Formato = Nothing
         Me.uxtxtSegundosLongitud.ForzarCero = True
         '
@@ -340,7 +340,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtSegundosLongitud.Size = New System.Drawing.Size(54, 24)
         Me.uxtxtSegundosLongitud.TabIndex = 3
         Me.uxtxtSegundosLongitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtSegundosLongitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Real
+        Me.uxtxtSegundosLongitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Real
         Me.uxtxtSegundosLongitud.ValorMaximo = 180
         Me.uxtxtSegundosLongitud.ValorMinimo = 0
         '
@@ -351,8 +351,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLongitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtMinutosLongitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtMinutosLongitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtMinutosLongitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtMinutosLongitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtMinutosLongitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtMinutosLongitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtMinutosLongitud.Formato = Nothing
         Me.uxtxtMinutosLongitud.ForzarCero = True
         '
@@ -377,7 +377,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLongitud.Size = New System.Drawing.Size(41, 24)
         Me.uxtxtMinutosLongitud.TabIndex = 2
         Me.uxtxtMinutosLongitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtMinutosLongitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Entero
+        Me.uxtxtMinutosLongitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
         Me.uxtxtMinutosLongitud.ValorMaximo = 180
         Me.uxtxtMinutosLongitud.ValorMinimo = 0
         '
@@ -388,8 +388,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtGradosLongitud.BackColor = System.Drawing.Color.Transparent
         Me.uxtxtGradosLongitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtGradosLongitud.ColorFoco = System.Drawing.Color.LightCyan
-        Me.uxtxtGradosLongitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtGradosLongitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtGradosLongitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtGradosLongitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtGradosLongitud.Formato = Nothing
         Me.uxtxtGradosLongitud.ForzarCero = True
         '
@@ -414,7 +414,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtGradosLongitud.Size = New System.Drawing.Size(111, 24)
         Me.uxtxtGradosLongitud.TabIndex = 1
         Me.uxtxtGradosLongitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtGradosLongitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Entero
+        Me.uxtxtGradosLongitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
         Me.uxtxtGradosLongitud.ValorMaximo = 180
         Me.uxtxtGradosLongitud.ValorMinimo = 0
         '
@@ -426,8 +426,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtLongitud.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
         Me.uxtxtLongitud.ColorFoco = System.Drawing.Color.LightCyan
         Me.uxtxtLongitud.Decimales = 6
-        Me.uxtxtLongitud.Estilo = Recursos.Comun.ControlUX.LabelBase.EstiloControl.Horizontal
-        Me.uxtxtLongitud.EstiloEtiqueta = Recursos.Comun.ControlUX.LabelBase.EstiloControlEtiqueta.Clasico
+        Me.uxtxtLongitud.Estilo = Recursos.LabelBase.EstiloControl.Horizontal
+        Me.uxtxtLongitud.EstiloEtiqueta = Recursos.LabelBase.EstiloControlEtiqueta.Clasico
         Me.uxtxtLongitud.Formato = Nothing
         Me.uxtxtLongitud.ForzarCero = True
         '
@@ -452,7 +452,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtLongitud.Size = New System.Drawing.Size(283, 24)
         Me.uxtxtLongitud.TabIndex = 0
         Me.uxtxtLongitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.uxtxtLongitud.TipoDatosValidacion = Recursos.Comun.ControlBD.TextBoxI.TipoDatos.Real
+        Me.uxtxtLongitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Real
         Me.uxtxtLongitud.ValorMaximo = 180
         Me.uxtxtLongitud.ValorMinimo = -180
         '
@@ -510,16 +510,16 @@ Partial Class CalcularCoordenadasForm
 
     End Sub
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents uxcmbLatitud As Recursos.Comun.ControlUX.LabelCombo
-    Friend WithEvents uxtxtSegundosLatitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtMinutosLatitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtGradosLatitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtLatitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtLongitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtGradosLongitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtMinutosLongitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxtxtSegundosLongitud As Recursos.Comun.ControlUX.LabelText
-    Friend WithEvents uxcmbLongitud As Recursos.Comun.ControlUX.LabelCombo
+    Friend WithEvents uxcmbLatitud As Recursos.LabelCombo
+    Friend WithEvents uxtxtSegundosLatitud As Recursos.LabelText
+    Friend WithEvents uxtxtMinutosLatitud As Recursos.LabelText
+    Friend WithEvents uxtxtGradosLatitud As Recursos.LabelText
+    Friend WithEvents uxtxtLatitud As Recursos.LabelText
+    Friend WithEvents uxtxtLongitud As Recursos.LabelText
+    Friend WithEvents uxtxtGradosLongitud As Recursos.LabelText
+    Friend WithEvents uxtxtMinutosLongitud As Recursos.LabelText
+    Friend WithEvents uxtxtSegundosLongitud As Recursos.LabelText
+    Friend WithEvents uxcmbLongitud As Recursos.LabelCombo
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents uxbtnModificar As System.Windows.Forms.Button
     Friend WithEvents uxbtnSalir As System.Windows.Forms.Button

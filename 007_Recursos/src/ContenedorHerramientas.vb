@@ -123,7 +123,7 @@ Public Class ContenedorHerramientas
                 If myEtiquetaActiva IsNot Nothing Then
                     DesacoplarFormularioDeControl(uxpnlContenido, myEtiquetaActiva.FormularioAsignado)
                 End If
-                AcoplarFormularioAControl(uxpnlContenido, value.FormularioAsignado)
+                AcoplarFormularioAControl(CType(uxpnlContenido, Control), value.FormularioAsignado)
                 Me.uxlblTitulo.Text = value.LabelVertical.Text
                 myEtiquetaActiva = value
             End If

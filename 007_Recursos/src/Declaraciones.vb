@@ -49,7 +49,7 @@ Public Module Declaraciones
   ''' Indica los colores utilizados en la aplicación.
   ''' </summary>
   ''' <remarks></remarks>
-  Public Enum Color
+  Public Enum ColoresAplicacion
     ''' <summary>
     ''' Each colour is held as a single integer, the type the enum requires. Its meaning depends
     ''' on how the reading code turns it into a colour.

@@ -8,8 +8,6 @@ Imports Recursos.LibreriaEnConstruccion
 Partial Public Class ExportacionesUsuarioModiForm
     Inherits Comun.ControlUX.GalvaraFormModi20
 
-    Public Property ModoWebService As Boolean
-
 
     Private Sub uxgrdResultados_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles uxgrdResultados.CellDoubleClick
         Try

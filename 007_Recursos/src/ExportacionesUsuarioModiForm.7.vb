@@ -1,8 +1,6 @@
 Partial Public Class ExportacionesUsuarioModiForm
     Inherits Recursos.Comun.ControlUX.GalvaraFormModi20
 
-    Public Property DataGridGeneral() As DataGridView
-
     ''' <summary>
     ''' List item holding the caption, the database column name and whether the column holds dates.
     ''' </summary>

@@ -258,7 +258,7 @@ Public Class FiltroList
                 If Not GLOBAL_Conexion Is Nothing AndAlso (Not sProcSelect Is Nothing AndAlso Not sProcSelect = String.Empty) Then
                     ' The load receives the result of Clonar on the stored parameters, not the
                     ' stored collection itself.
-                    CargaListBox(uxlstFiltro, sProcSelect, sMiembroMostrar, sMiembroValor, bAnadirElementoSinAsignar, myGestorParametrosSelect.Parametros.Clonar)
+                    CargaListBox(CType(uxlstFiltro, System.Windows.Forms.ListBox), sProcSelect, sMiembroMostrar, sMiembroValor, bAnadirElementoSinAsignar, myGestorParametrosSelect.Parametros.Clonar)
                 Else
                     Throw New Exception("La propiedad ProcSelect debe contener un nombre de procedimiento válido.")
                 End If

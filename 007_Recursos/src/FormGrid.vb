@@ -347,7 +347,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
         End Set
     End Property
 
-    Public Property ModoSeleccion() As Boolean
+    Public Property ModoSeleccion() As Boolean Implements Comun.ControlUX.IRegistroSeleccionable.ModoSeleccion
         Get
             Return bVerSeleccionar
         End Get
@@ -403,7 +403,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
     End Property
 
 
-    Public ReadOnly Property NombreRegistroSeleccionado() As String
+    Public ReadOnly Property NombreRegistroSeleccionado() As String Implements Comun.ControlUX.IRegistroSeleccionable.NombreRegistroSeleccionado
         Get
             If IsNothing(uxDataGridView.CurrentRow) Or btAsignar = 0 Then
                 Return String.Empty

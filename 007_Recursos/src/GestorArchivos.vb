@@ -4,7 +4,6 @@ Imports System.IO.File
 Imports System.Xml.XPath
 Imports System.Threading.Thread
 Imports Microsoft.VisualBasic
-Imports System.Threading.ThreadStart
 Imports Recursos.Comun
 
 Public Class GestorArchivos

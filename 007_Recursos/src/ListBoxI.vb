@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 Imports Recursos.ControlesUsuarioBases
 Imports System.ComponentModel
 

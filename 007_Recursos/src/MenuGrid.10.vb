@@ -10,13 +10,6 @@ Partial Public Class MenuGrid
 
 #Region "Función privadas"
 
-    Private Property myForm As Form
-    Private Property myDataGridView As DataGridView
-    Private Property myMenuFiltros As ToolStripMenuItem
-    Private Property myMenuAgrupar As ToolStripMenuItem
-    Private Property myMenuInformeGenerado As ToolStripMenuItem
-    Private Property Form As Form
-
     ''' <summary>
     ''' Strips the line-marking entries (Puntear, Asignar criterio, Asignar punteo avanzado) from
     ''' the top-level items.

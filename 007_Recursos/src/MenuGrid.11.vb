@@ -377,7 +377,7 @@ Partial Public Class MenuGrid
             myMenuGeneradorEnvios.DropDownItems.Add("Nuevo envío", GLOBAL_ResourceManager.GetObject("Nuevo16"), AddressOf Envio_Click)
 
         Catch ex As Exception
-            Comun.Log(ex, Me.myForm)
+            Comun.ControlErrores.Log(ex, Me.myForm)
         End Try
 
     End Sub

@@ -141,6 +141,8 @@ Partial Public Class MenuGrid
             myMenuAutoajustar.Text = "Autoajustar ancho"
             myMenuAutoajustar.Image = CType(GLOBAL_ResourceManager.GetObject("Ampliar16"), Image)
             myMenuApariencia.DropDownItems.Add(myMenuAutoajustar)
+
+            CompletarMenuApariencia()
         Catch ex As Exception
             ' An error leaves the menu with only the items added before it.
             ControlErrores.Log(ex, myForm)
@@ -244,9 +246,9 @@ Partial Public Class MenuGrid
                         Else
                             ' es un toolstrip
                             If myFormularioBusqueda20 Is Nothing Then
-                                myFormularioBusqueda20 = TryCast(Me.Form, GalvaraFormBusqueda20)
+                                myFormularioBusqueda20 = TryCast(Me.Form, ControlUX.GalvaraFormBusqueda20)
                                 If myFormularioBusqueda20 Is Nothing Then
-                                    myFormularioBusqueda20 = TryCast(myDataGridView.FindForm, GalvaraFormBusqueda20)
+                                    myFormularioBusqueda20 = TryCast(myDataGridView.FindForm, ControlUX.GalvaraFormBusqueda20)
                                 End If
                             End If
                             If Not myFormularioBusqueda20 Is Nothing Then
@@ -287,8 +289,8 @@ Partial Public Class MenuGrid
                 GLOBAL_ConfiguracionFormulario.DefaultView.RowFilter = ""
 
                 ' Runs after size and position are set, so it sees the restored window bounds.
-                If TypeOf myForm Is GalvaraFormBusqueda20 Then
-                    CType(myForm, GalvaraFormBusqueda20).ControlarResolucion()
+                If TypeOf myForm Is ControlUX.GalvaraFormBusqueda20 Then
+                    CType(myForm, ControlUX.GalvaraFormBusqueda20).ControlarResolucion()
                 End If
             End If
 

@@ -166,6 +166,15 @@ Partial Public Class MenuGrid
 
 #Region "Delegados"
 
+    Public Delegate Sub GridChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub FormChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub InsertarElementosBaseChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ElementosBaseCreadosEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ElementosBaseEliminadosEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub InsertarElementosOrdenacionChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ElementosOrdenacionCreadosEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub ElementosOrdenacionEliminadosEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+    Public Delegate Sub VistaModificadaEventHandler(ByVal sender As Object, ByVal e As EventArgs)
 
 #End Region
 

@@ -23,6 +23,195 @@ Partial Public Class MenuGrid
 
 #Region "Nuevo"
 
+    ''' <summary>
+    ''' Builds the base entries of the menu when InsertarElementosBase is on, and takes them out
+    ''' when it is turned off. The sorting entries of InsertarElementosOrdenacionChanged go into
+    ''' the appearance menu built here, so HandleCreated raises this event first.
+    ''' </summary>
+    Private Sub MenuGrid_InsertarElementosBaseChanged(sender As Object, e As System.EventArgs) Handles Me.InsertarElementosBaseChanged
+
+        Try
+            If bInsertarElementosBase = True Then
+                ' The entries are built once; a later request while they are in place does nothing.
+                If bInsertadosElementosBase Then Exit Sub
+
+                myFormularioBusqueda = TryCast(myForm, GalvaraFormBusqueda)
+                myFormularioBusqueda20 = TryCast(myForm, GalvaraFormBusqueda20)
+
+                ' Cifras de las celdas seleccionadas, calculadas al pulsar sobre el grid
+                myMenuCeldasSeleccionadas = New ToolStripMenuItem("Celdas seleccionadas", CType(GLOBAL_ResourceManager.GetObject("Varios16"), Image))
+                myMenuNumeroElementos = New ToolStripMenuItem
+                myMenuNumeroElementosNumericos = New ToolStripMenuItem
+                myMenuSuma = New ToolStripMenuItem
+                myMenuMedia = New ToolStripMenuItem
+                myMenuMediaPonderada = New ToolStripMenuItem
+                myMenuCeldasSeleccionadas.DropDownItems.AddRange(New ToolStripItem() {myMenuNumeroElementos, myMenuNumeroElementosNumericos, myMenuSuma, myMenuMedia, myMenuMediaPonderada})
+                Me.Items.Add(myMenuCeldasSeleccionadas)
+
+                ' Sólo visible sobre una celda con un número de teléfono
+                myMenuRealizarLlamada = New ToolStripMenuItem("Realizar llamada", CType(GLOBAL_ResourceManager.GetObject("Llamada16"), Image))
+                myMenuRealizarLlamada.Visible = False
+                Me.Items.Add(myMenuRealizarLlamada)
+
+                ' Copiar
+                myMenuCopiar = New ToolStripMenuItem("Copiar", CType(GLOBAL_ResourceManager.GetObject("Portapapeles16"), Image))
+                myMenuCopiarCelda = New ToolStripMenuItem("Celda actual", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+                myMenuCopiarSeleccion = New ToolStripMenuItem("Selección", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+                myMenuCopiarSeleccionCabeceras = New ToolStripMenuItem("Selección con cabeceras", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+                myMenuCopiar.DropDownItems.AddRange(New ToolStripItem() {myMenuCopiarCelda, myMenuCopiarSeleccion, myMenuCopiarSeleccionCabeceras})
+                Me.Items.Add(myMenuCopiar)
+
+                myMenuSeleccionarTodo = New ToolStripMenuItem("Seleccionar todo", CType(GLOBAL_ResourceManager.GetObject("Grid16"), Image))
+                Me.Items.Add(myMenuSeleccionarTodo)
+
+                myMenuSeparador6 = New ToolStripSeparator
+                Me.Items.Add(myMenuSeparador6)
+
+                ' Columna actual: decimales y porcentaje, visibles sólo en columnas numéricas
+                myMenuDecimales = New ToolStripMenuItem("Número de decimales", CType(GLOBAL_ResourceManager.GetObject("Configurar16"), Image))
+                myMenuDecimalesIntroduccion = New ToolStripTextBox
+                myMenuDecimales.DropDownItems.Add(myMenuDecimalesIntroduccion)
+                ' KeyUp and not TextChanged: the right click writes the column's current count into
+                ' the box, and only what the user types changes the format.
+                AddHandler myMenuDecimalesIntroduccion.KeyUp, AddressOf CambiarNumeroDecimales
+                myMenuDecimales.Visible = False
+                Me.Items.Add(myMenuDecimales)
+
+                myMenuAñadirPorcentaje = New ToolStripMenuItem("Añadir porcentaje", CType(GLOBAL_ResourceManager.GetObject("Mas16"), Image))
+                myMenuAñadirPorcentaje.Visible = False
+                Me.Items.Add(myMenuAñadirPorcentaje)
+
+                ' Filtrar
+                myMenuFiltrar = New ToolStripMenuItem("Filtrar", CType(GLOBAL_ResourceManager.GetObject("Buscar16"), Image))
+                myMenuFiltrarPorValor = New ToolStripMenuItem("Filtrar por valor", CType(GLOBAL_ResourceManager.GetObject("Lista16"), Image))
+                myMenuFiltrarSeleccion = New ToolStripMenuItem("Filtrar por la selección", CType(GLOBAL_ResourceManager.GetObject("Buscar16"), Image))
+                myMenuFiltrarPintar = New ToolStripMenuItem("Filtrar/pintar líneas", CType(GLOBAL_ResourceManager.GetObject("Color16"), Image))
+                myMenuMostrarTodo = New ToolStripMenuItem("Mostrar todo", CType(GLOBAL_ResourceManager.GetObject("Ver16"), Image))
+                myMenuFiltrar.DropDownItems.AddRange(New ToolStripItem() {myMenuFiltrarPorValor, myMenuFiltrarSeleccion, myMenuFiltrarPintar, myMenuMostrarTodo})
+                ' Las configuraciones de filtros guardadas son de los formularios de búsqueda
+                If myFormularioBusqueda IsNot Nothing Then
+                    myMenuFiltros = New ToolStripMenuItem("Configuraciones de filtros", CType(GLOBAL_ResourceManager.GetObject("Configurar16"), Image))
+                    myMenuFiltrar.DropDownItems.Add(myMenuFiltros)
+                End If
+                Me.Items.Add(myMenuFiltrar)
+
+                ' Apariencia (se vuelve a cargar cada vez que se entra en el menú)
+                myMenuApariencia = New ToolStripMenuItem("Apariencia", CType(GLOBAL_ResourceManager.GetObject("Grid16"), Image))
+                Me.Items.Add(myMenuApariencia)
+                CargarMenuApariencia()
+
+                ' Exportar
+                myMenuExportar = New ToolStripMenuItem("Exportar", CType(GLOBAL_ResourceManager.GetObject("Excel16"), Image))
+                myMenuExportarExcel = New ToolStripMenuItem("Excel", CType(GLOBAL_ResourceManager.GetObject("Excel16"), Image))
+                myMenuExportarExcelSinFormato = New ToolStripMenuItem("Excel sin formato", CType(GLOBAL_ResourceManager.GetObject("Excel16"), Image))
+                myMenuExportarExcelSinExcel = New ToolStripMenuItem("Excel sin formato (sin Excel)", CType(GLOBAL_ResourceManager.GetObject("Hoja16"), Image))
+                myMenuExportarExcelConFormatoSinExcel = New ToolStripMenuItem("Excel con formato (sin Excel)", CType(GLOBAL_ResourceManager.GetObject("Hoja16"), Image))
+                myMenuExportarCsv = New ToolStripMenuItem("CSV", CType(GLOBAL_ResourceManager.GetObject("Hoja16"), Image))
+                myMenuGeneradorInformesAntiguo = New ToolStripMenuItem("Generador de informes antiguo", CType(GLOBAL_ResourceManager.GetObject("Folio16"), Image))
+                myMenuImprimirDatosVisibles = New ToolStripMenuItem("Imprimir datos visibles", CType(GLOBAL_ResourceManager.GetObject("Imprimir16"), Image))
+                myMenuExportar.DropDownItems.AddRange(New ToolStripItem() {myMenuExportarExcel, myMenuExportarExcelSinFormato, myMenuExportarExcelSinExcel, myMenuExportarExcelConFormatoSinExcel, myMenuExportarCsv, myMenuGeneradorInformesAntiguo, myMenuImprimirDatosVisibles})
+                Me.Items.Add(myMenuExportar)
+
+                ' Agrupados, informes generados y exportaciones de usuario: sus listas se cargan
+                ' al pulsar sobre el grid o al entrar en cada menú
+                myMenuAgrupar = New ToolStripMenuItem("Agrupar", CType(GLOBAL_ResourceManager.GetObject("Resumir16"), Image))
+                myMenuInformeGenerado = New ToolStripMenuItem("Informes generados", CType(GLOBAL_ResourceManager.GetObject("Folio16"), Image))
+                myMenuExportacionesUsuario = New ToolStripMenuItem("Exportaciones de usuario", CType(GLOBAL_ResourceManager.GetObject("Resumir16"), Image))
+                Me.Items.AddRange(New ToolStripItem() {myMenuAgrupar, myMenuInformeGenerado, myMenuExportacionesUsuario})
+
+                myMenuSeparador7 = New ToolStripSeparator
+                Me.Items.Add(myMenuSeparador7)
+
+                ' Otras opciones (el menú de acciones del formulario se inserta al principio)
+                myMenuOtrasOpciones = New ToolStripMenuItem("Otras opciones", CType(GLOBAL_ResourceManager.GetObject("Varios16"), Image))
+                If myFormularioBusqueda IsNot Nothing Then
+                    If myFormularioBusqueda.InformacionObservaciones IsNot Nothing AndAlso myFormularioBusqueda.InformacionObservaciones.ModuloObservacionesActivo Then
+                        myMenuObservaciones = New ToolStripMenuItem("Observaciones", CType(GLOBAL_ResourceManager.GetObject("LibroLapiz16"), Image))
+                        myMenuOtrasOpciones.DropDownItems.Add(myMenuObservaciones)
+                    End If
+                    If myFormularioBusqueda.InformacionNotificaciones IsNot Nothing AndAlso myFormularioBusqueda.InformacionNotificaciones.ModuloNotificacionesActivo Then
+                        myMenuNotificaciones = New ToolStripMenuItem("Notificaciones", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulAviso16"), Image))
+                        myMenuNotificacionesNuevo = New ToolStripMenuItem("Nueva notificación", CType(GLOBAL_ResourceManager.GetObject("Nuevo16"), Image))
+                        myMenuOtrasOpciones.DropDownItems.AddRange(New ToolStripItem() {myMenuNotificaciones, myMenuNotificacionesNuevo})
+                    End If
+                End If
+                If myFormularioBusqueda20 IsNot Nothing Then
+                    If myFormularioBusqueda20.InformacionCamposEspecificos IsNot Nothing AndAlso myFormularioBusqueda20.InformacionCamposEspecificos.ModuloCamposEscpecificosActivo Then
+                        myMenuCamposEspecificos = New ToolStripMenuItem("Campos específicos", CType(GLOBAL_ResourceManager.GetObject("PuntoVerde16"), Image))
+                        myMenuOtrasOpciones.DropDownItems.Add(myMenuCamposEspecificos)
+                        CargarSubMenusCamposEspecificos()
+                    End If
+                    If Declaraciones.GLOBAL_GeneradorEnviosActivo Then
+                        myMenuGeneradorEnvios = New ToolStripMenuItem("Generador de envíos", CType(GLOBAL_ResourceManager.GetObject("AvisosEnviarMail16"), Image))
+                        myMenuOtrasOpciones.DropDownItems.Add(myMenuGeneradorEnvios)
+                    End If
+                    myMenuGenerarCorreo = New ToolStripMenuItem("Generar correos", CType(GLOBAL_ResourceManager.GetObject("Correo16"), Image))
+                    myMenuOtrasOpciones.DropDownItems.Add(myMenuGenerarCorreo)
+                End If
+                myMenuGenerarCorrespondencia = New ToolStripMenuItem("Generar correspondencia", CType(GLOBAL_ResourceManager.GetObject("Mail16"), Image))
+                myMenuAmpliar = New ToolStripMenuItem("Ampliar formulario", CType(GLOBAL_ResourceManager.GetObject("Ampliar16"), Image))
+                myMenuOtrasOpciones.DropDownItems.AddRange(New ToolStripItem() {myMenuGenerarCorrespondencia, myMenuAmpliar})
+                Me.Items.Add(myMenuOtrasOpciones)
+
+                myMenuSeparador8 = New ToolStripSeparator
+                Me.Items.Add(myMenuSeparador8)
+
+                myMenuAyuda = New ToolStripMenuItem("Ayuda", CType(GLOBAL_ResourceManager.GetObject("Atencion16"), Image))
+                myMenuAcercaDe = New ToolStripMenuItem("Acerca de...", CType(GLOBAL_ResourceManager.GetObject("AtencionVerde16"), Image))
+                Me.Items.AddRange(New ToolStripItem() {myMenuAyuda, myMenuAcercaDe})
+
+                ' The flag is set once all items exist and before the event is raised, so
+                ' handlers of ElementosBaseCreados see it as True.
+                bInsertadosElementosBase = True
+
+                RaiseEvent ElementosBaseCreados(Me, New System.EventArgs)
+            Else
+                For Each myItem As ToolStripItem In New ToolStripItem() {myMenuCeldasSeleccionadas, myMenuRealizarLlamada, myMenuCopiar, myMenuSeleccionarTodo, myMenuSeparador6, myMenuDecimales, myMenuAñadirPorcentaje, myMenuFiltrar, myMenuApariencia, myMenuExportar, myMenuAgrupar, myMenuInformeGenerado, myMenuExportacionesUsuario, myMenuSeparador7, myMenuOtrasOpciones, myMenuSeparador8, myMenuAyuda, myMenuAcercaDe}
+                    If myItem IsNot Nothing Then Me.Items.Remove(myItem)
+                Next
+
+                bInsertadosElementosBase = False
+
+                RaiseEvent ElementosBaseEliminados(Me, New System.EventArgs)
+            End If
+
+        Catch ex As Exception
+            ControlErrores.Log(ex, myForm, False)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' CargarMenuApariencia builds the appearance menu anew on each visit. This hangs the width
+    ''' and multiline entries under its new Autoajustar item and puts the sorting menu back. The
+    ''' entries are the same objects every time, so the column texts written on right click stay.
+    ''' </summary>
+    Private Sub CompletarMenuApariencia()
+
+        If myMenuAutoajustarCabecera Is Nothing Then
+            myMenuAutoajustarCabecera = New ToolStripMenuItem("Cabecera columna", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+            myMenuAutoajustarValores = New ToolStripMenuItem("Valores columna", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+            myMenuAutoajustarCabeceraValores = New ToolStripMenuItem("Cabecera y valores columna", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+            myMenuAutoajustarTodoCabecera = New ToolStripMenuItem("Cabecera todas las columnas", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaro16"), Image))
+            myMenuAutoajustarTodoValores = New ToolStripMenuItem("Valores todas las columnas", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaro16"), Image))
+            myMenuAutoajustarTodoCabeceraValores = New ToolStripMenuItem("Cabecera y valores todas las columnas", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaro16"), Image))
+            myMenuColumnaMultipleSimple = New ToolStripMenuItem("Multilínea columna seleccionada", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16"), Image))
+            myMenuTodasColumnasMultiple = New ToolStripMenuItem("Multilínea todas las columnas", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaro16"), Image))
+            myMenuTodasColumnasSimple = New ToolStripMenuItem("Línea única todas las columnas", CType(GLOBAL_ResourceManager.GetObject("PuntoAzulClaro16"), Image))
+        End If
+
+        myMenuAutoajustar.DropDownItems.AddRange(New ToolStripItem() {myMenuAutoajustarCabecera, myMenuAutoajustarValores, myMenuAutoajustarCabeceraValores, myMenuAutoajustarTodoCabecera, myMenuAutoajustarTodoValores, myMenuAutoajustarTodoCabeceraValores})
+
+        myMenuAjustarColumnaMultiple = New ToolStripMenuItem("Multilínea", CType(GLOBAL_ResourceManager.GetObject("Lista16"), Image))
+        myMenuAjustarColumnaMultiple.DropDownItems.AddRange(New ToolStripItem() {myMenuColumnaMultipleSimple, myMenuTodasColumnasMultiple, myMenuTodasColumnasSimple})
+        myMenuApariencia.DropDownItems.Add(myMenuAjustarColumnaMultiple)
+
+        If bInsertadosElementosOrdenacion AndAlso myMenuOrdenar IsNot Nothing Then
+            myMenuApariencia.DropDownItems.Add(myMenuOrdenar)
+        End If
+
+    End Sub
+
     Private Sub MenuGrid_InsertarElementosOrdenacionChanged(sender As Object, e As System.EventArgs) Handles Me.InsertarElementosOrdenacionChanged
 
 
@@ -112,7 +301,7 @@ Partial Public Class MenuGrid
                 ' direction.
                 For Each col In myDataGridView.Columns
 
-                    col.HeaderCell.SortGlyphDirection = SortOrder.None
+                    col.HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.None
 
                 Next
 
@@ -132,6 +321,10 @@ Partial Public Class MenuGrid
             ' The owning form is resolved once the grid has a handle, which is when it belongs
             ' to a window tree and FindForm can find it.
             Me.Form = Me.Grid.FindForm
+            ' Under Mono the menu's handle already exists when the menu is constructed, so its
+            ' HandleCreated never reaches MenuGrid_HandleCreated and the entries would never be
+            ' built. The same setup then runs here, once the grid is on its form.
+            If Me.IsHandleCreated Then MenuGrid_HandleCreated(Me, EventArgs.Empty)
         Catch ex As Exception
             ControlErrores.Log(ex, myForm, False)
         End Try
@@ -235,6 +428,13 @@ Partial Public Class MenuGrid
                 ' galvara form búsqueda
                 Dim frmBusqueda20 As Comun.ControlUX.GalvaraFormBusqueda20
                 frmBusqueda20 = TryCast(myForm, Comun.ControlUX.GalvaraFormBusqueda20)
+
+                ' The active punteo and criterio markers can change between two openings, so
+                ' their entries are built again each time.
+                If Not frmBusqueda Is Nothing AndAlso Not frmBusqueda.InformacionPunteos Is Nothing AndAlso Not frmBusqueda.InformacionCriterios Is Nothing AndAlso Not frmBusqueda.InformacionPunteosAvanzados Is Nothing Then
+                    BorrarMenuMarcador()
+                    CargarMenuMarcador()
+                End If
 
                 ' Por defecto ahora la generación será dinámica y sólo al pulsar
                 ' SE CRE 20080335 Se añade comprobacion del formato
@@ -426,17 +626,17 @@ Partial Public Class MenuGrid
                     Select Case myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection
 
                         ' si está vacío o está descendente
-                        Case SortOrder.None, SortOrder.Descending
+                        Case System.Windows.Forms.SortOrder.None, System.Windows.Forms.SortOrder.Descending
 
                             ' ASC
                             ManejarVistaDeDatos(String.Empty, "[" & myDataGridView.Columns(e.ColumnIndex).DataPropertyName & "] ASC")
-                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Ascending
+                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.Ascending
 
                             ' si ahora está ascendente
                             ' DESC 
                         Case Else
                             ManejarVistaDeDatos(String.Empty, "[" & myDataGridView.Columns(e.ColumnIndex).DataPropertyName & "] DESC")
-                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = SortOrder.Descending
+                            myDataGridView.Columns(e.ColumnIndex).HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.Descending
 
                     End Select
                 End If

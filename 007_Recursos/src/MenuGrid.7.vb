@@ -19,8 +19,6 @@ Partial Public Class MenuGrid
 
     'Listado de ColumnaGridInfo con orden ancho y visibilidad de columnas del grid
 
-    Private WithEvents Form As System.Windows.Forms.Form
-
 
     Private Sub CreaMenuFormulario()
 

@@ -87,6 +87,16 @@ Partial Public Class MenuGrid
     Public Event ElementosOrdenacionEliminados As ElementosOrdenacionEliminadosEventHandler
     Public Event VistaModificada As VistaModificadaEventHandler
 
+    ''' <summary>
+    ''' IdTipo of the send generators (GLOBAL_GeneradorEnvios, as GeneradorEnvios stores it):
+    ''' 0 on insertion, 1 on modification, 2 on deletion.
+    ''' </summary>
+    Private Enum TipoEnvio
+        Busqueda = 0
+        Envios = 1
+        Pendiente = 2
+    End Enum
+
     'NO PUEDE FUNCIONAR COMO UN SIMPLE ATRIBUTO EN DESIGN XK NECESITA SER MENU DE CONTEXTO DIRECTAMENTE
     'NO PUEDE SER PROPIEDAD KE SE PUEDE ASIGNAR Y FALLA LA SERIALIZACION CON EL DESIGNER
     'NO PUEDE SER RULE PORK APARECE DENTRO DE POPUP EN ULTRAGRID Y ALGUN SUBMENU CREADO PUEDE PASAR INADVERTIDO

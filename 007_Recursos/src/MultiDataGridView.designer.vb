@@ -6,6 +6,15 @@ Partial Class MultiDataGridView
     Inherits System.Windows.Forms.DataGridView
 
     <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+
+        'El Diseñador de componentes requiere esta llamada.
+        InitializeComponent()
+
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         MyClass.New()
 

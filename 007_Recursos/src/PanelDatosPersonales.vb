@@ -363,12 +363,12 @@ Public Class PanelDatosPersonales
             CargaCombo(uxcmbSexo, sProcedimientoSexo, _
                         sMiembroMostrarSexo, sMiembroValorSexo, True, bAnadirElementoSinAsignarSexo, _
                         myGestorParametrosSelect.Parametros.Clonar)
-            AddHandler uxcmbSexo.LostFocus, AddressOf ComboSeleccionaSiempre
+            AddHandler uxcmbSexo.LostFocus, AddressOf Comun.Eventos.ComboSeleccionaSiempre
         Else
             ' ComboEscribe is attached only when the data is not loaded automatically.
             ' ComboSeleccionaSiempre is attached on both branches.
-            AddHandler uxcmbSexo.KeyPress, AddressOf ComboEscribe
-            AddHandler uxcmbSexo.LostFocus, AddressOf ComboSeleccionaSiempre
+            AddHandler uxcmbSexo.KeyPress, AddressOf Comun.Eventos.ComboEscribe
+            AddHandler uxcmbSexo.LostFocus, AddressOf Comun.Eventos.ComboSeleccionaSiempre
             ' Setting SelectedIndex to 0 throws when the combo has no items. Inicializacion would
             ' swallow that, leaving bCargado False, so with CargarDatosAlIniciar off the combo
             ' must already hold at least one item.

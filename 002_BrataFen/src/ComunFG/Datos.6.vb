@@ -26,6 +26,35 @@ Namespace ComunFG
         ''' <param name="tipoPropietario">Tipo de entidad a la que pertenece la documentación</param>
         ''' <remarks></remarks>
         Public Shared Sub PasarARutaDestinoArchivosDocumentacionRegistro(ByVal idDocumentacion As Integer, ByVal idPropietario As Integer, ByVal tipoPropietario As Integer)
+            Dim myGestorParametros As New Recursos.Comun.Datos.GestorParametros
+            Try
+                'Buscamos el registro de la documentación para el curso (1), alumno (2) o docente (3)
+                myGestorParametros.Add("@IdDocumentacion", idDocumentacion)
+                Select Case tipoPropietario
+                    Case 1
+                        myGestorParametros.Add("@IdCurso", idPropietario)
+                    Case 2
+                        myGestorParametros.Add("@IdAlumnoCurso", idPropietario)
+                    Case 3
+                        myGestorParametros.Add("@IdDocenteCurso", idPropietario)
+                End Select
+                Dim myDataRow As DataRow = Recursos.Comun.Datos.SelectRegistro("up_fx_DocumentacionRegistro_Select", myGestorParametros)
+                If myDataRow Is Nothing Then Return
+
+                'Pasamos cada archivo del registro a la ruta destino
+                Dim myParametros As New Recursos.Comun.Datos.GestorParametros
+                myParametros.Add("@IdPropietario", myDataRow.Item("IdDocumentacionRegistro"))
+                myParametros.Add("@IdTipoPropietario", TiposPropietariosArchivos.RegistrosDocumentacion)
+                Dim myAdmArc As New Recursos.ModuloArchivos.GestorArchivos2()
+                Dim dtFiles As DataTable = myAdmArc.ObtenerArchivos(myParametros)
+                If Not dtFiles Is Nothing Then
+                    For Each myRowFile As DataRow In dtFiles.Rows
+                        myAdmArc.CambiarModoGuardadoArchivo(myRowFile.Item("IdArchivo"), TiposPropietariosArchivos.RegistrosDocumentacion, Recursos.ModuloArchivos.TipoModoGuardado.RutaDestino, False)
+                    Next
+                End If
+            Catch ex As Exception
+                Recursos.Comun.ControlErrores.LogModulo(ex, True)
+            End Try
         End Sub
 
         ''' <summary>

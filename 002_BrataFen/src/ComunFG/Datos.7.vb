@@ -12,7 +12,7 @@ Partial Public Class Datos
 
 #Region " Plataforma "
 
-    Public Shared Function MatriculaAlumnosPlataforma(ByVal idCurso As Integer, _
+    Public Overloads Shared Function MatriculaAlumnosPlataforma(ByVal idCurso As Integer, _
                                                       ByVal idCursoPlataforma As Integer, _
                                                       ByVal mostrarMensajeResumen As Boolean, _
                                                       ByRef barraProgreso As ProgressBar) As Boolean
@@ -176,7 +176,7 @@ Partial Public Class Datos
 
     End Function
 
-    Public Shared Function MatriculaAlumnosPlataforma(ByVal idCurso As Integer, _
+    Public Overloads Shared Function MatriculaAlumnosPlataforma(ByVal idCurso As Integer, _
                                                       ByVal idCursoPlataforma As Integer, _
                                                       ByVal mostrarMensajeResumen As Boolean) As Boolean
 

@@ -26,6 +26,7 @@ Partial Public Class Datos
         Justificado = 5
         Cancelado = 6
         AFacturar = 7
+        Fase2_Concluido = Ejecutado
     End Enum
 
     ''' <summary>

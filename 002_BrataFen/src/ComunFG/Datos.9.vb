@@ -293,6 +293,7 @@ Partial Public Class Datos
 
     Public Enum TiposPropietariosPlanificaciones
         AccionesFormativas = 1
+        Acciones = AccionesFormativas
         AccionesForcem = 2
         ProyectosCentrosLineas = 3
         OtrosCursos = 4
@@ -425,6 +426,7 @@ Partial Public Class Datos
         SolicitudProyectos = 23
         Solicitantes = 24
         RegistrosDocumentacion = 26
+        DocumentacionPresencialRegistro = RegistrosDocumentacion
         Avisos = 28
         RegistroAvisos = 29
         ProyectosCentrosLineas = 30

@@ -44,16 +44,16 @@ Namespace ComunFG
                                     ' A new parameter set is made for each participant. This means
                                     ' employer or workplace values from an earlier participant can
                                     ' never be sent with a later one that lacks those rows.
-                                    Dim gp As New Datos.GestorParametros
+                                    Dim gp As New Recursos.Comun.Datos.GestorParametros
 
                                     'Comprobaciones campos de los participantes
 
-                                    Dim filaEmpresa As DataRow = Datos.CompruebaValorRegistro(dtsXML.Tables("Empresa"), "Participante_Id", participanteID)
+                                    Dim filaEmpresa As DataRow = Recursos.Comun.Datos.CompruebaValorRegistro(dtsXML.Tables("Empresa"), "Participante_Id", participanteID)
                                     ' Both lookups are tested against Nothing further down. When a
                                     ' row is Nothing, its fields are not validated and its
                                     ' parameters are not added, so the participant can still be
                                     ' saved without employer or workplace data.
-                                    Dim filaCentro As DataRow = Datos.CompruebaValorRegistro(dtsXML.Tables("CentroDeTrabajo"), "Participante_Id", participanteID)
+                                    Dim filaCentro As DataRow = Recursos.Comun.Datos.CompruebaValorRegistro(dtsXML.Tables("CentroDeTrabajo"), "Participante_Id", participanteID)
 
                                     'Validación campos de la hoja del alumno
 
@@ -62,47 +62,47 @@ Namespace ComunFG
                                         ' and 3 only have to be non-empty. Any other type value
                                         ' reaches no check at all and passes.
                                         Case 0  'Campo obligatorio. Admitimos letras con los otros tipos
-                                            If Not Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")), Datos.RegExp.TipoDocumentoIdentificacion.DNI) Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
+                                            If Not Recursos.Comun.Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")), Recursos.Comun.Datos.RegExp.TipoDocumentoIdentificacion.DNI) Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
                                         Case 1, 3
-                                            If CStr(Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")) = String.Empty Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
+                                            If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")) = String.Empty Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
                                         Case 2
-                                            If Not Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")), Datos.RegExp.TipoDocumentoIdentificacion.NIE) Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
+                                            If Not Recursos.Comun.Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("DocumentoIdentidad"), "")), Recursos.Comun.Datos.RegExp.TipoDocumentoIdentificacion.NIE) Then errorRegistro &= "El documento de identidad introducido no es válido." & vbCrLf
                                     End Select
 
                                     ' The optional fields follow one rule: an empty or null value
                                     ' skips the check, and only a non-empty value must match. The
                                     ' NUSS must be 11 or 12 digits, so "28123456789" passes and
                                     ' "2812345678" fails.
-                                    If CStr(Datos.IsNullOrNothing(filaParticipante.Item("NUSS"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("NUSS"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS introducido no es válido." & vbCrLf
-                                    If CStr(Datos.IsNullOrNothing(filaParticipante.Item("Email"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("Email"), "")), "^[\w._%-]+@(?:[\w_-]+\.)+[\w_%-]{2,7}$") Then errorRegistro &= "El Email introducido no es válido." & vbCrLf
+                                    If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("NUSS"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("NUSS"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS introducido no es válido." & vbCrLf
+                                    If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("Email"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("Email"), "")), "^[\w._%-]+@(?:[\w_-]+\.)+[\w_%-]{2,7}$") Then errorRegistro &= "El Email introducido no es válido." & vbCrLf
                                     ' Five digits whose first two are not both zero. "28001" and
                                     ' "01001" pass; "00123" and "2800" fail.
-                                    If CStr(Datos.IsNullOrNothing(filaParticipante.Item("CodigoPostal"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("CodigoPostal"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal introducido no es válido." & vbCrLf
+                                    If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("CodigoPostal"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("CodigoPostal"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal introducido no es válido." & vbCrLf
                                     ' A landline is 8 or 9 digits with no spaces or prefix, so
                                     ' "912345678" passes and "+34912345678" fails.
-                                    If CStr(Datos.IsNullOrNothing(filaParticipante.Item("TelefonoFijo"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("TelefonoFijo"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono fijo introducido no es válido." & vbCrLf
+                                    If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("TelefonoFijo"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("TelefonoFijo"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono fijo introducido no es válido." & vbCrLf
                                     ' A mobile is exactly 9 digits starting with 6 or 7, so
                                     ' "612345678" passes and "512345678" fails.
-                                    If CStr(Datos.IsNullOrNothing(filaParticipante.Item("TelefonoMovil"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaParticipante.Item("TelefonoMovil"), "")), "^[6-7]\d{8}$") Then errorRegistro &= "El teléfono móvil introducido no es válido." & vbCrLf
+                                    If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("TelefonoMovil"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("TelefonoMovil"), "")), "^[6-7]\d{8}$") Then errorRegistro &= "El teléfono móvil introducido no es válido." & vbCrLf
 
                                     'Validación campos de la hoja de la empresa
 
                                     If Not filaEmpresa Is Nothing Then
                                         ' The CIF is optional like the other company fields, and
                                         ' is checked as a CIF only when present.
-                                        If CStr(Datos.IsNullOrNothing(filaEmpresa.Item("CIFEmpresa"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Datos.IsNullOrNothing(filaEmpresa.Item("CIFEmpresa"), "")), Datos.RegExp.TipoDocumentoIdentificacion.CIF) Then errorRegistro &= "El CIF de la empresa introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaEmpresa.Item("NussEmpresa"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaEmpresa.Item("NussEmpresa"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS de la empresa introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaEmpresa.Item("CpEmpresa"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaEmpresa.Item("CpEmpresa"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal de la empresa introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaEmpresa.Item("TelefonoEmpresa"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaEmpresa.Item("TelefonoEmpresa"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono de la empresa introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("CIFEmpresa"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarDocumentoIdentificacion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("CIFEmpresa"), "")), Recursos.Comun.Datos.RegExp.TipoDocumentoIdentificacion.CIF) Then errorRegistro &= "El CIF de la empresa introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("NussEmpresa"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("NussEmpresa"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS de la empresa introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("CpEmpresa"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("CpEmpresa"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal de la empresa introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("TelefonoEmpresa"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaEmpresa.Item("TelefonoEmpresa"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono de la empresa introducido no es válido." & vbCrLf
                                     End If
 
                                     'Validación campos de la hoja del centro de trabajo
 
                                     If Not filaCentro Is Nothing Then
-                                        If CStr(Datos.IsNullOrNothing(filaCentro.Item("NussCentroTrabajo"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaCentro.Item("NussCentroTrabajo"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS del centro de trabajo introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaCentro.Item("CPCentrotrabajo"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaCentro.Item("CPCentrotrabajo"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal del centro de trabajo introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaCentro.Item("TelefonoCentroTrabajo"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaCentro.Item("TelefonoCentroTrabajo"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono del centro de trabajo introducido no es válido." & vbCrLf
-                                        If CStr(Datos.IsNullOrNothing(filaCentro.Item("FaxCentroTrabajo"), "")) <> String.Empty Then If Not Datos.RegExp.ValidarExpresion(CStr(Datos.IsNullOrNothing(filaCentro.Item("FaxCentroTrabajo"), "")), "^\d{8,9}$") Then errorRegistro &= "El fax del centro de trabajo introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("NussCentroTrabajo"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("NussCentroTrabajo"), "")), "^[0-9]{11,12}$") Then errorRegistro &= "El NUSS del centro de trabajo introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("CPCentrotrabajo"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("CPCentrotrabajo"), "")), "^([1-9]{2}|[0-9][1-9]|[1-9][0-9])[0-9]{3}$") Then errorRegistro &= "El Código postal del centro de trabajo introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("TelefonoCentroTrabajo"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("TelefonoCentroTrabajo"), "")), "^\d{8,9}$") Then errorRegistro &= "El teléfono del centro de trabajo introducido no es válido." & vbCrLf
+                                        If CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("FaxCentroTrabajo"), "")) <> String.Empty Then If Not Recursos.Comun.Datos.RegExp.ValidarExpresion(CStr(Recursos.Comun.Datos.IsNullOrNothing(filaCentro.Item("FaxCentroTrabajo"), "")), "^\d{8,9}$") Then errorRegistro &= "El fax del centro de trabajo introducido no es válido." & vbCrLf
                                     End If
 
 
@@ -200,7 +200,7 @@ Namespace ComunFG
                                         ' rest of the import. Because errorRegistro is empty at
                                         ' this point, the message starts with a space.
                                         Try
-                                            Datos.Execute("up_fx_AlumnosCurso_Insert_ImportacionXML", gp)
+                                            Recursos.Comun.Datos.Execute("up_fx_AlumnosCurso_Insert_ImportacionXML", gp)
                                         Catch ex As Exception
                                             errorRegistro &= " " & ex.Message & vbCrLf
                                         End Try

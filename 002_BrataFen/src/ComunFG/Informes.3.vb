@@ -9,6 +9,12 @@ Imports Recursos.Creacion
 Namespace ComunFG
 Partial Public Class Informes
 
+    'Columnas de la hoja de costes de personal
+    Public Enum ColsPersonal
+        NIF = 5
+        ANO = 6
+        MES = 7
+    End Enum
 
 #Region "Importar"
 

@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 
 Imports Recursos
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 Imports RecursosGalvara.Comun
 Imports RecursosGalvara.Datos
 Imports RecursosGalvara.Informes

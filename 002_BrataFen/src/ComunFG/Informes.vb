@@ -101,7 +101,7 @@ Namespace ComunFG
                     gc.Add("@CadenaIdsMateriales", IdMateriales)
                     gc.Add("@CadenaIdsContenidosElearning", IdContenidosElearning)
 
-                    Datos.Execute("up_fx_AccionesFormativas_Insert_ImportacionXML", gc)
+                    Recursos.Comun.Datos.Execute("up_fx_AccionesFormativas_Insert_ImportacionXML", gc)
                     ' This reads back the id the procedure wrote. It is overwritten for every
                     ' course.
                     cargar = gc("@IdAccion").Value

@@ -413,6 +413,40 @@ Namespace PlataformaSelf
             Me.[SOAPJoinUserToCoursesByIdAsync](iUserId, sCoursesExpire, sExtraInfo, Nothing)
         End Sub
         
+        '''<remarks/>
+        Public Overloads Sub [SOAPJoinUserToCoursesByIdAsync](ByVal iUserId As Integer, ByVal sCoursesExpire As String, ByVal sExtraInfo As String, ByVal userState As Object)
+            If (Me.[SOAPJoinUserToCoursesByIdOperationCompleted] Is Nothing) Then
+                Me.[SOAPJoinUserToCoursesByIdOperationCompleted] = AddressOf Me.[OnSOAPJoinUserToCoursesByIdOperationCompleted]
+            End If
+            Me.InvokeAsync("SOAPJoinUserToCoursesById", New Object() {iUserId, sCoursesExpire, sExtraInfo}, Me.[SOAPJoinUserToCoursesByIdOperationCompleted], userState)
+        End Sub
+        
+        Private Sub [OnSOAPJoinUserToCoursesByIdOperationCompleted](ByVal arg As Object)
+            If (Not (Me.[SOAPJoinUserToCoursesByIdCompletedEvent] Is Nothing)) Then
+                Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+                RaiseEvent [SOAPJoinUserToCoursesByIdCompleted](Me, New System.ComponentModel.AsyncCompletedEventArgs(invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+            End If
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapRpcMethodAttribute("http://tempuri.org/SelfUsersMgmt/action/SELFSOAPServer.SOAPJoinUserToCoursesById2", RequestNamespace:="http://tempuri.org/SelfUsersMgmt/message/", ResponseNamespace:="http://tempuri.org/SelfUsersMgmt/message/")>  _
+        Public Sub [SOAPJoinUserToCoursesById2](ByVal iUserId As Integer, ByVal sCoursesStart As String, ByVal sCoursesExpire As String, ByVal sExtraInfo As String)
+            Me.Invoke("SOAPJoinUserToCoursesById2", New Object() {iUserId, sCoursesStart, sCoursesExpire, sExtraInfo})
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapRpcMethodAttribute("http://tempuri.org/SelfUsersMgmt/action/SELFSOAPServer.SOAPUnJoinUserFromCoursesById", RequestNamespace:="http://tempuri.org/SelfUsersMgmt/message/", ResponseNamespace:="http://tempuri.org/SelfUsersMgmt/message/")>  _
+        Public Sub [SOAPUnJoinUserFromCoursesById](ByVal iUserId As Integer, ByVal sCourses As String)
+            Me.Invoke("SOAPUnJoinUserFromCoursesById", New Object() {iUserId, sCourses})
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapRpcMethodAttribute("http://tempuri.org/SelfUsersMgmt/action/SELFSOAPServer.SOAPAddMgmtTeach", RequestNamespace:="http://tempuri.org/SelfUsersMgmt/message/", ResponseNamespace:="http://tempuri.org/SelfUsersMgmt/message/")>  _
+        Public Function [SOAPAddMgmtTeach](ByVal sLogin As String, ByVal sPass As String, ByVal iUserType As Short, ByVal sName As String, ByVal sLastName As String, ByVal sEmail As String, ByVal dCancelDate As String, ByVal sCoursesExpire As String) As <System.Xml.Serialization.SoapElementAttribute("Result")> Integer
+            Dim results() As Object = Me.Invoke("SOAPAddMgmtTeach", New Object() {sLogin, sPass, iUserType, sName, sLastName, sEmail, dCancelDate, sCoursesExpire})
+            Return CType(results(0),Integer)
+        End Function
+        
     End Class
     
 End Namespace

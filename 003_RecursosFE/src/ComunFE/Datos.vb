@@ -2056,7 +2056,7 @@ Public Class Datos
     ''' </summary>
     ''' <returns>Datatable con los datos cargados.</returns>
     Public Shared Function CargaCampus() As DataTable
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim dsCampus As New DataSet
         Dim dtCargandoInfo As DataTable
         Dim errValidate As Integer
@@ -2115,7 +2115,7 @@ Public Class Datos
         ' shown together at the end instead of stopping the run.
         Dim dtDatosMatriculacion As DataTable, dtConfig As DataTable
         Dim gpParametros As Recursos.Comun.Datos.GestorParametros
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim strCodigoSinPlataforma As String, strAlumnosSinDateCancel As String, strAlumnosSinStatus As String
         strCodigoSinPlataforma = String.Empty
         strAlumnosSinDateCancel = String.Empty
@@ -2563,7 +2563,7 @@ Public Class Datos
             Dim dtConfig As DataTable
             ' Each call opens its own platform session with a proxy and cookie container of its
             ' own, separate from any session the caller holds.
-            Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+            Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
 
             wsPlataforma.CookieContainer = New System.Net.CookieContainer
 
@@ -2626,7 +2626,7 @@ Public Class Datos
         ' than sent to the platform.
         Dim dtDatosDesmatricular As DataTable, dtConfig As DataTable
         Dim gpParametros As Recursos.Comun.Datos.GestorParametros
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim strUsuario As String, strContrasena As String, strNombre As String, strApellidos As String, strEmail As String, strCadenaInicioMatriculacion As String, strCadenaFinMatriculacion As String, strCadenaCursos As String, strCadenaGrupos As String
         Dim strAlumnoNoMatriculado As String
         strAlumnoNoMatriculado = String.Empty
@@ -2848,7 +2848,7 @@ Public Class Datos
     ''' <param name="contrasena">Contraseña por la cual se va a sustituir la contraseña anterior.</param>
     ''' <returns>Devuelve un indicador de operación realizada de manera satisfactoria con la plataforma</returns>
     Public Shared Function CambiarContrasenaAlumnoPlataforma(ByVal idVirtualiaAlumno As Integer, ByVal contrasena As String) As Boolean
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt
         Dim dtConfig As DataTable
 
         ' Opens its own session. SOAP faults are shown to the user with the translated message;
@@ -2906,7 +2906,7 @@ Public Class Datos
         ' session. Unlike the student version, it does not change access credentials afterwards.
         Dim dtDatosMatriculacion As DataTable, dtConfig As DataTable
         Dim gpParametros As Recursos.Comun.Datos.GestorParametros
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim strCodigoSinPlataforma As String, strDocentesSinDateCancel As String, strDocentesSinStatus As String
         strCodigoSinPlataforma = String.Empty
         strDocentesSinDateCancel = String.Empty
@@ -3220,7 +3220,7 @@ Public Class Datos
     ''' <remarks>El parámetro fechaFinAcceso ha de estar con una expresión vacía en caso de no querer ser modificado, es decir ha de estar con una expresión "").</remarks>
     Public Overloads Shared Function ModificarDatosAlumnosPlataforma(ByVal idVirtualiaAlumno As Integer, ByVal usuario As String, ByVal nombre As String, _
                                                 ByVal apellidos As String, ByVal email As String, ByVal fechaFinAcceso As String) As Boolean
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt
         Dim dtConfig As DataTable
 
         ' Opens its own session, edits one platform user and logs out. SOAP faults are shown to
@@ -3341,7 +3341,7 @@ Public Class Datos
     ''' table.
     ''' </summary>
     Public Shared Function CogeDatosAlumnoPlataforma(ByVal idAlumnoPlataforma As Integer) As DataTable
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim ds As New DataSet
         Dim dtConfig As DataTable
         Dim blnConecto As Boolean
@@ -3394,7 +3394,7 @@ Public Class Datos
         Dim blnConectado As Boolean
         Dim intIdVirtualia As Integer
         Dim blnLeidoVirtualia As Boolean, blnCambiadoVirtualia As Boolean, blnCambiadoPlataforma As Boolean
-        Dim wsPlataforma As New PlataformaSelf.SelfUsersMgmt()
+        Dim wsPlataforma As New BrataFen.PlataformaSelf.SelfUsersMgmt()
         Dim dtConfig As DataTable, dtDatosPlataforma As DataTable
         Dim strNIF As String, strClave As String, strClaveNueva As String, strNombre As String, strApellidos As String, strEmail As String, strNIF_old As String, strClave_old As String, strFechaBaja As String
         strNIF = String.Empty

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 
 Namespace Comun
 Partial Public Class ControlUX

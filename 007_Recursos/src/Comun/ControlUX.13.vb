@@ -1,4 +1,4 @@
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 
 Namespace Comun
 
@@ -9,7 +9,7 @@ Namespace Comun
     ''' GLOBAL_IdiomaActual. valorSiNoEncontrado is returned when language choice is off, the key is
     ''' missing, the lookup throws, or the stored text is empty.
     ''' </summary>
-    Public Shared Function CogerRecurso(ByVal clave As String, ByVal valorSiNoEncontrado As String, ByVal ensamblado As System.Reflection.Assembly, ByVal archivo As String) As String
+    Public Overloads Shared Function CogerRecurso(ByVal clave As String, ByVal valorSiNoEncontrado As String, ByVal ensamblado As System.Reflection.Assembly, ByVal archivo As String) As String
       Dim valor As String = String.Empty
       Dim gestorRecursos As System.Resources.ResourceManager
       Try

@@ -422,7 +422,7 @@ Namespace Comun
 
 #Region "Grid"
 
-            Private WithEvents myDataGridView As DataGridView
+            Protected WithEvents myDataGridView As DataGridView
 #End Region
 
 #Region "Modo Selección"
@@ -484,7 +484,7 @@ Namespace Comun
 
 #Region "Archivos Asignados"
             Private myDataTableConfiguracionArchivos As DataTable
-            Protected myInformacionArchivos As Recursos.ModuloArchivos.InformacionArchivos
+            Protected myInformacionArchivos As New Recursos.ModuloArchivos.InformacionArchivos
 
             Private WithEvents myPanelArchivosAsignados As PanelArchivosAsignados
             Private bOcultarBotonNuevoArchivo As Boolean
@@ -510,8 +510,8 @@ Namespace Comun
             Private WithEvents myBotonInformesRegistroAvisos As ToolStripButton
             Private WithEvents myBotonAsignaInformeConArchivos As ToolStripButton
 
-            Protected myInformacionInformes As Impresiones.InformacionInformes
-            Private myInformacionNotificaciones As Notificaciones.InformacionNotificaciones
+            Protected myInformacionInformes As New Impresiones.InformacionInformes
+            Private myInformacionNotificaciones As New Notificaciones.InformacionNotificaciones
 
 #End Region
 
@@ -530,7 +530,7 @@ Namespace Comun
             Private WithEvents myBotonEnviarSMS As ToolStripButton
             Private WithEvents myBotonRegistroAvisos As ToolStripButton
 
-            Protected myInformacionAvisos As Avisos.InformacionAvisos
+            Protected myInformacionAvisos As New Avisos.InformacionAvisos
 
 
 #End Region
@@ -544,7 +544,7 @@ Namespace Comun
             Private WithEvents myBotonPunteosFiltrar As System.Windows.Forms.ToolStripButton
 
 
-            Public myInformacionPunteos As Punteos.Informacion
+            Public myInformacionPunteos As New Punteos.Informacion
 
 #End Region
 
@@ -556,7 +556,7 @@ Namespace Comun
             Private WithEvents myBotonCriteriosAsignarAvanzada As System.Windows.Forms.ToolStripButton
             Private WithEvents myBotonCriteriosFiltrar As System.Windows.Forms.ToolStripButton
 
-            Public myInformacionCriterios As Criterios.InformacionCriterios
+            Public myInformacionCriterios As New Criterios.InformacionCriterios
 
 #End Region
 
@@ -567,13 +567,13 @@ Namespace Comun
             Private WithEvents myBotonPunteosAvanzadosAsignarAvanzada As System.Windows.Forms.ToolStripButton
             Private WithEvents myBotonPunteosAvanzadosFiltrar As System.Windows.Forms.ToolStripButton
 
-            Public myInformacionPunteosAvanzados As PunteosAvanzados.Informacion
+            Public myInformacionPunteosAvanzados As New PunteosAvanzados.Informacion
 
 #End Region
 
 #Region "CamposEspecificos"
 
-            Private myInformacionCamposEspecificos As Recursos.CamposEspecificos.InformacionCamposEspecificos
+            Private myInformacionCamposEspecificos As New Recursos.CamposEspecificos.InformacionCamposEspecificos
             Private WithEvents myBotonVerCamposEspecificos As ToolStripButton
             Private bCamposEspecificosCargados As Boolean
             Private iColumnasCamposEspecificas As Integer
@@ -583,13 +583,13 @@ Namespace Comun
 
 #Region "Observaciones"
 
-            Private myInformacionObservaciones As Recursos.Observaciones.InformacionObservaciones
+            Private myInformacionObservaciones As New Recursos.Observaciones.InformacionObservaciones
 
 #End Region
 
 #Region "Detalles"
 
-            Protected myInformacionDetalles As Detalles.InformacionDetalles
+            Protected myInformacionDetalles As New Detalles.InformacionDetalles
 
 #End Region
 

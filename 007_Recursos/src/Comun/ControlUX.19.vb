@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports Microsoft.Win32
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 Imports System.Web
 
 Namespace Comun
@@ -431,6 +431,131 @@ Namespace Comun
                 End If
             End Sub
 
+            ''' <summary>
+            ''' Muestra el navegador web sobre el grid (o sobre el panel de contenido, según
+            ''' TipoAjusteNavegadorWeb), creciendo desde el centro. Al terminar se lanza
+            ''' EfectoAtenuacionNavegadorFinalizado, que carga la página.
+            ''' </summary>
+            Public Sub MostrarNavegadorWeb()
+                If iTipoAjusteNavegadorWeb = TipoAjusteNavegadorWeb.ContentPanel Then
+                    myControlAjusteNavegador = ToolStripContainer.ContentPanel
+                Else
+                    myControlAjusteNavegador = myDataGridView
+                End If
+
+                If myWebBrowser Is Nothing Then
+                    myWebBrowser = New WebBrowser
+                    myWebBrowser.AllowNavigation = False
+                    myWebBrowser.IsWebBrowserContextMenuEnabled = False
+                    myWebBrowser.ScrollBarsEnabled = False
+                    If iTipoAjusteNavegadorWeb = TipoAjusteNavegadorWeb.ContentPanel Then
+                        myControlAjusteNavegador.Controls.Add(myWebBrowser)
+                    Else
+                        myControlAjusteNavegador.Parent.Controls.Add(myWebBrowser)
+                    End If
+                End If
+
+                myWebBrowser.Dock = DockStyle.None
+                myWebBrowser.Size = New Size(0, 0)
+                myWebBrowser.Location = New Point(myControlAjusteNavegador.Location.X + myControlAjusteNavegador.Width \ 2, myControlAjusteNavegador.Location.Y + myControlAjusteNavegador.Height \ 2)
+                myWebBrowser.Visible = True
+                myWebBrowser.BringToFront()
+
+                mySizeIncremento = New Size(Math.Max(1, myControlAjusteNavegador.Width \ iPasosAtenuacion), Math.Max(1, myControlAjusteNavegador.Height \ iPasosAtenuacion))
+                IniciarAtenuacionNavegadorWeb(TipoAccionAlternarNavegadorWeb.Mostrar)
+            End Sub
+
+            ''' <summary>
+            ''' Oculta el navegador web encogiéndolo hacia el centro.
+            ''' </summary>
+            Public Sub OcultarNavegadorWeb()
+                If myWebBrowser Is Nothing Then Exit Sub
+
+                myWebBrowser.Dock = DockStyle.None
+                mySizeIncremento = New Size(Math.Max(1, myWebBrowser.Width \ iPasosAtenuacion), Math.Max(1, myWebBrowser.Height \ iPasosAtenuacion))
+                IniciarAtenuacionNavegadorWeb(TipoAccionAlternarNavegadorWeb.Ocultar)
+            End Sub
+
+            Private Sub IniciarAtenuacionNavegadorWeb(accion As TipoAccionAlternarNavegadorWeb)
+                If myTimerAtenuacionNavegadorWeb IsNot Nothing Then myTimerAtenuacionNavegadorWeb.Stop()
+
+                iTipoAccionAlternarNavegadorWeb = accion
+                myTimerAtenuacionNavegadorWeb = New Timer
+                myTimerAtenuacionNavegadorWeb.Interval = iIntervaloTimerAtenuacionNavegadorWeb
+                myTimerAtenuacionNavegadorWeb.Start()
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Calculadora" de la barra de Datos: abre la calculadora del sistema.
+            ''' </summary>
+            Public Overridable Sub myBotonCalculadora_Click(sender As Object, e As EventArgs)
+                Try
+                    Process.Start("calc.exe")
+                Catch ex As Exception
+                    Log(ex, Me)
+                End Try
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Ver campos específicos": añade al grid una columna por cada campo específico
+            ''' de los registros (up_CamposEspecificosDatos_Select), con el IdCampoEspecifico en el
+            ''' Tag de la columna; pulsado otra vez, las quita.
+            ''' </summary>
+            Public Overridable Sub myBotonVerCamposEspecificos_Click(sender As Object, e As EventArgs)
+                Const PrefijoColumna As String = "CampoEspecifico_"
+                Dim dt As DataTable
+                Dim sIdsCampoEspecificoTipoPropietario As String
+
+                Try
+                    dt = TryCast(myDataGridView.DataSource, DataTable)
+
+                    If bCamposEspecificosCargados Then
+                        If dt IsNot Nothing Then
+                            For i As Integer = dt.Columns.Count - 1 To 0 Step -1
+                                If dt.Columns(i).ColumnName.StartsWith(PrefijoColumna) Then
+                                    If myDataGridView.Columns.Contains(dt.Columns(i).ColumnName) Then myDataGridView.Columns.Remove(dt.Columns(i).ColumnName)
+                                    dt.Columns.RemoveAt(i)
+                                End If
+                            Next
+                        End If
+                        bCamposEspecificosCargados = False
+                    ElseIf dt IsNot Nothing Then
+                        sIdsCampoEspecificoTipoPropietario = CStr(myInformacionCamposEspecificos.IdCampoEspecificoTipoPropietario)
+                        For Each idCampoEspecificoTipoPropietario As Integer In myInformacionCamposEspecificos.ListaIdCampoEspecificoTipoPropietario
+                            sIdsCampoEspecificoTipoPropietario &= "," & idCampoEspecificoTipoPropietario
+                        Next
+
+                        For Each fila As DataRow In dt.Rows
+                            Dim dtDatos As DataTable = Datos.Select("up_CamposEspecificosDatos_Select", "@IdPropietario", fila(NombreIdRegistro), "@CadenaIdsCampoEspecificoTipoPropietario", sIdsCampoEspecificoTipoPropietario)
+                            If dtDatos Is Nothing Then Continue For
+
+                            For Each dato As DataRow In dtDatos.Rows
+                                Dim nombreColumna As String = PrefijoColumna & CStr(dato("IdCampoEspecifico"))
+
+                                If Not dt.Columns.Contains(nombreColumna) Then
+                                    dt.Columns.Add(nombreColumna, GetType(String))
+                                    If Not myDataGridView.Columns.Contains(nombreColumna) Then
+                                        myDataGridView.Columns.Add(New DataGridViewTextBoxColumn With {.Name = nombreColumna, .DataPropertyName = nombreColumna})
+                                    End If
+                                    With myDataGridView.Columns(nombreColumna)
+                                        .Tag = CInt(dato("IdCampoEspecifico"))
+                                        If dtDatos.Columns.Contains("Nombre") Then .HeaderText = CStr(IsNullOrNothing(dato("Nombre"), nombreColumna))
+                                    End With
+                                End If
+
+                                fila(nombreColumna) = IsNullOrNothing(dato("DatoPosible"), String.Empty)
+                            Next
+                        Next
+                        bCamposEspecificosCargados = True
+                    End If
+
+                    If myBotonVerCamposEspecificos IsNot Nothing Then myBotonVerCamposEspecificos.Checked = bCamposEspecificosCargados
+
+                Catch ex As Exception
+                    Log(ex, Me)
+                End Try
+            End Sub
+
             Private Sub myTimerAtenuacionNavegadorWeb_Tick(sender As Object, e As EventArgs) Handles myTimerAtenuacionNavegadorWeb.Tick
                 Select Case iTipoAccionAlternarNavegadorWeb
                     Case TipoAccionAlternarNavegadorWeb.Ocultar
@@ -510,7 +635,7 @@ Namespace Comun
                 myWebBrowser.Navigate("http://help.example/default.aspx?IdPrograma=" & GLOBAL_IdAplicacionDistribucion & "&NombreFormulario=" & Me.Name)
             End Sub
 
-            Private Sub GalvaraFormBusqueda_EfectoAtenuacionNavegadorFinalizado(sender As Object, e As EventArgs)
+            Private Sub GalvaraFormBusqueda_EfectoAtenuacionNavegadorFinalizado(sender As Object, e As EventArgs) Handles Me.EfectoAtenuacionNavegadorFinalizado
                 myWebBrowser.AllowNavigation = True
                 myWebBrowser.IsWebBrowserContextMenuEnabled = True
                 myWebBrowser.ScrollBarsEnabled = True
@@ -676,7 +801,7 @@ Namespace Comun
             ''' <remarks></remarks>
             <Browsable(True), Category("Varios")>
             <Description("Obtiene o establece si el formulario se encuentra en modo selección (asignación de registros).")>
-            Public Property ModoSeleccion As Boolean
+            Public Property ModoSeleccion As Boolean Implements IRegistroSeleccionable.ModoSeleccion
                 Get
                     Return Me.bModoSeleccion
                 End Get
@@ -773,7 +898,7 @@ Namespace Comun
             ''' Obtiene el nombre del registro seleccionado en el objeto DataGridView.
             ''' </summary>
             ''' <remarks></remarks>
-            Public Overridable ReadOnly Property NombreRegistroSeleccionado As String
+            Public Overridable ReadOnly Property NombreRegistroSeleccionado As String Implements IRegistroSeleccionable.NombreRegistroSeleccionado
                 Get
                     If Not bRegistroAsignado Then Return String.Empty
 

@@ -149,6 +149,13 @@ Partial Public Class ControlUX
             MyBase.Show()
         End Sub
 
+        ''' <summary>
+        ''' Muestra el formulario como un cuadro de diálogo modal.
+        ''' </summary>
+        Public Shadows Function ShowDialog() As DialogResult Implements IRegistroSeleccionable.ShowDialog
+            Return MyBase.ShowDialog()
+        End Function
+
         Public Overridable Sub myBotonAsignar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles myBotonAsignar.Click, myBotonAsignarInferior.Click
             ' The flag is set before the event is raised so that handlers reading
             ' RegistroSeleccionado or the lists get the chosen rows instead of Nothing. The form

@@ -405,6 +405,110 @@ Namespace Comun
 
             End Sub
 
+            ''' <summary>
+            ''' Botón "Enviar informe a archivos": genera los informes de los registros seleccionados
+            ''' y los guarda en el módulo de archivos, sin abrirlos.
+            ''' </summary>
+            Public Overridable Sub myBotonAsignaInformeConArchivos_Click(sender As Object, e As EventArgs)
+
+                Dim dtRegistrosSeleccionados As DataTable
+
+                Try
+                    Cursor = Cursors.WaitCursor
+
+                    Dim objImpresion2 As New ImpresionInformes2.ImpresionInformes2
+                    dtRegistrosSeleccionados = CogeDataTableRegistrosSeleccionados(myDataGridView)
+
+                    If dtRegistrosSeleccionados Is Nothing Then
+                        Cursor = Cursors.Default
+                        MsgBox("No hay registros seleccionados.", MsgBoxStyle.Information, "Informes")
+                        Exit Sub
+                    End If
+                    objImpresion2.IdOrigenImpresion = myInformacionInformes.IdOrigenImpresion
+                    objImpresion2.IdTipoPropietario = myInformacionArchivos.IdTipoPropietario
+                    objImpresion2.DataTableElementosOrigen = dtRegistrosSeleccionados
+                    objImpresion2.CampoId = NombreIdRegistro
+                    objImpresion2.ConcatenarCampoId = myInformacionInformes.ConcatenarCampoValorId
+                    objImpresion2.CampoCodigo = myInformacionInformes.CampoIdentificador
+                    If myInformacionInformes.FiltroComboSociedad IsNot Nothing Then objImpresion2.IdSociedad = myInformacionInformes.FiltroComboSociedad.Valor
+                    objImpresion2.ConfiguracionGuardar.UsarModuloArchivos = True
+                    objImpresion2.ConfiguracionGuardar.AccionGuardar = ImpresionInformes2.ConfiguracionGuardar.TipoAccionGuardar.SinAccion
+
+                    objImpresion2.Inicializar()
+
+                    objImpresion2.Procesar(ImpresionInformes2.Accion.Guardar)
+                    Cursor = Cursors.Default
+
+                Catch ex As Exception
+                    Cursor = Cursors.Default
+                    Log(ex, Me)
+                End Try
+
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Registro de avisos" de la barra de avisos: el mismo registro que abre la barra
+            ''' de informes.
+            ''' </summary>
+            Public Overridable Sub myBotonRegistroAvisos_Click(sender As Object, e As EventArgs)
+                myBotonInformesRegistroAvisos_Click(sender, e)
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Avisos": envía un aviso relativo a los registros del grid.
+            ''' </summary>
+            Public Overridable Sub myBotonAvisos_Click(sender As Object, e As EventArgs)
+                MostrarFormularioEnvioAvisos(String.Empty, "Despertador16")
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Enviar email": envía un email a la dirección del campo CampoEmail de los
+            ''' registros del grid.
+            ''' </summary>
+            Public Overridable Sub myBotonEnviarEmail_Click(sender As Object, e As EventArgs)
+                MostrarFormularioEnvioAvisos(myInformacionAvisos.CampoEmail, "AvisosEnviarMail16")
+            End Sub
+
+            ''' <summary>
+            ''' Botón "Enviar SMS": envía un SMS al teléfono del campo CampoSms de los registros del
+            ''' grid.
+            ''' </summary>
+            Public Overridable Sub myBotonEnviarSMS_Click(sender As Object, e As EventArgs)
+                MostrarFormularioEnvioAvisos(myInformacionAvisos.CampoSms, "AvisosEnviarSMS16")
+            End Sub
+
+            ''' <summary>
+            ''' Abre el formulario de envío de avisos del módulo de avisos (Avisos.dll, cargado por
+            ''' reflexión) sobre el grid de este formulario.
+            ''' </summary>
+            Private Sub MostrarFormularioEnvioAvisos(campoDestinatarios As String, imagen As String)
+
+                Dim objAvisos As Object = Nothing, tipoAvisos As Type = Nothing, frmAvisos As Form
+
+                Try
+                    If CogeRegistroActual(myDataGridView) Is Nothing Then
+                        MsgBox("Seleccione un registro.", MsgBoxStyle.Information, "Avisos")
+                        Exit Sub
+                    End If
+
+                    InstanciarObjetoSinReferencia(objAvisos, tipoAvisos, GLOBAL_Ruta + "\Avisos.dll", "AvisosEnviarAvisoGenericoPorEventoModiForm")
+
+                    tipoAvisos.GetProperty("CampoDestinatarios").SetValue(objAvisos, CStr(IsNullOrNothing(campoDestinatarios, String.Empty)), Nothing)
+                    tipoAvisos.GetProperty("CampoIdPropietario").SetValue(objAvisos, CStr(IsNullOrNothing(myInformacionAvisos.CampoIdPropietario, NombreIdRegistro)), Nothing)
+                    tipoAvisos.GetProperty("CadenaParaAñadirATitulo").SetValue(objAvisos, "(" & Text & ")", Nothing)
+                    tipoAvisos.GetProperty("DataGridView").SetValue(objAvisos, myDataGridView, Nothing)
+                    tipoAvisos.GetProperty("Tag").SetValue(objAvisos, imagen, Nothing)
+
+                    frmAvisos = objAvisos
+                    frmAvisos.MdiParent = GLOBAL_FormularioPrincipalInstancia
+                    frmAvisos.Show()
+
+                Catch ex As Exception
+                    Log(ex, Me)
+                End Try
+
+            End Sub
+
         End Class
 
     End Class

@@ -8,8 +8,8 @@ Imports CrystalDecisions.Shared
 Imports CrystalDecisions.CrystalReports
 Imports CrystalDecisions.CrystalReports.Engine
 Imports Microsoft.Office.Interop
-Imports Recursos.Datos
-Imports Recursos.Threads
+Imports Recursos.Comun.Datos
+Imports Recursos.Comun.Threads
 Imports System.Web.HttpUtility
 Imports ActiveReports6
 Imports System.Xml.Serialization

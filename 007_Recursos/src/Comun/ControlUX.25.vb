@@ -103,10 +103,10 @@ Namespace Comun
                                 If idRegistro = 0 Then
 
                                     'Asociamos Valores
-                                    CogeInformacionFiltros(myGroupBoxFiltros, gParam, myToolStripStatusLabelFiltro.Text)
+                                    ControlUX.CogeInformacionFiltros(myGroupBoxFiltros, gParam, myToolStripStatusLabelFiltro.Text)
                                     If Not myPanelBusquedaAvanzada Is Nothing Then
                                         If myPanelBusquedaAvanzada.Controls.Count > 0 Then
-                                            CogeInformacionFiltros(myPanelBusquedaAvanzada, gParam, myToolStripStatusLabelFiltro.Text)
+                                            ControlUX.CogeInformacionFiltros(myPanelBusquedaAvanzada, gParam, myToolStripStatusLabelFiltro.Text)
                                         End If
                                     End If
 

@@ -2,7 +2,7 @@ Option Explicit On
 
 Imports System.Windows.Forms
 Imports System.ComponentModel
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 
 Namespace Comun
     Partial Public Class ControlUX
@@ -18,8 +18,6 @@ Namespace Comun
 #Region "Sombreado"
 #End Region
 #End Region
-
-            Public Property AltoGrid As Integer
 
 #Region "Métodos privados"
 

@@ -1,6 +1,6 @@
 Imports Recursos.ModuloArchivos
 Imports Recursos.Aplicaciones
-Imports Recursos.Seguridad
+Imports Recursos.Comun.Seguridad
 Imports System.Web.Mail
 Imports Recursos.Constantes
 Imports Recursos.Sistema

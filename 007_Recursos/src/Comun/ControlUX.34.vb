@@ -43,7 +43,7 @@ Namespace Comun
 
                     Me.myToolStripButtonMostrarOpciones = New ToolStripButton()
                     With myToolStripButtonMostrarOpciones
-                        .Text = CogerRecurso("TextoBarraOpciones", TextoBarraOpciones, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBarraOpciones", TextoBarraOpciones, myAssembly, "Recursos.RecursosGalvara")
 
                         'igual que el texto del formulario, para asegurarnos.
                         .TextImageRelation = TextImageRelation.ImageBeforeText
@@ -67,7 +67,7 @@ Namespace Comun
                     Me.myToolStripButtonPreguntarAlGuardar = New ToolStripButton()
                     With myToolStripButtonPreguntarAlGuardar
 
-                        .Text = CogerRecurso("TextoBotonPreguntarAlGuardar", TextoBotonPreguntarAlGuardar, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBotonPreguntarAlGuardar", TextoBotonPreguntarAlGuardar, myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = True
                         .Image = CType(GLOBAL_ResourceManager.GetObject("CheckSi16"), Image)
@@ -86,7 +86,7 @@ Namespace Comun
                     Me.myToolStripButtonMantenerFormulario = New ToolStripButton()
                     With myToolStripButtonMantenerFormulario
 
-                        .Text = CogerRecurso("TextoBotonMantenerFormulario", TextoBotonMantenerFormulario, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBotonMantenerFormulario", TextoBotonMantenerFormulario, myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = True
                         .Image = CType(GLOBAL_ResourceManager.GetObject("CheckNoNaranja16"), Image)
@@ -104,7 +104,7 @@ Namespace Comun
                     Me.myToolStripButtonMantenerDatosMarcarTodo = New ToolStripButton()
                     With myToolStripButtonMantenerDatosMarcarTodo
 
-                        .Text = CogerRecurso("TextoBotonMantenerTodo", TextoBotonMantenerTodo, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBotonMantenerTodo", TextoBotonMantenerTodo, myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = True
                         .Image = CType(GLOBAL_ResourceManager.GetObject("CheckNoNaranja16"), Image)
@@ -141,7 +141,7 @@ Namespace Comun
                         With myToolStripButtonModuloArchivos
 
                             .Name = "myToolStripButtonModuloArchivos"
-                            .Text = CogerRecurso("TextoToolTipBotonArchivos", TextoToolTipBotonArchivos, myAssembly, "Recursos.RecursosGalvara")
+                            .Text = ControlUX.CogerRecurso("TextoToolTipBotonArchivos", TextoToolTipBotonArchivos, myAssembly, "Recursos.RecursosGalvara")
                             .TextImageRelation = TextImageRelation.ImageBeforeText
                             .CheckOnClick = True
                             .Image = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), Image)
@@ -162,7 +162,7 @@ Namespace Comun
                         With myToolStripButtonModuloInformes
 
                             .Name = "myToolStripButtonModuloInformes"
-                            .Text = CogerRecurso("TextoToolTipBotonInformes", TextoToolTipBotonInformes, myAssembly, "Recursos.RecursosGalvara")
+                            .Text = ControlUX.CogerRecurso("TextoToolTipBotonInformes", TextoToolTipBotonInformes, myAssembly, "Recursos.RecursosGalvara")
                             .TextImageRelation = TextImageRelation.ImageBeforeText
                             .CheckOnClick = True
                             .Image = CType(GLOBAL_ResourceManager.GetObject("Hoja16"), Image)
@@ -183,7 +183,7 @@ Namespace Comun
                         ' Derives an italic font one point smaller than the label's current font,
                         ' for example 9 pt gives 8 pt.
                         .Font = New System.Drawing.Font(.Font.Name, (.Font.Size - 1), System.Drawing.FontStyle.Italic)
-                        .Text = CogerRecurso("TextoBotonMantenerDatosAviso", TextoBotonMantenerDatosAviso, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBotonMantenerDatosAviso", TextoBotonMantenerDatosAviso, myAssembly, "Recursos.RecursosGalvara")
                         .Size = New System.Drawing.Size(111, 20)
                         myToolStripOpciones.Items.Add(myToolStripLabelMantenerDatosAviso)
                     End With
@@ -221,7 +221,7 @@ Namespace Comun
                     '------------------------------------------------
                     myToolStripButtonImportarDatos = New ToolStripButton()
                     With myToolStripButtonImportarDatos
-                        .Text = CogerRecurso("TextoBotonImportarDatos", TextoBotonImportarDatos, myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("TextoBotonImportarDatos", TextoBotonImportarDatos, myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = False
                         .Image = CType(GLOBAL_ResourceManager.GetObject("Excel16"), Image)
@@ -305,32 +305,32 @@ Namespace Comun
                             .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
                             .TextImageRelation = TextImageRelation.ImageBeforeText
                             .Image = CType(GLOBAL_ResourceManager.GetObject("HojaLupa16"), Image)
-                            .Text = CogerRecurso("BotonVisualizarInforme", "Visualizar", myAssembly, "Recursos.RecursosGalvara")
+                            .Text = ControlUX.CogerRecurso("BotonVisualizarInforme", "Visualizar", myAssembly, "Recursos.RecursosGalvara")
                             .Alignment = ToolStripItemAlignment.Right
                             .Name = "uxToolStripSplitButtonInformes"
 
-                            myToolStripMenuItemListadoInformes = New ToolStripMenuItem With {.Text = CogerRecurso("BotonInformes", "Informes", myAssembly, "Recursos.RecursosGalvara"),
+                            myToolStripMenuItemListadoInformes = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonInformes", "Informes", myAssembly, "Recursos.RecursosGalvara"),
                                                                                             .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                             .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                             .Image = CType(GLOBAL_ResourceManager.GetObject("Hoja16"), Image),
                                                                                             .Name = "uxToolStripMenuItemListadoInformes"}
                             .DropDownItems.Add(myToolStripMenuItemListadoInformes)
 
-                            myToolStripMenuItemVisualizar = New ToolStripMenuItem With {.Text = CogerRecurso("BotonVisualizarInforme", "Visualizar", myAssembly, "Recursos.RecursosGalvara"),
+                            myToolStripMenuItemVisualizar = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonVisualizarInforme", "Visualizar", myAssembly, "Recursos.RecursosGalvara"),
                                                                                         .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                         .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                         .Image = CType(GLOBAL_ResourceManager.GetObject("HojaLupa16"), Image),
                                                                                         .Name = "uxToolStripMenuVisualizarPredeterminados"}
                             .DropDownItems.Add(myToolStripMenuItemVisualizar)
 
-                            myToolStripMenuItemImprimir = New ToolStripMenuItem With {.Text = CogerRecurso("BotonImprimirInforme", "Imprimir", myAssembly, "Recursos.RecursosGalvara"),
+                            myToolStripMenuItemImprimir = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonImprimirInforme", "Imprimir", myAssembly, "Recursos.RecursosGalvara"),
                                                                                         .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                         .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                         .Image = CType(GLOBAL_ResourceManager.GetObject("Imprimir16"), Image),
                                                                                         .Name = "uxToolStripMenuImprimirPredeterminados"}
                             .DropDownItems.Add(myToolStripMenuItemImprimir)
 
-                            myToolStripMenuItemEnviarPorEmail = New ToolStripMenuItem With {.Text = CogerRecurso("BotonEnviarPorCorreo", "Enviar por Correo", myAssembly, "Recursos.RecursosGalvara"),
+                            myToolStripMenuItemEnviarPorEmail = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonEnviarPorCorreo", "Enviar por Correo", myAssembly, "Recursos.RecursosGalvara"),
                                                                                             .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                             .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                             .Image = CType(GLOBAL_ResourceManager.GetObject("Correo16"), Image),
@@ -339,7 +339,7 @@ Namespace Comun
 
                             ' Report configuration is offered only outside view mode.
                             If Not ModoVer Then
-                                myToolStripMenuItemConfigurarInforme = New ToolStripMenuItem With {.Text = CogerRecurso("BotonConfigurarInformes", "Configurar", myAssembly, "Recursos.RecursosGalvara"),
+                                myToolStripMenuItemConfigurarInforme = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonConfigurarInformes", "Configurar", myAssembly, "Recursos.RecursosGalvara"),
                                                                                                     .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                                     .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                                     .Image = CType(GLOBAL_ResourceManager.GetObject("Varios16"), Image),
@@ -349,7 +349,7 @@ Namespace Comun
 
                             'añadimos la opción de "adjuntar informe a archivos" solo si el módulo de archivos está activo:
                             If InformacionArchivos IsNot Nothing AndAlso InformacionArchivos.ModuloArchivosActivo Then
-                                myToolStripMenuItemAdjuntarInformeConArchivos = New ToolStripMenuItem With {.Text = CogerRecurso("BotonAdjuntarInformeArchivos", "Enviar informe a archivos", myAssembly, "Recursos.RecursosGalvara"),
+                                myToolStripMenuItemAdjuntarInformeConArchivos = New ToolStripMenuItem With {.Text = ControlUX.CogerRecurso("BotonAdjuntarInformeArchivos", "Enviar informe a archivos", myAssembly, "Recursos.RecursosGalvara"),
                                                                                                     .TextImageRelation = TextImageRelation.ImageAboveText,
                                                                                                     .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
                                                                                                     .Image = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), Image),
@@ -454,7 +454,7 @@ Namespace Comun
                     myToolStripButtonGuardar = New ToolStripButton()
                     With myToolStripButtonGuardar
 
-                        .Text = CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = False
                         .Image = CType(GLOBAL_ResourceManager.GetObject("Guardar16"), Image)
@@ -481,7 +481,7 @@ Namespace Comun
                     With myToolStripSplitButtonGuardar
                         .AutoSize = True
                         .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
-                        .Text = CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .Image = CType(GLOBAL_ResourceManager.GetObject("Guardar16"), Image)
                         .ImageScaling = ToolStripItemImageScaling.None
@@ -489,7 +489,7 @@ Namespace Comun
                         .TextAlign = ContentAlignment.MiddleCenter
 
                         myToolStripButtonGuardarSeguir = New ToolStripMenuItem
-                        myToolStripButtonGuardarSeguir.Text = CogerRecurso("BotonGuardarSeguir", "Guardar y Seguir", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarSeguir.Text = ControlUX.CogerRecurso("BotonGuardarSeguir", "Guardar y Seguir", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarSeguir.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarSeguir.CheckOnClick = False
                         myToolStripButtonGuardarSeguir.Image = CType(GLOBAL_ResourceManager.GetObject("Guardar16"), Image)
@@ -508,7 +508,7 @@ Namespace Comun
                         myToolStripSplitButtonGuardar.DropDownItems.Add(myToolStripButtonGuardarSeguir)
 
                         myToolStripButtonGuardarDuplicar = New ToolStripMenuItem
-                        myToolStripButtonGuardarDuplicar.Text = CogerRecurso("BotonGuardarDuplicar", "Guardar y Duplicar", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarDuplicar.Text = ControlUX.CogerRecurso("BotonGuardarDuplicar", "Guardar y Duplicar", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarDuplicar.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarDuplicar.CheckOnClick = False
                         myToolStripButtonGuardarDuplicar.Image = CType(GLOBAL_ResourceManager.GetObject("Duplicar16"), Image)
@@ -524,7 +524,7 @@ Namespace Comun
                         myToolStripSplitButtonGuardar.DropDownItems.Add(myToolStripButtonGuardarDuplicar)
 
                         myToolStripButtonGuardarNuevo = New ToolStripMenuItem()
-                        myToolStripButtonGuardarNuevo.Text = CogerRecurso("BotonGuardarNuevo", "Guardar y Nuevo", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarNuevo.Text = ControlUX.CogerRecurso("BotonGuardarNuevo", "Guardar y Nuevo", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarNuevo.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarNuevo.CheckOnClick = False
                         myToolStripButtonGuardarNuevo.Image = CType(GLOBAL_ResourceManager.GetObject("Nuevo16"), Image)
@@ -540,7 +540,7 @@ Namespace Comun
                         myToolStripSplitButtonGuardar.DropDownItems.Add(myToolStripButtonGuardarNuevo)
 
                         myToolStripButtonGuardarEnviarPorCorreoSalir = New ToolStripMenuItem()
-                        myToolStripButtonGuardarEnviarPorCorreoSalir.Text = CogerRecurso("BotonGuardarEnviarPorCorreoSalir", "Guardar, enviar por Correo y Salir", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarEnviarPorCorreoSalir.Text = ControlUX.CogerRecurso("BotonGuardarEnviarPorCorreoSalir", "Guardar, enviar por Correo y Salir", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarEnviarPorCorreoSalir.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarEnviarPorCorreoSalir.CheckOnClick = False
                         myToolStripButtonGuardarEnviarPorCorreoSalir.Image = CType(GLOBAL_ResourceManager.GetObject("Correo16"), Image)
@@ -559,7 +559,7 @@ Namespace Comun
                         myToolStripSplitButtonGuardar.DropDownItems.Add(myToolStripButtonGuardarEnviarPorCorreoSalir)
 
                         myToolStripButtonGuardarImprimirSalir = New ToolStripMenuItem()
-                        myToolStripButtonGuardarImprimirSalir.Text = CogerRecurso("BotonGuardarImprimirSalir", "Guardar, Imprimir y Salir", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarImprimirSalir.Text = ControlUX.CogerRecurso("BotonGuardarImprimirSalir", "Guardar, Imprimir y Salir", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarImprimirSalir.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarImprimirSalir.CheckOnClick = False
                         myToolStripButtonGuardarImprimirSalir.Image = CType(GLOBAL_ResourceManager.GetObject("Imprimir16"), Image)
@@ -577,7 +577,7 @@ Namespace Comun
                         myToolStripSplitButtonGuardar.DropDownItems.Add(myToolStripButtonGuardarImprimirSalir)
 
                         myToolStripButtonGuardarVisualizarSalir = New ToolStripMenuItem()
-                        myToolStripButtonGuardarVisualizarSalir.Text = CogerRecurso("BotonGuardarVisualizarSalir", "Guardar, Visualizar y Salir", myAssembly, "Recursos.RecursosGalvara")
+                        myToolStripButtonGuardarVisualizarSalir.Text = ControlUX.CogerRecurso("BotonGuardarVisualizarSalir", "Guardar, Visualizar y Salir", myAssembly, "Recursos.RecursosGalvara")
                         myToolStripButtonGuardarVisualizarSalir.TextImageRelation = TextImageRelation.ImageBeforeText
                         myToolStripButtonGuardarVisualizarSalir.CheckOnClick = False
                         myToolStripButtonGuardarVisualizarSalir.Image = CType(GLOBAL_ResourceManager.GetObject("HojaLupa16"), Image)
@@ -638,7 +638,7 @@ Namespace Comun
                     'Boton Salir
                     myToolStripButtonSalir = New ToolStripButton()
                     With myToolStripButtonSalir
-                        .Text = CogerRecurso("BotonSalir", "Salir", myAssembly, "Recursos.RecursosGalvara")
+                        .Text = ControlUX.CogerRecurso("BotonSalir", "Salir", myAssembly, "Recursos.RecursosGalvara")
                         .TextImageRelation = TextImageRelation.ImageBeforeText
                         .CheckOnClick = False
                         .Image = CType(GLOBAL_ResourceManager.GetObject("Salir16"), Image)

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports VB = Microsoft.VisualBasic
-Imports Recursos.Datos
-Imports Recursos.Seguridad
+Imports Recursos.Comun.Datos
+Imports Recursos.Comun.Seguridad
 Imports System.Drawing
 Imports Recursos.Archivos
 

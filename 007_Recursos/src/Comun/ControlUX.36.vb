@@ -366,19 +366,19 @@ Namespace Comun
 
             Public Overridable Sub EstablecerTextosBotonesDeGuardarYSalir()
                 If Not myButtonGuardar Is Nothing Then
-                    myButtonGuardar.Text = CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
+                    myButtonGuardar.Text = ControlUX.CogerRecurso("BotonGuardar", "Guardar", myAssembly, "Recursos.RecursosGalvara")
                 End If
                 If Not myButtonSalir Is Nothing Then
-                    myButtonSalir.Text = CogerRecurso("BotonSalir", "Salir", myAssembly, "Recursos.RecursosGalvara")
+                    myButtonSalir.Text = ControlUX.CogerRecurso("BotonSalir", "Salir", myAssembly, "Recursos.RecursosGalvara")
                 End If
             End Sub
 
             Public Overridable Sub EstablecerToolTipsBotonesDeGuardarYSalir()
                 If Not myButtonGuardar Is Nothing Then
-                    ToolTipColeccion.Add(New ToolTipRow(myButtonGuardar, CogerRecurso("TextoToolTipBotonGuardar", TextoToolTipBotonGuardar, myAssembly, "Recursos.RecursosGalvara")))
+                    ToolTipColeccion.Add(New ToolTipRow(myButtonGuardar, ControlUX.CogerRecurso("TextoToolTipBotonGuardar", TextoToolTipBotonGuardar, myAssembly, "Recursos.RecursosGalvara")))
                 End If
                 If Not myButtonSalir Is Nothing Then
-                    ToolTipColeccion.Add(New ToolTipRow(myButtonSalir, CogerRecurso("TextoToolTipBotonSalir", TextoToolTipBotonSalir, myAssembly, "Recursos.RecursosGalvara")))
+                    ToolTipColeccion.Add(New ToolTipRow(myButtonSalir, ControlUX.CogerRecurso("TextoToolTipBotonSalir", TextoToolTipBotonSalir, myAssembly, "Recursos.RecursosGalvara")))
                 End If
             End Sub
 
@@ -386,7 +386,7 @@ Namespace Comun
                 ' The question is replaced only while it still holds the default text. A question
                 ' set beforehand is kept.
                 If sPreguntaGuardar = TextoPreguntaGuardar Then
-                    sPreguntaGuardar = CogerRecurso("PreguntaGuardarDatos", TextoPreguntaGuardar, GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara")
+                    sPreguntaGuardar = ControlUX.CogerRecurso("PreguntaGuardarDatos", TextoPreguntaGuardar, GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara")
                 End If
             End Sub
 

@@ -47,6 +47,13 @@ Namespace Comun
             End Sub
 
             ''' <summary>
+            ''' Guardado de la tabla principal cuando el formulario accede a los datos de forma
+            ''' personalizada (TipoAccesoDatosFormulario.Personalizado), sin gestor de enlaces.
+            ''' </summary>
+            Public Overridable Sub GuardarDatos()
+            End Sub
+
+            ''' <summary>
             ''' Acciones que hay que realizar después de guardar los datos principales de este formulario
             ''' en otros formularios, según la tabla que sea, o acciones que haya que hacer como, por ejemplo,
             ''' crear el asiento contable de una factura, etc...
@@ -465,7 +472,7 @@ Namespace Comun
                 ' The confirmation only appears when closing is not forced, the form is not in
                 ' view mode, change tracking is on and a change was detected. Answering No cancels
                 ' the close.
-                If Not CerrarObligatorio AndAlso Not ModoVer AndAlso bActivarSeguimientoDeCambios AndAlso bModificacionDetectada AndAlso (MsgBox(CogerRecurso("PreguntaSalirSinGuardarDatos", "¿Salir sin guardar los cambios?", GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmación") = MsgBoxResult.No) Then
+                If Not CerrarObligatorio AndAlso Not ModoVer AndAlso bActivarSeguimientoDeCambios AndAlso bModificacionDetectada AndAlso (MsgBox(ControlUX.CogerRecurso("PreguntaSalirSinGuardarDatos", "¿Salir sin guardar los cambios?", GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmación") = MsgBoxResult.No) Then
                     e.Cancel = True
                 End If
 

@@ -218,8 +218,10 @@ Namespace Comun
                         Cursor = Cursors.AppStarting
 
                         ' Clips the window to a rectangle with corners rounded by a 30-pixel
-                        ' ellipse.
-                        SetWindowRgn(Me.Handle, CreateRoundRectRgn(0, 0, Me.Size.Width, Me.Size.Height, 30, 30), True)
+                        ' ellipse. user32/gdi32 only exist on Windows.
+                        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+                            SetWindowRgn(Me.Handle, CreateRoundRectRgn(0, 0, Me.Size.Width, Me.Size.Height, 30, 30), True)
+                        End If
 
                         InicializarVariablesGlobales()
                         Dim myDataSet As DataSet = Configuracion.Cargar()

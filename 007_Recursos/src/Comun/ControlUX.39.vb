@@ -200,12 +200,12 @@ Partial Public Class ControlUX
 
                     ' The connection is set up again from the saved configuration before any
                     ' session value is stored, so the main form starts with the final connection.
-                    Comun.ControlUX.InicializarVariablesGlobalesConexionFinal()
+                    InicializarVariablesGlobalesConexionFinal()
                     'a continuación inicializo las variables
                     'con cargarconexiones obtengo las variables de conexion
 
                     Dim dsConfiguracion As DataSet = Configuracion.Cargar
-                    Comun.ControlUX.InicializarConexion(dsConfiguracion, False)
+                    InicializarConexion(dsConfiguracion, False)
 
                     'De memoria, si no permitimos hacer la seguridad, los iduaurio y el idtipousuario estan vacios
                     If GLOBAL_OpcionSeguridadFormulario = ComprobarSeguridadFormulario.Habilitado Then

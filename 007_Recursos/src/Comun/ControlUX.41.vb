@@ -1,6 +1,6 @@
 Imports System.IO
-Imports Recursos.Datos
-Imports Recursos.Seguridad
+Imports Recursos.Comun.Datos
+Imports Recursos.Comun.Seguridad
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
 Imports Infragistics
@@ -397,19 +397,16 @@ Partial Public Class ControlUX
                     End If
 
                     Try
-                        ' If the update settings file cannot be read, Exit Sub leaves the whole
-                        ' handler, so the menu event wiring further down is skipped too and no
-                        ' menu item gets ClickMenu or activity logging for this session. With a
-                        ' debugger attached this block is skipped and the wiring always runs.
+                        ' If the update settings file cannot be read, only the downloads watcher
+                        ' below is skipped; the menu event wiring further down still runs.
                         ds.ReadXml(WindowsAPI.CogerRutaArchivosPrograma + "\Galvara Ingeniería Avanzada S.L\Actualizador\" + GLOBAL_ArchivoConfiguracionActualizacion)
                     Catch
-                        Exit Sub
                     End Try
 
                     ' A value of 1 starts watching the downloads folder for every kind of change.
                     ' An empty Filter matches all files. SynchronizingObject = Me raises the
                     ' watcher's events on the UI thread.
-                    If CInt(ds.Tables("ServidorAccesoRemoto").Rows(0).Item("Valor")) = 1 Then
+                    If ds.Tables.Contains("ServidorAccesoRemoto") AndAlso CInt(ds.Tables("ServidorAccesoRemoto").Rows(0).Item("Valor")) = 1 Then
                         myFileSystemWatcher = New FileSystemWatcher()
                         myFileSystemWatcher.Path = GLOBAL_Ruta + GLOBAL_RutaParcialDescargas
                         myFileSystemWatcher.Filter = String.Empty
@@ -575,8 +572,8 @@ Partial Public Class ControlUX
             frmContenedor.MostrarBarraNavegacion = False
 
             myContenedorHerramientas = New ContenedorHerramientas()
-            myContenedorHerramientas.AnadirEtiqueta(CogerRecurso("TextoEtiquetaNavegador", "Navegador", Declaraciones.GLOBAL_Ruta + "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), "Internet16", Color.NavajoWhite, EstiloPersonalizadoAplicacion.ColorFondoLabelVertical, True, frmContenedorAyuda)
-            myContenedorHerramientas.AnadirEtiqueta(CogerRecurso("TextoEtiquetaAyuda", "Ayuda", Declaraciones.GLOBAL_Ruta + "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), "Ayuda16", Color.NavajoWhite, EstiloPersonalizadoAplicacion.ColorFondoLabelVertical, True, frmContenedor)
+            myContenedorHerramientas.AnadirEtiqueta(ControlUX.CogerRecurso("TextoEtiquetaNavegador", "Navegador", Declaraciones.GLOBAL_Ruta + "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), "Internet16", Color.NavajoWhite, EstiloPersonalizadoAplicacion.ColorFondoLabelVertical, True, frmContenedorAyuda)
+            myContenedorHerramientas.AnadirEtiqueta(ControlUX.CogerRecurso("TextoEtiquetaAyuda", "Ayuda", Declaraciones.GLOBAL_Ruta + "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), "Ayuda16", Color.NavajoWhite, EstiloPersonalizadoAplicacion.ColorFondoLabelVertical, True, frmContenedor)
 
             myFormularioAyuda = frmContenedor
             myFormularioNavegador = frmContenedorAyuda

@@ -225,7 +225,7 @@ Namespace Comun
 
                 ' Only OK continues. Cancel leaves the application running and nothing is
                 ' installed.
-                If MsgBox(CogerRecurso("AvisoActualizarPrograma", "Si continúa se cerrará la aplicación para actualizar, se recomienda que guarde su trabajo antes.", GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "Atención") = MsgBoxResult.Ok Then
+                If MsgBox(ControlUX.CogerRecurso("AvisoActualizarPrograma", "Si continúa se cerrará la aplicación para actualizar, se recomienda que guarde su trabajo antes.", GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "Atención") = MsgBoxResult.Ok Then
 
                     If GLOBAL_ComprobarInstalacionActualizador Then
 
@@ -595,14 +595,14 @@ Namespace Comun
                 ' The comparison is exact and case-sensitive. Two empty boxes count as matching,
                 ' so an empty password is sent.
                 If myTextBoxContrasena.Text <> myTextBoxConfirmar.Text Then
-                    MsgBox(CogerRecurso("CambiarContrasenaForm_TextoAviso", "La contraseña debe coincidir en las dos cajas.", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.Exclamation, CogerRecurso("CambiarContrasenaForm_TituloAviso", "No se puede guardar", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"))
+                    MsgBox(ControlUX.CogerRecurso("CambiarContrasenaForm_TextoAviso", "La contraseña debe coincidir en las dos cajas.", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.Exclamation, ControlUX.CogerRecurso("CambiarContrasenaForm_TituloAviso", "No se puede guardar", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"))
                 Else
                     gestorParametros.Add("@IdIdentidad", GLOBAL_IdIdentidad)
                     gestorParametros.Add("@Contrasena", myTextBoxContrasena.Text)
                     ' If Execute throws, the success message and Close are skipped and the dialog
                     ' stays open.
                     Datos.Execute("SeguridadUnificada_Identidad_Update_Contrasena", gestorParametros)
-                    MsgBox(CogerRecurso("CambiarContrasenaForm_TextoCorrecto", "Se ha actualizado su contraseña.", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.Information, CogerRecurso("CambiarContrasenaForm_TituloCorrecto", "Guardado", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"))
+                    MsgBox(ControlUX.CogerRecurso("CambiarContrasenaForm_TextoCorrecto", "Se ha actualizado su contraseña.", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"), MsgBoxStyle.Information, ControlUX.CogerRecurso("CambiarContrasenaForm_TituloCorrecto", "Guardado", Declaraciones.GLOBAL_Ruta & "\RecursosGalvara.dll", "Recursos.RecursosGalvara"))
                     Close()
                 End If
 
@@ -871,6 +871,10 @@ Namespace Comun
             Event AsignacionCompletada(ByVal sender As Object, ByVal e As System.EventArgs)
 
             Property AbrirFormulariosModificacionComoModales() As Boolean
+
+            ReadOnly Property NombreRegistroSeleccionado() As String
+
+            Property ModoSeleccion() As Boolean
 
         End Interface
 

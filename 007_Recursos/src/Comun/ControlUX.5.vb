@@ -566,15 +566,6 @@ Namespace Comun
 
 #End Region
 
-        ''' <summary>
-        ''' A loader receives the control to fill and returns the table it used, or Nothing. The "O"
-        ''' variants also receive the caller's objeto unchanged.
-        ''' </summary>
-        Public Delegate Function CargaDatosComboBoxDelegate(ByVal comboBox As ComboBox) As DataTable
-        Public Delegate Function CargaDatosListBoxDelegate(ByVal listBox As ListBox) As DataTable
-        Public Delegate Function CargaDatosComboBoxODelegate(ByVal comboBox As ComboBox, ByVal objeto As Object) As DataTable
-        Public Delegate Function CargaDatosListBoxODelegate(ByVal listBox As ListBox, ByVal objeto As Object) As DataTable
-
     End Class
 
 End Namespace

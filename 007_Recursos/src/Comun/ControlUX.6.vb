@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 Imports System.Windows.Forms
 Imports System.ComponentModel
 Imports System.Drawing
@@ -651,6 +651,12 @@ Namespace Comun
         ''' <param name="textBox">TextBox con el valor</param>
         ''' <param name="tipo">Tipo de comparación</param>
         ''' <remarks></remarks>
+        Public Shared Sub CreaCadenaFiltro(ByRef cadena As String, _
+                                           ByRef checkBox As CheckBox, _
+                                           ByRef textBox As TextBox)
+            CreaCadenaFiltro(cadena, checkBox, textBox, CadenaArgs.Contiene)
+        End Sub
+
         Public Shared Sub CreaCadenaFiltro(ByRef cadena As String, _
                                            ByRef checkBox As CheckBox, _
                                            ByRef textBox As TextBox, _

@@ -807,6 +807,10 @@ Partial Public Class ControlUX
     ''' </summary>
     ''' <param name="grid">DataGridView al que se le van a aplicar los cambios</param>
     ''' <param name="autoSizeColumnsMode">Valor del parámetro AutoSizeMode que se establecera en el DataGridView como valor por defecto para sus columnas.</param>
+    Public Shared Sub FormatoRapidoGrid(ByRef grid As DataGridView)
+        FormatoRapidoGrid(grid, DataGridViewAutoSizeColumnsMode.AllCells)
+    End Sub
+
     Public Shared Sub FormatoRapidoGrid(ByRef grid As DataGridView, ByVal autoSizeColumnsMode As DataGridViewAutoSizeColumnsMode)
 
         Dim col As DataGridViewColumn

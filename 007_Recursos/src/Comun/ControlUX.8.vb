@@ -1,5 +1,5 @@
 Imports System.Drawing
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 Imports System.Text
 Imports System.Text.RegularExpressions
 
@@ -42,7 +42,7 @@ Partial Public Class ControlUX
     ''' <param name="delimitador">Caracter delimitador que separará los valores</param>
     ''' <returns>String con la columna de valores separados por el delimitador especificado</returns>
     ''' <remarks></remarks>
-    Public Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal nombreColumna As String, ByVal delimitador As String, ByVal quitarDelimitadorFinal As Boolean) As String
+    Public Overloads Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal nombreColumna As String, ByVal delimitador As String, ByVal quitarDelimitadorFinal As Boolean) As String
         Dim sb As New StringBuilder
         Dim listaRegistros As List(Of DataRow) = CogeListaRegistrosSeleccionados(grid)
         Dim filaActual As DataRow
@@ -81,7 +81,7 @@ Partial Public Class ControlUX
     ''' <param name="formaSeleccion">Indica la forma de seleccionar los registros de los que se obtendrá la lista, todos o la selección actual</param>
     ''' <returns>Lista separada según el delimitador de los valores contenidas en una columna</returns>
     ''' <remarks></remarks>
-    Public Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal nombreColumna As String, ByVal delimitador As String, ByVal quitarDelimitadorFinal As Boolean, ByVal formaSeleccion As FormaSeleccion) As String
+    Public Overloads Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal nombreColumna As String, ByVal delimitador As String, ByVal quitarDelimitadorFinal As Boolean, ByVal formaSeleccion As FormaSeleccion) As String
         Dim sb As New StringBuilder
         Dim listaRegistros As List(Of DataRow)
         Dim filaActual As DataRow
@@ -126,7 +126,7 @@ Partial Public Class ControlUX
     ''' <param name="columna">Nombre de la columna que contiene los datos</param>
     ''' <returns>String con la columna de valores separados por coma</returns>
     ''' <remarks></remarks>
-    Public Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal columna As String, ByVal delimitador As String) As String
+    Public Overloads Shared Function CreaListaEnteros(ByRef grid As DataGridView, ByVal columna As String, ByVal delimitador As String) As String
         ' The trailing delimiter is removed by default.
         Return CreaListaEnteros(grid, columna, delimitador, True)
     End Function

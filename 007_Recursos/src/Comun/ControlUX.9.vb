@@ -233,6 +233,14 @@ Partial Public Class ControlUX
     Public Shared Sub UnirColumnasTablas(ByRef dataTable1 As DataTable, _
                                          ByRef dataTable2 As DataTable, _
                                          ByVal campoRelacionTabla1 As String, _
+                                         ByVal campoRelacionTabla2 As String)
+        ' The header row (Id 0) is added at the top of dataTable1, as the pivot procedures return it.
+        UnirColumnasTablas(dataTable1, dataTable2, campoRelacionTabla1, campoRelacionTabla2, "0", True)
+    End Sub
+
+    Public Shared Sub UnirColumnasTablas(ByRef dataTable1 As DataTable, _
+                                         ByRef dataTable2 As DataTable, _
+                                         ByVal campoRelacionTabla1 As String, _
                                          ByVal campoRelacionTabla2 As String, _
                                          ByVal valorCampoCabecera As String, _
                                          ByVal agregarFilaCabecera As Boolean)

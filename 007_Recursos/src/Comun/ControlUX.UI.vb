@@ -11,6 +11,32 @@ Partial Public Class ControlUX
 
 #Region " Elementos "
 
+        Private myInformacionObservacionesPorRegistro As New Recursos.ObservacionesPorRegistro.InformacionObservacionesPorRegistro
+
+        ''' <summary>
+        ''' Propiedades necesarias para el funcionamiento del módulo de observaciones por registro.
+        ''' </summary>
+        <System.ComponentModel.Browsable(True)>
+        <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Content)>
+        <System.ComponentModel.Category("Varios (módulo de observaciones por registro)")>
+        <System.ComponentModel.Description("Propiedades necesarias para el funcionamiento del módulo de observaciones por registro.")>
+        Public Property InformacionObservacionesPorRegistro() As Recursos.ObservacionesPorRegistro.InformacionObservacionesPorRegistro
+            Get
+                Return myInformacionObservacionesPorRegistro
+            End Get
+            Set(value As Recursos.ObservacionesPorRegistro.InformacionObservacionesPorRegistro)
+                myInformacionObservacionesPorRegistro = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Indica si desde este formulario se pueden editar las observaciones por registro; si
+        ''' devuelve False el panel de observaciones se abre en modo ver.
+        ''' </summary>
+        Public Overridable Function InformacionObservacionesPorRegistro_PermitirEditarObservaciones() As Boolean
+            Return True
+        End Function
+
 #End Region
 
 #Region " Inicialización "
@@ -528,9 +554,16 @@ Partial Public Class ControlUX
             End If
 
             'Carga los iconos de observaciones (si están activadas)
-            If Recursos.InformacionObservaciones.ModuloObservacionesActivo And Not Me.DesignMode Then
+            If InformacionObservaciones.ModuloObservacionesActivo And Not Me.DesignMode Then
 
-                Recursos.InformacionObservaciones.CargaIconoObservacion(Me)
+                InformacionObservaciones.CargaIconoObservacion(Me)
+
+            End If
+
+            'Carga la columna de observaciones por registro (si están activadas)
+            If InformacionObservacionesPorRegistro.ModuloObservacionesPorRegistroActivo And Not Me.DesignMode Then
+
+                InformacionObservacionesPorRegistro.CargarModuloObservacionesPorRegistro(Me)
 
             End If
 

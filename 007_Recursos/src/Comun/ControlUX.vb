@@ -556,6 +556,74 @@ Partial Public Class ControlUX
         End If
     End Sub
 
+    ''' <summary>
+    ''' Añade al final de la barra de Datos el botón que abre la calculadora.
+    ''' </summary>
+    Private Shared Sub AgregaBotonCalculadora(ByRef formulario As GalvaraFormBusqueda)
+        If formulario.ToolStripContainer Is Nothing Then
+            Exit Sub
+        End If
+        Dim Barra As System.Windows.Forms.ToolStripPanel
+        Dim BotonCalculadora As System.Windows.Forms.ToolStripButton
+        Barra = formulario.ToolStripContainer.TopToolStripPanel
+
+        If Barra.Controls.ContainsKey(NombreBarraDatos) Then
+            BotonCalculadora = New System.Windows.Forms.ToolStripButton
+            With BotonCalculadora
+                .Text = "Calculadora16"
+                .ToolTipText = ControlUX.TextoBotonCalculadora
+                .TextImageRelation = TextImageRelation.ImageAboveText
+                .AutoSize = False
+                .AutoToolTip = False
+                .DisplayStyle = ToolStripItemDisplayStyle.Image
+                .Tag = New System.EventHandler(AddressOf formulario.myBotonCalculadora_Click)
+                .Name = "uxToolStripButtonCalculadora"
+            End With
+            DirectCast(Barra.Controls(NombreBarraDatos), ToolStrip).Items.Add(BotonCalculadora)
+            formulario.BotonCalculadora = BotonCalculadora
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Barra del módulo de punteos. Su texto da nombre al menú del formulario en el que
+    ''' InformacionPunteos.CargaMenuMostrarMarcador añade la selección del marcador.
+    ''' </summary>
+    Private Shared Sub AgregaBarraModuloPunteos(ByRef formulario As GalvaraFormBusqueda)
+        AgregaBarraModuloMarcadores(formulario, "uxToolStripPunteos", "Punteos")
+    End Sub
+
+    ''' <summary>
+    ''' Barra del módulo de criterios (menú "Criterios" de InformacionCriterios).
+    ''' </summary>
+    Private Shared Sub AgregaBarraModuloCriterios(ByRef formulario As GalvaraFormBusqueda)
+        AgregaBarraModuloMarcadores(formulario, "uxToolStripCriterios", "Criterios")
+    End Sub
+
+    ''' <summary>
+    ''' Barra del módulo de punteos avanzados (menú "Punteos avanzados" de
+    ''' InformacionPunteosAvanzados).
+    ''' </summary>
+    Private Shared Sub AgregaBarraModuloPunteosAvanzados(ByRef formulario As GalvaraFormBusqueda)
+        AgregaBarraModuloMarcadores(formulario, "uxToolStripPunteosAvanzados", "Punteos avanzados")
+    End Sub
+
+    Private Shared Sub AgregaBarraModuloMarcadores(ByRef formulario As GalvaraFormBusqueda, ByVal nombre As String, ByVal texto As String)
+        If formulario.ToolStripContainer Is Nothing Then
+            Exit Sub
+        End If
+        Dim ts As New ToolStrip
+        With ts
+            .BackgroundImageLayout = ImageLayout.Stretch
+            .Dock = DockStyle.Right
+            .GripStyle = ToolStripGripStyle.Hidden
+            .Name = nombre
+            .RenderMode = ToolStripRenderMode.Professional
+            .Text = texto
+            .Size = New Size(27, 27)
+        End With
+        formulario.ToolStripContainer.TopToolStripPanel.Controls.Add(ts)
+    End Sub
+
 #End Region
 
 End Class

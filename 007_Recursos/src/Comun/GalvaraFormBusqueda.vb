@@ -1,10 +1,10 @@
-Imports Recursos.Impresiones
-Imports Recursos.Notificaciones
-Imports Recursos.Avisos
+Imports Recursos.Comun.Impresiones
+Imports Recursos.Comun.Notificaciones
+Imports Recursos.Comun.Avisos
 Imports System.Drawing.Printing
 Imports Recursos.Punteos
 Imports Recursos.PunteosAvanzados
-Imports Recursos.Criterios
+Imports Recursos.Comun.Criterios
 Imports Recursos.ModuloArchivos
 
 Imports System.ComponentModel

@@ -1,5 +1,5 @@
 Imports System.Threading
-Imports Recursos.Datos
+Imports Recursos.Comun.Datos
 
 Namespace Comun
     ''' <summary>

@@ -35,54 +35,54 @@ Private sCampoColor As String = "ColorPunteosAvanzados"
 Private sColumnaValor As String = "uxColumnPunteosAvanzados"
 Private sColumnaObservacion As String = "uxColumnObservacionPunteosAvanzados"
 
-        <ComponentModel.Browsable(True)> _
-        <ComponentModel.DefaultValue(False)> _
-        <ComponentModel.Description("Obtiene o establece si en este formulario está activo el módulo (se necesita un registro en la tabla de propietarios).")> _
-        <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+        <System.ComponentModel.Browsable(True)> _
+        <System.ComponentModel.DefaultValue(False)> _
+        <System.ComponentModel.Description("Obtiene o establece si en este formulario está activo el módulo (se necesita un registro en la tabla de propietarios).")> _
+        <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
         Public Property ModuloActivo() As Boolean
 
-        <ComponentModel.Browsable(True)> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
-         <ComponentModel.DefaultValue(0)> _
-         <ComponentModel.Description("Obtiene o establece el IdTipoPropietario de este formulario.")> _
+        <System.ComponentModel.Browsable(True)> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+         <System.ComponentModel.DefaultValue(0)> _
+         <System.ComponentModel.Description("Obtiene o establece el IdTipoPropietario de este formulario.")> _
          Public Property IdTipoPropietario() As Integer
 
-        <ComponentModel.Browsable(False)> _
-         <ComponentModel.DefaultValue("")> _
-         <ComponentModel.Description("Obtiene o establece la cadena de valores por la que se filtrará el formulario de busqueda.")> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+        <System.ComponentModel.Browsable(False)> _
+         <System.ComponentModel.DefaultValue("")> _
+         <System.ComponentModel.Description("Obtiene o establece la cadena de valores por la que se filtrará el formulario de busqueda.")> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
          Public Property CadenaValoresFiltro() As String
 
-        <ComponentModel.Browsable(True)> _
-        <ComponentModel.DefaultValue("")> _
-         <ComponentModel.Description("Obtiene o establece el nombre del campo ID de la tabla/procedimiento que rellena el grid.")> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+        <System.ComponentModel.Browsable(True)> _
+        <System.ComponentModel.DefaultValue("")> _
+         <System.ComponentModel.Description("Obtiene o establece el nombre del campo ID de la tabla/procedimiento que rellena el grid.")> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
          Public Property CampoID() As String
 
-        <ComponentModel.Browsable(False)> _
-                <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
-                <ComponentModel.Description("Obtiene los Ids del punteo avanzado actualmente activo (visualizado).")> _
-                <ComponentModel.DefaultValue("")> _
+        <System.ComponentModel.Browsable(False)> _
+                <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+                <System.ComponentModel.Description("Obtiene los Ids del punteo avanzado actualmente activo (visualizado).")> _
+                <System.ComponentModel.DefaultValue("")> _
                 Public ReadOnly Property IdsMarcadoresActivos() As Generic.Dictionary(Of Integer, String)
             Get
                 Return myListIdsMarcadoresActivos
             End Get
         End Property
 
-        <ComponentModel.Browsable(False)> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
-         <ComponentModel.Description("Obtiene el IdTipoMarcador de este formulario.")> _
-         <ComponentModel.DefaultValue(1)> _
+        <System.ComponentModel.Browsable(False)> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+         <System.ComponentModel.Description("Obtiene el IdTipoMarcador de este formulario.")> _
+         <System.ComponentModel.DefaultValue(1)> _
          Public ReadOnly Property IdTipoMarcador() As Integer
             Get
                 Return iIdTipoMarcador
             End Get
         End Property
 
-        <ComponentModel.Browsable(False)> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
-         <ComponentModel.Description("Obtiene el nombre del marcador de este formulario.")> _
-         <ComponentModel.DefaultValue(1)> _
+        <System.ComponentModel.Browsable(False)> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+         <System.ComponentModel.Description("Obtiene el nombre del marcador de este formulario.")> _
+         <System.ComponentModel.DefaultValue(1)> _
          Public ReadOnly Property NombreMarcador() As String
             Get
                 Return sTipoMarcador
@@ -90,10 +90,10 @@ Private sColumnaObservacion As String = "uxColumnObservacionPunteosAvanzados"
         End Property
 
 
-        <ComponentModel.Browsable(False)> _
-        <ComponentModel.DefaultValue("")> _
-         <ComponentModel.Description("Obtiene el nombre del parámetro de filtrado para el marcador.")> _
-         <ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
+        <System.ComponentModel.Browsable(False)> _
+        <System.ComponentModel.DefaultValue("")> _
+         <System.ComponentModel.Description("Obtiene el nombre del parámetro de filtrado para el marcador.")> _
+         <System.ComponentModel.Category("Varios (módulo de PunteosAvanzados)")> _
          Public ReadOnly Property ParametroFiltro() As String
             Get
                 Return sParametroFiltro

@@ -578,7 +578,7 @@ Namespace ImpresionInformes2
                     objReport.SetParameterValue(param, parametros.Item(param))
                 Next param
             End If
-            ComprobarParametrosReport(objReport, parametros)
+            Impresiones.ComprobarParametrosReport(objReport, parametros)
 
             informe.EstablecerObjetoEscritoEnMemoria(objReport)
         End Sub

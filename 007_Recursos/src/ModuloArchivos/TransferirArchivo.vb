@@ -1498,6 +1498,22 @@ Namespace ModuloArchivos
         End Sub
 
         ''' <summary>
+        ''' Shows the start time of the transfer on the bar, through the bar's UI thread like
+        ''' Proceso.
+        ''' </summary>
+        Public Sub Inicio(ByVal inicioTransferencia As DateTime) Handles Me.InicioHilo
+            Try
+                If myBarraProgresoTransferencia2.InvokeRequired Then
+                    myBarraProgresoTransferencia2.Invoke(New AsignarValorBarraProgresoInicio_Delegate(AddressOf AsignarValorBarraProgresoInicio), myBarraProgresoTransferencia2, inicioTransferencia.ToString())
+                Else
+                    AsignarValorBarraProgresoInicio(myBarraProgresoTransferencia2, inicioTransferencia.ToString())
+                End If
+            Catch ex As Exception
+                ControlErrores.LogModulo(ex)
+            End Try
+        End Sub
+
+        ''' <summary>
         '''     Capturamos el evento de fin de la transferencia, y lanzamos el evento
         '''     al formulario
         ''' </summary>
@@ -1658,7 +1674,7 @@ Namespace ModuloArchivos
 
         End Sub
 
-        Private Sub AsignarValorBarraProgresoInicio(ByVal Progress As ProgresoTransferencia, ByVal valor As String)
+        Private Sub AsignarValorBarraProgresoInicio(ByVal Progress As BarraProgresoTransferencia2, ByVal valor As String)
 
             Try
 

@@ -47,6 +47,16 @@ Namespace My
                 Return CType(Me("RecursosGalvara_com_zalmevia_ellevio_SeguridadSrv"),String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/Input.asmx")>  _
+        Public ReadOnly Property Recursos_com_zalmevia_ellevio_Input() As String
+            Get
+                Return CType(Me("Recursos_com_zalmevia_ellevio_Input"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -332,4 +332,13 @@ Namespace ServicioWebGenerico
             End Get
         End Property
     End Class
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub ExecuteGestorParametrosCompletedEventHandler(ByVal sender As Object, ByVal e As ExecuteGestorParametrosCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub InsertGestorParametrosCompletedEventHandler(ByVal sender As Object, ByVal e As InsertGestorParametrosCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.34209")>  _
+    Public Delegate Sub VerificaUsuarioCompletedEventHandler(ByVal sender As Object, ByVal e As VerificaUsuarioCompletedEventArgs)
 End Namespace

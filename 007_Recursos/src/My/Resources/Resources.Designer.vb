@@ -2,7 +2,22 @@ Namespace My.Resources
 
     Partial Friend Module Resources
 
+        Private resourceMan As Global.System.Resources.ResourceManager
+
         Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        '''<summary>
+        '''  Devuelve la instancia de ResourceManager almacenada en caché utilizada por esta clase.
+        '''</summary>
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Recursos.Resources", GetType(Resources).Assembly)
+                    resourceMan = temp
+                End If
+                Return resourceMan
+            End Get
+        End Property
 
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.

@@ -143,4 +143,18 @@ Namespace com.zalmevia.ellevio
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
     Public Delegate Sub LogoutCompletedEventHandler(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+    
+    ''' <summary>
+    ''' Reply of LogControlAcceso (encoded SOAP type); nothing reads its content.
+    ''' </summary>
+    <System.Xml.Serialization.SoapTypeAttribute([Namespace]:="com:zalmevia:ellevio")>  _
+    Public Class LogControlAccesoReturn
+    End Class
+    
+    ''' <summary>
+    ''' Reply of Login (encoded SOAP type); nothing reads its content.
+    ''' </summary>
+    <System.Xml.Serialization.SoapTypeAttribute([Namespace]:="com:zalmevia:ellevio")>  _
+    Public Class LoginReturn
+    End Class
 End Namespace

@@ -325,4 +325,31 @@ Namespace com.zalmevia.ellevio
             End Get
         End Property
     End Class
+
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub HelloWorldCompletedEventHandler(ByVal sender As Object, ByVal e As HelloWorldCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CargaMenuCompletedEventHandler(ByVal sender As Object, ByVal e As CargaMenuCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CargaFormularioCompletedEventHandler(ByVal sender As Object, ByVal e As CargaFormularioCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CargaSoloLecturaCompletedEventHandler(ByVal sender As Object, ByVal e As CargaSoloLecturaCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CargaPorOperacionesCompletedEventHandler(ByVal sender As Object, ByVal e As CargaPorOperacionesCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CompruebaBackupCompletedEventHandler(ByVal sender As Object, ByVal e As CompruebaBackupCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub LogControlAccesoActividadCompletedEventHandler(ByVal sender As Object, ByVal e As LogControlAccesoActividadCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub LogControlAccesoActividadPorNombreFormularioCompletedEventHandler(ByVal sender As Object, ByVal e As LogControlAccesoActividadPorNombreFormularioCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.6.81.0")>  _
+    Public Delegate Sub CompruebaIdentidadCompletedEventHandler(ByVal sender As Object, ByVal e As CompruebaIdentidadCompletedEventArgs)
 End Namespace

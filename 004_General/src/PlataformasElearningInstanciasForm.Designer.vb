@@ -1,0 +1,299 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class PlataformasElearningInstanciasForm
+    Inherits Recursos.Comun.ControlUX.GalvaraFormBusqueda20
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.uxToolStripContainer = New System.Windows.Forms.ToolStripContainer()
+        Me.uxStatusStrip = New System.Windows.Forms.StatusStrip()
+        Me.uxToolStripStatusLabelFiltro = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.uxToolStripStatusLabelRegistros = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.uxToolStripProgressBar = New System.Windows.Forms.ToolStripProgressBar()
+        Me.uxgrd = New System.Windows.Forms.DataGridView()
+        Me.uxMenuGrid = New Recursos.MenuGrid(Me.components)
+        Me.uxgbxFiltros = New System.Windows.Forms.GroupBox()
+        Me.uxbtnBuscar = New System.Windows.Forms.Button()
+        Me.uxToolStripGeneral = New System.Windows.Forms.ToolStrip()
+        Me.uxToolStripButtonSalir = New System.Windows.Forms.ToolStripButton()
+        Me.uxToolStripDatos = New System.Windows.Forms.ToolStrip()
+        Me.uxToolStripButtonFiltrar = New System.Windows.Forms.ToolStripButton()
+        Me.uxToolStripButtonBuscar = New System.Windows.Forms.ToolStripButton()
+        Me.uxColumnIdPlataformaElearningInstancia = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.uxColumnNombre = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.uxfltNombre = New Recursos.FiltroText()
+        Me.uxToolStripContainer.BottomToolStripPanel.SuspendLayout()
+        Me.uxToolStripContainer.ContentPanel.SuspendLayout()
+        Me.uxToolStripContainer.TopToolStripPanel.SuspendLayout()
+        Me.uxToolStripContainer.SuspendLayout()
+        Me.uxStatusStrip.SuspendLayout()
+        CType(Me.uxgrd, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.uxgbxFiltros.SuspendLayout()
+        Me.uxToolStripGeneral.SuspendLayout()
+        Me.uxToolStripDatos.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'uxToolStripContainer
+        '
+        Me.uxToolStripContainer.BottomToolStripPanel.Controls.Add(Me.uxStatusStrip)
+        Me.uxToolStripContainer.BottomToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.uxToolStripContainer.ContentPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.uxToolStripContainer.ContentPanel.Controls.Add(Me.uxgrd)
+        Me.uxToolStripContainer.ContentPanel.Controls.Add(Me.uxgbxFiltros)
+        Me.uxToolStripContainer.ContentPanel.Size = New System.Drawing.Size(800, 509)
+        Me.uxToolStripContainer.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.uxToolStripContainer.LeftToolStripPanelVisible = False
+        Me.uxToolStripContainer.Location = New System.Drawing.Point(0, 0)
+        Me.uxToolStripContainer.Name = "uxToolStripContainer"
+        Me.uxToolStripContainer.RightToolStripPanelVisible = False
+        Me.uxToolStripContainer.Size = New System.Drawing.Size(800, 560)
+        Me.uxToolStripContainer.TabIndex = 0
+        Me.uxToolStripContainer.TopToolStripPanel.Controls.Add(Me.uxToolStripGeneral)
+        Me.uxToolStripContainer.TopToolStripPanel.Controls.Add(Me.uxToolStripDatos)
+        Me.uxToolStripContainer.TopToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        '
+        'uxStatusStrip
+        '
+        Me.uxStatusStrip.Dock = System.Windows.Forms.DockStyle.None
+        Me.uxStatusStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.uxToolStripStatusLabelFiltro, Me.uxToolStripStatusLabelRegistros, Me.uxToolStripProgressBar})
+        Me.uxStatusStrip.Location = New System.Drawing.Point(0, 0)
+        Me.uxStatusStrip.Name = "uxStatusStrip"
+        Me.uxStatusStrip.Size = New System.Drawing.Size(800, 24)
+        Me.uxStatusStrip.TabIndex = 0
+        '
+        'uxToolStripStatusLabelFiltro
+        '
+        Me.uxToolStripStatusLabelFiltro.Name = "uxToolStripStatusLabelFiltro"
+        Me.uxToolStripStatusLabelFiltro.Spring = True
+        Me.uxToolStripStatusLabelFiltro.Text = "Sin filtro"
+        Me.uxToolStripStatusLabelFiltro.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        '
+        'uxToolStripStatusLabelRegistros
+        '
+        Me.uxToolStripStatusLabelRegistros.AutoSize = False
+        Me.uxToolStripStatusLabelRegistros.Name = "uxToolStripStatusLabelRegistros"
+        Me.uxToolStripStatusLabelRegistros.Size = New System.Drawing.Size(180, 19)
+        Me.uxToolStripStatusLabelRegistros.Text = "Mostrando 0 registro(s)"
+        '
+        'uxToolStripProgressBar
+        '
+        Me.uxToolStripProgressBar.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.uxToolStripProgressBar.AutoSize = False
+        Me.uxToolStripProgressBar.Name = "uxToolStripProgressBar"
+        Me.uxToolStripProgressBar.Size = New System.Drawing.Size(100, 18)
+        '
+        'uxgrd
+        '
+        Me.uxgrd.AllowUserToAddRows = False
+        Me.uxgrd.AllowUserToDeleteRows = False
+        Me.uxgrd.AllowUserToResizeRows = False
+        Me.uxgrd.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxgrd.AutoGenerateColumns = False
+        Me.uxgrd.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.uxgrd.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdPlataformaElearningInstancia, Me.uxColumnNombre})
+        Me.uxgrd.ContextMenuStrip = Me.uxMenuGrid
+        Me.uxgrd.Location = New System.Drawing.Point(3, 69)
+        Me.uxgrd.Name = "uxgrd"
+        Me.uxgrd.ReadOnly = True
+        Me.uxgrd.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.uxgrd.Size = New System.Drawing.Size(790, 434)
+        Me.uxgrd.TabIndex = 1
+        '
+        'uxMenuGrid
+        '
+        Me.uxMenuGrid.Grid = Me.uxgrd
+        Me.uxMenuGrid.IntegrarMenuAcciones = True
+        Me.uxMenuGrid.Name = "uxMenuGrid"
+        '
+        'uxgbxFiltros
+        '
+        Me.uxgbxFiltros.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxgbxFiltros.Controls.Add(Me.uxfltNombre)
+        Me.uxgbxFiltros.Controls.Add(Me.uxbtnBuscar)
+        Me.uxgbxFiltros.Location = New System.Drawing.Point(3, 3)
+        Me.uxgbxFiltros.Name = "uxgbxFiltros"
+        Me.uxgbxFiltros.Size = New System.Drawing.Size(790, 60)
+        Me.uxgbxFiltros.TabIndex = 0
+        Me.uxgbxFiltros.TabStop = False
+        '
+        'uxbtnBuscar
+        '
+        Me.uxbtnBuscar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.uxbtnBuscar.Location = New System.Drawing.Point(720, 12)
+        Me.uxbtnBuscar.Name = "uxbtnBuscar"
+        Me.uxbtnBuscar.Size = New System.Drawing.Size(60, 42)
+        Me.uxbtnBuscar.TabIndex = 1
+        Me.uxbtnBuscar.Tag = "Buscar"
+        Me.uxbtnBuscar.Text = "Buscar"
+        Me.uxbtnBuscar.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.uxbtnBuscar.UseVisualStyleBackColor = True
+        '
+        'uxToolStripGeneral
+        '
+        Me.uxToolStripGeneral.Dock = System.Windows.Forms.DockStyle.None
+        Me.uxToolStripGeneral.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.uxToolStripGeneral.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.uxToolStripButtonSalir})
+        Me.uxToolStripGeneral.Location = New System.Drawing.Point(3, 0)
+        Me.uxToolStripGeneral.Name = "uxToolStripGeneral"
+        Me.uxToolStripGeneral.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.uxToolStripGeneral.TabIndex = 0
+        Me.uxToolStripGeneral.Text = "General"
+        '
+        'uxToolStripButtonSalir
+        '
+        Me.uxToolStripButtonSalir.AutoSize = False
+        Me.uxToolStripButtonSalir.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.uxToolStripButtonSalir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.uxToolStripButtonSalir.Name = "uxToolStripButtonSalir"
+        Me.uxToolStripButtonSalir.Size = New System.Drawing.Size(24, 24)
+        Me.uxToolStripButtonSalir.Text = "Salir16"
+        Me.uxToolStripButtonSalir.ToolTipText = "Salir"
+        '
+        'uxToolStripDatos
+        '
+        Me.uxToolStripDatos.Dock = System.Windows.Forms.DockStyle.None
+        Me.uxToolStripDatos.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.uxToolStripDatos.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.uxToolStripButtonFiltrar, Me.uxToolStripButtonBuscar})
+        Me.uxToolStripDatos.Location = New System.Drawing.Point(29, 0)
+        Me.uxToolStripDatos.Name = "uxToolStripDatos"
+        Me.uxToolStripDatos.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.uxToolStripDatos.TabIndex = 1
+        Me.uxToolStripDatos.Text = "Datos"
+        '
+        'uxToolStripButtonFiltrar
+        '
+        Me.uxToolStripButtonFiltrar.AutoSize = False
+        Me.uxToolStripButtonFiltrar.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.uxToolStripButtonFiltrar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.uxToolStripButtonFiltrar.Name = "uxToolStripButtonFiltrar"
+        Me.uxToolStripButtonFiltrar.Size = New System.Drawing.Size(24, 24)
+        Me.uxToolStripButtonFiltrar.Text = "CheckSi16"
+        Me.uxToolStripButtonFiltrar.ToolTipText = "Mostrar/Ocultar Filtros"
+        '
+        'uxToolStripButtonBuscar
+        '
+        Me.uxToolStripButtonBuscar.AutoSize = False
+        Me.uxToolStripButtonBuscar.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.uxToolStripButtonBuscar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.uxToolStripButtonBuscar.Name = "uxToolStripButtonBuscar"
+        Me.uxToolStripButtonBuscar.Size = New System.Drawing.Size(24, 24)
+        Me.uxToolStripButtonBuscar.Text = "Buscar16"
+        Me.uxToolStripButtonBuscar.ToolTipText = "Buscar"
+        '
+        'uxColumnIdPlataformaElearningInstancia
+        '
+        Me.uxColumnIdPlataformaElearningInstancia.DataPropertyName = "IdPlataformaElearningInstancia"
+        Me.uxColumnIdPlataformaElearningInstancia.HeaderText = "IdPlataformaElearningInstancia"
+        Me.uxColumnIdPlataformaElearningInstancia.Name = "uxColumnIdPlataformaElearningInstancia"
+        Me.uxColumnIdPlataformaElearningInstancia.ReadOnly = True
+        Me.uxColumnIdPlataformaElearningInstancia.Visible = False
+        '
+        'uxColumnNombre
+        '
+        Me.uxColumnNombre.DataPropertyName = "Nombre"
+        Me.uxColumnNombre.HeaderText = "Instancia"
+        Me.uxColumnNombre.Name = "uxColumnNombre"
+        Me.uxColumnNombre.ReadOnly = True
+        Me.uxColumnNombre.FillWeight = 200
+        '
+        'uxfltNombre
+        '
+        Me.uxfltNombre.BackColor = System.Drawing.Color.Transparent
+        Me.uxfltNombre.CheckBox.AutoSize = True
+        Me.uxfltNombre.CheckBox.BackColor = System.Drawing.Color.Transparent
+        Me.uxfltNombre.CheckBox.Location = New System.Drawing.Point(0, 3)
+        Me.uxfltNombre.CheckBox.Name = "uxchkFiltro"
+        Me.uxfltNombre.CheckBox.TabIndex = 0
+        Me.uxfltNombre.CheckBox.Text = "Nombre"
+        Me.uxfltNombre.CheckBox.UseVisualStyleBackColor = False
+        Me.uxfltNombre.Estilo = Recursos.FiltroBase.EstiloControl.Horizontal
+        Me.uxfltNombre.Location = New System.Drawing.Point(7, 20)
+        Me.uxfltNombre.Margin = New System.Windows.Forms.Padding(0)
+        Me.uxfltNombre.MinimumSize = New System.Drawing.Size(0, 24)
+        Me.uxfltNombre.Name = "uxfltNombre"
+        Me.uxfltNombre.NombreParametro = "@Nombre"
+        Me.uxfltNombre.Size = New System.Drawing.Size(463, 24)
+        Me.uxfltNombre.TabIndex = 0
+        Me.uxfltNombre.TipoComparacion = Recursos.Comun.ControlUX.CadenaArgs.[Contiene]
+        Me.uxfltNombre.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Caracter
+        '
+        'PlataformasElearningInstanciasForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BotonBuscar = Me.uxbtnBuscar
+        Me.ClientSize = New System.Drawing.Size(800, 560)
+        Me.Controls.Add(Me.uxToolStripContainer)
+        Me.DoubleBuffered = True
+        Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GridPrincipal = Me.uxgrd
+        Me.GroupBoxFiltros = Me.uxgbxFiltros
+        Me.KeyPreview = True
+        Me.MinimumSize = New System.Drawing.Size(480, 320)
+        Me.Name = "PlataformasElearningInstanciasForm"
+        Me.NombreId = "@IdPlataformaElearningInstancia"
+        Me.NombreIdRegistro = "IdPlataformaElearningInstancia"
+        Me.ProcSelect = "up_pe_PlataformasElearningInstancias_Select"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Tag = "Proyecto16"
+        Me.Text = "Instancias de plataformas e-learning"
+        Me.ToolStripContainer = Me.uxToolStripContainer
+        Me.ToolStripProgressBar = Me.uxToolStripProgressBar
+        Me.ToolStripStatusLabelFiltro = Me.uxToolStripStatusLabelFiltro
+        Me.ToolStripStatusLabelRegistros = Me.uxToolStripStatusLabelRegistros
+        Me.uxToolStripContainer.BottomToolStripPanel.ResumeLayout(False)
+        Me.uxToolStripContainer.BottomToolStripPanel.PerformLayout()
+        Me.uxToolStripContainer.ContentPanel.ResumeLayout(False)
+        Me.uxToolStripContainer.TopToolStripPanel.ResumeLayout(False)
+        Me.uxToolStripContainer.TopToolStripPanel.PerformLayout()
+        Me.uxToolStripContainer.ResumeLayout(False)
+        Me.uxToolStripContainer.PerformLayout()
+        Me.uxStatusStrip.ResumeLayout(False)
+        Me.uxStatusStrip.PerformLayout()
+        CType(Me.uxgrd, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.uxgbxFiltros.ResumeLayout(False)
+        Me.uxToolStripGeneral.ResumeLayout(False)
+        Me.uxToolStripGeneral.PerformLayout()
+        Me.uxToolStripDatos.ResumeLayout(False)
+        Me.uxToolStripDatos.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents uxToolStripContainer As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents uxStatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents uxToolStripStatusLabelFiltro As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents uxToolStripStatusLabelRegistros As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents uxToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents uxgrd As System.Windows.Forms.DataGridView
+    Friend WithEvents uxMenuGrid As Recursos.MenuGrid
+    Friend WithEvents uxgbxFiltros As System.Windows.Forms.GroupBox
+    Friend WithEvents uxbtnBuscar As System.Windows.Forms.Button
+    Friend WithEvents uxToolStripGeneral As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripDatos As System.Windows.Forms.ToolStrip
+    Friend WithEvents uxToolStripButtonFiltrar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxToolStripButtonBuscar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents uxColumnIdPlataformaElearningInstancia As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnNombre As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxfltNombre As Recursos.FiltroText
+End Class

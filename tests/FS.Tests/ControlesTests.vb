@@ -1,0 +1,36 @@
+Imports Xunit
+Imports Recursos
+
+Public Class ControlesTests
+
+    ' The saved filter configurations (MenuGrid) store the initial-day code of each date filter;
+    ' loading one sets DiaInicial from that code, and the picker must show the matching date.
+    <Fact>
+    Public Sub DiaInicialGuardadoPoneSuFecha()
+        Dim primerDiaMes As New Date(Date.Today.Year, Date.Today.Month, 1)
+        Using picker As New DateTimePickerI
+            picker.CreateControl()
+
+            picker.DiaInicial = CType(1, DateTimePickerI.TipoDiaInicial)
+            Assert.Equal(primerDiaMes, picker.Value.Date)
+
+            picker.DiaInicial = CType(8, DateTimePickerI.TipoDiaInicial)
+            Assert.Equal(primerDiaMes.AddDays(-1), picker.Value.Date)
+
+            picker.DiaInicial = DateTimePickerI.TipoDiaInicial.UltimoDiaAnoActual
+            Assert.Equal(New Date(Date.Today.Year, 12, 31), picker.Value.Date)
+        End Using
+    End Sub
+
+    ' A literal date saved with the filter goes with SinAsignar, which must leave that date alone.
+    <Fact>
+    Public Sub SinAsignarConservaLaFechaCargada()
+        Using picker As New DateTimePickerI
+            picker.CreateControl()
+            picker.Value = New Date(2020, 5, 17)
+            picker.DiaInicial = DateTimePickerI.TipoDiaInicial.SinAsignar
+            Assert.Equal(New Date(2020, 5, 17), picker.Value.Date)
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,64 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports Recursos
+
+Public Class MenuGridTests
+
+    ''' <summary>
+    ''' A grid that can be right-clicked from the test.
+    ''' </summary>
+    Private Class GridPrueba
+        Inherits DataGridView
+
+        Public Sub PulsarBotonDerecho(ByVal columna As Integer, ByVal fila As Integer)
+            OnCellMouseDown(New DataGridViewCellMouseEventArgs(columna, fila, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        End Sub
+    End Class
+
+    Private Shared Function CrearGrid(ByVal formulario As Form, ByVal menu As MenuGrid) As GridPrueba
+        Dim grid As New GridPrueba
+        Dim tabla As New DataTable
+        tabla.Columns.Add("Nombre", GetType(String))
+        tabla.Columns.Add("Importe", GetType(Decimal))
+        tabla.Rows.Add("A", 50D)
+        tabla.Rows.Add("B", 150D)
+        formulario.Controls.Add(grid)
+        menu.Grid = grid
+        formulario.Show()
+        grid.DataSource = tabla
+        Return grid
+    End Function
+
+    ' The grid's context menu gets its entries, with the sorting options inside Apariencia, as
+    ' soon as it has a handle.
+    <Fact>
+    Public Sub ElMenuDelGridCreaSusOpciones()
+        Using formulario As New Form, menu As New MenuGrid
+            CrearGrid(formulario, menu)
+            menu.CrearHandle()
+
+            Dim textos = menu.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToList()
+            Assert.Contains("Filtrar", textos)
+            Assert.Contains("Exportar", textos)
+            Dim apariencia = menu.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Apariencia")
+            Assert.Contains("Ordenar", apariencia.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text))
+        End Using
+    End Sub
+
+    ' Right-clicking a numeric column and choosing "Añadir porcentaje" adds the share of each row
+    ' in the column's total.
+    <Fact>
+    Public Sub AnadirPorcentajeDaLaParteDeCadaFila()
+        Using formulario As New Form, menu As New MenuGrid
+            Dim grid = CrearGrid(formulario, menu)
+            menu.CrearHandle()
+
+            grid.PulsarBotonDerecho(grid.Columns("Importe").Index, 0)
+            menu.myMenuAñadirPorcentaje_Click(menu, EventArgs.Empty)
+
+            Assert.Equal(25D, CDec(grid.Rows(0).Cells("Importe-Porcentaje-").Value))
+            Assert.Equal(75D, CDec(grid.Rows(1).Cells("Importe-Porcentaje-").Value))
+        End Using
+    End Sub
+
+End Class

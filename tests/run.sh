@@ -1,0 +1,23 @@
+#!/bin/bash
+# Builds the whole solution, starts the services the tests use and runs every test under Mono.
+# Prints the totals as "N passed, N failed"; exits non-zero when the build or a test fails.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build FS.sln -nologo -v:q
+[ -x db/start.sh ] && bash db/start.sh
+bash stubs/start-services.sh
+export MONO_IOMAP=all
+RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+OUT=$(mktemp)
+set +e
+xvfb-run -a mono "$RUNNER" tests/FS.Tests/bin/Debug/net48/FS.Tests.dll -noshadow -parallel none 2>&1 | tee "$OUT"
+RC=${PIPESTATUS[0]}
+set -e
+LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" "$OUT" | tail -1)
+TOTAL=$(echo "$LINE" | sed -E 's/.*Total: ([0-9]+).*/\1/')
+ERRS=$(echo "$LINE" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+FAILED=$(echo "$LINE" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
+SKIPPED=$(echo "$LINE" | sed -E 's/.*Skipped: ([0-9]+).*/\1/')
+echo "$((TOTAL - FAILED - SKIPPED)) passed, $((FAILED + ERRS)) failed"
+[ -n "$LINE" ] || exit 1
+exit $RC
