@@ -20,6 +20,10 @@ mariadb-admin ping >/dev/null
 for f in schema.sql usuarios.sql datos.sql; do
   mariadb < "$ROOT/db/$f"
 done
+# The procedures and rows of the other jobs, one file each.
+for f in "$ROOT"/db/*.sql; do
+  case "$(basename "$f")" in schema.sql|usuarios.sql|datos.sql) ;; *) mariadb forcem2001 < "$f" ;; esac
+done
 
 # The login window forces this server name.
 grep -q "SQL.EMPRESA.EXAMPLE" /etc/hosts || echo "127.0.0.1 SQL.EMPRESA.EXAMPLE" >> /etc/hosts

@@ -12,7 +12,7 @@ Imports RecursosGalvara.Comun.Negocio.ComunGeneral
 Imports Recursos.CorreoEmail.ControlEnvio
 Imports Recursos.CorreoEmail.Sms.ControlSms
 Imports RecursosGalvara.Comun.Negocio.Formacion.Limpieza
-Imports RecursosGalvara.Comun.Compatibilidad
+Imports Recursos.Comun.Compatibilidad
 Imports RecursosGalvara.Comun.Negocio.Documentacion.PanelArchivos
 Imports RecursosGalvara.Comun.Negocio.Formacion.Llamadas
 Imports Recursos.CorreoEmail

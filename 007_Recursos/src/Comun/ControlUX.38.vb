@@ -363,7 +363,7 @@ Namespace Comun
                 ' can show. Image.FromFile keeps the file locked while the image is in use.
                 Try
                     If My.Computer.FileSystem.FileExists(sNombreFondo) Then
-                        Me.myPictureBoxFondo.Image = Image.FromFile(sNombreFondo)
+                        Me.myPictureBoxFondo.Image = Image.FromFile(sNombreFondo.Replace("\"c, IO.Path.DirectorySeparatorChar))
                         bFondoExiste = True
                     End If
 

@@ -72,7 +72,7 @@ Namespace Comun
                 ' use.
                 Try
                     If My.Computer.FileSystem.FileExists(sRutaImagen) Then
-                        BackgroundImage = Image.FromFile(sRutaImagen)
+                        BackgroundImage = Image.FromFile(sRutaImagen.Replace("\"c, IO.Path.DirectorySeparatorChar))
                     End If
                 Catch
 
