@@ -30,6 +30,7 @@ CREATE TABLE IF NOT EXISTS Formularios (
   IdFormulario INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   IdAplicacion INT NOT NULL,
   Menu VARCHAR(100) NOT NULL,               -- Name of the menu item
+  Nombre VARCHAR(100) NULL,                 -- Name of the form it opens (search forms look themselves up by it)
   UNIQUE (IdAplicacion, Menu)
 );
 
@@ -37,6 +38,7 @@ CREATE TABLE IF NOT EXISTS FormulariosIdentidades (
   IdFormulario INT NOT NULL,
   IdIdentidad INT NOT NULL,
   Valor INT NOT NULL DEFAULT 1,             -- 1 shows the menu item
+  ParaSoloLectura TINYINT NOT NULL DEFAULT 0, -- 1 opens the form read only
   PRIMARY KEY (IdFormulario, IdIdentidad)
 );
 
@@ -207,10 +209,11 @@ BEGIN
   END IF;
 END//
 
--- Menu rights of an identity in an application: every menu item with Valor 1 (shown) or 0.
+-- Menu rights of an identity in an application: every menu item with Valor 1 (shown) or 0, and
+-- the form it opens with ParaSoloLectura 1 when read only.
 CREATE OR REPLACE PROCEDURE SeguridadUnificada_Formulario_Select_Completo(IN p_IdIdentidad INT, IN p_IdAplicacion INT)
 BEGIN
-  SELECT f.Menu, COALESCE(fi.Valor, 0) AS Valor
+  SELECT f.Menu, COALESCE(fi.Valor, 0) AS Valor, f.Nombre, COALESCE(fi.ParaSoloLectura, 0) AS ParaSoloLectura
   FROM Formularios f
   LEFT JOIN FormulariosIdentidades fi ON fi.IdFormulario = f.IdFormulario AND fi.IdIdentidad = p_IdIdentidad
   WHERE f.IdAplicacion = p_IdAplicacion;

@@ -74,8 +74,10 @@ Partial Public Class ImpresionInformes
                 Next
             End If
 
+            InicializarBarraProgreso("Generando informes", myGrupos.Count * myListInformesSeleccionados.Count)
             For Each myGrupo As List(Of DataRow) In myGrupos
                 For Each drInforme As DataRow In myListInformesSeleccionados
+                    IncrementarBarraProgreso()
                     Dim sFiltro As String = String.Empty
                     Dim myParametros As New Dictionary(Of String, String)
                     Dim sRutaInforme As String = GenerarInforme(drInforme, myGrupo, sFiltro, myParametros)
@@ -290,6 +292,27 @@ Partial Public Class ImpresionInformes
         Next
         Return sFiltro
     End Function
+
+    ''' <summary>
+    ''' The progress form, when the caller gave one, may belong to another thread.
+    ''' </summary>
+    Private Sub InicializarBarraProgreso(ByVal sTitulo As String, ByVal iNumeroTotal As Integer)
+        If _BarraProgresoForm Is Nothing Then Exit Sub
+        If _BarraProgresoForm.InvokeRequired Then
+            _BarraProgresoForm.Invoke(New Inicializacion_BarraProgreso_Delegate(AddressOf _BarraProgresoForm.Inicializacion), sTitulo, iNumeroTotal)
+        Else
+            _BarraProgresoForm.Inicializacion(sTitulo, iNumeroTotal)
+        End If
+    End Sub
+
+    Private Sub IncrementarBarraProgreso()
+        If _BarraProgresoForm Is Nothing Then Exit Sub
+        If _BarraProgresoForm.InvokeRequired Then
+            _BarraProgresoForm.Invoke(New IncrementarBarraProgreso_Delegate(AddressOf _BarraProgresoForm.IncrementaElemento))
+        Else
+            _BarraProgresoForm.IncrementaElemento()
+        End If
+    End Sub
 
     Private Shared Function CogerValores(ByVal registros As List(Of DataRow), ByVal campo As String) As String
         Dim myListValores As New List(Of String)

@@ -235,9 +235,10 @@ Namespace StandIn.Excel
                     If TypeOf Cell1 Is Range Then Return CType(Cell1, Range)
                     Return New Range(myApp, Me, Hoja.Range(CStr(Cell1)))
                 End If
-                Dim a As IXLRange = CType(Cell1, Range).Rango
+                ' Corner cells of another sheet give a range of that sheet.
+                Dim a As Range = CType(Cell1, Range)
                 Dim b As IXLRange = CType(Cell2, Range).Rango
-                Return New Range(myApp, Me, Hoja.Range(a.FirstCell().Address, b.LastCell().Address))
+                Return New Range(myApp, a.myHoja, a.Rango.Worksheet.Range(a.Rango.FirstCell().Address, b.LastCell().Address))
             End Get
             Set(ByVal value As Object)
                 CType(Range(Cell1, Cell2), Range).Value = value
@@ -264,7 +265,7 @@ Namespace StandIn.Excel
 
     Public Class Range
         Private ReadOnly myApp As Application
-        Private ReadOnly myHoja As Worksheet
+        Friend ReadOnly myHoja As Worksheet
         Friend ReadOnly Rango As IXLRange
 
         Friend Sub New(ByVal app As Application, ByVal hoja As Worksheet, ByVal rango As IXLRange)

@@ -89,11 +89,11 @@ Partial Public Class Informes
             workBook.close(False, Nothing, False)
             excel.Quit()
 
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheet)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheets)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(workBooks)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(excel)
+            If System.Runtime.InteropServices.Marshal.IsComObject(workSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheet)
+            If System.Runtime.InteropServices.Marshal.IsComObject(workSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheets)
+            If System.Runtime.InteropServices.Marshal.IsComObject(workBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook)
+            If System.Runtime.InteropServices.Marshal.IsComObject(workBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workBooks)
+            If System.Runtime.InteropServices.Marshal.IsComObject(excel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(excel)
             workSheet = Nothing
             workSheets = Nothing
             workBook = Nothing

@@ -323,11 +323,11 @@ Namespace ComunFG
                 ' released before the application that owns it.
                 GC.Collect()
                 GC.WaitForPendingFinalizers()
-                If Not documento Is Nothing Then
+                If Not documento Is Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(documento) Then
                     System.Runtime.InteropServices.Marshal.FinalReleaseComObject(documento)
                     documento = Nothing
                 End If
-                If Not appWord Is Nothing Then
+                If Not appWord Is Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(appWord) Then
                     System.Runtime.InteropServices.Marshal.FinalReleaseComObject(appWord)
                     appWord = Nothing
                 End If

@@ -75,11 +75,11 @@ Public Class Impresiones
             GC.Collect()
             GC.WaitForPendingFinalizers()
 
-            If documentWord IsNot Nothing Then
+            If documentWord IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(documentWord) Then
                 System.Runtime.InteropServices.Marshal.FinalReleaseComObject(documentWord)
                 documentWord = Nothing
             End If
-            If appWord IsNot Nothing Then
+            If appWord IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(appWord) Then
                 System.Runtime.InteropServices.Marshal.FinalReleaseComObject(appWord)
                 appWord = Nothing
             End If
@@ -124,7 +124,7 @@ Public Class Impresiones
             GC.Collect()
             GC.WaitForPendingFinalizers()
 
-            If app IsNot Nothing Then
+            If app IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(app) Then
                 System.Runtime.InteropServices.Marshal.FinalReleaseComObject(app)
                 app = Nothing
             End If
