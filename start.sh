@@ -7,5 +7,7 @@ dotnet build FS.sln -nologo -v:q
 [ -x db/start.sh ] && bash db/start.sh
 [ -x stubs/start-services.sh ] && bash stubs/start-services.sh
 export MONO_IOMAP=all
+# The program is written for Spanish settings (dates are day-first).
+export LANG=es_ES.UTF-8
 cd 005_FS/src/bin/Debug/net48
 if [ -n "${DISPLAY:-}" ]; then exec mono FS.exe; else exec xvfb-run -a mono FS.exe; fi

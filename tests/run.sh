@@ -7,7 +7,10 @@ dotnet build FS.sln -nologo -v:q
 [ -x db/start.sh ] && bash db/start.sh
 bash stubs/start-services.sh
 export MONO_IOMAP=all
-RUNNER="$HOME/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
+# The program is written for Spanish settings (dates are day-first).
+export LANG=es_ES.UTF-8
+PACKAGES_DIR=$(dotnet nuget locals global-packages -l | sed -E 's/^global-packages: //')
+RUNNER="$PACKAGES_DIR/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 OUT=$(mktemp)
 set +e
 xvfb-run -a mono "$RUNNER" tests/FS.Tests/bin/Debug/net48/FS.Tests.dll -noshadow -parallel none 2>&1 | tee "$OUT"

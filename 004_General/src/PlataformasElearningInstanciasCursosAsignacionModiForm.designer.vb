@@ -230,7 +230,7 @@ Partial Class PlataformasElearningInstanciasCursosAsignacionModiForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "Libros16"
         Me.Text = "Asignar instancias de plataforma elearning"
-        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.SelectInsert
+        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Directo
         ToolTipRow1.Control = Me.uxbtnGuardar
         ToolTipRow1.Texto = "Guarda los cambios realizados."
         ToolTipRow2.Control = Me.uxbtnSalir

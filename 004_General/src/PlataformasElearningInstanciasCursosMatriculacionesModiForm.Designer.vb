@@ -373,7 +373,7 @@ Partial Class PlataformasElearningInstanciasCursosMatriculacionesModiForm
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Matricular usuarios en instancias de plataformas elearning"
-        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Modificacion
+        Me.TipoAccesoDatos = Recursos.Comun.ControlUX.TipoAccesoDatosFormulario.Directo
         ToolTipRow1.Control = Me.uxbtnGuardar
         ToolTipRow1.Texto = "Guarda los cambios realizados."
         ToolTipRow2.Control = Me.uxbtnSalir

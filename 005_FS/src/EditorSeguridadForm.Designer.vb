@@ -174,6 +174,7 @@ Partial Class EditorSeguridadForm
         '
         'uxfltIdentidad
         '
+        Me.uxfltIdentidad.AutoCargarDatos = True
         Me.uxfltIdentidad.BackColor = System.Drawing.Color.Transparent
         Me.uxfltIdentidad.CheckBox.AutoSize = True
         Me.uxfltIdentidad.CheckBox.BackColor = System.Drawing.Color.Transparent

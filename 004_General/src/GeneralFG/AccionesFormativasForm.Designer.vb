@@ -192,6 +192,7 @@ Namespace Global.GeneralFG
             '
             'uxfltPlan
             '
+            Me.uxfltPlan.AutoCargarDatos = True
             Me.uxfltPlan.BackColor = System.Drawing.Color.Transparent
             Me.uxfltPlan.CheckBox.AutoSize = True
             Me.uxfltPlan.CheckBox.BackColor = System.Drawing.Color.Transparent

@@ -72,6 +72,7 @@ Namespace Global.GeneralFG
             '
             'uxcmbEstadoCertificacion
             '
+            Me.uxcmbEstadoCertificacion.AutoCargarDatos = True
             Me.uxcmbEstadoCertificacion.BackColor = System.Drawing.Color.Transparent
             Me.uxcmbEstadoCertificacion.ColorFoco = System.Drawing.Color.LightCyan
             Me.uxcmbEstadoCertificacion.Estilo = Recursos.LabelBase.EstiloControl.Horizontal

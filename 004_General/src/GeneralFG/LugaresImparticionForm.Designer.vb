@@ -172,6 +172,7 @@ Namespace Global.GeneralFG
             '
             'uxfltComercial
             '
+            Me.uxfltComercial.AutoCargarDatos = True
             Me.uxfltComercial.BackColor = System.Drawing.Color.Transparent
             Me.uxfltComercial.CheckBox.AutoSize = True
             Me.uxfltComercial.CheckBox.BackColor = System.Drawing.Color.Transparent
