@@ -1,7 +1,8 @@
 -- The data of the GeneralFG forms (004_General/src/GeneralFG) and of 005_FS's ProyectosForm and
 -- EditorSeguridadForm: training plans and their actions, academies (comerciales) and their
--- teaching places, courses' certification state, plannings, calls' timetables, projects, and the
--- menu rights editor. Same conventions as schema.sql (parameter @X is p_X); loaded after it.
+-- teaching places, courses' certification state, plannings, calls' timetables, projects and
+-- their phases, and the menu rights editor. Same conventions as schema.sql (parameter @X is
+-- p_X); loaded after it.
 
 USE forcem2001;
 
@@ -100,7 +101,7 @@ CREATE OR REPLACE PROCEDURE up_fx_PlanesFormativos_Select(
   IN p_IdPlan INT, IN p_activo INT, IN p_propios INT, IN p_idano VARCHAR(500), IN p_idusuario INT,
   IN p_idtipousuario INT, IN p_tipoplan INT, IN p_idtipoplan VARCHAR(5000))
 BEGIN
-  SELECT IdPlan AS idplan, CONCAT(CodigoPlan, ' - ', Nombre) AS info_junta, CodigoPlan, `IdAño`, TipoPlan, Activo
+  SELECT IdPlan AS idplan, CONCAT(CodigoPlan, ' - ', Nombre) AS info_junta, `IdAño`, TipoPlan
   FROM PlanesFormativos
   WHERE (p_IdPlan IS NULL OR IdPlan = p_IdPlan)
     AND (p_activo IS NULL OR Activo = p_activo)
@@ -114,8 +115,7 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_AccionesFormativas_Select(
   IN p_idplan VARCHAR(8000), IN p_idmodalidad VARCHAR(1000), IN p_idaccion INT)
 BEGIN
-  SELECT a.IdAccion AS idaccion, CONCAT(a.Codigo, ' - ', a.Denominacion) AS Codigo_Denom, a.Codigo, a.Denominacion,
-         a.IdPlan, p.`IdAño`, p.TipoPlan
+  SELECT a.IdAccion AS idaccion, CONCAT(a.Codigo, ' - ', a.Denominacion) AS Codigo_Denom, a.IdPlan, p.`IdAño`, p.TipoPlan
   FROM AccionesFormativas a
   JOIN PlanesFormativos p ON p.IdPlan = a.IdPlan
   WHERE (p_idaccion IS NULL OR a.IdAccion = p_idaccion)
@@ -145,7 +145,7 @@ END//
 
 CREATE OR REPLACE PROCEDURE up_fx_Cursos_Select_EstadoCertificacion(IN p_IdCurso INT)
 BEGIN
-  SELECT IdCurso, CodCurso, IdTipoEstadoCertificacionCurso FROM Cursos WHERE IdCurso = p_IdCurso;
+  SELECT IdCurso, IdTipoEstadoCertificacionCurso FROM Cursos WHERE IdCurso = p_IdCurso;
 END//
 
 CREATE OR REPLACE PROCEDURE up_fx_Cursos_Update_EstadoCertificacion(
@@ -223,7 +223,7 @@ END//
 -- Projects; @IdSolicitante (user type 3) only the user's own.
 CREATE OR REPLACE PROCEDURE up_fx_Proyectos_Select_Corto(IN p_IdSolicitante INT)
 BEGIN
-  SELECT IdProyecto, CONCAT(Codigo, ' - ', Nombre) AS CodigoYNombre, Codigo, Nombre
+  SELECT IdProyecto, CONCAT(Codigo, ' - ', Nombre) AS CodigoYNombre
   FROM Proyectos
   WHERE p_IdSolicitante IS NULL OR IdSolicitante = p_IdSolicitante
   ORDER BY Codigo;

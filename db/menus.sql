@@ -1,6 +1,9 @@
 -- The lists the forms of the main menu (005_FS PrincipalForm) fill at load: the filters of plans
 -- and actions (BrataFen.FiltroPlanesAcciones: years, plan types, modalities) and of courses
--- (BrataFen.FiltroCursos: course states), with the marks the plans filter starts with. Same conventions as schema.sql (parameter @X is p_X);
+-- (BrataFen.FiltroCursos: course states), with the marks the plans filter starts with; and the
+-- reports of a print origin, which Ayuda > Manuales aplicación (General.ManualesAplicacionForm,
+-- origin 110) lists and opens; and the course search of Gestión de planes > Consulta de
+-- documentación (Documentos.DocumentacionPresencialControlForm) over the courses, actions and plans. Same conventions as schema.sql (parameter @X is p_X);
 -- loaded after schema.sql and generalfg.sql, whose PlanesFormativos it reads.
 
 USE forcem2001;
@@ -31,6 +34,18 @@ CREATE TABLE IF NOT EXISTS TiposPlanesUsuarios (
 CREATE TABLE IF NOT EXISTS EstadosCursos (
   IdCursoEstado INT NOT NULL PRIMARY KEY,
   CursoEstado VARCHAR(100) NOT NULL
+);
+
+-- Reports and manuals by print origin; Informe holds the file.
+CREATE TABLE IF NOT EXISTS Informes (
+  IdInforme INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  IdOrigenImpresion INT NOT NULL,
+  Nombre VARCHAR(200) NOT NULL,             -- file name
+  Descripcion VARCHAR(500) NULL,
+  Publicado INT NOT NULL DEFAULT 1,
+  Predeterminado INT NOT NULL DEFAULT 0,
+  ImprimirPorDefecto INT NOT NULL DEFAULT 0,
+  Informe LONGBLOB NULL
 );
 
 DELIMITER //
@@ -68,6 +83,59 @@ BEGIN
   SELECT IdCursoEstado AS idcursoestado, CursoEstado AS cursoestado FROM EstadosCursos ORDER BY IdCursoEstado;
 END//
 
+-- The courses with their action and plan. The lists (@CadenaIds*, @Estado) are comma lists; the
+-- filters on data these tables do not hold (dates, delivery notes, centres) are not taken.
+CREATE OR REPLACE PROCEDURE up_fx_DocumentacionConsulta_Select(
+  IN p_IdCurso INT, IN p_CadenaIdsAcciones VARCHAR(8000), IN p_CadenaIdsModalidades VARCHAR(1000),
+  IN p_CodigoAccion VARCHAR(50), IN p_DenominacionAccion VARCHAR(300), IN p_CadenaIdsPlanes VARCHAR(8000),
+  IN p_CadenaIdsTipoPlanes VARCHAR(1000), IN `p_CadenaIdsAños` VARCHAR(1000), IN p_CodigoPlan VARCHAR(50),
+  IN p_DenominacionPlan VARCHAR(200), IN p_CodCurso VARCHAR(50), IN p_Estado VARCHAR(100))
+BEGIN
+  SELECT c.IdCurso, a.IdAccion, CAST(p.`IdAño` AS CHAR) AS `nombreaño`, p.CodigoPlan AS codplan, a.Codigo AS codigo,
+         c.CodCurso AS codcurso, m.Nombre AS NombreModalidad, a.Denominacion AS denominacion,
+         c.EstadoCur AS estadocur, e.CursoEstado AS nestado
+  FROM Cursos c
+  JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion
+  JOIN PlanesFormativos p ON p.IdPlan = a.IdPlan
+  LEFT JOIN Modalidades m ON m.IdModalidad = a.IdModalidad
+  LEFT JOIN EstadosCursos e ON e.IdCursoEstado = c.EstadoCur
+  WHERE (p_IdCurso IS NULL OR c.IdCurso = p_IdCurso)
+    AND (p_CadenaIdsAcciones IS NULL OR FIND_IN_SET(a.IdAccion, REPLACE(p_CadenaIdsAcciones, ' ', '')) > 0)
+    AND (p_CadenaIdsModalidades IS NULL OR FIND_IN_SET(a.IdModalidad, REPLACE(p_CadenaIdsModalidades, ' ', '')) > 0)
+    AND (p_CodigoAccion IS NULL OR a.Codigo LIKE CONCAT('%', p_CodigoAccion, '%'))
+    AND (p_DenominacionAccion IS NULL OR a.Denominacion LIKE CONCAT('%', p_DenominacionAccion, '%'))
+    AND (p_CadenaIdsPlanes IS NULL OR FIND_IN_SET(p.IdPlan, REPLACE(p_CadenaIdsPlanes, ' ', '')) > 0)
+    AND (p_CadenaIdsTipoPlanes IS NULL OR FIND_IN_SET(p.TipoPlan, REPLACE(p_CadenaIdsTipoPlanes, ' ', '')) > 0)
+    AND (`p_CadenaIdsAños` IS NULL OR FIND_IN_SET(p.`IdAño`, REPLACE(`p_CadenaIdsAños`, ' ', '')) > 0)
+    AND (p_CodigoPlan IS NULL OR p.CodigoPlan LIKE CONCAT('%', p_CodigoPlan, '%'))
+    AND (p_DenominacionPlan IS NULL OR p.Nombre LIKE CONCAT('%', p_DenominacionPlan, '%'))
+    AND (p_CodCurso IS NULL OR c.CodCurso LIKE CONCAT('%', p_CodCurso, '%'))
+    AND (p_Estado IS NULL OR FIND_IN_SET(c.EstadoCur, REPLACE(p_Estado, ' ', '')) > 0)
+  ORDER BY p.`IdAño` DESC, p.CodigoPlan, a.Codigo, c.CodCurso;
+END//
+
+-- The reports of an origin without their files; @IdsInformes is a comma list.
+CREATE OR REPLACE PROCEDURE up_in_Informes_Select_SinBinarios(
+  IN p_IdOrigenImpresion INT, IN p_IdSociedad INT, IN p_IdsInformes VARCHAR(8000), IN p_Publicado INT,
+  IN p_IdInforme INT, IN p_Predeterminado INT, IN p_IdOrigenImpresionNoFiltro INT)
+BEGIN
+  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto
+  FROM Informes
+  WHERE (p_IdOrigenImpresion IS NULL OR IdOrigenImpresion = p_IdOrigenImpresion)
+    AND (p_IdsInformes IS NULL OR FIND_IN_SET(IdInforme, REPLACE(p_IdsInformes, ' ', '')) > 0)
+    AND (p_Publicado IS NULL OR Publicado = p_Publicado)
+    AND (p_IdInforme IS NULL OR IdInforme = p_IdInforme)
+    AND (p_Predeterminado IS NULL OR Predeterminado = p_Predeterminado)
+  ORDER BY Descripcion;
+END//
+
+CREATE OR REPLACE PROCEDURE up_in_Informes_Select(IN p_IdInforme INT)
+BEGIN
+  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto, Informe
+  FROM Informes
+  WHERE IdInforme = p_IdInforme;
+END//
+
 DELIMITER ;
 
 INSERT IGNORE INTO TiposPlanes (IdTipoPlan, Descripcion) VALUES
@@ -79,3 +147,17 @@ INSERT IGNORE INTO Modalidades (IdModalidad, Nombre) VALUES
 INSERT IGNORE INTO EstadosCursos (IdCursoEstado, CursoEstado) VALUES
   (0, 'Reservado'), (1, 'Con calendario'), (2, 'Con alumnos o docentes'), (3, 'En ejecución'),
   (4, 'Ejecutado'), (5, 'Justificado'), (6, 'Cancelado'), (7, 'A facturar');
+
+-- One manual of the program (print origin 110).
+INSERT INTO Informes (IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Informe)
+VALUES (1, 110, 'ManualUsuario.txt', 'Manual de usuario', 1,
+        CONVERT('Telrivel Solicitantes: manual de usuario.' USING utf8mb4))
+  ON DUPLICATE KEY UPDATE IdInforme = IdInforme;
+
+-- An academy with its teaching place, and a plan with one action, for the lists of the menu's forms.
+INSERT IGNORE INTO Comerciales (IdComercial, Nombre) VALUES (1, 'Academia Centro');
+INSERT IGNORE INTO Lugares (IdLugar, IdComercial, Nombre) VALUES (1, 1, 'Aula 1');
+INSERT IGNORE INTO PlanesFormativos (IdPlan, CodigoPlan, Nombre, `IdAño`, TipoPlan, Activo)
+  VALUES (1, 'P2026', 'Plan de formación 2026', 2026, 0, 1);
+INSERT IGNORE INTO AccionesFormativas (IdAccion, IdPlan, Codigo, Denominacion, IdModalidad)
+  VALUES (1, 1, 'A001', 'Ofimática básica', 1);

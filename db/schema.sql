@@ -148,7 +148,7 @@ CREATE TABLE IF NOT EXISTS ArchivosConfiguracion (
   ActivarEtiquetas INT NOT NULL DEFAULT 0,
   ImprimirEtiquetasAlGuardar INT NOT NULL DEFAULT 0,
   EtiquetasCogerCodigoBarrasAnterior INT NOT NULL DEFAULT 0,
-  ArbolDirectoriosFTP VARCHAR(500) NULL
+  ArbolDirectoriosFTP TINYINT NOT NULL DEFAULT 0          -- 1 keeps a folder per file on the FTP server
 );
 
 CREATE TABLE IF NOT EXISTS Archivos (

@@ -30,8 +30,7 @@ Partial Class ProyectosForm
         Me.uxToolStripProgressBar = New System.Windows.Forms.ToolStripProgressBar()
         Me.uxgrd = New System.Windows.Forms.DataGridView()
         Me.uxColumnIdProyecto = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.uxColumnCodigo = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.uxColumnNombre = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.uxColumnProyecto = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.uxMenuGrid = New Recursos.MenuGrid(Me.components)
         Me.uxgbxFiltros = New System.Windows.Forms.GroupBox()
         Me.uxbtnBuscar = New System.Windows.Forms.Button()
@@ -122,7 +121,7 @@ Partial Class ProyectosForm
         Me.uxgrd.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.uxgrd.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(120, Byte), Integer), CType(CType(167, Byte), Integer), CType(CType(184, Byte), Integer))
         Me.uxgrd.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdProyecto, Me.uxColumnCodigo, Me.uxColumnNombre})
+        Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdProyecto, Me.uxColumnProyecto})
         Me.uxgrd.ContextMenuStrip = Me.uxMenuGrid
         Me.uxgrd.GridColor = System.Drawing.Color.LightSkyBlue
         Me.uxgrd.Location = New System.Drawing.Point(3, 85)
@@ -139,21 +138,12 @@ Partial Class ProyectosForm
         Me.uxColumnIdProyecto.ReadOnly = True
         Me.uxColumnIdProyecto.Visible = False
         '
-        'uxColumnCodigo
+        'uxColumnProyecto
         '
-        Me.uxColumnCodigo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        Me.uxColumnCodigo.DataPropertyName = "Codigo"
-        Me.uxColumnCodigo.HeaderText = "Código"
-        Me.uxColumnCodigo.Name = "uxColumnCodigo"
-        Me.uxColumnCodigo.ReadOnly = True
-        Me.uxColumnCodigo.Width = 100
-        '
-        'uxColumnNombre
-        '
-        Me.uxColumnNombre.DataPropertyName = "Nombre"
-        Me.uxColumnNombre.HeaderText = "Proyecto"
-        Me.uxColumnNombre.Name = "uxColumnNombre"
-        Me.uxColumnNombre.ReadOnly = True
+        Me.uxColumnProyecto.DataPropertyName = "CodigoYNombre"
+        Me.uxColumnProyecto.HeaderText = "Proyecto"
+        Me.uxColumnProyecto.Name = "uxColumnProyecto"
+        Me.uxColumnProyecto.ReadOnly = True
         '
         'uxMenuGrid
         '
@@ -302,8 +292,7 @@ Partial Class ProyectosForm
     Friend WithEvents uxToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
     Friend WithEvents uxgrd As System.Windows.Forms.DataGridView
     Friend WithEvents uxColumnIdProyecto As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents uxColumnCodigo As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents uxColumnNombre As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents uxColumnProyecto As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents uxMenuGrid As Recursos.MenuGrid
     Friend WithEvents uxgbxFiltros As System.Windows.Forms.GroupBox
     Friend WithEvents uxbtnBuscar As System.Windows.Forms.Button

@@ -32,8 +32,7 @@ Namespace Global.GeneralFG
             Me.uxToolStripProgressBar = New System.Windows.Forms.ToolStripProgressBar()
             Me.uxgrd = New System.Windows.Forms.DataGridView()
             Me.uxColumnIdAccion = New System.Windows.Forms.DataGridViewTextBoxColumn()
-            Me.uxColumnCodigo = New System.Windows.Forms.DataGridViewTextBoxColumn()
-            Me.uxColumnDenominacion = New System.Windows.Forms.DataGridViewTextBoxColumn()
+            Me.uxColumnAccion = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.uxColumnAno = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.uxMenuGrid = New Recursos.MenuGrid(Me.components)
             Me.uxgbxFiltros = New System.Windows.Forms.GroupBox()
@@ -126,7 +125,7 @@ Namespace Global.GeneralFG
             Me.uxgrd.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
             Me.uxgrd.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(120, Byte), Integer), CType(CType(167, Byte), Integer), CType(CType(184, Byte), Integer))
             Me.uxgrd.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-            Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdAccion, Me.uxColumnCodigo, Me.uxColumnDenominacion, Me.uxColumnAno})
+            Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdAccion, Me.uxColumnAccion, Me.uxColumnAno})
             Me.uxgrd.ContextMenuStrip = Me.uxMenuGrid
             Me.uxgrd.GridColor = System.Drawing.Color.LightSkyBlue
             Me.uxgrd.Location = New System.Drawing.Point(3, 85)
@@ -143,21 +142,12 @@ Namespace Global.GeneralFG
             Me.uxColumnIdAccion.ReadOnly = True
             Me.uxColumnIdAccion.Visible = False
             '
-            'uxColumnCodigo
+            'uxColumnAccion
             '
-            Me.uxColumnCodigo.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-            Me.uxColumnCodigo.DataPropertyName = "Codigo"
-            Me.uxColumnCodigo.HeaderText = "Código"
-            Me.uxColumnCodigo.Name = "uxColumnCodigo"
-            Me.uxColumnCodigo.ReadOnly = True
-            Me.uxColumnCodigo.Width = 100
-            '
-            'uxColumnDenominacion
-            '
-            Me.uxColumnDenominacion.DataPropertyName = "Denominacion"
-            Me.uxColumnDenominacion.HeaderText = "Denominación"
-            Me.uxColumnDenominacion.Name = "uxColumnDenominacion"
-            Me.uxColumnDenominacion.ReadOnly = True
+            Me.uxColumnAccion.DataPropertyName = "Codigo_Denom"
+            Me.uxColumnAccion.HeaderText = "Acción"
+            Me.uxColumnAccion.Name = "uxColumnAccion"
+            Me.uxColumnAccion.ReadOnly = True
             '
             'uxColumnAno
             '
@@ -343,8 +333,7 @@ Namespace Global.GeneralFG
         Friend WithEvents uxToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
         Friend WithEvents uxgrd As System.Windows.Forms.DataGridView
         Friend WithEvents uxColumnIdAccion As System.Windows.Forms.DataGridViewTextBoxColumn
-        Friend WithEvents uxColumnCodigo As System.Windows.Forms.DataGridViewTextBoxColumn
-        Friend WithEvents uxColumnDenominacion As System.Windows.Forms.DataGridViewTextBoxColumn
+        Friend WithEvents uxColumnAccion As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents uxColumnAno As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents uxMenuGrid As Recursos.MenuGrid
         Friend WithEvents uxgbxFiltros As System.Windows.Forms.GroupBox

@@ -261,6 +261,7 @@ Namespace Global.GeneralFG
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
             Me.BotonAsignar = Me.uxToolStripButtonAsignar
+            Me.GridModoSeleccion = Me.uxgrd
             Me.BotonBuscar = Me.uxbtnBuscar
             Me.ClientSize = New System.Drawing.Size(520, 460)
             Me.Controls.Add(Me.uxToolStripContainer)

@@ -172,7 +172,7 @@ Namespace Global.GeneralFG
             Me.ProcUpdate = ""
             Me.ShowInTaskbar = False
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-            Me.Tag = "Proyecto16"
+            Me.Tag = "Convocatoria16"
             Me.Text = "Modificar horarios de la convocatoria"
             Me.uxgbx.ResumeLayout(False)
             CType(Me.uxgrdHorarios, System.ComponentModel.ISupportInitialize).EndInit()

@@ -32,7 +32,6 @@ Namespace Global.GeneralFG
             Me.uxToolStripProgressBar = New System.Windows.Forms.ToolStripProgressBar()
             Me.uxgrd = New System.Windows.Forms.DataGridView()
             Me.uxColumnIdPlan = New System.Windows.Forms.DataGridViewTextBoxColumn()
-            Me.uxColumnCodigoPlan = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.uxColumnPlan = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.uxColumnAno = New System.Windows.Forms.DataGridViewTextBoxColumn()
             Me.uxMenuGrid = New Recursos.MenuGrid(Me.components)
@@ -126,7 +125,7 @@ Namespace Global.GeneralFG
             Me.uxgrd.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
             Me.uxgrd.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(120, Byte), Integer), CType(CType(167, Byte), Integer), CType(CType(184, Byte), Integer))
             Me.uxgrd.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-            Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdPlan, Me.uxColumnCodigoPlan, Me.uxColumnPlan, Me.uxColumnAno})
+            Me.uxgrd.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.uxColumnIdPlan, Me.uxColumnPlan, Me.uxColumnAno})
             Me.uxgrd.ContextMenuStrip = Me.uxMenuGrid
             Me.uxgrd.GridColor = System.Drawing.Color.LightSkyBlue
             Me.uxgrd.Location = New System.Drawing.Point(3, 85)
@@ -142,15 +141,6 @@ Namespace Global.GeneralFG
             Me.uxColumnIdPlan.Name = "uxColumnIdPlan"
             Me.uxColumnIdPlan.ReadOnly = True
             Me.uxColumnIdPlan.Visible = False
-            '
-            'uxColumnCodigoPlan
-            '
-            Me.uxColumnCodigoPlan.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-            Me.uxColumnCodigoPlan.DataPropertyName = "CodigoPlan"
-            Me.uxColumnCodigoPlan.HeaderText = "Código"
-            Me.uxColumnCodigoPlan.Name = "uxColumnCodigoPlan"
-            Me.uxColumnCodigoPlan.ReadOnly = True
-            Me.uxColumnCodigoPlan.Width = 100
             '
             'uxColumnPlan
             '
@@ -340,7 +330,6 @@ Namespace Global.GeneralFG
         Friend WithEvents uxToolStripProgressBar As System.Windows.Forms.ToolStripProgressBar
         Friend WithEvents uxgrd As System.Windows.Forms.DataGridView
         Friend WithEvents uxColumnIdPlan As System.Windows.Forms.DataGridViewTextBoxColumn
-        Friend WithEvents uxColumnCodigoPlan As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents uxColumnPlan As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents uxColumnAno As System.Windows.Forms.DataGridViewTextBoxColumn
         Friend WithEvents uxMenuGrid As Recursos.MenuGrid

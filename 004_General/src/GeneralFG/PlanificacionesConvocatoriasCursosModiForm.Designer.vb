@@ -168,7 +168,7 @@ Namespace Global.GeneralFG
             Me.ProcUpdate = "up_fx_pc_Planificaciones_Update"
             Me.ShowInTaskbar = False
             Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-            Me.Tag = "Proyecto16"
+            Me.Tag = "Convocatoria16"
             Me.Text = "Añadir / modificar planificación"
             Me.uxgbx.ResumeLayout(False)
             CType(Me.uxErrorProvider, System.ComponentModel.ISupportInitialize).EndInit()

@@ -12,7 +12,7 @@ Namespace Comun
 
 #Region "Métodos"
 
-            Private Sub GalvaraFormBusqueda_Load(sender As Object, e As EventArgs)
+            Private Sub GalvaraFormBusqueda_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
                 ' This is a depth-first search that returns the first DataGridView found in
                 ' Controls order. A grid assigned before Load is kept.

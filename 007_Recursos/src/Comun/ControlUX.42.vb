@@ -348,7 +348,7 @@ Namespace Comun
 
                 If sFicheroImagen <> String.Empty Then
                     IndicePosicion = sFicheroImagen.LastIndexOf("\")
-                    Me.BackgroundImage = Image.FromFile(sFicheroImagen)
+                    Me.BackgroundImage = Image.FromFile(sFicheroImagen.Replace("\"c, IO.Path.DirectorySeparatorChar))
                     dataSetConfiguracion = Configuracion.Cargar()
                     ' This relies on the RutaFondoPantalla table and its row 0 already existing,
                     ' as CargarImagenFondo guarantees.
