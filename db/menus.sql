@@ -1,10 +1,10 @@
--- The lists the forms of the main menu (005_FS PrincipalForm) fill at load: the filters of plans
--- and actions (BrataFen.FiltroPlanesAcciones: years, plan types, modalities) and of courses
--- (BrataFen.FiltroCursos: course states), with the marks the plans filter starts with; and the
--- reports of a print origin, which Ayuda > Manuales aplicación (General.ManualesAplicacionForm,
--- origin 110) lists and opens; and the course search of Gestión de planes > Consulta de
--- documentación (Documentos.DocumentacionPresencialControlForm) over the courses, actions and plans. Same conventions as schema.sql (parameter @X is p_X);
--- loaded after schema.sql and generalfg.sql, whose PlanesFormativos it reads.
+-- What the forms of the main menu (005_FS PrincipalForm) read: the lists of the plans and actions
+-- filter (BrataFen.FiltroPlanesAcciones: years, plan types, modalities, and the marks it starts
+-- with) and of the courses filter (BrataFen.FiltroCursos: course states); the course search of
+-- Gestión de planes > Consulta de documentación (Documentos.DocumentacionPresencialControlForm);
+-- the reports of a print origin, which Ayuda > Manuales aplicación (General.ManualesAplicacionForm,
+-- origin 110) lists and opens. Same conventions as schema.sql (parameter @X is p_X); loaded after
+-- schema.sql and generalfg.sql, whose plans, actions, academies and courses it reads.
 
 USE forcem2001;
 
