@@ -13,7 +13,7 @@ PACKAGES_DIR=$(dotnet nuget locals global-packages -l | sed -E 's/^global-packag
 RUNNER="$PACKAGES_DIR/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 OUT=$(mktemp)
 set +e
-xvfb-run -a mono "$RUNNER" tests/FS.Tests/bin/Debug/net48/FS.Tests.dll -noshadow -parallel none 2>&1 | tee "$OUT"
+timeout 1500 xvfb-run -a mono "$RUNNER" tests/FS.Tests/bin/Debug/net48/FS.Tests.dll -noshadow -parallel none 2>&1 | tee "$OUT"
 RC=${PIPESTATUS[0]}
 set -e
 LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" "$OUT" | tail -1)
