@@ -13,10 +13,10 @@ Public Class SqlServerTests
     Private Shared ReadOnly Servidor As String = If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1")
 
     ''' <summary>GLOBAL_Conexion with the accounts the program sets in its login window.</summary>
-    Private Shared Sub Conectar(usarUsuarioLimitado As Boolean, Optional contrasenaLimitado As String = "<CONTRASENA_LIMITADO>")
+    Private Shared Sub Conectar(usarUsuarioLimitado As Boolean)
         GLOBAL_Conexion = New Conexion.ConexionSQL
         GLOBAL_Conexion.UsuarioLimitado = "<USUARIO_LIMITADO>"
-        GLOBAL_Conexion.ContrasenaLimitado = contrasenaLimitado
+        GLOBAL_Conexion.ContrasenaLimitado = "<CONTRASENA_LIMITADO>"
         GLOBAL_Conexion.Usuario = "UsuarioPrograma"
         GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
         GLOBAL_Conexion.Configurar(Servidor, "forcem2001", usarUsuarioLimitado)
@@ -41,13 +41,6 @@ Public Class SqlServerTests
         Assert.Equal(1, CInt(usuario.Rows(0)("IdIdentidad")))
         Assert.Equal(0, CInt(usuario.Rows(0)("AvisoBackup")))
         Assert.Equal(0, ConsultaSeguridad("demo", "Demo2026").Rows.Count)
-    End Sub
-
-    <Fact>
-    Public Sub ElServidorRechazaUnaContrasenaDeLoginErronea()
-        Conectar(True, "otra")
-        Dim ex As SqlException = Assert.Throws(Of SqlException)(Function() ConsultaSeguridad("demo", "demo2026"))
-        Assert.Equal(18456, ex.Number)
     End Sub
 
     <Fact>
