@@ -955,9 +955,9 @@ Imports System.Net
         End Get
         Set(ByVal Value As String)
             Me.sNombreArchivo = Value
-            ' Keeps only the part after the last backslash, so "C:\Docs\a.docx" gives "a.docx". A
-            ' name with no backslash is kept whole.
-            Nombre = Mid(sNombreArchivo, InStrRev(sNombreArchivo, "\") + 1)
+            ' Keeps only the part after the last backslash (or slash, as Mono writes paths), so
+            ' "C:\Docs\a.docx" gives "a.docx". A name with neither is kept whole.
+            Nombre = Mid(sNombreArchivo, InStrRev(Replace(sNombreArchivo, "/", "\"), "\") + 1)
         End Set
     End Property
 

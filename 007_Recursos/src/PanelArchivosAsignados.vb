@@ -284,7 +284,7 @@ Public Class PanelArchivosAsignados
         Dim configuracion As DataRow = Datos.SelectRegistro("up_ArchivosTiposPropietariosConfiguracion_Select", "@IdTipoPropietario", IdTipoPropietario)
         If configuracion IsNot Nothing Then
             sRutaDestino = CStr(Datos.IsNullOrNothing(ColumnaOpcional(configuracion, "RutaDestino"), sRutaDestino))
-            iModoGuardado = CInt(Datos.IsNullOrNothing(ColumnaOpcional(configuracion, "ModoGuardado"), iModoGuardado))
+            iModoGuardado = CInt(Datos.IsNullOrNothing(ColumnaOpcional(configuracion, "TipoAlmacenamientoActual"), iModoGuardado))
         End If
         For Each sId As String In ListaIdsPropietarios()
             Dim myControl As New ControlArchivo

@@ -139,7 +139,12 @@ Namespace Comun
             Dim info As New SHFILEINFO
             Dim flags As Integer = SHGFI_ICON Or SHGFI_USEFILEATTRIBUTES Or If(indice = 0, 0, 1)
 
-            SHGetFileInfo(nombreArchivo, FILE_ATTRIBUTE_NORMAL, info, Marshal.SizeOf(info), flags)
+            Try
+                SHGetFileInfo(nombreArchivo, FILE_ATTRIBUTE_NORMAL, info, Marshal.SizeOf(info), flags)
+            Catch ex As DllNotFoundException
+                ' No shell32 (Mono outside Windows): the file is shown without its icon.
+                Return Nothing
+            End Try
             If info.hIcon = IntPtr.Zero Then Return Nothing
 
             Try

@@ -1,0 +1,49 @@
+Imports Xunit
+Imports Recursos
+Imports Recursos.Comun
+Imports Recursos.ModuloArchivos
+
+''' <summary>
+''' The file store (db/archivos.sql) through the framework's GestorArchivos2 and the SqlServer
+''' stand-in.
+''' </summary>
+<Collection("GLOBAL_Conexion")>
+Public Class ArchivosTests
+
+    ''' <summary>
+    ''' A file created for an owner with its bytes in the database is listed among that owner's
+    ''' files and downloads with the same bytes.
+    ''' </summary>
+    <Fact>
+    Public Sub ArchivoCreadoEnBaseDeDatosSeListaPorPropietarioYSeDescarga()
+        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
+        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
+        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
+        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
+        Declaraciones.GLOBAL_IdIdentidad = 1
+        Dim propietario As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "archivos" & propietario)
+        IO.Directory.CreateDirectory(carpeta)
+        Dim contenido As Byte() = Text.Encoding.UTF8.GetBytes("Acta de la reunión " & propietario)
+        IO.File.WriteAllBytes(IO.Path.Combine(carpeta, "acta.txt"), contenido)
+
+        Dim gestor As New GestorArchivos2
+        Dim archivo As New Archivo With {.IdTipoPropietario = 26, .IdPropietario = propietario, .ModoGuardado = TipoModoGuardado.BaseDatos}
+        archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "acta.txt")
+        Dim id As Integer = gestor.CrearArchivo(archivo, Nothing, False)
+
+        Dim parametros As New Datos.GestorParametros
+        parametros.Add("@IdTipoPropietario", 26)
+        parametros.Add("@IdPropietario", propietario)
+        Dim archivos As DataTable = gestor.ObtenerArchivos(parametros)
+        Assert.Equal(1, archivos.Rows.Count)
+        Assert.Equal(id, CInt(archivos.Rows(0)("IdArchivo")))
+        Assert.Equal("acta.txt", archivos.Rows(0)("Documento"))
+        Assert.Equal(contenido.Length, CInt(archivos.Rows(0)("Tamano")))
+
+        gestor.DescargarArchivo(id, IO.Path.Combine(carpeta, "descargado.txt"), Nothing, False, False)
+        Assert.Equal(contenido, IO.File.ReadAllBytes(IO.Path.Combine(carpeta, "descargado.txt")))
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
+End Class
