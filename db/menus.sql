@@ -47,6 +47,36 @@ CREATE TABLE IF NOT EXISTS Informes (
   ImprimirPorDefecto INT NOT NULL DEFAULT 0,
   Informe LONGBLOB NULL
 );
+-- The columns the report printers read and copy back (as procs_general.sql, loaded later, adds them).
+ALTER TABLE Informes
+  ADD COLUMN IF NOT EXISTS IdAplicacion INT NULL,
+  ADD COLUMN IF NOT EXISTS IdClienteAplicacion INT NULL,
+  ADD COLUMN IF NOT EXISTS FechaActualizacion DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS Version INT NOT NULL DEFAULT 1,
+  ADD COLUMN IF NOT EXISTS Personalizado INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS FormularioConfiguracion VARCHAR(500) NULL,
+  ADD COLUMN IF NOT EXISTS PermitePaginacion INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS Comprimido INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS FuncionExterna INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS Ensamblado VARCHAR(500) NULL,
+  ADD COLUMN IF NOT EXISTS Clase VARCHAR(500) NULL,
+  ADD COLUMN IF NOT EXISTS Funcion VARCHAR(500) NULL,
+  ADD COLUMN IF NOT EXISTS EjecucionPosteriorGeneracion TEXT NULL,
+  ADD COLUMN IF NOT EXISTS GeneracionDatosEnvioCorreo TEXT NULL,
+  ADD COLUMN IF NOT EXISTS ReferenciasFuncionExterna TEXT NULL,
+  ADD COLUMN IF NOT EXISTS CodigoFuncionExterna LONGTEXT NULL;
+
+-- The course data the documentation search shows and the applicant's dates form reads and saves
+-- (procs_docs2.sql, loaded later, adds them too).
+ALTER TABLE Cursos
+  ADD COLUMN IF NOT EXISTS EstadoCur INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS IdComercial INT NULL,
+  ADD COLUMN IF NOT EXISTS IdLugar INT NULL,
+  ADD COLUMN IF NOT EXISTS FechaInicio DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS FechaFin DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS FechaJustificado DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS FDocSolicitante DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS NAlbaranDoc VARCHAR(50) NULL;
 
 DELIMITER //
 
@@ -83,8 +113,8 @@ BEGIN
   SELECT IdCursoEstado AS idcursoestado, CursoEstado AS cursoestado FROM EstadosCursos ORDER BY IdCursoEstado;
 END//
 
--- The courses with their action and plan. The lists (@CadenaIds*, @Estado) are comma lists; the
--- filters on data these tables do not hold (dates, delivery notes, centres) are not taken.
+-- The courses with their action, plan, academy, place and dates. The lists (@CadenaIds*, @Estado)
+-- are comma lists; the search's other filters (dates, delivery notes, centres) are not taken.
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionConsulta_Select(
   IN p_IdCurso INT, IN p_CadenaIdsAcciones VARCHAR(8000), IN p_CadenaIdsModalidades VARCHAR(1000),
   IN p_CodigoAccion VARCHAR(50), IN p_DenominacionAccion VARCHAR(300), IN p_CadenaIdsPlanes VARCHAR(8000),
@@ -93,12 +123,16 @@ CREATE OR REPLACE PROCEDURE up_fx_DocumentacionConsulta_Select(
 BEGIN
   SELECT c.IdCurso, a.IdAccion, CAST(p.`IdAño` AS CHAR) AS `nombreaño`, p.CodigoPlan AS codplan, a.Codigo AS codigo,
          c.CodCurso AS codcurso, m.Nombre AS NombreModalidad, a.Denominacion AS denominacion,
-         c.EstadoCur AS estadocur, e.CursoEstado AS nestado
+         c.EstadoCur AS estadocur, e.CursoEstado AS nestado, co.Nombre AS nombrecom,
+         l.Nombre AS NombreLugarImparticion, c.FechaInicio AS fechainicio, c.FechaFin AS fechafin,
+         c.FechaJustificado AS fechajustificado, c.FDocSolicitante AS fdocsolicitante, c.NAlbaranDoc AS nalbarandoc
   FROM Cursos c
   JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion
   JOIN PlanesFormativos p ON p.IdPlan = a.IdPlan
   LEFT JOIN Modalidades m ON m.IdModalidad = a.IdModalidad
   LEFT JOIN EstadosCursos e ON e.IdCursoEstado = c.EstadoCur
+  LEFT JOIN Comerciales co ON co.IdComercial = c.IdComercial
+  LEFT JOIN Lugares l ON l.IdLugar = c.IdLugar
   WHERE (p_IdCurso IS NULL OR c.IdCurso = p_IdCurso)
     AND (p_CadenaIdsAcciones IS NULL OR FIND_IN_SET(a.IdAccion, REPLACE(p_CadenaIdsAcciones, ' ', '')) > 0)
     AND (p_CadenaIdsModalidades IS NULL OR FIND_IN_SET(a.IdModalidad, REPLACE(p_CadenaIdsModalidades, ' ', '')) > 0)
@@ -119,7 +153,10 @@ CREATE OR REPLACE PROCEDURE up_in_Informes_Select_SinBinarios(
   IN p_IdOrigenImpresion INT, IN p_IdSociedad INT, IN p_IdsInformes VARCHAR(8000), IN p_Publicado INT,
   IN p_IdInforme INT, IN p_Predeterminado INT, IN p_IdOrigenImpresionNoFiltro INT)
 BEGIN
-  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto
+  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto,
+         IdAplicacion, IdClienteAplicacion, FechaActualizacion, Version, Personalizado, FormularioConfiguracion,
+         PermitePaginacion, Comprimido, FuncionExterna, Ensamblado, Clase, Funcion, EjecucionPosteriorGeneracion,
+         GeneracionDatosEnvioCorreo, ReferenciasFuncionExterna, CodigoFuncionExterna
   FROM Informes
   WHERE (p_IdOrigenImpresion IS NULL OR IdOrigenImpresion = p_IdOrigenImpresion)
     AND (p_IdsInformes IS NULL OR FIND_IN_SET(IdInforme, REPLACE(p_IdsInformes, ' ', '')) > 0)
@@ -131,7 +168,10 @@ END//
 
 CREATE OR REPLACE PROCEDURE up_in_Informes_Select(IN p_IdInforme INT)
 BEGIN
-  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto, Informe
+  SELECT IdInforme, IdOrigenImpresion, Nombre, Descripcion, Publicado, Predeterminado, ImprimirPorDefecto, Informe,
+         IdAplicacion, IdClienteAplicacion, FechaActualizacion, Version, Personalizado, FormularioConfiguracion,
+         PermitePaginacion, Comprimido, FuncionExterna, Ensamblado, Clase, Funcion, EjecucionPosteriorGeneracion,
+         GeneracionDatosEnvioCorreo, ReferenciasFuncionExterna, CodigoFuncionExterna
   FROM Informes
   WHERE IdInforme = p_IdInforme;
 END//

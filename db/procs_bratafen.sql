@@ -445,11 +445,10 @@ ALTER TABLE Empresas ADD COLUMN IF NOT EXISTS Sector VARCHAR(100) NULL;
 ALTER TABLE Empresas ADD COLUMN IF NOT EXISTS Convenio VARCHAR(100) NULL;
 ALTER TABLE Empresas ADD COLUMN IF NOT EXISTS Actividad VARCHAR(200) NULL;
 
-CREATE TABLE IF NOT EXISTS EmpresasCursos (
+CREATE TABLE IF NOT EXISTS EmpresasCurso (
   IdEmpresaCurso INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  IdEmpresa INT NOT NULL,
   IdCurso INT NOT NULL,
-  UNIQUE (IdEmpresa, IdCurso)
+  IdEmpresa INT NOT NULL
 );
 
 CREATE TABLE IF NOT EXISTS Docentes (
@@ -1098,7 +1097,9 @@ BEGIN
         IdProvincia = v_IdProvinciaEmpresa, Telefono = p_TelefonoEmpresa, Sector = p_SectorEmpresa,
         Convenio = p_ConvenioEmpresa, Actividad = p_ActividadEmpresa
     WHERE IdEmpresa = v_IdEmpresa;
-    INSERT IGNORE INTO EmpresasCursos (IdEmpresa, IdCurso) VALUES (v_IdEmpresa, v_IdCurso);
+    IF NOT EXISTS (SELECT 1 FROM EmpresasCurso WHERE IdCurso = v_IdCurso AND IdEmpresa = v_IdEmpresa) THEN
+      INSERT INTO EmpresasCurso (IdCurso, IdEmpresa) VALUES (v_IdCurso, v_IdEmpresa);
+    END IF;
   END IF;
 
   IF NOT EXISTS (SELECT 1 FROM AlumnosCurso WHERE IdAlumno = v_IdAlumno AND IdCurso = v_IdCurso) THEN

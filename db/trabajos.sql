@@ -48,16 +48,17 @@ CREATE TABLE IF NOT EXISTS TareasTiempos (
   IdIdentidad INT NULL
 );
 
--- Documentation: its states, the documents asked for, and the state of each one for its owner
--- (a course, a student or teacher of a course, or a company of a course).
+-- Documentation: its states, the documents asked for (DocumentacionNecesariaCurso, as in
+-- procs_docs1.sql), and the state of each one for its owner (a course, a student or teacher of a
+-- course, or a company of a course); IdDocumentacion is the IdDocumentacionNecesariaCurso.
 CREATE TABLE IF NOT EXISTS DocumentacionRegistroEstados (
   IdEstado INT NOT NULL PRIMARY KEY,
   NombreCorto VARCHAR(50) NOT NULL
 );
 
-CREATE TABLE IF NOT EXISTS Documentacion (
-  IdDocumentacion INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
-  Descripcion VARCHAR(300) NOT NULL
+CREATE TABLE IF NOT EXISTS DocumentacionNecesariaCurso (
+  IdDocumentacionNecesariaCurso INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  Nombre VARCHAR(300) NULL
 );
 
 CREATE TABLE IF NOT EXISTS DocumentacionRegistro (
@@ -229,10 +230,10 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionRegistro_Select(
   IN p_IdCurso INT, IN p_IdAlumnoCurso INT, IN p_IdDocenteCurso INT, IN p_IdEmpresa INT, IN p_IdDocumentacion INT)
 BEGIN
-  SELECT r.IdDocumentacionRegistro, r.IdDocumentacion, d.Descripcion AS DescripcionDocumentacion, r.IdCurso,
+  SELECT r.IdDocumentacionRegistro, r.IdDocumentacion, d.Nombre AS DescripcionDocumentacion, r.IdCurso,
          r.IdAlumnoCurso, r.IdDocenteCurso, r.IdEmpresa, r.Recibido, r.FechaModificacion
   FROM DocumentacionRegistro r
-  LEFT JOIN Documentacion d ON d.IdDocumentacion = r.IdDocumentacion
+  LEFT JOIN DocumentacionNecesariaCurso d ON d.IdDocumentacionNecesariaCurso = r.IdDocumentacion
   WHERE r.IdDocumentacion = p_IdDocumentacion
     AND r.IdCurso <=> p_IdCurso AND r.IdAlumnoCurso <=> p_IdAlumnoCurso
     AND r.IdDocenteCurso <=> p_IdDocenteCurso AND r.IdEmpresa <=> p_IdEmpresa;

@@ -193,7 +193,7 @@ Public Class TrabajosTests
     <Fact>
     Public Sub MarcarDocumentacionRecibidaLaGuardaPorAlumno()
         Conectar()
-        Dim documentacion As Integer = Insertar("INSERT INTO Documentacion (Descripcion) VALUES ('Copia del DNI')")
+        Dim documentacion As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre) VALUES ('Copia del DNI')")
         Dim alumnos As Integer() = {documentacion * 10 + 1, documentacion * 10 + 2, documentacion * 10 + 3}
         Dim registro = Function(alumno As Integer) Datos.SelectRegistro("up_fx_DocumentacionRegistro_Select", "@IdAlumnoCurso", alumno, "@IdDocumentacion", documentacion)
         Dim pedida As New Datos.GestorParametros
