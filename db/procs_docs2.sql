@@ -457,8 +457,8 @@ END//
 -- The same, with the state the course (@@IdCurso) holds for each.
 CREATE OR REPLACE PROCEDURE up_fx_documentoscursocontrol(IN p_IdCurso INT, IN p_IdTipo INT)
 BEGIN
-  SELECT d.IdDocumentacionNecesariaCurso AS iddocumentacionnecesariacurso, d.Nombre AS nombre, r.Recibido AS recibido,
-         e.NombreCorto AS sRecibido, d.Observaciones AS observaciones, d.TiposPlanes AS tipoplan
+  SELECT p_IdCurso AS IdCurso, d.IdDocumentacionNecesariaCurso AS iddocumentacionnecesariacurso, d.Nombre AS nombre,
+         r.Recibido AS recibido, e.NombreCorto AS sRecibido, d.Observaciones AS observaciones, d.TiposPlanes AS tipoplan
   FROM DocumentacionNecesariaCurso d
   LEFT JOIN DocumentacionRegistro r ON r.IdDocumentacion = d.IdDocumentacionNecesariaCurso AND r.IdCurso = p_IdCurso
         AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL

@@ -386,7 +386,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       If Not e.ColumnIndex = -1 AndAlso Not e.RowIndex = -1 AndAlso IsNumeric(dataGridView.Columns(e.ColumnIndex).Tag) AndAlso CInt(dataGridView.Columns(e.ColumnIndex).Tag) <> 0 AndAlso Not GLOBAL_IdTipoUsuario = 3 Then
         ' Empty cells cannot be edited.
         If Not IsNullOrNothingOrEmpty(dataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+          bEditandoDocumentacion = True
           dataGridView.BeginEdit(True)
+          bEditandoDocumentacion = False
 
           ' With no editing control the edit is closed at once and nothing is recorded. A
           ' non-combo editing control fails the cast, and the exception is logged.
@@ -433,6 +435,16 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
   End Sub
 
+  Private bEditandoDocumentacion As Boolean
+
+  ''' <summary>
+  ''' Under Mono a click on the current cell starts an edit whatever EditMode says, and the
+  ''' double-click then never reaches EditarDocumentacion: only its own edits go on.
+  ''' </summary>
+  Private Sub uxgrd_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles uxgrdCurso.CellBeginEdit, uxgrdAlumnos.CellBeginEdit, uxgrdDocentes.CellBeginEdit, uxgrdEmpresas.CellBeginEdit
+    If Not bEditandoDocumentacion Then e.Cancel = True
+  End Sub
+
   Private Sub uxgrdCurso_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles uxgrdCurso.CellEndEdit
     Me.PintarCeldaDocumentacion(Me.uxgrdCurso.Rows(e.RowIndex).Cells(e.ColumnIndex))
 
@@ -458,6 +470,14 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     Dim oColor As Color
 
     Try
+      ' Under Mono a combo cell keeps the shown state name after an edit: put back its value.
+      Dim comboCelda As DataGridViewComboBoxCell = TryCast(celda, DataGridViewComboBoxCell)
+      If comboCelda IsNot Nothing AndAlso TypeOf comboCelda.DataSource Is DataTable Then
+        For Each fila As DataRow In DirectCast(comboCelda.DataSource, DataTable).Rows
+          If fila(comboCelda.DisplayMember).Equals(celda.Value) Then celda.Value = fila(comboCelda.ValueMember) : Exit For
+        Next
+      End If
+
       ' A null cell maps to -1, which matches no case. So do values outside 0 to 5. In both cases
       ' the cell keeps its current colour.
       Select Case CInt(IsNullOrNothing(celda.Value, -1))

@@ -30,10 +30,11 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             myDataTableEmpresas = Recursos.Comun.Datos.Select("up_fx_EmpresasConvocatorias_Select_Corto", myParams)
 
             ' Existing rows take the DefaultValue when the column is added, so every row shows the
-            ' folder image.
+            ' folder image (a blank one when the resource is missing: Mono's image cell throws on
+            ' DBNull).
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaRoja16"), System.Drawing.Image)
+            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaRoja16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
             myDataTableEmpresas.Columns.Add(myColumna)
 
             CargaGrid(myDataTableEmpresas, uxgrdEmpresas)
@@ -73,7 +74,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaVerde16"), System.Drawing.Image)
+            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaVerde16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
             myDataTableDocentes.Columns.Add(myColumna)
 
             CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.Nuevo)
@@ -114,7 +115,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), System.Drawing.Image)
+            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
             myDataTableAlumnos.Columns.Add(myColumna)
 
             CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.Nuevo)
@@ -159,7 +160,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaVioleta16"), System.Drawing.Image)
+            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaVioleta16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
             myDataTableCurso.Columns.Add(myColumna)
 
             ' The stored date is copied into the picker only before the form has finished loading,

@@ -6,13 +6,35 @@ Namespace My.Resources
 
         Private resourceCulture As Global.System.Globalization.CultureInfo
 
+        ''' <summary>
+        ''' The program's images are not in this repository: an image that the code looks up and the
+        ''' resource file does not hold comes back as a blank placeholder.
+        ''' </summary>
+        Private Class ImagenesResourceManager
+            Inherits Global.System.Resources.ResourceManager
+
+            Public Sub New(ByVal nombre As String, ByVal ensamblado As Global.System.Reflection.Assembly)
+                MyBase.New(nombre, ensamblado)
+            End Sub
+
+            Public Overrides Function GetObject(ByVal name As String) As Object
+                Return GetObject(name, Nothing)
+            End Function
+
+            Public Overrides Function GetObject(ByVal name As String, ByVal culture As Global.System.Globalization.CultureInfo) As Object
+                Dim obj As Object = MyBase.GetObject(name, culture)
+                If obj Is Nothing Then obj = New Global.System.Drawing.Bitmap(16, 16)
+                Return obj
+            End Function
+        End Class
+
         '''<summary>
         '''  Devuelve la instancia de ResourceManager almacenada en caché utilizada por esta clase.
         '''</summary>
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("Recursos.Resources", GetType(Resources).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New ImagenesResourceManager("Recursos.Resources", GetType(Resources).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
