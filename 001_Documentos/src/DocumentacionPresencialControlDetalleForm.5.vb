@@ -30,11 +30,10 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             myDataTableEmpresas = Recursos.Comun.Datos.Select("up_fx_EmpresasConvocatorias_Select_Corto", myParams)
 
             ' Existing rows take the DefaultValue when the column is added, so every row shows the
-            ' folder image (a blank one when the resource is missing: Mono's image cell throws on
-            ' DBNull).
+            ' folder image.
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaRoja16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
+            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaRoja16"), System.Drawing.Image)
             myDataTableEmpresas.Columns.Add(myColumna)
 
             CargaGrid(myDataTableEmpresas, uxgrdEmpresas)
@@ -74,7 +73,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaVerde16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
+            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaVerde16"), System.Drawing.Image)
             myDataTableDocentes.Columns.Add(myColumna)
 
             CargaGrid(myDataTableDocentes, uxgrdDocentes, True, MetodoFormato.Nuevo)
@@ -115,7 +114,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
+            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), System.Drawing.Image)
             myDataTableAlumnos.Columns.Add(myColumna)
 
             CargaGrid(myDataTableAlumnos, uxgrdAlumnos, True, MetodoFormato.Nuevo)
@@ -160,7 +159,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             myColumna = New DataColumn("VerDocumentacion")
             myColumna.DataType = Type.GetType("System.Object")
-            myColumna.DefaultValue = If(CType(GLOBAL_ResourceManager.GetObject("CarpetaVioleta16"), System.Drawing.Image), New System.Drawing.Bitmap(16, 16))
+            myColumna.DefaultValue = CType(GLOBAL_ResourceManager.GetObject("CarpetaVioleta16"), System.Drawing.Image)
             myDataTableCurso.Columns.Add(myColumna)
 
             ' The stored date is copied into the picker only before the form has finished loading,

@@ -283,12 +283,9 @@ Partial Public Class ControlUX
             'Quita las imágenes del formulario
             If Not String.IsNullOrEmpty(CStr(frm.Tag)) Then
                 Dim Imagen As System.Drawing.Bitmap = CType(GLOBAL_ResourceManager.GetObject(CStr(IsNullOrNothing(frm.Tag, String.Empty))), System.Drawing.Bitmap)
-                ' Without that resource the form keeps its icon, as the buttons below keep their image.
-                If Imagen IsNot Nothing Then
-                    Dim h As IntPtr = Imagen.GetHicon()
-                    Dim icono As Icon = Icon.FromHandle(h)
-                    frm.Icon = icono
-                End If
+                Dim h As IntPtr = Imagen.GetHicon()
+                Dim icono As Icon = Icon.FromHandle(h)
+                frm.Icon = icono
             End If
         End If
 
