@@ -453,7 +453,7 @@ Namespace Comun
             Private myMenuStrip As MenuStrip
             Private myContextMenuStrip As ContextMenuStrip
 
-            Private myColeccionIds As ColeccionIds
+            Private myColeccionIds As New ColeccionIds
 
 #End Region
 
