@@ -1,9 +1,10 @@
 ' Stands in for Microsoft Word, which can't be had here: CreateObject("Word.Application") and
 ' ("Word.Document") make these classes (Mono's CreateObject finds them by ProgId in the program's
-' folder). Only the members the program calls, late-bound as it calls them. A .docx template is
-' edited for real (DocumentFormat.OpenXml): find and replace, table cells and rows, pictures. A
-' template that can't be read here (a binary .doc) becomes a plain text document holding the text the
-' program put into it. Save and Quit(True) write over the opened file; a document shown to the
+' folder). Only the members the program calls, late-bound as it calls them. A .docx template, or a
+' new document (Documents.Add), is edited for real (DocumentFormat.OpenXml): find and replace,
+' table cells and rows, pictures, text typed at its end and page breaks. A template that can't be
+' read here (a binary .doc) becomes a plain text document holding the text the program put into
+' it. Save and Quit(True) write over the opened file; a document shown to the
 ' user (Visible = True) is written to Application.CarpetaMostrados (<temp>/Office/Word);
 ' ExportAsFixedFormat writes a PDF of the text (iTextSharp); printing does nothing.
 Imports System.IO
@@ -74,6 +75,15 @@ Namespace StandIn.Word
             myApp.ActiveDocument = documento
             Return documento
         End Function
+
+        ''' <summary>A new empty document, named Documento1, Documento2...</summary>
+        Public Function Add(Optional ByVal Template As Object = Nothing) As Document
+            Dim documento As New Document()
+            documento.Nuevo(myApp, "Documento" & (Lista.Count + 1))
+            Lista.Add(documento)
+            myApp.ActiveDocument = documento
+            Return documento
+        End Function
     End Class
 
     ''' <summary>Find and replace over the active document (Execute(Replace:=2) replaces every match).</summary>
@@ -88,6 +98,24 @@ Namespace StandIn.Word
         Public ReadOnly Property Find As Find
 
         Public Sub [GoTo](Optional ByVal What As Object = Nothing, Optional ByVal Which As Object = Nothing, Optional ByVal Count As Object = Nothing)
+        End Sub
+
+        ''' <summary>Writes the text at the end of the active document; each vbCr or vbLf starts a new paragraph.</summary>
+        Public Sub TypeText(ByVal Text As String)
+            Dim cuerpo As W.Body = myApp.ActiveDocument.Cuerpo
+            Dim lineas As String() = Text.Replace(vbCrLf, vbCr).Replace(vbLf, vbCr).Split(CChar(vbCr))
+            Dim parrafo As W.Paragraph = cuerpo.Elements(Of W.Paragraph)().LastOrDefault()
+            If parrafo Is Nothing Then parrafo = cuerpo.AppendChild(New W.Paragraph())
+            For i As Integer = 0 To lineas.Length - 1
+                If i > 0 Then parrafo = cuerpo.AppendChild(New W.Paragraph())
+                parrafo.AppendChild(New W.Run(New W.Text(lineas(i)) With {.Space = SpaceProcessingModeValues.Preserve}))
+            Next
+        End Sub
+
+        ''' <summary>Type 7 (wdPageBreak) and every other type alike: what follows starts on a new page.</summary>
+        Public Sub InsertBreak(Optional ByVal Type As Object = Nothing)
+            myApp.ActiveDocument.Cuerpo.AppendChild(New W.Paragraph(New W.Run(New W.Break() With {.Type = W.BreakValues.Page})))
+            myApp.ActiveDocument.Cuerpo.AppendChild(New W.Paragraph())
         End Sub
     End Class
 
@@ -133,6 +161,14 @@ Namespace StandIn.Word
                 myMemoria.Write(bytes, 0, bytes.Length)
                 Paquete = WordprocessingDocument.Open(myMemoria, True)
             End If
+        End Sub
+
+        Friend Sub Nuevo(ByVal app As Application, ByVal nombre As String)
+            myApp = app
+            myRuta = nombre
+            myMemoria = New MemoryStream()
+            Paquete = WordprocessingDocument.Create(myMemoria, WordprocessingDocumentType.Document)
+            Paquete.AddMainDocumentPart().Document = New W.Document(New W.Body())
         End Sub
 
         ''' <summary>A .docx (or a .doc saved as one) is a zip package: it starts with "PK".</summary>
