@@ -1,7 +1,11 @@
 ' Stands in for Crystal Reports (CrystalDecisions.CrystalReports.Engine, .Shared, .ReportSource,
 ' .Windows.Forms), which can't be had here. A plain renderer: a report keeps its path, logon,
-' selection formula, parameters and data source; ExportToDisk writes a real PDF listing them and
-' the rows of the data source (iTextSharp); printing and viewing show nothing.
+' selection formula, parameters and data source, and its content is its title (parameter
+' "titulo", else its name), its other parameters and the rows of the data source's first table.
+' A column named like a parameter is headed by that parameter's value, and then only such
+' columns are shown, sorted in their order (the grouping of the program's dynamic reports).
+' The viewer shows that content, and its Exportar button, like ExportToDisk, writes it to a real
+' PDF (iTextSharp); printing does nothing.
 Imports System.ComponentModel
 Imports System.IO
 
@@ -241,39 +245,88 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Sub
 
         Public Sub ExportToDisk(ByVal formatType As CrystalDecisions.Shared.ExportFormatType, ByVal fileName As String)
-            Dim titulo As String = If(String.IsNullOrEmpty(Me.FileName), Me.GetType().Name, Path.GetFileName(Me.FileName))
-            Dim lineas As New List(Of String)
-            If RecordSelectionFormula <> String.Empty Then lineas.Add("Selección: " & RecordSelectionFormula)
-            For Each parametro As CrystalDecisions.Shared.ParameterField In myParametros
-                Dim valor As Object = Nothing
-                If parametro.CurrentValues.Count > 0 Then valor = CType(parametro.CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value
-                lineas.Add(parametro.Name & ": " & Convert.ToString(valor))
-            Next
-            Dim tabla As DataTable = Nothing
-            If TypeOf myDatos Is DataSet AndAlso CType(myDatos, DataSet).Tables.Count > 0 Then tabla = CType(myDatos, DataSet).Tables(0)
-            If TypeOf myDatos Is DataTable Then tabla = CType(myDatos, DataTable)
-            If tabla IsNot Nothing Then
-                For Each fila As DataRow In tabla.Rows
-                    lineas.Add(String.Join(" | ", Array.ConvertAll(fila.ItemArray, Function(v) Convert.ToString(v))))
-                Next
-            End If
-            EscribirPdf(fileName, titulo, lineas)
-        End Sub
-
-        Friend Shared Sub EscribirPdf(ByVal ruta As String, ByVal titulo As String, ByVal lineas As IEnumerable(Of String))
-            Dim carpeta As String = Path.GetDirectoryName(ruta)
+            Dim carpeta As String = Path.GetDirectoryName(fileName)
             If carpeta <> String.Empty Then Directory.CreateDirectory(carpeta)
-            Using fs As New FileStream(ruta, FileMode.Create)
+            Dim encabezados = Columnas()
+            Using fs As New FileStream(fileName, FileMode.Create)
                 Dim documento As New iTextSharp.text.Document()
                 iTextSharp.text.pdf.PdfWriter.GetInstance(documento, fs)
                 documento.Open()
-                documento.Add(New iTextSharp.text.Paragraph(titulo, iTextSharp.text.FontFactory.GetFont(iTextSharp.text.FontFactory.HELVETICA_BOLD, 14)))
-                For Each linea As String In lineas
+                documento.Add(New iTextSharp.text.Paragraph(Titulo(), iTextSharp.text.FontFactory.GetFont(iTextSharp.text.FontFactory.HELVETICA_BOLD, 14)))
+                For Each linea As String In Lineas()
                     documento.Add(New iTextSharp.text.Paragraph(linea))
                 Next
+                If encabezados.Count > 0 Then
+                    Dim cuadro As New iTextSharp.text.pdf.PdfPTable(encabezados.Count) With {.WidthPercentage = 100, .HeaderRows = 1, .SpacingBefore = 8}
+                    For Each columna In encabezados
+                        cuadro.AddCell(New iTextSharp.text.Phrase(columna.Value, iTextSharp.text.FontFactory.GetFont(iTextSharp.text.FontFactory.HELVETICA_BOLD, 10)))
+                    Next
+                    For Each fila As String() In Filas(encabezados)
+                        For Each valor As String In fila
+                            cuadro.AddCell(New iTextSharp.text.Phrase(valor, iTextSharp.text.FontFactory.GetFont(iTextSharp.text.FontFactory.HELVETICA, 10)))
+                        Next
+                    Next
+                    documento.Add(cuadro)
+                End If
                 documento.Close()
             End Using
         End Sub
+
+        Private Function Valor(ByVal parametro As CrystalDecisions.Shared.ParameterField) As String
+            If parametro.CurrentValues.Count = 0 Then Return String.Empty
+            Return Convert.ToString(CType(parametro.CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value)
+        End Function
+
+        Private Function Tabla() As DataTable
+            If TypeOf myDatos Is DataSet AndAlso CType(myDatos, DataSet).Tables.Count > 0 Then Return CType(myDatos, DataSet).Tables(0)
+            Return TryCast(myDatos, DataTable)
+        End Function
+
+        Friend Function Titulo() As String
+            If myParametros("titulo") IsNot Nothing AndAlso Valor(myParametros("titulo")) <> String.Empty Then Return Valor(myParametros("titulo"))
+            Return If(String.IsNullOrEmpty(Me.FileName), Me.GetType().Name, Path.GetFileName(Me.FileName))
+        End Function
+
+        ''' <summary>The selection formula and the parameters that head no column.</summary>
+        Friend Function Lineas() As List(Of String)
+            Dim lista As New List(Of String)
+            If RecordSelectionFormula <> String.Empty Then lista.Add("Selección: " & RecordSelectionFormula)
+            Dim datos As DataTable = Tabla()
+            For Each parametro As CrystalDecisions.Shared.ParameterField In myParametros
+                If parametro.Name.ToLower() = "titulo" OrElse (datos IsNot Nothing AndAlso datos.Columns.Contains(parametro.Name)) Then Continue For
+                lista.Add(parametro.Name & ": " & Valor(parametro))
+            Next
+            Return lista
+        End Function
+
+        ''' <summary>The columns shown (name and heading): those named like a parameter, else all.</summary>
+        Friend Function Columnas() As List(Of KeyValuePair(Of String, String))
+            Dim lista As New List(Of KeyValuePair(Of String, String))
+            Dim datos As DataTable = Tabla()
+            If datos Is Nothing Then Return lista
+            For Each columna As DataColumn In datos.Columns
+                If myParametros(columna.ColumnName) IsNot Nothing Then lista.Add(New KeyValuePair(Of String, String)(columna.ColumnName, Valor(myParametros(columna.ColumnName))))
+            Next
+            If lista.Count = 0 Then
+                For Each columna As DataColumn In datos.Columns
+                    lista.Add(New KeyValuePair(Of String, String)(columna.ColumnName, columna.ColumnName))
+                Next
+            End If
+            Return lista
+        End Function
+
+        ''' <summary>The values of the rows in those columns; rows headed by parameters are sorted by them.</summary>
+        Friend Function Filas(ByVal columnas As List(Of KeyValuePair(Of String, String))) As List(Of String())
+            Dim lista As New List(Of String())
+            Dim datos As DataTable = Tabla()
+            If datos Is Nothing OrElse columnas.Count = 0 Then Return lista
+            Dim vista As New DataView(datos)
+            If myParametros(columnas(0).Key) IsNot Nothing Then vista.Sort = String.Join(", ", columnas.Select(Function(c) "[" & c.Key & "]"))
+            For Each fila As DataRowView In vista
+                lista.Add(columnas.Select(Function(c) Convert.ToString(fila(c.Key))).ToArray())
+            Next
+            Return lista
+        End Function
     End Class
 
     ''' <summary>Base of the reports compiled into the program; the report is named by its resource.</summary>
@@ -293,12 +346,77 @@ End Namespace
 
 Namespace CrystalDecisions.Windows.Forms
 
-    ''' <summary>A viewer with nothing to render: an empty panel that keeps its report.</summary>
+    ''' <summary>
+    ''' Shows the report's content: its title, its other parameters and a list of its rows; the
+    ''' parameters given to the viewer are set on the report first. Exportar saves it as a PDF.
+    ''' </summary>
     Public Class CrystalReportViewer
         Inherits System.Windows.Forms.UserControl
 
+        Private myReportSource As Object
+        Private myParametros As CrystalDecisions.Shared.ParameterFields
+        Private ReadOnly uxlblTitulo As New System.Windows.Forms.Label With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28, .Font = New System.Drawing.Font(System.Drawing.SystemFonts.DefaultFont.FontFamily, 12, System.Drawing.FontStyle.Bold)}
+        Private ReadOnly uxlblParametros As New System.Windows.Forms.Label With {.Dock = System.Windows.Forms.DockStyle.Top, .AutoSize = True}
+        Private ReadOnly uxlvwFilas As New System.Windows.Forms.ListView With {.Dock = System.Windows.Forms.DockStyle.Fill, .View = System.Windows.Forms.View.Details, .FullRowSelect = True, .GridLines = True}
+
+        Public Sub New()
+            Dim barra As New System.Windows.Forms.ToolStrip With {.Dock = System.Windows.Forms.DockStyle.Top}
+            barra.Items.Add("Exportar", Nothing, AddressOf Exportar)
+            Controls.Add(uxlvwFilas)
+            Controls.Add(uxlblParametros)
+            Controls.Add(uxlblTitulo)
+            Controls.Add(barra)
+        End Sub
+
         Public Property ReportSource As Object
+            Get
+                Return myReportSource
+            End Get
+            Set(ByVal value As Object)
+                myReportSource = value
+                Mostrar()
+            End Set
+        End Property
+
         Public Property ParameterFieldInfo As CrystalDecisions.Shared.ParameterFields
+            Get
+                Return myParametros
+            End Get
+            Set(ByVal value As CrystalDecisions.Shared.ParameterFields)
+                myParametros = value
+                Mostrar()
+            End Set
+        End Property
+
+        Private Sub Mostrar()
+            Dim informe = TryCast(myReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            uxlvwFilas.Clear()
+            If informe Is Nothing Then Exit Sub
+            If myParametros IsNot Nothing Then
+                For Each parametro As CrystalDecisions.Shared.ParameterField In myParametros
+                    If parametro.CurrentValues.Count > 0 Then informe.SetParameterValue(parametro.Name, CType(parametro.CurrentValues(0), CrystalDecisions.Shared.ParameterDiscreteValue).Value)
+                Next
+            End If
+            uxlblTitulo.Text = informe.Titulo()
+            uxlblParametros.Text = String.Join(vbCrLf, informe.Lineas())
+            Dim columnas = informe.Columnas()
+            For Each columna In columnas
+                uxlvwFilas.Columns.Add(columna.Value, 150)
+            Next
+            For Each fila As String() In informe.Filas(columnas)
+                uxlvwFilas.Items.Add(New System.Windows.Forms.ListViewItem(fila))
+            Next
+        End Sub
+
+        Private Sub Exportar(ByVal sender As Object, ByVal e As EventArgs)
+            Dim informe = TryCast(myReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            If informe Is Nothing Then Exit Sub
+            Using dialogo As New System.Windows.Forms.SaveFileDialog With {.Title = "Exportar informe", .Filter = "Adobe Acrobat (*.pdf)|*.pdf", .FileName = informe.Titulo() & ".pdf"}
+                If dialogo.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    informe.ExportToDisk(CrystalDecisions.Shared.ExportFormatType.PortableDocFormat, dialogo.FileName)
+                End If
+            End Using
+        End Sub
         Public Property ActiveViewIndex As Integer
         Public Property DisplayGroupTree As Boolean
         Public Property SelectionFormula As String = String.Empty
