@@ -71,10 +71,14 @@ Partial Public Class BarraVentanasAbiertas
     ''' </summary>
     Public Sub QuitarBoton(ByVal formulario As Form)
         Try
-            If myDictionaryVentanasAbiertas.ContainsKey(formulario.Handle) Then
+            ' Under Mono a closing form's handle is destroyed before FormClosed: the handle that
+            ' HandleDestruido kept for it stands in then.
+            Dim idHandleFormulario As Integer = iHandleAntiguo
+            If formulario.IsHandleCreated Then idHandleFormulario = formulario.Handle Else iHandleAntiguo = 0
+            If myDictionaryVentanasAbiertas.ContainsKey(idHandleFormulario) Then
                 Dim myToolStripButtonABorrar As ToolStripButton = Nothing
-                Dim ventanaId As Integer = myDictionaryVentanasAbiertas.Item(formulario.Handle)
-                myDictionaryVentanasAbiertas.Remove(formulario.Handle)
+                Dim ventanaId As Integer = myDictionaryVentanasAbiertas.Item(idHandleFormulario)
+                myDictionaryVentanasAbiertas.Remove(idHandleFormulario)
 
 
                 For i As Integer = 0 To Items.Count - 1 Step 1

@@ -697,6 +697,9 @@ Namespace Comun
 
                     bModificacionDetectada = bPosibleEliminacion
 
+                    ' FinalizarGuardado may have closed the form: its title is left alone then.
+                    If IsDisposed Then Exit Sub
+
                     ' The title is captured only once, on the first save. Each save then restores
                     ' it before CambiarDescripcion, so the replacements below never stack up.
                     If Len(sDescripcionInicial) = 0 Then
