@@ -482,11 +482,11 @@ Partial Public Class ControlUX
 
 #Region "Métodos protegidos"
         Private Sub InicializaCadenaFiltro(ByRef cadena)
-            ControlUX.InicializaCadenaFiltro(CStr(cadena))
+            ControlUX.InicializaCadenaFiltro(cadena)
         End Sub
 
         Private Sub FinalizaCadenaFiltro(ByRef cadena)
-            ControlUX.FinalizaCadenaFiltro(CStr(cadena))
+            ControlUX.FinalizaCadenaFiltro(cadena)
         End Sub
 
         Protected Overridable Sub myDataGridView_DoubleClick_Nuevo(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles myDataGridView.MouseDoubleClick
