@@ -224,8 +224,8 @@ Namespace Comun
 
                     AddHandler myModiForm.FormClosed, AddressOf ModiForm_FormClosed
 
-                    ' An id of 0 opens the form for a new record.
-                    myModiForm.Id = 0
+                    ' The form keeps the Id that CogeFormularioAccion gave it: 0 opens it for a new
+                    ' record, another id names the record that the new one belongs to.
 
                     'Uso de archivos adjuntos
                     myModiForm.InformacionArchivos = InformacionArchivos
@@ -301,7 +301,7 @@ Namespace Comun
 
                     myModiForm.InformacionArchivos = InformacionArchivos
 
-                    myModiForm.Id = CInt(row(NombreIdRegistro))
+                    If myModiForm.Id = 0 Then myModiForm.Id = CInt(row(NombreIdRegistro))
 
                     myModiForm.ModoVer = True
 
@@ -418,7 +418,7 @@ Namespace Comun
                     End If
                     myModiForm.InformacionObservaciones = InformacionObservaciones
 
-                    myModiForm.Id = CInt(row(NombreIdRegistro))
+                    If myModiForm.Id = 0 Then myModiForm.Id = CInt(row(NombreIdRegistro))
 
                     ColeccionIds.Add(myModiForm.Id)
 
