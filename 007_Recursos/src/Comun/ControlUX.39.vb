@@ -305,7 +305,7 @@ Partial Public Class ControlUX
                 idx = sNombreArchivo.LastIndexOf("\")
 
                 ' Image.FromFile keeps the file locked while the image is in use.
-                Me.myPictureBoxFondo.Image = Image.FromFile(sNombreArchivo)
+                Me.myPictureBoxFondo.Image = Image.FromFile(sNombreArchivo.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
                 Dim nDS As DataSet
 
