@@ -350,7 +350,7 @@ BEGIN
   SET p_IdError = LAST_INSERT_ID();
 END//
 
--- The error log screen: filter by text and date range, or one error by its id.
+-- The error log screen: filter by text and date range (its end day counts whole), or one error by its id.
 CREATE OR REPLACE PROCEDURE up_ControlErrores_Select(
   IN p_DescError TEXT, IN p_FechaHoraDesde DATETIME, IN p_FechaHoraHasta DATETIME, IN p_IdError INT)
 BEGIN
@@ -360,7 +360,7 @@ BEGIN
   WHERE (p_IdError IS NULL OR ce.IdError = p_IdError)
     AND (p_DescError IS NULL OR ce.DescError LIKE CONCAT('%', p_DescError, '%'))
     AND (p_FechaHoraDesde IS NULL OR ce.FechaHora >= p_FechaHoraDesde)
-    AND (p_FechaHoraHasta IS NULL OR ce.FechaHora <= p_FechaHoraHasta)
+    AND (p_FechaHoraHasta IS NULL OR ce.FechaHora < DATE(p_FechaHoraHasta) + INTERVAL 1 DAY)
   ORDER BY ce.IdError DESC;
 END//
 
