@@ -38,6 +38,20 @@ Public Class EditorSeguridadForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The checkbox column shows and toggles only Boolean values under Mono (it ignores TrueValue
+    ''' and FalseValue), so Valor goes to the grid as one; Guardar sends it as 1 or 0.
+    ''' </summary>
+    Public Overrides Sub DespuesCargarDatos()
+        Dim dt As DataTable = myDataTable.Clone()
+        dt.Columns("Valor").DataType = GetType(Boolean)
+        For Each fila As DataRow In myDataTable.Rows
+            dt.ImportRow(fila)
+        Next
+        myDataTable = dt
+        uxgrd.DataSource = dt
+    End Sub
+
     Private Sub Guardar(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
 
