@@ -1,0 +1,225 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports Xunit
+Imports Recursos
+Imports Recursos.Comun
+Imports Recursos.Comun.ControlUX
+Imports ZalviVio
+
+''' <summary>
+''' The search screens as the user drives them (GalvaraFormBusqueda20): Modificar opens the chosen
+''' record and keeps its id among the open ones until the edit form closes, the filter summary
+''' of the status bar describes only the last search, and Nuevo on the time entries of a task opens
+''' a new entry of that task. Each test adds the rows it needs (db/trabajos.sql).
+''' </summary>
+<Collection("GLOBAL_Conexion")>
+Public Class BusquedaTests
+
+    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Sub Conectar()
+        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
+        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
+        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
+        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
+        Declaraciones.GLOBAL_IdIdentidad = 1
+        Declaraciones.GLOBAL_IdUsuario = 1
+        Declaraciones.GLOBAL_IdTipoUsuario = 1
+    End Sub
+
+    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
+        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto & "; SELECT LAST_INSERT_ID()", conexion)
+            For i As Integer = 0 To valores.Length - 1
+                comando.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            conexion.Open()
+            Return Convert.ToInt32(comando.ExecuteScalar())
+        End Using
+    End Function
+
+    ''' <summary>A task of a new project, created and assigned to a new person, with a task type.</summary>
+    Private Shared Function NuevaTarea(descripcion As String) As Integer
+        Dim proyecto As Integer = Insertar("INSERT INTO Proyectos (Codigo, Nombre, IdSolicitante) VALUES (@p0, 'Proyecto de búsquedas', @p1)", "B" & Guid.NewGuid().ToString("N").Substring(0, 8), New Random().Next(100000, Integer.MaxValue))
+        Dim persona As Integer = Insertar("INSERT INTO ClientesPersonal (IdSolicitante, Nombre, Apellidos) SELECT IdSolicitante, 'Persona', 'Búsquedas' FROM Proyectos WHERE IdProyecto = @p0", proyecto)
+        Dim tipo As Integer = Insertar("INSERT INTO TareasTipos (Nombre) VALUES ('Tipo de búsquedas')")
+        Return Insertar("INSERT INTO Tareas (IdProyecto, IdTareaTipo, IdCreadaClientePersonal, IdAsignadaClientePersonal, Descripcion, Fecha) VALUES (@p0, @p1, @p2, @p2, @p3, @p4)",
+                        proyecto, tipo, persona, descripcion, Date.Today)
+    End Function
+
+    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
+        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
+    End Function
+
+    ''' <summary>Lets the query thread of the search form finish.</summary>
+    Private Shared Sub Esperar(formulario As GalvaraFormBusqueda20)
+        Dim hilo = CType(GetType(GalvaraFormBusqueda20).GetProperty("myThreadConsulta", Privado).GetValue(formulario, Nothing), Threads.ThreadConsulta)
+        Dim trabajador = CType(GetType(Threads.ThreadConsulta).GetField("_myBackgroundWorker", Privado).GetValue(hilo), ComponentModel.BackgroundWorker)
+        Dim limite As Date = Date.Now.AddSeconds(30)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop Until (Not trabajador.IsBusy AndAlso hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado) OrElse Date.Now > limite
+    End Sub
+
+    ''' <summary>Makes the grid row whose column has that value the current one.</summary>
+    Private Shared Sub Elegir(grid As DataGridView, columna As String, valor As Integer)
+        For Each fila As DataGridViewRow In grid.Rows
+            Dim registro = TryCast(fila.DataBoundItem, DataRowView)
+            If registro IsNot Nothing AndAlso CInt(registro(columna)) = valor Then
+                grid.CurrentCell = fila.Cells.Cast(Of DataGridViewCell)().First(Function(celda) celda.Visible)
+                Exit Sub
+            End If
+        Next
+        Throw New Xunit.Sdk.XunitException(columna & " " & valor & " is not in the grid")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the job and closes each message box it opens (the program reports its errors in message
+    ''' boxes); returns their texts, so that a test fails on an error instead of waiting for a click.
+    ''' </summary>
+    Private Shared Function CerrandoMensajes(trabajo As Action) As List(Of String)
+        Dim mensajes As New List(Of String)
+        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If abierto.GetType().Name.Contains("MessageBox") Then
+                                               Dim texto = abierto.GetType().GetField("msgbox_text", Privado)
+                                               mensajes.Add(abierto.Text & ": " & CStr(If(texto Is Nothing, "", texto.GetValue(abierto))))
+                                               abierto.Close()
+                                           End If
+                                       Next
+                                   End Sub
+            reloj.Start()
+            trabajo()
+        End Using
+        Return mensajes
+    End Function
+
+    Private Shared Function Abierto(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>
+    ''' Modificar on the task search opens the selected task; while it is open its id counts as in
+    ''' use, and saving it updates the grid, closes the edit form and frees the id.
+    ''' </summary>
+    <Fact>
+    Public Sub ModificarUnaTareaLaMarcaEnUsoHastaQueSeCierra()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim tarea As Integer = NuevaTarea("Búsqueda " & marca)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New TareasForm
+                    formulario.Show()
+                    formulario.Busqueda()
+                    Esperar(formulario)
+                    Dim grid = Miembro(Of DataGridView)(formulario, "uxgrd")
+                    Elegir(grid, "IdTarea", tarea)
+                    Dim fila As DataRow = CType(grid.CurrentRow.DataBoundItem, DataRowView).Row
+
+                    formulario.Modificar(Nothing, EventArgs.Empty)
+                    Dim edicion = Abierto(Of TareasModiForm)()
+                    Assert.Equal(tarea, edicion.Id)
+                    Assert.True(formulario.AvisoEnUso(fila))
+
+                    edicion.PreguntarAlGuardar = False
+                    Miembro(Of LabelText)(edicion, "uxtxtDescripcion").Valor = "Búsqueda " & marca & " modificada"
+                    edicion.GuardarDatosInterno()
+                    Application.DoEvents()
+
+                    Assert.True(edicion.IsDisposed)
+                    Assert.False(formulario.AvisoEnUso(fila))
+                    Elegir(grid, "IdTarea", tarea)
+                    Assert.Equal("Búsqueda " & marca & " modificada", CType(grid.CurrentRow.DataBoundItem, DataRowView)("Descripcion"))
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
+    ''' The filter summary of the status bar is rebuilt on each search: the same filters give the
+    ''' same text, and no checked filter gives "Sin filtro".
+    ''' </summary>
+    <Fact>
+    Public Sub CadaBusquedaResumeSoloSusFiltros()
+        Conectar()
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New TareasForm
+                    formulario.Show()
+                    Dim fechaCreacion = Miembro(Of FiltroDateDesdeHasta)(formulario, "uxfltFechaCreacion")
+                    fechaCreacion.Checked = True
+                    fechaCreacion.DateCheckedDesde = True
+                    fechaCreacion.ValorDesde = #1/1/2026#
+                    fechaCreacion.DateCheckedHasta = True
+                    fechaCreacion.ValorHasta = #1/31/2026#
+                    Dim resumen = Miembro(Of ToolStripStatusLabel)(formulario, "uxToolStripStatusLabelFiltro")
+
+                    formulario.Busqueda()
+                    Esperar(formulario)
+                    Dim primero As String = resumen.Text
+                    formulario.Busqueda()
+                    Esperar(formulario)
+
+                    Assert.StartsWith("Filtrando: ", primero)
+                    Assert.Contains("01/01/2026", primero)
+                    Assert.False(primero.EndsWith(","), primero)
+                    Assert.Equal(primero, resumen.Text)
+
+                    fechaCreacion.Checked = False
+                    formulario.Busqueda()
+                    Esperar(formulario)
+                    Assert.Equal("Sin filtro", resumen.Text)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
+    ''' On the time entries of a task, Nuevo opens that task with a new entry, which is saved to it;
+    ''' Modificar on the entry opens the same task with that entry.
+    ''' </summary>
+    <Fact>
+    Public Sub NuevoEnLosTiemposDeUnaTareaAbreUnTiempoDeEsaTarea()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim tarea As Integer = NuevaTarea("Tiempos " & marca)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New TareasTiemposForm With {.IdTarea = tarea}
+                    formulario.Show()
+                    Esperar(formulario)
+
+                    formulario.Nuevo(Nothing, EventArgs.Empty)
+                    Dim edicion = Abierto(Of TareasModiForm)()
+                    Assert.Equal(tarea, edicion.Id)
+                    Assert.Equal(0, edicion.IdTareaTiempo)
+                    Assert.Equal("Tiempos " & marca, Miembro(Of LabelText)(edicion, "uxtxtDescripcion").Valor)
+
+                    edicion.PreguntarAlGuardar = False
+                    Miembro(Of LabelNumeric)(edicion, "uxnudHorasTiempo").Valor = 2D
+                    Miembro(Of LabelText)(edicion, "uxtxtComentarioTiempo").Valor = "Dos horas " & marca
+                    edicion.GuardarDatosInterno()
+                    Esperar(formulario)
+
+                    Dim tiempos As DataTable = Datos.Select("up_fx_TareasTiempos_Select", "@IdTarea", tarea)
+                    Assert.Equal(1, tiempos.Rows.Count)
+                    Assert.Equal(2D, CDec(tiempos.Rows(0)("NumeroHoras")))
+                    Assert.Equal("Dos horas " & marca, tiempos.Rows(0)("Comentario"))
+
+                    Dim tiempo As Integer = CInt(tiempos.Rows(0)("IdTiempoTarea"))
+                    Elegir(Miembro(Of DataGridView)(formulario, "uxgrd"), "IdTiempoTarea", tiempo)
+                    formulario.Modificar(Nothing, EventArgs.Empty)
+                    edicion = Abierto(Of TareasModiForm)()
+                    Assert.Equal(tarea, edicion.Id)
+                    Assert.Equal(tiempo, edicion.IdTareaTiempo)
+                    edicion.Close()
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
+End Class
