@@ -138,7 +138,7 @@ Public Class FiltrarConfigForm
     ''' <summary>
     ''' Cancelling the dialog keeps the previous colour.
     ''' </summary>
-    Private Sub uxButtonColorFondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub uxButtonColorFondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonColorFondo.Click
         Dim ofnColor As New ColorDialog()
 
         If ofnColor.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -146,7 +146,7 @@ Public Class FiltrarConfigForm
             uxButtonColorFondo.BackColor = myColorFondo
         End If
     End Sub
-    Private Sub uxButtonColorLetra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub uxButtonColorLetra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonColorLetra.Click
         Dim ofnColor As New ColorDialog()
 
         If ofnColor.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -14,6 +14,10 @@ Partial Public Class MenuGrid
 
             ' The menu is rebuilt on every mouse enter, so old items are removed first.
             myMenuApariencia.DropDownItems.Clear()
+            ' Under Mono an entry added to another menu stays in its old menu and is drawn there, so
+            ' the width and multiline entries that are reused leave their old menus first.
+            If myMenuAutoajustar IsNot Nothing Then myMenuAutoajustar.DropDownItems.Clear()
+            If myMenuAjustarColumnaMultiple IsNot Nothing Then myMenuAjustarColumnaMultiple.DropDownItems.Clear()
 
             If Not IsNullOrNothing(GLOBAL_ConfiguracionGrids) AndAlso Not IsNullOrNothing(myForm) Then
                 GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = "Formulario = '" & myForm.Name & "'"
@@ -113,7 +117,8 @@ Partial Public Class MenuGrid
 
             ' bloquear
             myMenuBloquear = New ToolStripMenuItem
-            myMenuBloquear.Text = "Bloquear columna"
+            ' The entry is built anew on each visit, so it reads the current column's state again.
+            myMenuBloquear.Text = If(myColumnaActual IsNot Nothing AndAlso myColumnaActual.Frozen, "Desbloquear columna", "Bloquear columna")
             myMenuBloquear.Image = CType(GLOBAL_ResourceManager.GetObject("Candado16"), Image)
             myMenuApariencia.DropDownItems.Add(myMenuBloquear)
 

@@ -302,6 +302,9 @@ Partial Public Class MenuGrid
                 For Each col In myDataGridView.Columns
 
                     col.HeaderCell.SortGlyphDirection = System.Windows.Forms.SortOrder.None
+                    ' Mono leaves the ValueType of a designed column bound by DataPropertyName
+                    ' empty; the reports and exports of the menu read the field's type there.
+                    If col.ValueType Is Nothing AndAlso myDataTable IsNot Nothing AndAlso myDataTable.Columns.Contains(col.DataPropertyName) Then col.ValueType = myDataTable.Columns(col.DataPropertyName).DataType
 
                 Next
 

@@ -183,11 +183,11 @@ Partial Public Class MenuGrid
                 GuardarElementoConfiguracion("Ancho", myForm.Width)
                 ' The position is stored as "X,Y", for example "120,45".
                 GuardarElementoConfiguracion("Posicion", myForm.Location.X & "," & myForm.Location.Y)
-                ' ModoVisualizacion is written only when one of the two items is checked.
-                ' Otherwise the key stays absent after the delete.
-                If myMenuModoVisualizacionModificacion.Checked Then
+                ' ModoVisualizacion is written only when the screen offers the two items and one
+                ' of them is checked. Otherwise the key stays absent after the delete.
+                If Not IsNullOrNothing(myMenuModoVisualizacion) AndAlso myMenuModoVisualizacionModificacion.Checked Then
                     GuardarElementoConfiguracion("ModoVisualizacion", "1")
-                ElseIf myMenuModoVisualizacionNormal.Checked Then
+                ElseIf Not IsNullOrNothing(myMenuModoVisualizacion) AndAlso myMenuModoVisualizacionNormal.Checked Then
                     GuardarElementoConfiguracion("ModoVisualizacion", "0")
                 End If
 
@@ -295,7 +295,7 @@ Partial Public Class MenuGrid
     Public Overridable Sub myMenuOcultar_Click(sender As Object, e As EventArgs) Handles myMenuOcultar.Click
         Try
             ' At least one column always stays visible; hiding the last one is ignored.
-            If myDataGridView.Columns.GetColumnCount(DataGridViewElementStates.Visible) > 1 Then
+            If myDataGridView.Columns.Cast(Of DataGridViewColumn).Count(Function(c) c.Visible) > 1 Then
                 myColumnaActual.Visible = False
             End If
         Catch ex As Exception
