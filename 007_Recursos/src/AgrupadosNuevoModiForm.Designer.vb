@@ -407,6 +407,7 @@ Partial Public Class AgrupadosNuevoModiForm
         Me.uxpnlAgrupado.Controls.Add(Me.uxbtnMover)
         Me.uxpnlAgrupado.Controls.Add(Me.uxchkRefrescar)
         Me.uxpnlAgrupado.Controls.Add(Me.uxchkAgruparSoloSeleccionados)
+        Me.uxpnlAgrupado.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxpnlAgrupado.Location = New System.Drawing.Point(219, 673)
         Me.uxpnlAgrupado.Name = "uxpnlAgrupado"
         Me.uxpnlAgrupado.Size = New System.Drawing.Size(445, 55)
@@ -492,6 +493,7 @@ Partial Public Class AgrupadosNuevoModiForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "Estadistica16"
         Me.Text = "Agrupados"
+        Me.UsarNuevaBarra = True
         CType(Me.myPictureBoxOpciones, System.ComponentModel.ISupportInitialize).EndInit()
         Me.uxTabControlAgrupados.ResumeLayout(False)
         Me.uxTabPageGeneral.ResumeLayout(False)

@@ -410,9 +410,10 @@ Partial Public Class ExportacionesUsuarioModiForm
         Me.uxpnlAgrupado.Controls.Add(Me.uxchkRefrescar)
         Me.uxpnlAgrupado.Controls.Add(Me.uxcmbTipoArchivo)
         Me.uxpnlAgrupado.Controls.Add(Me.uxchkAgruparSoloSeleccionados)
+        Me.uxpnlAgrupado.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxpnlAgrupado.Location = New System.Drawing.Point(219, 673)
         Me.uxpnlAgrupado.Name = "uxpnlAgrupado"
-        Me.uxpnlAgrupado.Size = New System.Drawing.Size(445, 55)
+        Me.uxpnlAgrupado.Size = New System.Drawing.Size(600, 55)
         Me.uxpnlAgrupado.TabIndex = 21
         '
         'uxTabControlAgrupados
@@ -455,6 +456,8 @@ Partial Public Class ExportacionesUsuarioModiForm
         '
         'uxcmbTipoArchivo
         '
+        Me.uxcmbTipoArchivo.AutoCubrir = False
+        Me.uxcmbTipoArchivo.AutoGuardar = False
         ListaElementoTxt.Nombre = "TXT"
         ListaElementoTxt.Valor = 1
         ListaElementoCsv.Nombre = "CSV"
@@ -463,13 +466,15 @@ Partial Public Class ExportacionesUsuarioModiForm
         Me.uxcmbTipoArchivo.CustomTable.Add(ListaElementoCsv)
         Me.uxcmbTipoArchivo.UsarCustomTable = True
         Me.uxcmbTipoArchivo.Label.Text = "Tipo de archivo"
-        Me.uxcmbTipoArchivo.Location = New System.Drawing.Point(0, 27)
+        Me.uxcmbTipoArchivo.Location = New System.Drawing.Point(385, 0)
         Me.uxcmbTipoArchivo.Name = "uxcmbTipoArchivo"
         Me.uxcmbTipoArchivo.Size = New System.Drawing.Size(200, 24)
         Me.uxcmbTipoArchivo.TabIndex = 22
         '
         'uxtxtCabeceraGrid
         '
+        Me.uxtxtCabeceraGrid.AutoCubrir = False
+        Me.uxtxtCabeceraGrid.AutoGuardar = False
         Me.uxtxtCabeceraGrid.Name = "uxtxtCabeceraGrid"
         Me.uxtxtCabeceraGrid.Size = New System.Drawing.Size(100, 24)
         Me.uxtxtCabeceraGrid.TabIndex = 1
@@ -501,6 +506,7 @@ Partial Public Class ExportacionesUsuarioModiForm
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Tag = "Estadistica16"
         Me.Text = "Exportaciones"
+        Me.UsarNuevaBarra = True
         CType(Me.myPictureBoxOpciones, System.ComponentModel.ISupportInitialize).EndInit()
         Me.uxTabControlAgrupados.ResumeLayout(False)
         Me.uxTabPageGeneral.ResumeLayout(False)

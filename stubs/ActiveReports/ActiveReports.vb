@@ -331,11 +331,15 @@ Namespace DataDynamics.ActiveReports.Design
         Inherits List(Of Object)
     End Class
 
-    ''' <summary>An empty designer surface that holds the report being edited.</summary>
+    ''' <summary>An empty designer surface that holds the report being edited, a new one from the start.</summary>
     Public Class Designer
         Inherits System.Windows.Forms.UserControl
 
         Private myReport As DataDynamics.ActiveReports.ActiveReport
+
+        Public Sub New()
+            NewReport()
+        End Sub
 
         Public Event SelectionChanged As EventHandler
         Public Event LayoutChanged As LayoutChangedEventHandler
