@@ -1,0 +1,129 @@
+Imports System.Reflection
+Imports Xunit
+Imports Recursos
+Imports Recursos.Comun
+
+''' <summary>
+''' Entries of the grid menu that end in a saved row or a changed grid: Apariencia > Guardar
+''' configuración, Ocultar columna and Exportaciones de usuario > Guardar, on a window of tasks of
+''' the test's own.
+''' </summary>
+<Collection("GLOBAL_Conexion")>
+Public Class MenuGridEntradasTests
+
+    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Class GridPrueba
+        Inherits DataGridView
+
+        Public Sub PulsarBotonDerecho(ByVal columna As Integer)
+            OnCellMouseDown(New DataGridViewCellMouseEventArgs(columna, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        End Sub
+    End Class
+
+    Private Shared Function CrearGrid(ByVal formulario As Form, ByVal menu As MenuGrid) As GridPrueba
+        Dim grid As New GridPrueba
+        Dim tabla As New DataTable
+        tabla.Columns.Add("Descripcion", GetType(String))
+        tabla.Columns.Add("Horas", GetType(Decimal))
+        tabla.Rows.Add("Revisar filtros", 3.5D)
+        tabla.Rows.Add("Exportar a CSV", 8D)
+        formulario.Controls.Add(grid)
+        menu.Grid = grid
+        formulario.Show()
+        grid.DataSource = tabla
+        menu.CrearHandle()
+        Return grid
+    End Function
+
+    Private Shared Sub Conectar()
+        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
+        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
+        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
+        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
+        Declaraciones.GLOBAL_IdIdentidad = 1
+        Declaraciones.GLOBAL_IdUsuario = 1
+        Declaraciones.GLOBAL_IdTipoUsuario = 1
+    End Sub
+
+    ''' <summary>Runs the job, closing each message box it opens (the program's error reports); returns their titles.</summary>
+    Private Shared Function CerrandoMensajes(ByVal trabajo As Action) As List(Of String)
+        Dim mensajes As New List(Of String)
+        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+                                           mensajes.Add(abierto.Text)
+                                           abierto.Close()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            trabajo()
+        End Using
+        Return mensajes
+    End Function
+
+    ' Guardar configuración on a window that offers no lateral view mode stores the grid's layout
+    ' and the window's size, with no error box.
+    <Fact>
+    Public Sub GuardarConfiguracionGuardaLaDisposicionYElTamano()
+        Conectar()
+        Declaraciones.GLOBAL_NombreProcMenuGridInsert = "up_ConfiguracionGridsNet_Insert"
+        Dim nombre As String = "Entradas" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim ancho As Integer
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form With {.Name = nombre}, menu As New MenuGrid
+                    CrearGrid(formulario, menu)
+                    ancho = formulario.Width
+                    menu.myMenuGuardarConf_Click(menu, EventArgs.Empty)
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal(CStr(ancho), Datos.SelectRegistro("up_ConfiguracionFormularios_Select", "@Formulario", nombre, "@Clave", "Ancho")("Valor"))
+        Assert.Contains("Horas=", CStr(Datos.SelectRegistro("up_ConfiguracionGridsNet_Select", "@IdIdentidad", 1, "@Formulario", nombre)("AnchoColumnas")))
+    End Sub
+
+    ' Ocultar columna hides the right-clicked column; the last visible one stays.
+    <Fact>
+    Public Sub OcultarColumnaOcultaLaColumnaSalvoLaUltimaVisible()
+        Using formulario As New Form, menu As New MenuGrid
+            Dim grid = CrearGrid(formulario, menu)
+
+            grid.PulsarBotonDerecho(0)
+            menu.myMenuOcultar_Click(menu, EventArgs.Empty)
+            grid.PulsarBotonDerecho(1)
+            menu.myMenuOcultar_Click(menu, EventArgs.Empty)
+
+            Assert.False(grid.Columns(0).Visible)
+            Assert.True(grid.Columns(1).Visible)
+        End Using
+    End Sub
+
+    ' Exportaciones de usuario > Nueva exportación, named and saved, is stored for the window it
+    ' came from, with no error box (its file type is a choice of the export, not a stored field).
+    <Fact>
+    Public Sub GuardarExportacionDeUsuarioLaAlmacena()
+        Conectar()
+        Dim nombre As String = "Exportación " & Guid.NewGuid().ToString("N").Substring(0, 8)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form With {.Text = "Tareas de prueba"}, menu As New MenuGrid
+                    CrearGrid(formulario, menu)
+                    GetType(MenuGrid).GetMethod("Exportaciones_Click", Privado).Invoke(menu, {New ToolStripMenuItem, EventArgs.Empty})
+                    Using exportacion = Application.OpenForms.OfType(Of ExportacionesUsuarioModiForm).Single()
+                        Application.DoEvents()
+                        exportacion.PreguntarAlGuardar = False
+                        CType(GetType(ExportacionesUsuarioModiForm).GetProperty("uxtxtNombreAgrupado", Privado).GetValue(exportacion, Nothing), LabelText).Valor = nombre
+                        exportacion.GuardarDatosInterno()
+                    End Using
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal("Tareas de prueba", Datos.SelectRegistro("up_ExportacionesUsuario_Select", "@Nombre", nombre)("Formulario"))
+    End Sub
+
+End Class
