@@ -78,7 +78,7 @@ BEGIN
          a.ModoGuardado, a.RutaDestino, a.DireccionWeb, a.ServidorFtp, a.UsuarioFtp, a.ContrasenaFtp, a.DireccionFtp,
          a.Comprimido, a.VersionPrincipal, a.VersionSecundaria, a.FechaCreacionArchivo, a.FechaModificacionArchivo,
          a.IdArchivoPadre, a.ArchivoPrincipalPropietario, a.ConFechaValidez, a.FechaValidez,
-         p.IdTipoPropietario, p.IdPropietario
+         a.FechaAlta AS FechaCreacionRegistro, p.IdTipoPropietario, p.IdPropietario
   FROM Archivos a
   LEFT JOIN ArchivosTipos t ON t.IdArchivoTipo = a.IdArchivoTipo
   LEFT JOIN ArchivosPropietarios p ON p.IdArchivo = a.IdArchivo

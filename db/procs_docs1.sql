@@ -656,7 +656,7 @@ CREATE OR REPLACE PROCEDURE up_fx_CursosDeAccion_Select(
   IN p_IdCurso VARCHAR(8000), IN p_MostrarNumPreinscripcionesDRARIMEX INT, IN p_CadenaIdsModalidades VARCHAR(1000),
   IN p_CadenaIdsPlanes VARCHAR(8000), IN p_CursosReservadosOConCalendarioOAlumDocentesIniciados INT)
 BEGIN
-  SELECT c.IdCurso, c.IdAccion, a.IdPlan, c.IdConvocatoria, c.CodCurso AS codcurso, a.Codigo AS codacc,
+  SELECT c.IdCurso AS idcurso, c.IdAccion, a.IdPlan, c.IdConvocatoria, c.CodCurso AS codcurso, a.Codigo AS codacc,
          p.CodigoPlan AS codplan, CAST(p.`IdAño` AS CHAR) AS `nombreaño`, a.Denominacion AS nombrecurso,
          CONCAT_WS(' - ', CONCAT_WS('/', p.CodigoPlan, a.Codigo, c.CodCurso), a.Denominacion) AS CodigosYNombre,
          m.Nombre AS Modalidad, (SELECT co.Nombre FROM Comerciales co WHERE co.IdComercial = c.IdComercial) AS NombreCom,

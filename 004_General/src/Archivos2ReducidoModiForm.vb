@@ -110,7 +110,9 @@ Public Class Archivos2ReducidoModiForm
                 myArchivo.DireccionWeb = GLOBAL_ArchivosDireccionWeb
             End If
 
-            myGestorArchivos.CrearArchivo(myArchivo, Nothing, False)
+            ' The asynchronous upload keeps the file's own name (Documento) in the store; the
+            ' synchronous one would store the typed Nombre in its place.
+            myGestorArchivos.CrearArchivo(myArchivo)
         Next
     End Sub
 #End Region
