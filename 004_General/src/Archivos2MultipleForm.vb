@@ -59,11 +59,4 @@ Public Class Archivos2MultipleForm
         End Try
     End Sub
 
-    ''' <summary>
-    ''' A tab that was hidden while the window changed size lays its files window out again.
-    ''' </summary>
-    Private Sub uxTabControl_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles uxTabControl.SelectedIndexChanged
-        If uxTabControl.SelectedTab IsNot Nothing Then uxTabControl.SelectedTab.PerformLayout()
-    End Sub
-
 End Class
