@@ -22,6 +22,7 @@ Public Class ArchivosRegistroTests
         Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         Declaraciones.GLOBAL_IdIdentidad = 1
         Declaraciones.GLOBAL_IdAplicacion = 33
+        Declaraciones.GLOBAL_NombreProcMenuGridSelect = "up_ConfiguracionGridsNet_Select"
     End Sub
 
     Private Shared Function Hijo(Of T As Windows.Forms.Control)(padre As Windows.Forms.Control, nombre As String) As T
