@@ -11,7 +11,7 @@ Imports Recursos.ModuloArchivos
 Public Class Archivos2MultipleForm
     Inherits Recursos.Comun.ControlUX.GalvaraForm
 
-    Private WithEvents uxTabControl As TabControl
+    Private uxTabControl As TabControl
 
 #Region "Propiedades"
     ''' <summary>
