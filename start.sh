@@ -7,6 +7,8 @@ dotnet build FS.sln -nologo -v:q
 [ -x db/start.sh ] && bash db/start.sh
 [ -x stubs/start-services.sh ] && bash stubs/start-services.sh
 export MONO_IOMAP=all
+# The desktop programs the code starts by name (xdg-open, explorer.exe, iexplore.exe, calc.exe).
+export PATH="$PWD/stubs/Escritorio/path:$PATH"
 # The program is written for Spanish settings (dates are day-first).
 export LANG=es_ES.UTF-8
 cd 005_FS/src/bin/Debug/net48

@@ -76,13 +76,13 @@ Public Class PrincipalForm
         ' below are what keep other users' copies of the companion process alive.
         listaProcesos = System.Diagnostics.Process.GetProcesses(System.Environment.MachineName)
         For Each Proceso In listaProcesos
-            ' ProcessName carries no ".exe" extension and the comparison is case-sensitive, so
-            ' NombreProcesoTelrivel must match the process name exactly.
-            If Proceso.ProcessName = NombreProcesoTelrivel Then
-                ' The empty Catch makes any failure on one process (for example one that has
-                ' already exited or cannot be queried) skip only that process, so the loop still
-                ' reaches the rest.
-                Try
+            ' The empty Catch makes any failure on one process (for example one that has
+            ' already exited or cannot be queried, even for its name) skip only that process, so
+            ' the loop still reaches the rest.
+            Try
+                ' ProcessName carries no ".exe" extension and the comparison is case-sensitive, so
+                ' NombreProcesoTelrivel must match the process name exactly.
+                If Proceso.ProcessName = NombreProcesoTelrivel Then
                     'Solo matar los procesos que ejecutados por el mismo usuario
                     If WindowsAPI.IsCurrentUserProcessWMI(Proceso) Then
 
@@ -90,8 +90,8 @@ Public Class PrincipalForm
                         ' so it may still be running when this method returns.
                         Proceso.Kill()
                     End If
-                Catch : End Try
-            End If
+                End If
+            Catch : End Try
         Next
 
     End Sub

@@ -384,6 +384,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 ' application.
                 p.StartInfo.UseShellExecute = True
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                WindowsAPI.PrepararAperturaConProgramaAsociado(p.StartInfo)
                 p.Start()
                 p.Dispose()
             End If
@@ -480,6 +481,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 p.StartInfo.ErrorDialog = True
                 p.StartInfo.UseShellExecute = True
                 p.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                WindowsAPI.PrepararAperturaConProgramaAsociado(p.StartInfo)
                 p.Start()
                 p.Dispose()
             End If

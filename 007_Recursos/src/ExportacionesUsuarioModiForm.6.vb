@@ -140,6 +140,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             ' UseShellExecute opens the file with whatever application is associated with .csv.
             myProcess.StartInfo.UseShellExecute = True
             myProcess.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
             myProcess.Start()
             myProcess.Dispose()
         Catch ex As Exception

@@ -214,6 +214,7 @@ CompareMethod.Binary)) + ";"
                 miProceso.StartInfo.ErrorDialog = True
                 miProceso.StartInfo.UseShellExecute = True
                 miProceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+                WindowsAPI.PrepararAperturaConProgramaAsociado(miProceso.StartInfo)
                 miProceso.Start()
                 miProceso.Dispose()
             End If

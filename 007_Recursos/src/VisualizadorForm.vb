@@ -433,6 +433,7 @@ Public Class VisualizadorForm
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
                             If bImprimir Then myProcess.StartInfo.Verb = "Print"
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -450,6 +451,7 @@ Public Class VisualizadorForm
                             ElseIf Me.bCargarProceso Then
                                 myProcess = New Process
                                 myProcess.StartInfo.FileName = sRuta
+                                WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                                 myProcess.Start()
                             End If
                         Else
@@ -473,6 +475,7 @@ Public Class VisualizadorForm
                         If Me.bCargarProceso Then
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -483,6 +486,7 @@ Public Class VisualizadorForm
                         If Me.bCargarProceso Then
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -543,9 +547,10 @@ Public Class VisualizadorForm
 
                     ' Handshake with myWebBrowser_Navigated: the browser first goes to
                     ' about:blank, and the Navigated handler disposes it and sets
-                    ' bNavegadorEliminado. Messages are pumped until that happens, so this loop
-                    ' only ends after that event has run.
-                    While Not Me.bNavegadorEliminado
+                    ' bNavegadorEliminado. Messages are pumped until that happens, or for five
+                    ' seconds at most: a browser with no engine behind it (Mono's) never navigates.
+                    Dim limite As Date = Date.Now.AddSeconds(5)
+                    While Not Me.bNavegadorEliminado AndAlso Date.Now < limite
                         Application.DoEvents()
                     End While
 

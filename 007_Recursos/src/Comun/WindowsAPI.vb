@@ -205,6 +205,19 @@ Namespace Comun
 #Region "Procesos"
 
         ''' <summary>
+        ''' Prepara el inicio de un proceso que abre un documento con el programa asociado a su tipo.
+        ''' Fuera de Windows ese programa es el del escritorio (xdg-open), al que Mono no llega a pasar
+        ''' el documento: se le pasa aquí. En Windows, con un verbo (imprimir) o si no es un archivo
+        ''' existente, el inicio queda como está.
+        ''' </summary>
+        Public Sub PrepararAperturaConProgramaAsociado(ByVal inicio As ProcessStartInfo)
+            If Environment.OSVersion.Platform <> PlatformID.Unix OrElse Not inicio.UseShellExecute OrElse Not String.IsNullOrEmpty(inicio.Verb) OrElse Not File.Exists(inicio.FileName) Then Exit Sub
+
+            inicio.Arguments = """" & inicio.FileName & """"
+            inicio.FileName = "xdg-open"
+        End Sub
+
+        ''' <summary>
         ''' Indica si el proceso pertenece al usuario actual (consulta WMI del propietario).
         ''' </summary>
         Public Function IsCurrentUserProcessWMI(ByVal proceso As Process) As Boolean

@@ -1,0 +1,49 @@
+Imports System.IO
+Imports System.Threading
+Imports Xunit
+Imports Recursos
+
+''' <summary>
+''' Closing a viewer and closing the main window, on a machine without what the code hands work
+''' to: a browser engine, and processes that stay the same while they are listed.
+''' </summary>
+Public Class ProgramasExternosTests
+
+    ' Here the browser has no engine and never navigates: closing a viewer of a page must still end.
+    <Fact>
+    Public Sub CerrarUnVisualizadorDePaginaTermina()
+        Dim pagina As String = Path.Combine(Path.GetTempPath(), "visor" & Guid.NewGuid().ToString("N") & ".html")
+        File.WriteAllText(pagina, "<html><body>Ayuda</body></html>")
+        Dim fallo As Exception = Nothing
+        Dim hilo As New Thread(Sub()
+                                   Try
+                                       Using visor As New VisualizadorForm With {.Ruta = pagina}
+                                           visor.Show()
+                                           Application.DoEvents()
+                                           visor.Close()
+                                       End Using
+                                   Catch ex As Exception
+                                       fallo = ex
+                                   End Try
+                               End Sub) With {.IsBackground = True}
+        hilo.SetApartmentState(ApartmentState.STA)
+        hilo.Start()
+
+        Assert.True(hilo.Join(30000))
+        Assert.Null(fallo)
+    End Sub
+
+    ' A process that has ended but is still listed (a child of sh that sh never waits for) has no
+    ' name to give: the main window's close goes on past it.
+    <Fact>
+    Public Sub CerrarProcesosPasaPorUnProcesoQueYaTermino()
+        Using sh As Process = Process.Start(New ProcessStartInfo("sh", "-c ""sleep 0 & exec sleep 30""") With {.UseShellExecute = False})
+            Thread.Sleep(1000)
+            Using principal As New Global.FS.PrincipalForm
+                principal.CerrarProcesos()
+            End Using
+            sh.Kill()
+        End Using
+    End Sub
+
+End Class
