@@ -16,8 +16,8 @@ for s in 8081 8082; do
   for i in $(seq 1 50); do (echo > /dev/tcp/127.0.0.1/$s) 2>/dev/null && break; sleep 0.2; done
 done
 if command -v cupsd >/dev/null; then
-  lpstat -r 2>/dev/null | grep -q "^scheduler is running" || cupsd
-  for i in $(seq 1 50); do lpstat -r 2>/dev/null | grep -q "^scheduler is running" && break; sleep 0.2; done
+  [ "$(lpstat -r 2>/dev/null)" = "scheduler is running" ] || cupsd
+  for i in $(seq 1 50); do [ "$(lpstat -r 2>/dev/null)" = "scheduler is running" ] && break; sleep 0.2; done
   lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
   lpadmin -d PDF
 fi

@@ -272,9 +272,11 @@ Namespace Comun
                     ' If Start throws, there is no handler here, so the exception reaches the
                     ' caller before CerrarObligatorio is set and before the exit.
                     procProgramaActualizacion.Start()
-                    ' Set before Application.Exit, as on the remote update path.
+                    ' Set before the close, as on the remote update path.
                     Me.CerrarObligatorio = True
-                    Application.Exit()
+                    ' Closing this window, which the login shows modally, ends the program as Salir
+                    ' does. Application.Exit from here ends only this window's loop under Mono.
+                    Close()
 
                 End If
 
