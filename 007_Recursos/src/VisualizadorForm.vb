@@ -550,7 +550,8 @@ Public Class VisualizadorForm
                     ' bNavegadorEliminado. Messages are pumped until that happens, or for five
                     ' seconds at most: a browser with no engine behind it (Mono's) never navigates.
                     Dim limite As Date = Date.Now.AddSeconds(5)
-                    While Not Me.bNavegadorEliminado AndAlso Date.Now < limite
+                    While Not Me.bNavegadorEliminado
+                        If Date.Now > limite Then Throw New TimeoutException()
                         Application.DoEvents()
                     End While
 
@@ -558,8 +559,9 @@ Public Class VisualizadorForm
                     ' browser again.
                     Me.bNavegadorEliminado = False
                 Catch
-                    ' If the blank navigation throws, the browser is disposed here directly
-                    ' instead of waiting for Navigated.
+                    ' If the blank navigation throws or never ends, the browser is disposed here
+                    ' directly instead of waiting for Navigated.
+                    Me.bNavegadorEliminar = False
                     Me.myWebBrowser.Dispose()
                     Me.myWebBrowser = Nothing
                 End Try
