@@ -433,6 +433,7 @@ Public Class VisualizadorForm
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
                             If bImprimir Then myProcess.StartInfo.Verb = "Print"
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -450,6 +451,7 @@ Public Class VisualizadorForm
                             ElseIf Me.bCargarProceso Then
                                 myProcess = New Process
                                 myProcess.StartInfo.FileName = sRuta
+                                WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                                 myProcess.Start()
                             End If
                         Else
@@ -473,6 +475,7 @@ Public Class VisualizadorForm
                         If Me.bCargarProceso Then
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -483,6 +486,7 @@ Public Class VisualizadorForm
                         If Me.bCargarProceso Then
                             myProcess = New Process
                             myProcess.StartInfo.FileName = sRuta
+                            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                             myProcess.Start()
                         End If
 
@@ -543,9 +547,11 @@ Public Class VisualizadorForm
 
                     ' Handshake with myWebBrowser_Navigated: the browser first goes to
                     ' about:blank, and the Navigated handler disposes it and sets
-                    ' bNavegadorEliminado. Messages are pumped until that happens, so this loop
-                    ' only ends after that event has run.
+                    ' bNavegadorEliminado. Messages are pumped until that happens, or for five
+                    ' seconds at most: a browser with no engine behind it (Mono's) never navigates.
+                    Dim limite As Date = Date.Now.AddSeconds(5)
                     While Not Me.bNavegadorEliminado
+                        If Date.Now > limite Then Throw New TimeoutException()
                         Application.DoEvents()
                     End While
 
@@ -553,8 +559,9 @@ Public Class VisualizadorForm
                     ' browser again.
                     Me.bNavegadorEliminado = False
                 Catch
-                    ' If the blank navigation throws, the browser is disposed here directly
-                    ' instead of waiting for Navigated.
+                    ' If the blank navigation throws or never ends, the browser is disposed here
+                    ' directly instead of waiting for Navigated.
+                    Me.bNavegadorEliminar = False
                     Me.myWebBrowser.Dispose()
                     Me.myWebBrowser = Nothing
                 End Try
