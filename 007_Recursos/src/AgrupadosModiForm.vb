@@ -1505,6 +1505,7 @@ Public Class AgrupadosModiForm
             proceso.StartInfo.ErrorDialog = True
             proceso.StartInfo.UseShellExecute = True
             proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            WindowsAPI.PrepararAperturaConProgramaAsociado(proceso.StartInfo)
             proceso.Start()
             proceso.Dispose()
         Catch ex As Exception

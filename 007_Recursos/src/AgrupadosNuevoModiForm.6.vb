@@ -235,6 +235,7 @@ Partial Public Class AgrupadosNuevoModiForm
             ' shows the Windows error if there is no association.
             proceso.StartInfo.UseShellExecute = True
             proceso.StartInfo.WindowStyle = ProcessWindowStyle.Normal
+            WindowsAPI.PrepararAperturaConProgramaAsociado(proceso.StartInfo)
             proceso.Start()
             ' This releases only the Process object; the program that was opened keeps running.
             proceso.Dispose()

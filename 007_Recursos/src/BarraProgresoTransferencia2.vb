@@ -229,6 +229,7 @@ Public Class BarraProgresoTransferencia2
                         sRuta = sDestino
                     End If
                     myProcess.StartInfo.FileName = sRuta
+                    WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
                     myProcess.Start()
                 End If
             End If
@@ -254,6 +255,7 @@ Public Class BarraProgresoTransferencia2
             End If
             myProcess.EnableRaisingEvents = True
 
+            WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
             myProcess.Start()
         Catch ex As Exception
             LogModulo(ex, Me)

@@ -1569,6 +1569,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
 
 
             MyProcess.StartInfo = ProcessStartInfo
+            WindowsAPI.PrepararAperturaConProgramaAsociado(MyProcess.StartInfo)
             MyProcess.Start()
 
             MyProcess.Dispose()

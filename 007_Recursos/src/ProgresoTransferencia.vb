@@ -220,6 +220,7 @@ Public Class ProgresoTransferencia
                     oProceso.StartInfo.FileName = sRuta
                     ' With the .NET Framework default of UseShellExecute = True, the file opens in
                     ' its associated program.
+                    WindowsAPI.PrepararAperturaConProgramaAsociado(oProceso.StartInfo)
                     oProceso.Start()
                 End If
             End If
@@ -245,6 +246,7 @@ Public Class ProgresoTransferencia
                 oProceso.StartInfo.FileName = sDestino
             End If
             oProceso.EnableRaisingEvents = True
+            WindowsAPI.PrepararAperturaConProgramaAsociado(oProceso.StartInfo)
             oProceso.Start()
 
         Catch ex As Exception

@@ -659,6 +659,7 @@ Namespace ImpresionInformes2
                     ' Shell execution opens the PDF with the application associated with .pdf
                     ' files.
                     proceso.StartInfo.UseShellExecute = True
+                    WindowsAPI.PrepararAperturaConProgramaAsociado(proceso.StartInfo)
                     proceso.Start()
                 ElseIf configuracion.AccionGuardar = ConfiguracionGuardar.TipoAccionGuardar.AbrirDialogo Then
                     fDialog = New SaveFileDialog()

@@ -119,6 +119,7 @@ Public Class ManejadorInformePDF
                     Dim processInicio As New Process
                     processInicio.StartInfo.FileName = informe.FileInfoGuardado.FullName
                     processInicio.StartInfo.UseShellExecute = True
+                    WindowsAPI.PrepararAperturaConProgramaAsociado(processInicio.StartInfo)
                     processInicio.Start()
                 Case ConfiguracionGuardar.TipoAccionGuardar.AbrirDialogo
                     Dim sfdGuardar As New SaveFileDialog

@@ -138,6 +138,7 @@ Public Class ManejadorInformeWord
                         Dim processInicio As New Process
                         processInicio.StartInfo.FileName = informe.FileInfoGuardado.FullName
                         processInicio.StartInfo.UseShellExecute = True
+                        WindowsAPI.PrepararAperturaConProgramaAsociado(processInicio.StartInfo)
                         processInicio.Start()
                     Case ConfiguracionGuardar.TipoAccionGuardar.AbrirDialogo
                         Dim sfdGuardar As New SaveFileDialog

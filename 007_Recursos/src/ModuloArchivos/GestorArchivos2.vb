@@ -648,6 +648,7 @@ Public Class GestorArchivos2
 					Dim myProcess As New Process()
 					myProcess.StartInfo.FileName = archivo.RutaDestino & archivo.Documento
 					myProcess.EnableRaisingEvents = True
+					WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
 					myProcess.Start()
 				Case TipoModoTrabajo.CarpetaTrabajo
 					If IO.Directory.Exists(archivo.RutaDestino) Then
