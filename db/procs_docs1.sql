@@ -27,7 +27,10 @@ ALTER TABLE Cursos
   ADD COLUMN IF NOT EXISTS Bonificado INT NOT NULL DEFAULT 0,
   ADD COLUMN IF NOT EXISTS FechaBonificacion DATETIME NULL,
   ADD COLUMN IF NOT EXISTS NumEncuestas VARCHAR(50) NULL,
-  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL;
+  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
+  ADD COLUMN IF NOT EXISTS FechaSalidaS20 DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS EnvioAnexo1 INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS NumRegistrosS20 INT NOT NULL DEFAULT 0;
 
 CREATE TABLE IF NOT EXISTS AccionesFormativas (
   IdAccion INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -652,17 +655,19 @@ BEGIN
 END//
 
 -- Courses with their action and plan: one or a comma list (@IdCurso), or by modalities and plans.
+-- The names are those the course grid of the documentation detail binds (idcurso, estado).
 CREATE OR REPLACE PROCEDURE up_fx_CursosDeAccion_Select(
   IN p_IdCurso VARCHAR(8000), IN p_MostrarNumPreinscripcionesDRARIMEX INT, IN p_CadenaIdsModalidades VARCHAR(1000),
   IN p_CadenaIdsPlanes VARCHAR(8000), IN p_CursosReservadosOConCalendarioOAlumDocentesIniciados INT)
 BEGIN
-  SELECT c.IdCurso, c.IdAccion, a.IdPlan, c.IdConvocatoria, c.CodCurso AS codcurso, a.Codigo AS codacc,
+  SELECT c.IdCurso AS idcurso, c.IdAccion, a.IdPlan, c.IdConvocatoria, c.CodCurso AS codcurso, a.Codigo AS codacc,
          p.CodigoPlan AS codplan, CAST(p.`IdAño` AS CHAR) AS `nombreaño`, a.Denominacion AS nombrecurso,
          CONCAT_WS(' - ', CONCAT_WS('/', p.CodigoPlan, a.Codigo, c.CodCurso), a.Denominacion) AS CodigosYNombre,
          m.Nombre AS Modalidad, (SELECT co.Nombre FROM Comerciales co WHERE co.IdComercial = c.IdComercial) AS NombreCom,
-         p.TipoPlan, c.EstadoCur, e.CursoEstado AS Estado, c.IdTipoEstadoCertificacionCurso,
+         p.TipoPlan, c.EstadoCur, e.CursoEstado AS estado, c.IdTipoEstadoCertificacionCurso,
          c.FechaInicio AS fechainicio, c.FechaFin AS fechafin, c.FechaJustificado, c.FechaPasoFacturasDocumentacion,
-         c.DireccionCampus, c.ObservacionesDocumentacion
+         c.DireccionCampus, c.ObservacionesDocumentacion, c.FechaSalidaS20 AS dtFechaSalidaS20,
+         c.EnvioAnexo1 AS envioanexo1, c.NumRegistrosS20 AS numregistros20
   FROM Cursos c
   JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion
   JOIN PlanesFormativos p ON p.IdPlan = a.IdPlan
@@ -883,13 +888,16 @@ BEGIN
   WHERE ac.IdAlumnoCurso = p_IdAlumnoCurso;
 END//
 
--- The states of a course's own documents.
+-- The states of a course's own documents: each one the course asks for, 0 while it has no record.
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionCurso_Select(IN p_IdCurso INT)
 BEGIN
-  SELECT IdCurso, IdDocumentacion AS iddocumentacion, Recibido AS recibido, FechaModificacion
-  FROM DocumentacionRegistro
-  WHERE IdCurso = p_IdCurso AND IdAlumnoCurso IS NULL AND IdDocenteCurso IS NULL AND IdEmpresa IS NULL
-  ORDER BY IdDocumentacion;
+  SELECT p_IdCurso AS IdCurso, d.IdDocumentacionNecesariaCurso AS iddocumentacion, COALESCE(r.Recibido, 0) AS recibido,
+         r.FechaModificacion
+  FROM DocumentacionNecesariaCurso d
+  LEFT JOIN DocumentacionRegistro r ON r.IdDocumentacion = d.IdDocumentacionNecesariaCurso AND r.IdCurso = p_IdCurso
+        AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL
+  WHERE d.IdDocumentacionNecesariaCursoTipo = 1 AND (d.IdCurso IS NULL OR d.IdCurso = p_IdCurso)
+  ORDER BY d.IdDocumentacionNecesariaCurso;
 END//
 
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionCurso_Select_Corto(IN p_IdCurso INT)

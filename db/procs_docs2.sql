@@ -454,15 +454,16 @@ BEGIN
   ORDER BY IdDocumentacionNecesariaCurso;
 END//
 
--- The same, with the state the course (@@IdCurso) holds for each.
+-- The same, with the state the course (@@IdCurso) holds for each (0 while it has no record).
 CREATE OR REPLACE PROCEDURE up_fx_documentoscursocontrol(IN p_IdCurso INT, IN p_IdTipo INT)
 BEGIN
   SELECT p_IdCurso AS IdCurso, d.IdDocumentacionNecesariaCurso AS iddocumentacionnecesariacurso, d.Nombre AS nombre,
-         r.Recibido AS recibido, e.NombreCorto AS sRecibido, d.Observaciones AS observaciones, d.TiposPlanes AS tipoplan
+         COALESCE(r.Recibido, 0) AS recibido, e.NombreCorto AS sRecibido, d.Observaciones AS observaciones,
+         d.TiposPlanes AS tipoplan
   FROM DocumentacionNecesariaCurso d
   LEFT JOIN DocumentacionRegistro r ON r.IdDocumentacion = d.IdDocumentacionNecesariaCurso AND r.IdCurso = p_IdCurso
         AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL
-  LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido
+  LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = COALESCE(r.Recibido, 0)
   WHERE d.IdDocumentacionNecesariaCursoTipo = p_IdTipo AND (d.IdCurso IS NULL OR d.IdCurso = p_IdCurso)
   ORDER BY d.IdDocumentacionNecesariaCurso;
 END//
@@ -545,14 +546,20 @@ END//
 -- The columns of a pivot of the documentation records: one per documentation of the owner type
 -- that the courses @Cursos (a comma list) ask for (common or their own), named by its id and
 -- holding the state (its short name with @DevolverNombre 1), and the header row's values, the
--- documentation names. Ordered by name with @OrdenarPorNombre 1.
+-- documentation names. Ordered by name with @OrdenarPorNombre 1. The pivots read the owners as
+-- o (o.IdCurso their course) and their records as r: a documentation the owner's course asks for
+-- that has no record yet holds state 0, so that it can be marked.
 CREATE OR REPLACE PROCEDURE DocumentacionRegistro_Pivot_Columnas(
   IN p_IdTipo INT, IN p_Cursos VARCHAR(8000), IN p_OrdenarPorNombre INT, IN p_DevolverNombre INT,
   OUT p_Columnas TEXT, OUT p_Cabeceras TEXT)
 BEGIN
-  SELECT COALESCE(GROUP_CONCAT(CONCAT(', MAX(CASE WHEN r.IdDocumentacion = ', d.IdDocumentacionNecesariaCurso, ' THEN ',
+  DECLARE v_SinRegistro VARCHAR(100) DEFAULT IF(p_DevolverNombre = 1,
+    QUOTE((SELECT NombreCorto FROM DocumentacionRegistroEstados WHERE IdEstado = 0)), '''0''');
+  SELECT COALESCE(GROUP_CONCAT(CONCAT(', COALESCE(MAX(CASE WHEN r.IdDocumentacion = ', d.IdDocumentacionNecesariaCurso, ' THEN ',
                                       IF(p_DevolverNombre = 1, 'e.NombreCorto', 'CAST(r.Recibido AS CHAR)'),
-                                      ' END) AS `', d.IdDocumentacionNecesariaCurso, '`')
+                                      ' END), ', IF(d.IdCurso IS NULL, v_SinRegistro,
+                                                    CONCAT('IF(MAX(o.IdCurso) = ', d.IdCurso, ', ', v_SinRegistro, ', NULL)')),
+                                      ') AS `', d.IdDocumentacionNecesariaCurso, '`')
                                ORDER BY IF(p_OrdenarPorNombre = 1, d.Nombre, ''), d.IdDocumentacionNecesariaCurso SEPARATOR ''), ''),
          COALESCE(GROUP_CONCAT(CONCAT(', ', QUOTE(COALESCE(d.Nombre, '')), ' AS `', d.IdDocumentacionNecesariaCurso, '`')
                                ORDER BY IF(p_OrdenarPorNombre = 1, d.Nombre, ''), d.IdDocumentacionNecesariaCurso SEPARATOR ''), '')
@@ -573,10 +580,11 @@ BEGIN
                                             v_Columnas, v_Cabeceras);
   EXECUTE IMMEDIATE CONCAT(
     IF(p_ObtenerCabeceras = 1, CONCAT('SELECT 0 AS Id', v_Cabeceras, ' UNION ALL '), ''),
-    'SELECT r.IdCurso AS Id', v_Columnas,
-    ' FROM DocumentacionRegistro r LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
-    ' WHERE r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL',
-    ' AND FIND_IN_SET(r.IdCurso, REPLACE(?, '' '', '''')) > 0 GROUP BY r.IdCurso')
+    'SELECT o.IdCurso AS Id', v_Columnas,
+    ' FROM Cursos o LEFT JOIN DocumentacionRegistro r ON r.IdCurso = o.IdCurso',
+    ' AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL',
+    ' LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
+    ' WHERE FIND_IN_SET(o.IdCurso, REPLACE(?, '' '', '''')) > 0 GROUP BY o.IdCurso')
     USING COALESCE(p_CadenaIdsCurso, '');
 END//
 
@@ -595,13 +603,13 @@ BEGIN
                                             v_Columnas, v_Cabeceras);
   EXECUTE IMMEDIATE CONCAT(
     IF(p_ObtenerCabeceras = 1, CONCAT('SELECT 0 AS Id', v_Cabeceras, ' UNION ALL '), ''),
-    'SELECT r.IdAlumnoCurso AS Id', v_Columnas,
-    ' FROM DocumentacionRegistro r JOIN AlumnosCurso a ON a.IdAlumnoCurso = r.IdAlumnoCurso',
+    'SELECT o.IdAlumnoCurso AS Id', v_Columnas,
+    ' FROM AlumnosCurso o LEFT JOIN DocumentacionRegistro r ON r.IdAlumnoCurso = o.IdAlumnoCurso',
     ' LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
-    ' WHERE (? IS NULL OR a.IdCurso = ?)',
-    ' AND (? IS NULL OR FIND_IN_SET(r.IdAlumnoCurso, REPLACE(?, '' '', '''')) > 0)',
-    ' AND (? IS NULL OR a.IdPnl = ?)',
-    ' GROUP BY r.IdAlumnoCurso')
+    ' WHERE (? IS NULL OR o.IdCurso = ?)',
+    ' AND (? IS NULL OR FIND_IN_SET(o.IdAlumnoCurso, REPLACE(?, '' '', '''')) > 0)',
+    ' AND (? IS NULL OR o.IdPnl = ?)',
+    ' GROUP BY o.IdAlumnoCurso')
     USING p_IdCurso, p_IdCurso, p_CadenaIdsAlumnosCurso, p_CadenaIdsAlumnosCurso, p_SoloDefinitivosEnIdPnl,
           p_SoloDefinitivosEnIdPnl;
 END//
@@ -619,17 +627,18 @@ BEGIN
                                             v_Columnas, v_Cabeceras);
   EXECUTE IMMEDIATE CONCAT(
     IF(p_ObtenerCabeceras = 1, CONCAT('SELECT 0 AS Id', v_Cabeceras, ' UNION ALL '), ''),
-    'SELECT r.IdDocenteCurso AS Id', v_Columnas,
-    ' FROM DocumentacionRegistro r JOIN DocentesCurso c ON c.IdDocenteCurso = r.IdDocenteCurso',
+    'SELECT o.IdDocenteCurso AS Id', v_Columnas,
+    ' FROM DocentesCurso o LEFT JOIN DocumentacionRegistro r ON r.IdDocenteCurso = o.IdDocenteCurso',
     ' LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
-    ' WHERE (? IS NULL OR c.IdCurso = ?)',
-    ' AND (? IS NULL OR FIND_IN_SET(r.IdDocenteCurso, REPLACE(?, '' '', '''')) > 0)',
-    ' GROUP BY r.IdDocenteCurso')
+    ' WHERE (? IS NULL OR o.IdCurso = ?)',
+    ' AND (? IS NULL OR FIND_IN_SET(o.IdDocenteCurso, REPLACE(?, '' '', '''')) > 0)',
+    ' GROUP BY o.IdDocenteCurso')
     USING p_IdCurso, p_IdCurso, p_CadenaIdsDocentesCurso, p_CadenaIdsDocentesCurso;
 END//
 
--- Companies of a course (@IdCurso), narrowed to @CadenaIdsEmpresas, or the companies of the
--- students @CadenaIdsAlumnosCurso in their courses (Id = IdEmpresa).
+-- Companies of a course (those linked to it and those of its students, @IdCurso), narrowed to
+-- @CadenaIdsEmpresas, or the companies of the students @CadenaIdsAlumnosCurso in their courses
+-- (Id = IdEmpresa).
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionRegistro_Select_Pivot_EmpresasCurso(
   IN p_IdCurso INT, IN p_CadenaIdsEmpresas VARCHAR(8000), IN p_ObtenerCabeceras INT,
   IN p_CadenaIdsAlumnosCurso VARCHAR(8000))
@@ -641,14 +650,17 @@ BEGIN
   CALL DocumentacionRegistro_Pivot_Columnas(4, v_Cursos, 0, 0, v_Columnas, v_Cabeceras);
   EXECUTE IMMEDIATE CONCAT(
     IF(p_ObtenerCabeceras = 1, CONCAT('SELECT 0 AS Id', v_Cabeceras, ' UNION ALL '), ''),
-    'SELECT r.IdEmpresa AS Id', v_Columnas,
-    ' FROM DocumentacionRegistro r LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
-    ' WHERE r.IdEmpresa IS NOT NULL AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL',
-    ' AND (? IS NULL OR r.IdCurso = ?)',
-    ' AND (? IS NULL OR FIND_IN_SET(r.IdEmpresa, REPLACE(?, '' '', '''')) > 0)',
+    'SELECT o.IdEmpresa AS Id', v_Columnas,
+    ' FROM (SELECT IdCurso, IdEmpresa FROM EmpresasCurso',
+    ' UNION SELECT IdCurso, IdEmpresa FROM AlumnosCurso WHERE IdEmpresa IS NOT NULL) o',
+    ' LEFT JOIN DocumentacionRegistro r ON r.IdCurso = o.IdCurso AND r.IdEmpresa = o.IdEmpresa',
+    ' AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL',
+    ' LEFT JOIN DocumentacionRegistroEstados e ON e.IdEstado = r.Recibido',
+    ' WHERE (? IS NULL OR o.IdCurso = ?)',
+    ' AND (? IS NULL OR FIND_IN_SET(o.IdEmpresa, REPLACE(?, '' '', '''')) > 0)',
     ' AND (? IS NULL OR EXISTS (SELECT 1 FROM AlumnosCurso a WHERE FIND_IN_SET(a.IdAlumnoCurso, REPLACE(?, '' '', '''')) > 0',
-    ' AND a.IdCurso = r.IdCurso AND a.IdEmpresa = r.IdEmpresa))',
-    ' GROUP BY r.IdEmpresa')
+    ' AND a.IdCurso = o.IdCurso AND a.IdEmpresa = o.IdEmpresa))',
+    ' GROUP BY o.IdEmpresa')
     USING p_IdCurso, p_IdCurso, p_CadenaIdsEmpresas, p_CadenaIdsEmpresas, p_CadenaIdsAlumnosCurso, p_CadenaIdsAlumnosCurso;
 END//
 
@@ -756,14 +768,18 @@ BEGIN
   WHERE IdCurso = p_IdCurso;
 END//
 
--- The reception number of the last shipment of a course's documentation.
+-- The reception number a new shipment of a course's documentation takes: that of the last
+-- shipment of its lot (the courses of its plan), 1 for the first shipment of the lot.
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioUltimo(IN p_idcurso INT)
 BEGIN
-  SELECT NumRecepcion AS numrecepcion
-  FROM DocumentacionEnvioCurso
-  WHERE IdCurso = p_idcurso
-  ORDER BY IdDocumentacionEnvio DESC
-  LIMIT 1;
+  SELECT COALESCE((SELECT e.NumRecepcion
+                   FROM DocumentacionEnvioCurso e
+                   JOIN Cursos c ON c.IdCurso = e.IdCurso
+                   JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion
+                   WHERE a.IdPlan = (SELECT a2.IdPlan FROM Cursos c2 JOIN AccionesFormativas a2 ON a2.IdAccion = c2.IdAccion
+                                     WHERE c2.IdCurso = p_idcurso)
+                   ORDER BY e.IdDocumentacionEnvio DESC
+                   LIMIT 1), 1) AS numrecepcion;
 END//
 
 -- Inspections: the id of the course's INEM inspection (0 when it has none), and the lists.

@@ -746,23 +746,23 @@ Namespace Comun
             End If
             ' ---------------------------------------------------------------------------------------
             miListBox.BeginUpdate()
-            ' SelectedValue only reports the value of the selected item, so each item is selected
-            ' in turn to read its value and then deselected. Every item ends up deselected, so any
-            ' earlier selection is replaced rather than extended.
+            ' Each item's value is read from the item itself (ValueMember, as SelectedValue would
+            ' give it): selecting items one by one to read SelectedValue moves a bound list's
+            ' current row under Mono, which selects the first item again. The earlier selection
+            ' is replaced rather than extended.
+            miListBox.ClearSelected()
             For i = 0 To miListBox.Items.Count - 1
-                ' SetSelected throws ArgumentException when SelectionMode is None, so this method
-                ' needs a list box that allows selection.
-                miListBox.SetSelected(i, True)
+                Dim elemento As Object = miListBox.Items(i)
+                If miListBox.ValueMember <> String.Empty Then elemento = System.ComponentModel.TypeDescriptor.GetProperties(elemento).Find(miListBox.ValueMember, True).GetValue(elemento)
                 ' Values are compared as text, with exact, case-sensitive equality and no
                 ' trimming. An integer value 7 matches the id "7" but not " 7".
-                Dim valorSeleccionado As String = CStr(Datos.IsNullOrNothingOrEmpty(miListBox.SelectedValue, String.Empty))
+                Dim valorSeleccionado As String = CStr(Datos.IsNullOrNothingOrEmpty(elemento, String.Empty))
                 For Each id In ids
                     If id = valorSeleccionado Then
                         elementosSeleccionados.Add(i)
                         Exit For
                     End If
                 Next
-                miListBox.SetSelected(i, False)
             Next
 
             ' With SelectionMode.One each SetSelected replaces the previous selection, so only the
