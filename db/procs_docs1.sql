@@ -114,7 +114,8 @@ ALTER TABLE AlumnosCurso
   ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
   ADD COLUMN IF NOT EXISTS RazonSocialCentroTrabajo VARCHAR(300) NULL,
   ADD COLUMN IF NOT EXISTS TelefonoCentroTrabajo VARCHAR(30) NULL,
-  ADD COLUMN IF NOT EXISTS IdProvinciaCentroTrabajo INT NULL;
+  ADD COLUMN IF NOT EXISTS IdProvinciaCentroTrabajo INT NULL,
+  ADD COLUMN IF NOT EXISTS EstadoMulticanal VARCHAR(100) NULL;
 
 CREATE TABLE IF NOT EXISTS Docentes (
   IdDocente INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -134,7 +135,9 @@ CREATE TABLE IF NOT EXISTS DocentesCurso (
   IdCurso INT NOT NULL,
   IdDocente INT NOT NULL
 );
-ALTER TABLE DocentesCurso ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL;
+ALTER TABLE DocentesCurso
+  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
+  ADD COLUMN IF NOT EXISTS TipoDocente VARCHAR(100) NULL;
 
 CREATE TABLE IF NOT EXISTS Empresas (
   IdEmpresa INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -528,14 +531,20 @@ BEGIN
   DELETE FROM AlumnosCurso WHERE IdAlumnoCurso = p_IdAlumnoCurso;
 END//
 
--- The enrolments: of a course, one enrolment, or a student's (in a course).
+-- The enrolments: of a course, one enrolment, or a student's (in a course); numbered in their
+-- order, with the student's data the pending documentation report lists.
 CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select(IN p_IdCurso INT, IN p_IdAlumnoCurso INT, IN p_IdAlumno INT)
 BEGIN
-  SELECT ac.IdAlumnoCurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
+  SELECT ROW_NUMBER() OVER (ORDER BY al.Apellidos, al.Apellidos2, al.Nombre) AS NumeroFila,
+         ac.IdAlumnoCurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
          (SELECT ec.IdEmpresaCurso FROM EmpresasCurso ec WHERE ec.IdCurso = ac.IdCurso AND ec.IdEmpresa = ac.IdEmpresa LIMIT 1) AS IdEmpresaCurso,
          CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS nombre, al.Bloqueado AS BloqueadoAlumno,
          ac.Bloqueado AS BloqueadoAlumnoCurso, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion,
-         ac.NoValido, NULL AS iddocentecurso, NULL AS iddocumentacionnecesariacurso
+         ac.NoValido, NULL AS iddocentecurso, NULL AS iddocumentacionnecesariacurso,
+         CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS NombreCompletoAlumno, al.NIF AS NifAlumno,
+         al.Direccion AS DireccionAlumnoCurso, al.CodigoPostal AS CPAlumnoCurso, al.Poblacion AS PoblacionAlumnoCurso,
+         COALESCE(al.TelefonoMovil, al.TelefonoFijo) AS TelefonoAlumnoCurso, ac.RazonSocialCentroTrabajo, ac.EstadoFinal,
+         ac.EstadoMulticanal, ac.FechaEntregaDiploma AS FechaEnvioDiplomaAlumnoCurso, ac.ObservacionesDocumentacion
   FROM AlumnosCurso ac
   JOIN Alumnos al ON al.IdAlumno = ac.IdAlumno
   WHERE (p_IdCurso IS NULL OR ac.IdCurso = p_IdCurso)
@@ -706,7 +715,7 @@ BEGIN
   SELECT dc.IdDocenteCurso, dc.IdCurso, dc.IdDocente, CONCAT_WS(' ', d.Nombre, d.Apellidos) AS nombre,
          CONCAT_WS(' ', d.Nombre, d.Apellidos) AS NombreCompletoDocente,
          CONCAT_WS(' ', d.Nombre, d.Apellidos) AS NombreApellidosDocente, d.Nif AS CifNif, d.Direccion, d.CP, d.Poblacion,
-         d.Telefono, dc.ObservacionesDocumentacion, CAST(p.`IdAño` AS CHAR) AS `Año`, p.CodigoPlan,
+         d.Telefono, dc.TipoDocente AS NombreTipoDocente, dc.ObservacionesDocumentacion, CAST(p.`IdAño` AS CHAR) AS `Año`, p.CodigoPlan,
          a.Codigo AS CodigoAccion, c.CodCurso AS CodigoCurso, a.Denominacion AS DenominacionAccion,
          (SELECT co.Nombre FROM Comerciales co WHERE co.IdComercial = c.IdComercial) AS Centro, c.FechaInicio, c.FechaFin, e.CursoEstado AS EstadoCursoTexto,
          NULL AS idalumnocurso, NULL AS iddocumentacionnecesariacurso, NULL AS IdEmpresa, NULL AS IdEmpresaCurso

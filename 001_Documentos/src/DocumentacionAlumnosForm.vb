@@ -193,10 +193,11 @@ Partial Public Class DocumentacionAlumnosForm
     ''' </summary>
     Private WithEvents myThreadConsulta As Recursos.Comun.Threads.ThreadConsulta
     ''' <summary>
-    ''' All three tables are Nothing until something assigns them, so any read before the first load
-    ''' must allow for that.
+    ''' The result table is created with the form, since the search clears it first; the other two
+    ''' are Nothing until something assigns them, so any read before the first load must allow for
+    ''' that.
     ''' </summary>
-    Private myDataTable As DataTable
+    Private myDataTable As New DataTable
     Private myDataTableEmpresas As DataTable
     Private myDataTableEstadosDocumentacion As DataTable
 

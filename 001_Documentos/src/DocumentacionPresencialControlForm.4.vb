@@ -38,6 +38,9 @@ Try
 
             For Each rTmp As DataRow In lstRows
 
+                ' Each course fills its own copy of the template, with none of the texts and
+                ' tables of the courses before it.
+                objwordControlFiltros = New Recursos.Comun.Office.GestorWord
                 ' The row's position in the selection, as text, suffixes every table name so each
                 ' course fills its own set of tables.
                 Dim prefijo As String = lstRows.IndexOf(rTmp)

@@ -46,6 +46,18 @@ Public Class DocumentacionControlTests
         Return Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur, FechaInicio) VALUES (@p0, @p1, 4, '2025-03-03')", accion, codigo)
     End Function
 
+    ''' <summary>A one-page PDF holding the text.</summary>
+    Private Shared Function Pdf(texto As String) As Byte()
+        Using memoria As New IO.MemoryStream
+            Dim documento As New iTextSharp.text.Document()
+            iTextSharp.text.pdf.PdfWriter.GetInstance(documento, memoria)
+            documento.Open()
+            documento.Add(New iTextSharp.text.Paragraph(texto))
+            documento.Close()
+            Return memoria.ToArray()
+        End Using
+    End Function
+
     Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
         Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
     End Function
@@ -92,6 +104,47 @@ Public Class DocumentacionControlTests
     End Sub
 
     ''' <summary>
+    ''' The course search filters by what the form sends (here centre, delivery note and "pending
+    ''' review", beside the default states) and gives the columns the reports read.
+    ''' </summary>
+    <Fact>
+    Public Sub LaBusquedaDeCursosFiltraPorLosFiltrosMarcados()
+        Conectar()
+        Dim centro As Integer = Insertar("INSERT INTO Comerciales (Nombre) VALUES ('Academia de pruebas')")
+        Dim revisar As Integer = NuevoCurso("CB1")
+        Dim recibido As Integer = NuevoCurso("CB2")
+        Dim otroCentro As Integer = NuevoCurso("CB3")
+        Sql("UPDATE Cursos SET IdComercial = @p0, NAlbaranDoc = 'ALB-T' WHERE IdCurso IN (@p1, @p2)", centro, revisar, recibido)
+        Sql("UPDATE Cursos SET NAlbaranDoc = 'ALB-T' WHERE IdCurso = @p0", otroCentro)
+        Sql("INSERT INTO DocumentacionEnvioCurso (IdCurso, NumRecepcion, FechaRecepcion) VALUES (@p0, 1, '2025-05-01')", revisar)
+        Sql("INSERT INTO DocumentacionEnvioCurso (IdCurso, NumRecepcion, FechaRecepcion, FechaVerificacion) VALUES (@p0, 1, '2025-05-01', '2025-05-03')", recibido)
+
+        Using formulario As New DocumentacionPresencialControlForm
+            formulario.Show()
+            Dim cursos = Miembro(Of BrataFen.FiltroCursos)(formulario, "uxFiltroCursos")
+            cursos.CheckBoxCentro.Checked = True
+            cursos.ComboBoxCentro.SelectedValue = centro
+            Miembro(Of CheckBox)(formulario, "uxchkAlbaran").Checked = True
+            Miembro(Of TextBox)(formulario, "uxtxtAlbaran").Text = "ALB-T"
+            Miembro(Of CheckBox)(formulario, "uxchkPendienteRevisar").Checked = True
+
+            Invocar(formulario, "Busqueda")
+            Dim hilo = Miembro(Of Threads.ThreadConsulta)(formulario, "myThreadConsulta")
+            Dim limite As DateTime = DateTime.Now.AddSeconds(20)
+            Do
+                Application.DoEvents()
+            Loop Until hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado OrElse DateTime.Now > limite
+
+            Dim encontrados = CType(Miembro(Of DataGridView)(formulario, "uxgrdCursos").DataSource, DataTable)
+            Assert.Equal({revisar}, encontrados.Rows.Cast(Of DataRow).Select(Function(f) CInt(f("IdCurso"))).ToArray())
+            Assert.Equal("2025 / CB1 / A1 / CB1", encontrados.Rows(0)("AñoPlanAccionCurso"))
+            For Each columna In {"CodAutonomico", "NombreSolicitante", "LugarImparticion"}
+                Assert.True(encontrados.Columns.Contains(columna), columna)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The state chosen for a course document in the course documentation form is saved (a record
     ''' is added for a document that had none), and the detail form that opened it shows it.
     ''' </summary>
@@ -119,6 +172,74 @@ Public Class DocumentacionControlTests
             Dim cursos = Miembro(Of DataGridView)(detalle, "uxgrdCurso")
             Assert.Equal("3", CStr(cursos.Rows(0).Cells("uxColumnCurso" & documento).Value))
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new shipment of a course takes the reception number of the last shipment of its lot (the
+    ''' courses of its plan), 1 for the first of the lot, and can be saved with it.
+    ''' </summary>
+    <Fact>
+    Public Sub UnEnvioNuevoTomaElNumeroDelUltimoDeSuLote()
+        Conectar()
+        Dim primero As Integer = NuevoCurso("CE1")
+        Dim mensajes As New List(Of String)
+        For Each esperado In {1, 1}
+            Using envio As New DocumentacionEnvioCursoPresencialModiForm With {.IdCurso = primero}
+                envio.Show()
+                Assert.Equal(CStr(esperado), Miembro(Of TextBox)(envio, "uxtxtNumRecepcion").Text)
+                mensajes.AddRange(RespondiendoSi(Sub() Invocar(envio, "uxButtonGuardar_Click", Nothing, EventArgs.Empty)))
+            End Using
+        Next
+        Dim plan As Object = Sql("SELECT a.IdPlan FROM Cursos c JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion WHERE c.IdCurso = @p0", primero)
+        Dim accion As Integer = Insertar("INSERT INTO AccionesFormativas (IdPlan, Codigo, Denominacion) VALUES (@p0, 'A2', 'Otra acción')", plan)
+        Dim segundo As Integer = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (@p0, 'CE2', 4)", accion)
+        Sql("UPDATE DocumentacionEnvioCurso SET NumRecepcion = 7 WHERE IdCurso = @p0", primero)
+
+        Using envio As New DocumentacionEnvioCursoPresencialModiForm With {.IdCurso = segundo}
+            envio.Show()
+            Assert.Equal("7", Miembro(Of TextBox)(envio, "uxtxtNumRecepcion").Text)
+        End Using
+        Assert.Empty(mensajes)
+        Assert.Equal(2L, Convert.ToInt64(Sql("SELECT COUNT(*) FROM DocumentacionEnvioCurso WHERE IdCurso = @p0", primero)))
+    End Sub
+
+    ''' <summary>
+    ''' Combinar pdf of the course's students ends in one PDF holding the pages of their files.
+    ''' </summary>
+    <Fact>
+    Public Sub CombinarPdfDeLosAlumnosDelCursoDaUnSoloPdf()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CP1")
+        For Each nombre In {"Ficha uno", "Ficha dos"}
+            Dim alumno As Integer = Insertar("INSERT INTO Alumnos (Nombre) VALUES (@p0)", nombre)
+            Dim matricula As Integer = Insertar("INSERT INTO AlumnosCurso (IdCurso, IdAlumno) VALUES (@p0, @p1)", curso, alumno)
+            Dim archivo As Integer = Insertar("INSERT INTO Archivos (Documento, Archivo, Nombre, ModoTrabajo, ModoGuardado) VALUES (@p0, @p1, @p2, 1, 2)", nombre & ".pdf", Pdf(nombre), nombre)
+            Sql("INSERT INTO ArchivosPropietarios (IdArchivo, IdTipoPropietario, IdPropietario) VALUES (@p0, 15, @p1)", archivo, matricula)
+        Next
+        Dim combinado As String = IO.Path.Combine(IO.Path.GetTempPath(), "Combinado" & curso & ".pdf")
+        Using seleccion As New DocumentacionSeleccionaPropietariosModiForm With {.CadenaIdsCursos = CStr(curso)}
+            seleccion.Show()
+            Miembro(Of CheckBox)(seleccion, "uxchkAlumnosCurso").Checked = True
+            ' The user saves the combined PDF where the save dialog asks.
+            Using reloj As New Timer With {.Interval = 300}
+                AddHandler reloj.Tick, Sub()
+                                           For Each dialogo As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "DialogForm").ToList()
+                                               Dim dialogoGuardar As Object = dialogo.GetType().GetField("owner", Privado).GetValue(dialogo)
+                                               CType(GetType(FileDialog).GetField("fileNameComboBox", Privado).GetValue(dialogoGuardar), ComboBox).Text = combinado
+                                               CType(GetType(FileDialog).GetField("openSaveButton", Privado).GetValue(dialogoGuardar), Button).PerformClick()
+                                           Next
+                                       End Sub
+                reloj.Start()
+                seleccion.GuardarOtrosDatos()
+            End Using
+        End Using
+
+        Dim lector As New iTextSharp.text.pdf.PdfReader(combinado)
+        Assert.Equal(2, lector.NumberOfPages)
+        Dim paginas As String = Text.Encoding.ASCII.GetString(lector.GetPageContent(1)) & Text.Encoding.ASCII.GetString(lector.GetPageContent(2))
+        Assert.Contains("(Ficha uno)", paginas)
+        Assert.Contains("(Ficha dos)", paginas)
+        lector.Close()
     End Sub
 
 End Class

@@ -67,8 +67,6 @@ Public Class DocumentosTests
     <Fact>
     Public Sub BusquedaDeAlumnosEnviaLosFiltrosMarcados()
         Using formulario As New DocumentacionAlumnosForm
-            ' The form has no Load of its own: the result table it clears first is set here.
-            GetType(DocumentacionAlumnosForm).GetField("myDataTable", Privado).SetValue(formulario, New DataTable)
             Miembro(Of CheckBox)(formulario, "uxchkNif").Checked = True
             Miembro(Of TextBox)(formulario, "uxtxtNif").Text = "12345678Z"
             Miembro(Of CheckBox)(formulario, "uxchkLocalidad").Checked = True
