@@ -36,6 +36,8 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     Private Sub GuardarDatos()
         Try
             Me.Cursor = Cursors.WaitCursor
+            ' A state still being chosen in a cell is committed first.
+            uxgrdCurso.EndEdit() : uxgrdAlumnos.EndEdit() : uxgrdDocentes.EndEdit() : uxgrdEmpresas.EndEdit()
             Dim sTextoFormulario As String = Me.Text
             Me.Text = Me.Text & " (guardando datos, por favor, espere...)"
 

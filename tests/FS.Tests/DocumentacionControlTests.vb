@@ -232,6 +232,9 @@ Public Class DocumentacionControlTests
                 reloj.Start()
                 seleccion.GuardarOtrosDatos()
             End Using
+            For Each archivos In Application.OpenForms.OfType(Of General.Archivos2VariosTiposPropietariosForm).ToList()
+                archivos.Dispose()
+            Next
         End Using
 
         Dim lector As New iTextSharp.text.pdf.PdfReader(combinado)
