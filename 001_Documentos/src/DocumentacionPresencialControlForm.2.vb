@@ -222,10 +222,10 @@ Partial Public Class DocumentacionPresencialControlForm
 
         Try
             ' Visibility of all date controls follows the checkbox. The type combo goes back to
-            ' value 0 and both dates go back to today on every toggle, so a hidden filter never
-            ' keeps an old range.
+            ' its first item and both dates go back to today on every toggle, so a hidden filter
+            ' never keeps an old range.
             uxcmbFecha.Visible = uxchkFechas.Checked
-            uxcmbFecha.SelectedValue = 0
+            uxcmbFecha.SelectedIndex = 0
             uxpckFechaDesde.Visible = uxchkFechas.Checked
             uxpckFechaDesde.Value = Date.Today
             uxlblFechas.Visible = uxchkFechas.Checked

@@ -165,22 +165,22 @@ Partial Public Class DocumentacionPresencialControlForm
                     CreaCadenaFiltro(uxToolStripStatusLabelFiltro.Text, uxchkFechaBonificado, uxpckBonificadoFechaDesde, uxpckBonificadoFechaHasta)
                 End If
                 If uxchkFechas.Checked Then
-                    ' The combo value chooses which date column the Desde/Hasta range applies to.
-                    ' A value outside 0 to 4 adds no date parameters, even though uxchkFechas is
-                    ' ticked.
-                    If CInt(uxcmbFecha.SelectedValue) = 0 Then 'Fecha Recepcion Vacia
+                    ' The item chosen in the combo (its position, as the combo holds plain texts)
+                    ' chooses which date column the Desde/Hasta range applies to. No item chosen adds
+                    ' no date parameters, even though uxchkFechas is ticked.
+                    If uxcmbFecha.SelectedIndex = 0 Then 'Fecha Recepcion Vacia
                         myGestor.Add("@FechaRecepcion", uxpckFechaDesde.Value)
                         myGestor.Add("@FechaRecepcion2", uxpckFechaHasta.Value)
-                    ElseIf CInt(uxcmbFecha.SelectedValue) = 1 Then 'Fecha Incompleta
+                    ElseIf uxcmbFecha.SelectedIndex = 1 Then 'Fecha Incompleta
                         myGestor.Add("@FechaIncompleta", uxpckFechaDesde.Value)
                         myGestor.Add("@FechaIncompleta2", uxpckFechaHasta.Value)
-                    ElseIf CInt(uxcmbFecha.SelectedValue) = 2 Then 'Fecha Recepcion Incompleta
+                    ElseIf uxcmbFecha.SelectedIndex = 2 Then 'Fecha Recepcion Incompleta
                         myGestor.Add("@FechaRecepcionIncompleta", uxpckFechaDesde.Value)
                         myGestor.Add("@FechaRecepcionIncompleta2", uxpckFechaHasta.Value)
-                    ElseIf CInt(uxcmbFecha.SelectedValue) = 3 Then 'Fecha Envio Solicitante
+                    ElseIf uxcmbFecha.SelectedIndex = 3 Then 'Fecha Envio Solicitante
                         myGestor.Add("@FechaEnvioSolicitante", uxpckFechaDesde.Value)
                         myGestor.Add("@FechaEnvioSolicitante2", uxpckFechaHasta.Value)
-                    ElseIf CInt(uxcmbFecha.SelectedValue) = 4 Then 'FechaJustificado
+                    ElseIf uxcmbFecha.SelectedIndex = 4 Then 'FechaJustificado
                         myGestor.Add("@FechaJustificado", uxpckFechaDesde.Value)
                         myGestor.Add("@FechaJustificado2", uxpckFechaHasta.Value)
                     End If
