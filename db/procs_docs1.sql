@@ -27,7 +27,10 @@ ALTER TABLE Cursos
   ADD COLUMN IF NOT EXISTS Bonificado INT NOT NULL DEFAULT 0,
   ADD COLUMN IF NOT EXISTS FechaBonificacion DATETIME NULL,
   ADD COLUMN IF NOT EXISTS NumEncuestas VARCHAR(50) NULL,
-  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL;
+  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
+  ADD COLUMN IF NOT EXISTS FechaSalidaS20 DATETIME NULL,
+  ADD COLUMN IF NOT EXISTS EnvioAnexo1 INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS NumRegistrosS20 INT NOT NULL DEFAULT 0;
 
 CREATE TABLE IF NOT EXISTS AccionesFormativas (
   IdAccion INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -111,7 +114,8 @@ ALTER TABLE AlumnosCurso
   ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
   ADD COLUMN IF NOT EXISTS RazonSocialCentroTrabajo VARCHAR(300) NULL,
   ADD COLUMN IF NOT EXISTS TelefonoCentroTrabajo VARCHAR(30) NULL,
-  ADD COLUMN IF NOT EXISTS IdProvinciaCentroTrabajo INT NULL;
+  ADD COLUMN IF NOT EXISTS IdProvinciaCentroTrabajo INT NULL,
+  ADD COLUMN IF NOT EXISTS EstadoMulticanal VARCHAR(100) NULL;
 
 CREATE TABLE IF NOT EXISTS Docentes (
   IdDocente INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -131,7 +135,9 @@ CREATE TABLE IF NOT EXISTS DocentesCurso (
   IdCurso INT NOT NULL,
   IdDocente INT NOT NULL
 );
-ALTER TABLE DocentesCurso ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL;
+ALTER TABLE DocentesCurso
+  ADD COLUMN IF NOT EXISTS ObservacionesDocumentacion TEXT NULL,
+  ADD COLUMN IF NOT EXISTS TipoDocente VARCHAR(100) NULL;
 
 CREATE TABLE IF NOT EXISTS Empresas (
   IdEmpresa INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -525,14 +531,20 @@ BEGIN
   DELETE FROM AlumnosCurso WHERE IdAlumnoCurso = p_IdAlumnoCurso;
 END//
 
--- The enrolments: of a course, one enrolment, or a student's (in a course).
+-- The enrolments: of a course, one enrolment, or a student's (in a course); numbered in their
+-- order, with the student's data the pending documentation report lists.
 CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select(IN p_IdCurso INT, IN p_IdAlumnoCurso INT, IN p_IdAlumno INT)
 BEGIN
-  SELECT ac.IdAlumnoCurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
+  SELECT ROW_NUMBER() OVER (ORDER BY al.Apellidos, al.Apellidos2, al.Nombre) AS NumeroFila,
+         ac.IdAlumnoCurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
          (SELECT ec.IdEmpresaCurso FROM EmpresasCurso ec WHERE ec.IdCurso = ac.IdCurso AND ec.IdEmpresa = ac.IdEmpresa LIMIT 1) AS IdEmpresaCurso,
          CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS nombre, al.Bloqueado AS BloqueadoAlumno,
          ac.Bloqueado AS BloqueadoAlumnoCurso, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion,
-         ac.NoValido, NULL AS iddocentecurso, NULL AS iddocumentacionnecesariacurso
+         ac.NoValido, NULL AS iddocentecurso, NULL AS iddocumentacionnecesariacurso,
+         CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS NombreCompletoAlumno, al.NIF AS NifAlumno,
+         al.Direccion AS DireccionAlumnoCurso, al.CodigoPostal AS CPAlumnoCurso, al.Poblacion AS PoblacionAlumnoCurso,
+         COALESCE(al.TelefonoMovil, al.TelefonoFijo) AS TelefonoAlumnoCurso, ac.RazonSocialCentroTrabajo, ac.EstadoFinal,
+         ac.EstadoMulticanal, ac.FechaEntregaDiploma AS FechaEnvioDiplomaAlumnoCurso, ac.ObservacionesDocumentacion
   FROM AlumnosCurso ac
   JOIN Alumnos al ON al.IdAlumno = ac.IdAlumno
   WHERE (p_IdCurso IS NULL OR ac.IdCurso = p_IdCurso)
@@ -652,6 +664,7 @@ BEGIN
 END//
 
 -- Courses with their action and plan: one or a comma list (@IdCurso), or by modalities and plans.
+-- The names are those the course grid of the documentation detail binds (idcurso, estado).
 CREATE OR REPLACE PROCEDURE up_fx_CursosDeAccion_Select(
   IN p_IdCurso VARCHAR(8000), IN p_MostrarNumPreinscripcionesDRARIMEX INT, IN p_CadenaIdsModalidades VARCHAR(1000),
   IN p_CadenaIdsPlanes VARCHAR(8000), IN p_CursosReservadosOConCalendarioOAlumDocentesIniciados INT)
@@ -660,9 +673,10 @@ BEGIN
          p.CodigoPlan AS codplan, CAST(p.`IdAño` AS CHAR) AS `nombreaño`, a.Denominacion AS nombrecurso,
          CONCAT_WS(' - ', CONCAT_WS('/', p.CodigoPlan, a.Codigo, c.CodCurso), a.Denominacion) AS CodigosYNombre,
          m.Nombre AS Modalidad, (SELECT co.Nombre FROM Comerciales co WHERE co.IdComercial = c.IdComercial) AS NombreCom,
-         p.TipoPlan, c.EstadoCur, e.CursoEstado AS Estado, c.IdTipoEstadoCertificacionCurso,
+         p.TipoPlan, c.EstadoCur, e.CursoEstado AS estado, c.IdTipoEstadoCertificacionCurso,
          c.FechaInicio AS fechainicio, c.FechaFin AS fechafin, c.FechaJustificado, c.FechaPasoFacturasDocumentacion,
-         c.DireccionCampus, c.ObservacionesDocumentacion
+         c.DireccionCampus, c.ObservacionesDocumentacion, c.FechaSalidaS20 AS dtFechaSalidaS20,
+         c.EnvioAnexo1 AS envioanexo1, c.NumRegistrosS20 AS numregistros20
   FROM Cursos c
   JOIN AccionesFormativas a ON a.IdAccion = c.IdAccion
   JOIN PlanesFormativos p ON p.IdPlan = a.IdPlan
@@ -701,7 +715,7 @@ BEGIN
   SELECT dc.IdDocenteCurso, dc.IdCurso, dc.IdDocente, CONCAT_WS(' ', d.Nombre, d.Apellidos) AS nombre,
          CONCAT_WS(' ', d.Nombre, d.Apellidos) AS NombreCompletoDocente,
          CONCAT_WS(' ', d.Nombre, d.Apellidos) AS NombreApellidosDocente, d.Nif AS CifNif, d.Direccion, d.CP, d.Poblacion,
-         d.Telefono, dc.ObservacionesDocumentacion, CAST(p.`IdAño` AS CHAR) AS `Año`, p.CodigoPlan,
+         d.Telefono, dc.TipoDocente AS NombreTipoDocente, dc.ObservacionesDocumentacion, CAST(p.`IdAño` AS CHAR) AS `Año`, p.CodigoPlan,
          a.Codigo AS CodigoAccion, c.CodCurso AS CodigoCurso, a.Denominacion AS DenominacionAccion,
          (SELECT co.Nombre FROM Comerciales co WHERE co.IdComercial = c.IdComercial) AS Centro, c.FechaInicio, c.FechaFin, e.CursoEstado AS EstadoCursoTexto,
          NULL AS idalumnocurso, NULL AS iddocumentacionnecesariacurso, NULL AS IdEmpresa, NULL AS IdEmpresaCurso
@@ -883,13 +897,16 @@ BEGIN
   WHERE ac.IdAlumnoCurso = p_IdAlumnoCurso;
 END//
 
--- The states of a course's own documents.
+-- The states of a course's own documents: each one the course asks for, 0 while it has no record.
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionCurso_Select(IN p_IdCurso INT)
 BEGIN
-  SELECT IdCurso, IdDocumentacion AS iddocumentacion, Recibido AS recibido, FechaModificacion
-  FROM DocumentacionRegistro
-  WHERE IdCurso = p_IdCurso AND IdAlumnoCurso IS NULL AND IdDocenteCurso IS NULL AND IdEmpresa IS NULL
-  ORDER BY IdDocumentacion;
+  SELECT p_IdCurso AS IdCurso, d.IdDocumentacionNecesariaCurso AS iddocumentacion, COALESCE(r.Recibido, 0) AS recibido,
+         r.FechaModificacion
+  FROM DocumentacionNecesariaCurso d
+  LEFT JOIN DocumentacionRegistro r ON r.IdDocumentacion = d.IdDocumentacionNecesariaCurso AND r.IdCurso = p_IdCurso
+        AND r.IdAlumnoCurso IS NULL AND r.IdDocenteCurso IS NULL AND r.IdEmpresa IS NULL
+  WHERE d.IdDocumentacionNecesariaCursoTipo = 1 AND (d.IdCurso IS NULL OR d.IdCurso = p_IdCurso)
+  ORDER BY d.IdDocumentacionNecesariaCurso;
 END//
 
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionCurso_Select_Corto(IN p_IdCurso INT)
