@@ -282,6 +282,14 @@ CREATE TABLE IF NOT EXISTS EnvioMailsSmsDestinatarios (
   IdAlumnoCurso INT NOT NULL,
   PRIMARY KEY (CodEnvio, IdAlumnoCurso)
 );
+ALTER TABLE EnvioMailsSmsDestinatarios
+  ADD COLUMN IF NOT EXISTS Enviado INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS FechaEnvio DATETIME NULL;
+
+-- The mailing page is the stand-in stubs/EnviosMailsSms, served on this machine.
+INSERT INTO EnvioMailsSmsConfiguracion (IdEnvioMailsSmsConfiguracion, RutaWebEnvios)
+VALUES (1, 'http://127.0.0.1:8083/EnviosMailsSms.ashx')
+  ON DUPLICATE KEY UPDATE RutaWebEnvios = VALUES(RutaWebEnvios);
 
 -- Notices raised by an event (@IdAviso) for a record (@IdAuxiliar, @IdAuxiliar2), to be sent.
 CREATE TABLE IF NOT EXISTS AvisosEventos (

@@ -3,13 +3,14 @@
 # catalogue on 8082. Each is served by stubs/ServidorWeb from its own folder.
 set -euo pipefail
 cd "$(dirname "$0")"
-for s in DistribucionSrv:8081 InformesSrv:8082; do
+# The mailing page of the mail/SMS sends (stubs/EnviosMailsSms) on 8083.
+for s in DistribucionSrv:8081 InformesSrv:8082 EnviosMailsSms:8083; do
   name=${s%%:*}; port=${s##*:}
   [ -f "$name/bin/ServidorWeb.exe" ] || dotnet build "$name/$name.vbproj" -nologo -v:q
   if ! (echo > /dev/tcp/127.0.0.1/$port) 2>/dev/null; then
     nohup mono "$name/bin/ServidorWeb.exe" "$name" "$port" > "/tmp/$name.log" 2>&1 &
   fi
 done
-for s in 8081 8082; do
+for s in 8081 8082 8083; do
   for i in $(seq 1 50); do (echo > /dev/tcp/127.0.0.1/$s) 2>/dev/null && break; sleep 0.2; done
 done
