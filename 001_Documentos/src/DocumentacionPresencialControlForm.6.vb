@@ -483,7 +483,7 @@ Partial Public Class DocumentacionPresencialControlForm
     End Sub
 
     '' Respuestas de los threads
-    Public Overrides Sub ThreadConsulta_FinBusqueda(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Overrides Sub ThreadConsulta_FinBusqueda(ByVal sender As Object, ByVal e As System.EventArgs) Handles myThreadConsulta.FinBusqueda
         Try
             ' The search result replaces the whole table, then the pending rows are repainted.
             myDataTable = myThreadConsulta.DataTable
