@@ -575,11 +575,13 @@ BEGIN
 END//
 
 -- The students of a course (or the enrolments in @IdAlumnoCurso, a comma list) for the
--- documentation grid; @SoloDefinitivosEnIdPnl only those definitive in that Pnl.
+-- documentation grid, numbered in their order; @SoloDefinitivosEnIdPnl only those definitive in
+-- that Pnl.
 CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select_DatosParaDocumentacion(
   IN p_IdCurso INT, IN p_SoloDefinitivosEnIdPnl INT, IN p_IdAlumnoCurso VARCHAR(8000))
 BEGIN
-  SELECT ac.IdAlumnoCurso AS idalumnocurso, ac.IdCurso, ac.IdAlumno,
+  SELECT ROW_NUMBER() OVER (ORDER BY al.Apellidos, al.Apellidos2, al.Nombre) AS NumeroFila,
+         ac.IdAlumnoCurso AS idalumnocurso, ac.IdCurso, ac.IdAlumno,
          CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS NombreCompletoAlumno, al.NIF AS NifAlumno,
          al.Email AS EmailAlumno, al.Direccion AS DireccionAlumnoCurso, al.CodigoPostal AS CPAlumnoCurso,
          al.Poblacion AS PoblacionAlumnoCurso, COALESCE(al.TelefonoMovil, al.TelefonoFijo) AS TelefonoAlumnoCurso,
