@@ -1004,9 +1004,11 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioAlumnoCurso_Select(IN p_IdDocumentacionEnvio INT, IN p_IdAlumnoCurso INT)
 BEGIN
   SELECT d.IdDocumentacionEnvio, d.IdAlumnoCurso, d.NumRecepcion, d.FechaRecepcion, d.Respuesta, d.FechaVerificacion,
-         d.IdPersonal, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion, ac.NoValido
+         ELT(d.Respuesta + 1, 'Completa', 'Mal (devolución)', 'Incompleta', 'Cerrada con deficiencia') AS RespuestaTexto,
+         d.IdPersonal, p.Nombre AS NombrePersonal, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion, ac.NoValido
   FROM DocumentacionEnvioAlumnoCurso d
   LEFT JOIN AlumnosCurso ac ON ac.IdAlumnoCurso = d.IdAlumnoCurso
+  LEFT JOIN Personal p ON p.IdPersonal = d.IdPersonal
   WHERE (p_IdDocumentacionEnvio IS NULL OR d.IdDocumentacionEnvio = p_IdDocumentacionEnvio)
     AND (p_IdAlumnoCurso IS NULL OR d.IdAlumnoCurso = p_IdAlumnoCurso)
   ORDER BY d.NumRecepcion, d.IdDocumentacionEnvio;
