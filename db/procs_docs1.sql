@@ -1050,7 +1050,9 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioCurso_Select(IN p_IdDocumentacionEnvio INT, IN p_IdCurso INT)
 BEGIN
   SELECT IdDocumentacionEnvio, IdCurso, NumRecepcion AS numrecepcion, FechaRecepcion AS fecharecepcion,
-         RespuestaValor AS respuestavalor, FechaVerificacion AS fechaverificacion, FechaIncompleta AS fechaincompleta,
+         RespuestaValor AS respuestavalor,
+         ELT(RespuestaValor + 1, 'Completa', 'Mal (devolución)', 'Incompleta', 'Cerrada con deficiencia') AS respuesta,
+         FechaVerificacion AS fechaverificacion, FechaIncompleta AS fechaincompleta,
          FechaJustificado AS fechajustificado
   FROM DocumentacionEnvioCurso
   WHERE (p_IdDocumentacionEnvio IS NULL OR IdDocumentacionEnvio = p_IdDocumentacionEnvio)
