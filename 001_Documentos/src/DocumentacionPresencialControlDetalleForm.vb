@@ -100,10 +100,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     ''' <summary>
     ''' Dictionary.Add throws ArgumentException when the same helper is added twice, and reading a
     ''' helper that is not a key through the indexer throws KeyNotFoundException, so lookups need
-    ''' TryGetValue or ContainsKey. The field is declared without New and stays Nothing until a
-    ''' dictionary is assigned.
+    ''' TryGetValue or ContainsKey.
     ''' </summary>
-    Private myListaIds As Dictionary(Of Recursos.Comun.Compatibilidad.CallFormHelper, Integer)
+    Private myListaIds As New Dictionary(Of Recursos.Comun.Compatibilidad.CallFormHelper, Integer)
     ''' <summary>
     ''' Reads as 0 until a course id is assigned.
     ''' </summary>
