@@ -906,9 +906,11 @@ BEGIN
   ORDER BY Orden, IdAccionTema;
 END//
 
--- Students of courses whose request of working life report has not been sent yet; the code then
--- marks them sent.
-CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select_InformeSolicitudVidaLaboral()
+-- Students of courses (of the course @IdCurso when given) whose request of working life report has
+-- not been sent yet; the code then marks them sent. @SoloEmpleados 1: only those not unemployed;
+-- @SoloCYLAREN 1: only those the academy CYLAREN brought in.
+CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select_InformeSolicitudVidaLaboral(
+  IN p_IdCurso INT, IN p_SoloEmpleados INT, IN p_SoloCYLAREN INT)
 BEGIN
   SELECT ROW_NUMBER() OVER (ORDER BY p.`IdAño`, p.CodigoPlan, af.Codigo, c.CodCurso, a.Apellidos, a.Apellidos2, a.Nombre) AS NumeroFila,
          ac.IdAlumnoCurso, CONCAT_WS(' ', a.Nombre, a.Apellidos, a.Apellidos2) AS NombreCompletoAlumno,
@@ -920,6 +922,10 @@ BEGIN
   JOIN AccionesFormativas af ON af.IdAccion = c.IdAccion
   JOIN PlanesFormativos p ON p.IdPlan = af.IdPlan
   WHERE ac.FechaEnvioInformeSolicitudVidaLaboralTSS IS NULL
+    AND (p_IdCurso IS NULL OR ac.IdCurso = p_IdCurso)
+    AND (COALESCE(p_SoloEmpleados, 0) = 0 OR COALESCE(ac.Desempleado, 0) = 0)
+    AND (COALESCE(p_SoloCYLAREN, 0) = 0
+         OR EXISTS (SELECT 1 FROM Comerciales co WHERE co.IdComercial = ac.IdComercialMec AND co.Nombre = 'CYLAREN'))
   ORDER BY NumeroFila;
 END//
 
