@@ -1,0 +1,223 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Net
+Imports System.Reflection
+Imports ClosedXML.Excel
+Imports Xunit
+Imports Recursos
+Imports Recursos.Comun
+Imports Documentos
+
+''' <summary>
+''' The jobs of the documentation detail form (001_Documentos) and the screens it opens: the mail/SMS
+''' sends and the mailing page they open (stubs/EnviosMailsSms on 8083, started by tests/run.sh), the
+''' documentation of a student, the student's shipments and the work-history request report. Each
+''' test adds the rows it needs.
+''' </summary>
+<Collection("GLOBAL_Conexion")>
+Public Class DocumentacionDetalleTests
+
+    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Sub Conectar()
+        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
+        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
+        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
+        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
+        Declaraciones.GLOBAL_IdIdentidad = 1
+        Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+    End Sub
+
+    ''' <summary>SQL text with @p0, @p1... through the stand-in; the first value it returns.</summary>
+    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
+        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto, conexion)
+            For i As Integer = 0 To valores.Length - 1
+                comando.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
+            Next
+            conexion.Open()
+            Return comando.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
+        Return Convert.ToInt32(Sql(texto & "; SELECT LAST_INSERT_ID()", valores))
+    End Function
+
+    ''' <summary>A course of action 1 and a student enrolled in it; the enrolment's id.</summary>
+    Private Shared Function NuevoAlumnoCurso(ByRef curso As Integer, marca As String, nombre As String, email As String) As Integer
+        If curso = 0 Then curso = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (1, @p0, 4)", "C" & marca)
+        Return Insertar("INSERT INTO AlumnosCurso (IdAlumno, IdCurso) VALUES (@p0, @p1)",
+                        Insertar("INSERT INTO Alumnos (Nombre, Apellidos, Email) VALUES (@p0, @p1, @p2)", nombre, marca, email), curso)
+    End Function
+
+    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
+        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs the job answering Yes to each question box and closing every other message box (the
+    ''' program's error reports); returns the texts of those others.
+    ''' </summary>
+    Private Shared Function RespondiendoSi(trabajo As Action) As List(Of String)
+        Dim mensajes As New List(Of String)
+        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler reloj.Tick, Sub()
+                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
+                                           Dim si As Button = abierto.Controls.OfType(Of Button).FirstOrDefault(Function(b) {"Yes", "Sí"}.Contains(b.Text.Replace("&", "")))
+                                           If si IsNot Nothing Then
+                                               si.PerformClick()
+                                           Else
+                                               Dim texto = abierto.GetType().GetField("msgbox_text", Privado)
+                                               mensajes.Add(abierto.Text & ": " & CStr(If(texto Is Nothing, "", texto.GetValue(abierto))))
+                                               abierto.Close()
+                                           End If
+                                       Next
+                                   End Sub
+            reloj.Start()
+            trabajo()
+        End Using
+        Return mensajes
+    End Function
+
+    ''' <summary>
+    ''' Enviar Mail queues the selected students as the detail form does and opens the mailing page
+    ''' of the configuration with the send code: the student with an address gets a mail listing the
+    ''' documentation still pending and is marked sent; the one without stays unsent.
+    ''' </summary>
+    <Fact>
+    Public Sub EnviarMailMandaLaDocumentacionPendienteYMarcaLosEnviados()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer
+        Dim conCorreo As Integer = NuevoAlumnoCurso(curso, marca, "Ana", marca & "@correo.example")
+        Dim sinCorreo As Integer = NuevoAlumnoCurso(curso, marca, "Luis", Nothing)
+        Dim dni As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo) VALUES (@p0, 2)", "DNI " & marca)
+        Dim ficha As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo) VALUES (@p0, 2)", "Ficha " & marca)
+        Insertar("INSERT INTO DocumentacionRegistro (IdDocumentacion, IdAlumnoCurso, Recibido) VALUES (@p0, @p1, 4), (@p2, @p1, 3)", dni, conCorreo, ficha)
+
+        Dim envio As DataRow
+        Using gp As New Datos.GestorParametros
+            gp.Add("@CadenaIDS", conCorreo & "," & sinCorreo & ",")
+            gp.Add("@Asunto", "Documentación Pendiente")
+            gp.Add("@idTipoEnvio", 1)
+            gp.Add("@idOrigen", 1)
+            gp.Add("@TextoDocPendienteSistemaNuevo", 1)
+            envio = Datos.SelectRegistro("UP_EnvioMailsSMS_Insertar", gp)
+        End Using
+        Dim codEnvio As Integer = CInt(envio.Item(0))
+        Assert.True(codEnvio > 0)
+        Dim configuracion As DataRow = Datos.SelectRegistro("up_EnvioMailsSms_Configuracion_Select")
+        Dim pagina As String = New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(CStr(configuracion.Item("RutaWebEnvios")) & "?codenvio=" & codEnvio)
+
+        Assert.Contains("Enviados 1 de 2", pagina)
+        Dim correos As String() = Directory.GetFiles(Path.Combine(Path.GetTempPath(), "EnviosMailsSms", CStr(codEnvio)), "*.eml")
+        Assert.Single(correos)
+        Dim correo As String = File.ReadAllText(correos(0))
+        Assert.Contains("To: " & marca & "@correo.example", correo)
+        Dim cuerpo As String = Text.Encoding.UTF8.GetString(Convert.FromBase64String(correo.Substring(correo.IndexOf(vbCrLf & vbCrLf)).Trim()))
+        Assert.Contains("Documentación pendiente: DNI " & marca & ".", cuerpo)
+        Assert.Equal("1,0", CStr(Sql("SELECT GROUP_CONCAT(Enviado ORDER BY IdAlumnoCurso) FROM EnvioMailsSmsDestinatarios WHERE CodEnvio = @p0", codEnvio)))
+    End Sub
+
+    ''' <summary>
+    ''' The documentation of a student shows each document's state by name and, under Mono too, saves
+    ''' the state chosen in the list for that student.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentacionDelAlumnoMuestraElNombreDelEstadoYGuardaElElegido()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer
+        Dim alumnoCurso As Integer = NuevoAlumnoCurso(curso, marca, "Ana", Nothing)
+        Dim dni As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES (@p0, 2, @p1)", "DNI " & marca, curso)
+        Insertar("INSERT INTO DocumentacionRegistro (IdDocumentacion, IdAlumnoCurso, Recibido) VALUES (@p0, @p1, 4)", dni, alumnoCurso)
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using formulario As New DocumentacionPresencialAlumnoModiForm With {.Id = curso, .IdAlumnoCurso = alumnoCurso}
+                    formulario.Show()
+                    Application.DoEvents()
+                    Dim rejilla As DataGridView = Miembro(Of DataGridView)(formulario, "uxgrdDocumentos")
+                    Dim celda As DataGridViewCell = rejilla.Rows.Cast(Of DataGridViewRow).
+                        Single(Function(f) CStr(f.Cells("uxColumnNombre").Value) = "DNI " & marca).Cells("uxColumnEstadoDocumentacion")
+                    Assert.Equal("KO reclamada", CStr(celda.FormattedValue))
+
+                    rejilla.CurrentCell = celda
+                    rejilla.BeginEdit(True)
+                    Dim lista As ComboBox = DirectCast(rejilla.EditingControl, ComboBox)
+                    lista.SelectedIndex = lista.FindStringExact("Revisada OK")
+                    rejilla.EndEdit()
+                    Miembro(Of Button)(formulario, "uxbtnGuardar").PerformClick()
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal(1, CInt(Sql("SELECT Recibido FROM DocumentacionRegistro WHERE IdDocumentacion = @p0 AND IdAlumnoCurso = @p1", dni, alumnoCurso)))
+    End Sub
+
+    ''' <summary>
+    ''' The shipments of a student list, for each, the verification's result by name and the person
+    ''' who recorded it.
+    ''' </summary>
+    <Fact>
+    Public Sub EnviosDelAlumnoListanElResultadoYQuienLoRegistro()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer
+        Dim alumnoCurso As Integer = NuevoAlumnoCurso(curso, marca, "Ana", Nothing)
+        Dim persona As Integer = Insertar("INSERT INTO Personal (Nombre, Activo) VALUES (@p0, 1)", "Eva " & marca)
+        Insertar("INSERT INTO DocumentacionEnvioAlumnoCurso (IdAlumnoCurso, NumRecepcion, FechaRecepcion, Respuesta, IdPersonal) VALUES (@p0, 1, CURDATE(), 2, @p1)", alumnoCurso, persona)
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using formulario As New DocumentacionEnvioAlumnoCursoForm With {.IdAlumnoCurso = alumnoCurso, .NombreCompletoAlumno = "Ana " & marca}
+                    formulario.Show()
+                    Dim rejilla As DataGridView = Miembro(Of DataGridView)(formulario, "uxgrdEnvios")
+                    Dim limite As DateTime = DateTime.Now.AddSeconds(20)
+                    While rejilla.Rows.Count = 0 AndAlso DateTime.Now < limite
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(50)
+                    End While
+                    Assert.Equal({"Incompleta", "Eva " & marca},
+                                 {CStr(rejilla.Rows(0).Cells("uxColumnRespuestaTexto").FormattedValue), CStr(rejilla.Rows(0).Cells("uxColumnNombrePersonal").FormattedValue)})
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
+    ''' The work-history request report of a course holds only that course's students (only the
+    ''' employed ones when asked), written on the template that ships with the program, and marks them
+    ''' sent.
+    ''' </summary>
+    <Fact>
+    Public Sub InformeDeVidaLaboralDeUnCursoListaYMarcaSoloSusAlumnosEmpleados()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso, otroCurso As Integer
+        Dim empleado As Integer = NuevoAlumnoCurso(curso, marca, "Ana", Nothing)
+        Dim desempleado As Integer = NuevoAlumnoCurso(curso, marca, "Luis", Nothing)
+        Dim deOtroCurso As Integer = NuevoAlumnoCurso(otroCurso, marca & "b", "Eva", Nothing)
+        Sql("UPDATE AlumnosCurso SET Desempleado = (IdAlumnoCurso = @p0) WHERE IdAlumnoCurso IN (@p0, @p1, @p2)", desempleado, empleado, deOtroCurso)
+        Dim antes As DateTime = DateTime.Now.AddSeconds(-1)
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using parametros As New Datos.GestorParametros
+                    parametros.Add("@IdCurso", curso)
+                    parametros.Add("@SoloEmpleados", 1)
+                    BrataFen.ComunFG.Datos.GenerarExcelInformeSolicitudVidaLaboral(parametros)
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Dim libro As String = Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, "InformeSolicitudVidaLaboralSS*.xlsx").
+            Where(Function(f) File.GetLastWriteTime(f) >= antes).OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
+        Using xl As New XLWorkbook(libro)
+            Dim alumnos = xl.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).Where(Function(t) t.EndsWith(" " & marca)).ToList()
+            Assert.Equal({"Ana " & marca}, alumnos)
+        End Using
+        Assert.Equal("1,0,0", CStr(Sql("SELECT GROUP_CONCAT(FechaEnvioInformeSolicitudVidaLaboralTSS IS NOT NULL ORDER BY IdAlumnoCurso) FROM AlumnosCurso WHERE IdAlumnoCurso IN (@p0, @p1, @p2)", empleado, desempleado, deOtroCurso)))
+    End Sub
+
+End Class
