@@ -220,4 +220,44 @@ Public Class DocumentacionDetalleTests
         Assert.Equal("1,0,0", CStr(Sql("SELECT GROUP_CONCAT(FechaEnvioInformeSolicitudVidaLaboralTSS IS NOT NULL ORDER BY IdAlumnoCurso) FROM AlumnosCurso WHERE IdAlumnoCurso IN (@p0, @p1, @p2)", empleado, desempleado, deOtroCurso)))
     End Sub
 
+    ''' <summary>
+    ''' The documentation control keeps the courses its search found, so a course refreshed after an
+    ''' edit of the control (its certification state, its location) is updated in its row and the
+    ''' grid keeps the rows of the search.
+    ''' </summary>
+    <Fact>
+    Public Sub CursoRefrescadoTrasEditarloSigueEntreLosEncontrados()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (1, @p0, 4)", "C" & marca & "1")
+        Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (1, @p0, 4)", "C" & marca & "2")
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using formulario As New DocumentacionPresencialControlForm
+                    formulario.Show()
+                    Application.DoEvents()
+                    Dim filtro As Object = Miembro(Of Object)(formulario, "uxFiltroCursos")
+                    CType(filtro.CheckBoxEstado, CheckBox).Checked = False
+                    CType(filtro.CheckBoxCodigo, CheckBox).Checked = True
+                    CType(filtro.TextBoxCodigo, TextBox).Text = "C" & marca
+                    GetType(DocumentacionPresencialControlForm).GetMethod("Busqueda", Privado).Invoke(formulario, Nothing)
+                    Dim rejilla As DataGridView = Miembro(Of DataGridView)(formulario, "uxgrdCursos")
+                    Dim limite As DateTime = DateTime.Now.AddSeconds(20)
+                    While rejilla.Rows.Count < 2 AndAlso DateTime.Now < limite
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(50)
+                    End While
+                    Application.DoEvents()
+                    Sql("UPDATE Cursos SET EstadoCur = 5 WHERE IdCurso = @p0", curso)
+
+                    formulario.ActualizaGrid(curso)
+
+                    Assert.Equal(2, rejilla.Rows.Count)
+                    Assert.Equal("Justificado", CStr(rejilla.Rows.Cast(Of DataGridViewRow).Single(Function(f) CInt(f.DataBoundItem("IdCurso")) = curso).DataBoundItem("nestado")))
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
 End Class
