@@ -288,6 +288,14 @@ CREATE TABLE IF NOT EXISTS EnvioMailsSmsDestinatarios (
   IdAlumnoCurso INT NOT NULL,
   PRIMARY KEY (CodEnvio, IdAlumnoCurso)
 );
+ALTER TABLE EnvioMailsSmsDestinatarios
+  ADD COLUMN IF NOT EXISTS Enviado INT NOT NULL DEFAULT 0,
+  ADD COLUMN IF NOT EXISTS FechaEnvio DATETIME NULL;
+
+-- The mailing page is the stand-in stubs/EnviosMailsSms, served on this machine.
+INSERT INTO EnvioMailsSmsConfiguracion (IdEnvioMailsSmsConfiguracion, RutaWebEnvios)
+VALUES (1, 'http://127.0.0.1:8083/EnviosMailsSms.ashx')
+  ON DUPLICATE KEY UPDATE RutaWebEnvios = VALUES(RutaWebEnvios);
 
 -- Notices raised by an event (@IdAviso) for a record (@IdAuxiliar, @IdAuxiliar2), to be sent.
 CREATE TABLE IF NOT EXISTS AvisosEventos (
@@ -579,11 +587,13 @@ BEGIN
 END//
 
 -- The students of a course (or the enrolments in @IdAlumnoCurso, a comma list) for the
--- documentation grid; @SoloDefinitivosEnIdPnl only those definitive in that Pnl.
+-- documentation grid, numbered in their order; @SoloDefinitivosEnIdPnl only those definitive in
+-- that Pnl.
 CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select_DatosParaDocumentacion(
   IN p_IdCurso INT, IN p_SoloDefinitivosEnIdPnl INT, IN p_IdAlumnoCurso VARCHAR(8000))
 BEGIN
-  SELECT ac.IdAlumnoCurso AS idalumnocurso, ac.IdCurso, ac.IdAlumno,
+  SELECT ROW_NUMBER() OVER (ORDER BY al.Apellidos, al.Apellidos2, al.Nombre) AS NumeroFila,
+         ac.IdAlumnoCurso AS idalumnocurso, ac.IdCurso, ac.IdAlumno,
          CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS NombreCompletoAlumno, al.NIF AS NifAlumno,
          al.Email AS EmailAlumno, al.Direccion AS DireccionAlumnoCurso, al.CodigoPostal AS CPAlumnoCurso,
          al.Poblacion AS PoblacionAlumnoCurso, COALESCE(al.TelefonoMovil, al.TelefonoFijo) AS TelefonoAlumnoCurso,
@@ -1011,9 +1021,11 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioAlumnoCurso_Select(IN p_IdDocumentacionEnvio INT, IN p_IdAlumnoCurso INT)
 BEGIN
   SELECT d.IdDocumentacionEnvio, d.IdAlumnoCurso, d.NumRecepcion, d.FechaRecepcion, d.Respuesta, d.FechaVerificacion,
-         d.IdPersonal, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion, ac.NoValido
+         ELT(d.Respuesta + 1, 'Completa', 'Mal (devolución)', 'Incompleta', 'Cerrada con deficiencia') AS RespuestaTexto,
+         d.IdPersonal, p.Nombre AS NombrePersonal, ac.AluFinalizado, ac.EstadoFinalTelrivel, ac.FechaAlumnoJustificacion, ac.NoValido
   FROM DocumentacionEnvioAlumnoCurso d
   LEFT JOIN AlumnosCurso ac ON ac.IdAlumnoCurso = d.IdAlumnoCurso
+  LEFT JOIN Personal p ON p.IdPersonal = d.IdPersonal
   WHERE (p_IdDocumentacionEnvio IS NULL OR d.IdDocumentacionEnvio = p_IdDocumentacionEnvio)
     AND (p_IdAlumnoCurso IS NULL OR d.IdAlumnoCurso = p_IdAlumnoCurso)
   ORDER BY d.NumRecepcion, d.IdDocumentacionEnvio;
@@ -1055,7 +1067,9 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioCurso_Select(IN p_IdDocumentacionEnvio INT, IN p_IdCurso INT)
 BEGIN
   SELECT IdDocumentacionEnvio, IdCurso, NumRecepcion AS numrecepcion, FechaRecepcion AS fecharecepcion,
-         RespuestaValor AS respuestavalor, FechaVerificacion AS fechaverificacion, FechaIncompleta AS fechaincompleta,
+         RespuestaValor AS respuestavalor,
+         ELT(RespuestaValor + 1, 'Completa', 'Mal (devolución)', 'Incompleta', 'Cerrada con deficiencia') AS respuesta,
+         FechaVerificacion AS fechaverificacion, FechaIncompleta AS fechaincompleta,
          FechaJustificado AS fechajustificado
   FROM DocumentacionEnvioCurso
   WHERE (p_IdDocumentacionEnvio IS NULL OR IdDocumentacionEnvio = p_IdDocumentacionEnvio)
