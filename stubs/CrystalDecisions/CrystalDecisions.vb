@@ -6,8 +6,14 @@
 ' columns are shown, sorted in their order (the grouping of the program's dynamic reports).
 ' The viewer shows that content, and its Exportar button, like ExportToDisk, writes it to a real
 ' PDF (iTextSharp); printing does nothing.
+' A report file is this program's own plain text: its lines "Provider=..." (the connection's
+' provider) and its query, from the line that starts with SELECT to the end. Such a report's rows
+' are those of its query that its selection formula picks, read when it is shown or exported over
+' the connection it was pointed at (SetConnection, SetDatabaseLogon) and kept until Refresh.
 Imports System.ComponentModel
+Imports System.Data.SqlClient
 Imports System.IO
+Imports System.Text.RegularExpressions
 
 Namespace CrystalDecisions.Shared
 
@@ -174,6 +180,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Private ReadOnly myParametros As New CrystalDecisions.Shared.ParameterFields
         Private ReadOnly myConexiones As New DataSourceConnections
         Private myDatos As Object
+        Private myConsulta As String = String.Empty
 
         Public Sub New()
             Dim conexion As New IConnectionInfo
@@ -207,10 +214,16 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        ''' <summary>The report file can't be read here: only its path is kept.</summary>
+        ''' <summary>Keeps the path, and the provider and query that the file holds.</summary>
         Public Overridable Sub Load(ByVal filename As String, ByVal openMethod As CrystalDecisions.Shared.OpenReportMethod)
             If Not File.Exists(filename) Then Throw New FileNotFoundException("No se encuentra el informe.", filename)
             Me.FileName = filename
+            Dim lineas As String() = File.ReadAllLines(filename)
+            Dim inicio As Integer = Array.FindIndex(lineas, Function(l) l.TrimStart().StartsWith("SELECT ", StringComparison.OrdinalIgnoreCase))
+            For Each linea As String In If(inicio < 0, lineas, lineas.Take(inicio))
+                If linea.StartsWith("Provider=") Then myConexiones(0).Attributes(2).Value = linea.Substring("Provider=".Length)
+            Next
+            If inicio >= 0 Then myConsulta = String.Join(vbLf, lineas.Skip(inicio))
         End Sub
 
         Public Sub Load(ByVal filename As String)
@@ -237,7 +250,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
             parametro.CurrentValues.Add(New CrystalDecisions.Shared.ParameterDiscreteValue With {.Value = value})
         End Sub
 
+        ''' <summary>A report with a query reads its rows again when it is next shown.</summary>
         Public Sub Refresh()
+            If myConsulta <> String.Empty Then myDatos = Nothing
         End Sub
 
         ''' <summary>There is no printer driver here: printing does nothing.</summary>
@@ -278,8 +293,41 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Function
 
         Private Function Tabla() As DataTable
+            If myDatos Is Nothing AndAlso myConsulta <> String.Empty Then myDatos = Consultar()
             If TypeOf myDatos Is DataSet AndAlso CType(myDatos, DataSet).Tables.Count > 0 Then Return CType(myDatos, DataSet).Tables(0)
             Return TryCast(myDatos, DataTable)
+        End Function
+
+        ''' <summary>The rows of the query that the selection formula picks.</summary>
+        Private Function Consultar() As DataTable
+            Dim conexion As IConnectionInfo = myConexiones(0)
+            Dim cadena As New SqlConnectionStringBuilder With {.DataSource = conexion.ServerName, .InitialCatalog = conexion.DatabaseName,
+                .IntegratedSecurity = conexion.IntegratedSecurity, .UserID = conexion.UserID, .Password = conexion.Password}
+            Dim datos As New DataTable
+            Using adaptador As New SqlDataAdapter(myConsulta, cadena.ConnectionString)
+                adaptador.Fill(datos)
+            End Using
+            Return New DataView(datos, FiltroDeFilas(datos), String.Empty, DataViewRowState.CurrentRows).ToTable()
+        End Function
+
+        ''' <summary>
+        ''' The selection formula as a filter of the query's columns: each of its terms joined by
+        ''' AND, "{Tabla.Campo} = valor" (or &lt;&gt;, &lt;, &gt;, &lt;=, &gt;=; a number or a quoted
+        ''' text), is a condition on the column Campo; a formula of another form is refused.
+        ''' </summary>
+        Private Function FiltroDeFilas(ByVal datos As DataTable) As String
+            If RecordSelectionFormula.Trim() = String.Empty Then Return String.Empty
+            Dim condiciones As New List(Of String)
+            For Each termino As String In Regex.Split(RecordSelectionFormula, "\s+AND\s+", RegexOptions.IgnoreCase)
+                Dim partes As Match = Regex.Match(termino, "^\s*\{\w+\.(\w+)\}\s*(=|<>|<=|>=|<|>)\s*(-?\d+(?:\.\d+)?|'[^']*'|""[^""]*"")\s*$")
+                If Not partes.Success OrElse Not datos.Columns.Contains(partes.Groups(1).Value) Then
+                    Throw New NotSupportedException("El informe no puede aplicar la selección: " & termino.Trim())
+                End If
+                Dim valor As String = partes.Groups(3).Value
+                If valor.StartsWith("""") Then valor = "'" & valor.Trim(""""c).Replace("'", "''") & "'"
+                condiciones.Add("[" & partes.Groups(1).Value & "] " & partes.Groups(2).Value & " " & valor)
+            Next
+            Return String.Join(" AND ", condiciones)
         End Function
 
         Friend Function Titulo() As String
