@@ -734,21 +734,12 @@ Public Class DocumentacionPresencialAlumnoModiForm
 
 #End Region
 
-    ''' <summary>
-    ''' Under Mono a combo cell shows its value, and the name chosen can't be turned back into its
-    ''' id (the grid raises DataError, never CellParsing): the state's name is shown for its id,
-    ''' and the id of the item chosen in the list is kept.
-    ''' </summary>
     Private Sub uxgrdDocumentos_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles uxgrdDocumentos.CellFormatting
-        If e.ColumnIndex <> uxColumnEstadoDocumentacion.Index Then Exit Sub
-        For Each fila As DataRow In myDataTableEstadosDocumentacion.Rows
-            If CStr(fila("IdEstado")) = Convert.ToString(e.Value) Then e.Value = fila("NombreCorto") : e.FormattingApplied = True
-        Next
+        ControlUX.MostrarNombreCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
     Private Sub uxgrdDocumentos_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles uxgrdDocumentos.DataError
-        If e.ColumnIndex <> uxColumnEstadoDocumentacion.Index OrElse Not TypeOf uxgrdDocumentos.EditingControl Is ComboBox Then Exit Sub
-        uxgrdDocumentos.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = DirectCast(uxgrdDocumentos.EditingControl, ComboBox).SelectedValue
+        ControlUX.GuardarValorElegidoCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
     Private Sub DocumentacionPresencialAlumnoModiForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -465,16 +465,8 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
   End Sub
 
-  ''' <summary>
-  ''' Under Mono a combo cell shows its value, not the item it stands for: the state's name is
-  ''' shown instead.
-  ''' </summary>
   Private Sub uxgrd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles uxgrdCurso.CellFormatting, uxgrdAlumnos.CellFormatting, uxgrdDocentes.CellFormatting, uxgrdEmpresas.CellFormatting
-    Dim columna As DataGridViewComboBoxColumn = TryCast(DirectCast(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-    If columna Is Nothing OrElse Not TypeOf columna.DataSource Is DataTable OrElse IsNullOrNothingOrEmpty(e.Value) Then Exit Sub
-    For Each fila As DataRow In DirectCast(columna.DataSource, DataTable).Select(columna.ValueMember & " = '" & CStr(e.Value) & "'")
-      e.Value = fila(columna.DisplayMember) : e.FormattingApplied = True
-    Next
+    ControlUX.MostrarNombreCeldaCombo(DirectCast(sender, DataGridView), e)
   End Sub
 
   Private Sub PintarCeldaDocumentacion(celda As DataGridViewCell)

@@ -212,24 +212,12 @@ Public Class DocumentacionPresencialCursoModiForm
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Under Mono a combo cell shows its value, not the item it stands for: the state's name is
-    ''' shown for its id.
-    ''' </summary>
     Private Sub uxgrdDocumentos_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles uxgrdDocumentos.CellFormatting
-        If e.ColumnIndex <> uxColumnEstadoDocumentacion.Index Then Exit Sub
-        For Each fila As DataRow In myDataTableEstadosDocumentacion.Rows
-            If CStr(fila("IdEstado")) = Convert.ToString(e.Value) Then e.Value = fila("NombreCorto") : e.FormattingApplied = True
-        Next
+        ControlUX.MostrarNombreCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
-    ''' <summary>
-    ''' Under Mono the name of the state chosen is committed as the cell's value, which the state
-    ''' column refuses: the id of the state chosen is kept instead.
-    ''' </summary>
     Private Sub uxgrdDocumentos_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles uxgrdDocumentos.DataError
-        Dim combo As ComboBox = TryCast(uxgrdDocumentos.EditingControl, ComboBox)
-        If combo IsNot Nothing AndAlso combo.SelectedValue IsNot Nothing Then uxgrdDocumentos.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
+        ControlUX.GuardarValorElegidoCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
     Private Sub DocumentacionPresencialAlumnoModiForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated

@@ -49,6 +49,23 @@ Friend Module Combinacion
         Return lista
     End Function
 
+    ''' <summary>
+    ''' The selected rows to combine the text with; Nothing, once the user is told, when the text is
+    ''' empty (aviso asks for it) or no row is selected.
+    ''' </summary>
+    Friend Function FilasACombinar(ByVal grid As DataGridView, ByVal texto As String, ByVal aviso As String, ByVal titulo As String) As List(Of DataGridViewRow)
+        If texto.Trim() = String.Empty Then
+            MsgBox(aviso, MsgBoxStyle.Information, titulo)
+            Return Nothing
+        End If
+        Dim filas = FilasSeleccionadas(grid)
+        If filas.Count = 0 Then
+            MsgBox("Seleccione al menos un registro.", MsgBoxStyle.Information, titulo)
+            Return Nothing
+        End If
+        Return filas
+    End Function
+
     Friend Function Boton(ByVal texto As String, ByVal accion As EventHandler) As Button
         Dim nuevo As New Button With {.Text = texto, .Width = 100, .Dock = DockStyle.Right}
         AddHandler nuevo.Click, accion
@@ -212,15 +229,8 @@ Public Class GenerarCorreosDevExpressForm
             MsgBox("Elija la columna con la dirección de correo.", MsgBoxStyle.Information, Text)
             Exit Sub
         End If
-        If uxtxtAsunto.Text.Trim() = String.Empty Then
-            MsgBox("Escriba el asunto del correo.", MsgBoxStyle.Information, Text)
-            Exit Sub
-        End If
-        Dim filas = FilasSeleccionadas(DataGridView)
-        If filas.Count = 0 Then
-            MsgBox("Seleccione al menos un registro.", MsgBoxStyle.Information, Text)
-            Exit Sub
-        End If
+        Dim filas = FilasACombinar(DataGridView, uxtxtAsunto.Text, "Escriba el asunto del correo.", Text)
+        If filas Is Nothing Then Exit Sub
 
         Dim columna As DataGridViewColumn = myColumnas(uxcmbColumnaEmail.SelectedIndex)
         Dim outlook As Object = CreateObject("Outlook.Application")
@@ -272,15 +282,8 @@ Public Class CorrespondenciaForm
     End Sub
 
     Private Sub Generar(ByVal sender As Object, ByVal e As EventArgs)
-        If uxtxtCarta.Text.Trim() = String.Empty Then
-            MsgBox("Escriba el texto de la carta.", MsgBoxStyle.Information, Text)
-            Exit Sub
-        End If
-        Dim filas = FilasSeleccionadas(DataGridView)
-        If filas.Count = 0 Then
-            MsgBox("Seleccione al menos un registro.", MsgBoxStyle.Information, Text)
-            Exit Sub
-        End If
+        Dim filas = FilasACombinar(DataGridView, uxtxtCarta.Text, "Escriba el texto de la carta.", Text)
+        If filas Is Nothing Then Exit Sub
 
         Dim word As Object = CreateObject("Word.Application")
         word.Documents.Add()

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -14,13 +13,9 @@ Imports Documentos
 <Collection("GLOBAL_Conexion")>
 Public Class ArchivosRegistroTests
 
+    ''' <summary>The connection, with the program's application and its grid settings.</summary>
     Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
-        Declaraciones.GLOBAL_IdIdentidad = 1
+        Ayudantes.Conectar()
         Declaraciones.GLOBAL_IdAplicacion = 33
         Declaraciones.GLOBAL_NombreProcMenuGridSelect = "up_ConfiguracionGridsNet_Select"
     End Sub
@@ -98,10 +93,7 @@ Public Class ArchivosRegistroTests
         Assert.Equal("Nota uno", fila("Nombre"))
         Assert.Equal("nota.txt", fila("Documento"))
         ' The bytes go up after the row is written; the name must still be the real one then.
-        Dim limite As DateTime = DateTime.Now.AddSeconds(20)
-        While Datos.SelectRegistro("up_Archivos_Select_ConVarbinary", "@IdArchivo", fila("IdArchivo"))("Archivo") Is DBNull.Value AndAlso DateTime.Now < limite
-            Thread.Sleep(200)
-        End While
+        EsperarHasta(Function() Datos.SelectRegistro("up_Archivos_Select_ConVarbinary", "@IdArchivo", fila("IdArchivo"))("Archivo") IsNot DBNull.Value)
         Assert.Equal("nota.txt", Datos.SelectRegistro("up_Archivos_Select", "@IdArchivo", fila("IdArchivo"))("Documento"))
 
         gestor.DescargarArchivo(CInt(fila("IdArchivo")), Path.Combine(carpeta, "descargado"), Nothing, False, False)

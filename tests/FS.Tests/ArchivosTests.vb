@@ -16,11 +16,7 @@ Public Class ArchivosTests
     ''' </summary>
     <Fact>
     Public Sub ArchivoCreadoEnBaseDeDatosSeListaPorPropietarioYSeDescarga()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
+        Conectar()
         Dim propietario As Integer = New Random().Next(100000, Integer.MaxValue)
         Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "archivos" & propietario)
         IO.Directory.CreateDirectory(carpeta)

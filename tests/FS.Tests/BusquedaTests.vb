@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Reflection
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -15,28 +13,6 @@ Imports ZalviVio
 <Collection("GLOBAL_Conexion")>
 Public Class BusquedaTests
 
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
-        Declaraciones.GLOBAL_IdUsuario = 1
-        Declaraciones.GLOBAL_IdTipoUsuario = 1
-    End Sub
-
-    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
-        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto & "; SELECT LAST_INSERT_ID()", conexion)
-            For i As Integer = 0 To valores.Length - 1
-                comando.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            conexion.Open()
-            Return Convert.ToInt32(comando.ExecuteScalar())
-        End Using
-    End Function
-
     ''' <summary>A task of a new project, created and assigned to a new person, with a task type.</summary>
     Private Shared Function NuevaTarea(descripcion As String) As Integer
         Dim proyecto As Integer = Insertar("INSERT INTO Proyectos (Codigo, Nombre, IdSolicitante) VALUES (@p0, 'Proyecto de búsquedas', @p1)", "B" & Guid.NewGuid().ToString("N").Substring(0, 8), New Random().Next(100000, Integer.MaxValue))
@@ -46,19 +22,11 @@ Public Class BusquedaTests
                         proyecto, tipo, persona, descripcion, Date.Today)
     End Function
 
-    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
-        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
-    End Function
-
     ''' <summary>Lets the query thread of the search form finish.</summary>
     Private Shared Sub Esperar(formulario As GalvaraFormBusqueda20)
         Dim hilo = CType(GetType(GalvaraFormBusqueda20).GetProperty("myThreadConsulta", Privado).GetValue(formulario, Nothing), Threads.ThreadConsulta)
         Dim trabajador = CType(GetType(Threads.ThreadConsulta).GetField("_myBackgroundWorker", Privado).GetValue(hilo), ComponentModel.BackgroundWorker)
-        Dim limite As Date = Date.Now.AddSeconds(30)
-        Do
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop Until (Not trabajador.IsBusy AndAlso hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado) OrElse Date.Now > limite
+        EsperarHasta(Function() Not trabajador.IsBusy AndAlso hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado)
     End Sub
 
     ''' <summary>Makes the grid row whose column has that value the current one.</summary>
@@ -72,28 +40,6 @@ Public Class BusquedaTests
         Next
         Throw New Xunit.Sdk.XunitException(columna & " " & valor & " is not in the grid")
     End Sub
-
-    ''' <summary>
-    ''' Runs the job and closes each message box it opens (the program reports its errors in message
-    ''' boxes); returns their texts, so that a test fails on an error instead of waiting for a click.
-    ''' </summary>
-    Private Shared Function CerrandoMensajes(trabajo As Action) As List(Of String)
-        Dim mensajes As New List(Of String)
-        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                           If abierto.GetType().Name.Contains("MessageBox") Then
-                                               Dim texto = abierto.GetType().GetField("msgbox_text", Privado)
-                                               mensajes.Add(abierto.Text & ": " & CStr(If(texto Is Nothing, "", texto.GetValue(abierto))))
-                                               abierto.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            reloj.Start()
-            trabajo()
-        End Using
-        Return mensajes
-    End Function
 
     Private Shared Function Abierto(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Last()

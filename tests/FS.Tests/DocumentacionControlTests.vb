@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Reflection
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -11,33 +9,6 @@ Imports Documentos
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class DocumentacionControlTests
-
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
-        Declaraciones.GLOBAL_IdUsuario = 1
-        Declaraciones.GLOBAL_IdTipoUsuario = 1
-    End Sub
-
-    ''' <summary>SQL text with @p0, @p1... through the stand-in; the first value it returns.</summary>
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto, conexion)
-            For i As Integer = 0 To valores.Length - 1
-                comando.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
-            Next
-            conexion.Open()
-            Return comando.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
-        Return Convert.ToInt32(Sql(texto & "; SELECT LAST_INSERT_ID()", valores))
-    End Function
 
     ''' <summary>A course of a new plan and action, in state 4 (Ejecutado).</summary>
     Private Shared Function NuevoCurso(codigo As String) As Integer
@@ -56,38 +27,6 @@ Public Class DocumentacionControlTests
             documento.Close()
             Return memoria.ToArray()
         End Using
-    End Function
-
-    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
-        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
-    End Function
-
-    Private Shared Sub Invocar(objeto As Object, metodo As String, ParamArray argumentos() As Object)
-        objeto.GetType().GetMethod(metodo, Privado).Invoke(objeto, argumentos)
-    End Sub
-
-    ''' <summary>
-    ''' Runs the job answering Yes to each question it asks and closing each other message box;
-    ''' returns the texts of the boxes that were not questions, so a test fails on an error box.
-    ''' </summary>
-    Private Shared Function RespondiendoSi(trabajo As Action) As List(Of String)
-        Dim mensajes As New List(Of String)
-        Using reloj As New Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       For Each caja As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
-                                           Dim si As Button = caja.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Yes")
-                                           If si Is Nothing Then
-                                               mensajes.Add(caja.Text & ": " & CStr(caja.GetType().GetField("msgbox_text", Privado).GetValue(caja)))
-                                               caja.Close()
-                                           Else
-                                               si.PerformClick()
-                                           End If
-                                       Next
-                                   End Sub
-            reloj.Start()
-            trabajo()
-        End Using
-        Return mensajes
     End Function
 
     ''' <summary>The control form opens with the default course states selected in its filter.</summary>
@@ -130,10 +69,7 @@ Public Class DocumentacionControlTests
 
             Invocar(formulario, "Busqueda")
             Dim hilo = Miembro(Of Threads.ThreadConsulta)(formulario, "myThreadConsulta")
-            Dim limite As DateTime = DateTime.Now.AddSeconds(20)
-            Do
-                Application.DoEvents()
-            Loop Until hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado OrElse DateTime.Now > limite
+            EsperarHasta(Function() hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado)
 
             Dim encontrados = CType(Miembro(Of DataGridView)(formulario, "uxgrdCursos").DataSource, DataTable)
             Assert.Equal({revisar}, encontrados.Rows.Cast(Of DataRow).Select(Function(f) CInt(f("IdCurso"))).ToArray())

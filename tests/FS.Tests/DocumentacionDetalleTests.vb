@@ -1,7 +1,5 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports System.Net
-Imports System.Reflection
 Imports ClosedXML.Excel
 Imports Xunit
 Imports Recursos
@@ -17,66 +15,11 @@ Imports Documentos
 <Collection("GLOBAL_Conexion")>
 Public Class DocumentacionDetalleTests
 
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
-        Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
-    End Sub
-
-    ''' <summary>SQL text with @p0, @p1... through the stand-in; the first value it returns.</summary>
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto, conexion)
-            For i As Integer = 0 To valores.Length - 1
-                comando.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
-            Next
-            conexion.Open()
-            Return comando.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
-        Return Convert.ToInt32(Sql(texto & "; SELECT LAST_INSERT_ID()", valores))
-    End Function
-
     ''' <summary>A course of action 1 and a student enrolled in it; the enrolment's id.</summary>
     Private Shared Function NuevoAlumnoCurso(ByRef curso As Integer, marca As String, nombre As String, email As String) As Integer
         If curso = 0 Then curso = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (1, @p0, 4)", "C" & marca)
         Return Insertar("INSERT INTO AlumnosCurso (IdAlumno, IdCurso) VALUES (@p0, @p1)",
                         Insertar("INSERT INTO Alumnos (Nombre, Apellidos, Email) VALUES (@p0, @p1, @p2)", nombre, marca, email), curso)
-    End Function
-
-    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
-        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
-    End Function
-
-    ''' <summary>
-    ''' Runs the job answering Yes to each question box and closing every other message box (the
-    ''' program's error reports); returns the texts of those others.
-    ''' </summary>
-    Private Shared Function RespondiendoSi(trabajo As Action) As List(Of String)
-        Dim mensajes As New List(Of String)
-        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
-                                           Dim si As Button = abierto.Controls.OfType(Of Button).FirstOrDefault(Function(b) {"Yes", "Sí"}.Contains(b.Text.Replace("&", "")))
-                                           If si IsNot Nothing Then
-                                               si.PerformClick()
-                                           Else
-                                               Dim texto = abierto.GetType().GetField("msgbox_text", Privado)
-                                               mensajes.Add(abierto.Text & ": " & CStr(If(texto Is Nothing, "", texto.GetValue(abierto))))
-                                               abierto.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            reloj.Start()
-            trabajo()
-        End Using
-        Return mensajes
     End Function
 
     ''' <summary>
@@ -173,11 +116,7 @@ Public Class DocumentacionDetalleTests
                 Using formulario As New DocumentacionEnvioAlumnoCursoForm With {.IdAlumnoCurso = alumnoCurso, .NombreCompletoAlumno = "Ana " & marca}
                     formulario.Show()
                     Dim rejilla As DataGridView = Miembro(Of DataGridView)(formulario, "uxgrdEnvios")
-                    Dim limite As DateTime = DateTime.Now.AddSeconds(20)
-                    While rejilla.Rows.Count = 0 AndAlso DateTime.Now < limite
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(50)
-                    End While
+                    EsperarHasta(Function() rejilla.Rows.Count > 0)
                     Assert.Equal({"Incompleta", "Eva " & marca},
                                  {CStr(rejilla.Rows(0).Cells("uxColumnRespuestaTexto").FormattedValue), CStr(rejilla.Rows(0).Cells("uxColumnNombrePersonal").FormattedValue)})
                 End Using
@@ -243,11 +182,7 @@ Public Class DocumentacionDetalleTests
                     CType(filtro.TextBoxCodigo, TextBox).Text = "C" & marca
                     GetType(DocumentacionPresencialControlForm).GetMethod("Busqueda", Privado).Invoke(formulario, Nothing)
                     Dim rejilla As DataGridView = Miembro(Of DataGridView)(formulario, "uxgrdCursos")
-                    Dim limite As DateTime = DateTime.Now.AddSeconds(20)
-                    While rejilla.Rows.Count < 2 AndAlso DateTime.Now < limite
-                        Application.DoEvents()
-                        Threading.Thread.Sleep(50)
-                    End While
+                    EsperarHasta(Function() rejilla.Rows.Count >= 2)
                     Application.DoEvents()
                     Sql("UPDATE Cursos SET EstadoCur = 5 WHERE IdCurso = @p0", curso)
 

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -10,16 +9,6 @@ Imports Recursos.Comun
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class MenuGridEntradasTests
-
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Class GridPrueba
-        Inherits DataGridView
-
-        Public Sub PulsarBotonDerecho(ByVal columna As Integer)
-            OnCellMouseDown(New DataGridViewCellMouseEventArgs(columna, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        End Sub
-    End Class
 
     Private Shared Function CrearGrid(ByVal formulario As Form, ByVal menu As MenuGrid) As GridPrueba
         Dim grid As New GridPrueba
@@ -34,32 +23,6 @@ Public Class MenuGridEntradasTests
         grid.DataSource = tabla
         menu.CrearHandle()
         Return grid
-    End Function
-
-    Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
-        Declaraciones.GLOBAL_IdUsuario = 1
-        Declaraciones.GLOBAL_IdTipoUsuario = 1
-    End Sub
-
-    ''' <summary>Runs the job, closing each message box it opens (the program's error reports); returns their titles.</summary>
-    Private Shared Function CerrandoMensajes(ByVal trabajo As Action) As List(Of String)
-        Dim mensajes As New List(Of String)
-        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
-                                           mensajes.Add(abierto.Text)
-                                           abierto.Close()
-                                       Next
-                                   End Sub
-            reloj.Start()
-            trabajo()
-        End Using
-        Return mensajes
     End Function
 
     ' Guardar configuración on a window that offers no lateral view mode stores the grid's layout

@@ -4,17 +4,6 @@ Imports Recursos
 
 Public Class MenuGridTests
 
-    ''' <summary>
-    ''' A grid that can be right-clicked from the test.
-    ''' </summary>
-    Private Class GridPrueba
-        Inherits DataGridView
-
-        Public Sub PulsarBotonDerecho(ByVal columna As Integer, ByVal fila As Integer)
-            OnCellMouseDown(New DataGridViewCellMouseEventArgs(columna, fila, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
-        End Sub
-    End Class
-
     Private Shared Function CrearGrid(ByVal formulario As Form, ByVal menu As MenuGrid) As GridPrueba
         Dim grid As New GridPrueba
         Dim tabla As New DataTable

@@ -115,17 +115,7 @@ Public Class OfficeTests
             Declaraciones.GLOBAL_Ruta = ruta
 
             ' The job reports its errors in message boxes: each one is closed and fails the test.
-            Dim mensajes As New List(Of String)
-            Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
-                AddHandler reloj.Tick, Sub()
-                                           For Each mensaje As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name.Contains("MessageBox")).ToList()
-                                               mensajes.Add(mensaje.Text)
-                                               mensaje.Close()
-                                           Next
-                                       End Sub
-                reloj.Start()
-                BrataFen.ComunFG.Datos.GenerarExcelPlantillaAlumnos(idPlan)
-            End Using
+            Dim mensajes = CerrandoMensajes(Sub() BrataFen.ComunFG.Datos.GenerarExcelPlantillaAlumnos(idPlan))
             Assert.Empty(mensajes)
 
             Dim libro As String = Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, "*.xlsx").

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Reflection
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -12,63 +10,6 @@ Imports FG = BrataFen.ComunFG.Datos
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class TrabajosTests
-
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    Private Shared Sub Conectar()
-        Declaraciones.GLOBAL_Conexion = New Conexion.ConexionSQL
-        Declaraciones.GLOBAL_Conexion.Usuario = "UsuarioPrograma"
-        Declaraciones.GLOBAL_Conexion.Contrasena = "<CONTRASENA_PROGRAMA>"
-        Declaraciones.GLOBAL_Conexion.Configurar(If(Environment.GetEnvironmentVariable("FS_SQLSERVER"), "127.0.0.1"), "forcem2001", False)
-        Declaraciones.GLOBAL_IdIdentidad = 1
-        Declaraciones.GLOBAL_IdUsuario = 1
-        Declaraciones.GLOBAL_IdTipoUsuario = 1
-    End Sub
-
-    ''' <summary>SQL text with @p0, @p1... through the stand-in; the first value it returns.</summary>
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using conexion As SqlConnection = Declaraciones.GLOBAL_Conexion.CogeConexion(), comando As New SqlCommand(texto, conexion)
-            For i As Integer = 0 To valores.Length - 1
-                comando.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
-            Next
-            conexion.Open()
-            Return comando.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Insertar(texto As String, ParamArray valores() As Object) As Integer
-        Return Convert.ToInt32(Sql(texto & "; SELECT LAST_INSERT_ID()", valores))
-    End Function
-
-    Private Shared Function Miembro(Of T)(objeto As Object, nombre As String) As T
-        Return CType(objeto.GetType().GetProperty(nombre, Privado).GetValue(objeto, Nothing), T)
-    End Function
-
-    Private Shared Function Invocar(objeto As Object, metodo As String, ParamArray argumentos() As Object) As Object
-        Return objeto.GetType().GetMethod(metodo, Privado).Invoke(objeto, argumentos)
-    End Function
-
-    ''' <summary>
-    ''' Runs the job and closes each message box it opens (the program's error reports are message
-    ''' boxes); returns their texts, so a test fails on an error instead of waiting for a click.
-    ''' </summary>
-    Private Shared Function CerrandoMensajes(trabajo As Action) As List(Of String)
-        Dim mensajes As New List(Of String)
-        Using reloj As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler reloj.Tick, Sub()
-                                       For Each abierto As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                           If abierto.GetType().Name.Contains("MessageBox") Then
-                                               Dim texto = abierto.GetType().GetField("msgbox_text", Privado)
-                                               mensajes.Add(abierto.Text & ": " & CStr(If(texto Is Nothing, "", texto.GetValue(abierto))))
-                                               abierto.Close()
-                                           End If
-                                       Next
-                                   End Sub
-            reloj.Start()
-            trabajo()
-        End Using
-        Return mensajes
-    End Function
 
 #Region "Tareas (006_ZalviVio)"
 

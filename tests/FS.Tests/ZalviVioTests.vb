@@ -7,10 +7,6 @@ Imports ZalviVio
 
 Public Class ZalviVioTests
 
-    Private Shared Function Miembro(Of T)(formulario As Object, nombre As String) As T
-        Return CType(formulario.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(formulario, Nothing), T)
-    End Function
-
     ''' <summary>
     ''' The task search gathers the checked filters as the framework's search does, then the form
     ''' adds the current user as solicitant for user type 3 only.

@@ -664,6 +664,35 @@ Partial Public Class ControlUX
 
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a combo cell shows its value, not the item it stands for: in a combo column bound
+    ''' to a DataTable, the item's DisplayMember is shown for its ValueMember. For the grid's
+    ''' CellFormatting.
+    ''' </summary>
+    Public Shared Sub MostrarNombreCeldaCombo(ByVal grid As DataGridView, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex < 0 OrElse IsNullOrNothingOrEmpty(e.Value) Then Exit Sub
+        Dim columna As DataGridViewComboBoxColumn = TryCast(grid.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If columna Is Nothing OrElse Not TypeOf columna.DataSource Is DataTable Then Exit Sub
+        For Each fila As DataRow In DirectCast(columna.DataSource, DataTable).Rows
+            If Convert.ToString(fila(columna.ValueMember)) = Convert.ToString(e.Value) Then
+                e.Value = fila(columna.DisplayMember)
+                e.FormattingApplied = True
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the name chosen in a combo cell is committed as its value, which a column of ids
+    ''' refuses (the grid raises DataError, never CellParsing): the value of the item chosen in the
+    ''' list is kept instead; with no item chosen the cell keeps its value. For the grid's DataError.
+    ''' </summary>
+    Public Shared Sub GuardarValorElegidoCeldaCombo(ByVal grid As DataGridView, ByVal e As DataGridViewDataErrorEventArgs)
+        Dim combo As ComboBox = TryCast(grid.EditingControl, ComboBox)
+        If e.ColumnIndex < 0 OrElse Not TypeOf grid.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn OrElse combo Is Nothing OrElse combo.SelectedValue Is Nothing Then Exit Sub
+        grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
+    End Sub
+
 #End Region
 
 
