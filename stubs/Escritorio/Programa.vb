@@ -1,8 +1,8 @@
 ' Stands in for the desktop programs that the code hands work to and that these machines lack.
 ' The same program runs under the name of each: its own file name, or its first argument when the
 ' scripts of path/ start it as Escritorio.exe.
-' - xdg-open (the desktop's opener of a file by its type) and explorer.exe: a window naming the
-'   program and what it was asked to open (for a file, its name and size);
+' - xdg-open (the desktop's opener of a file by its type) and explorer.exe (or Explorer): a window
+'   naming the program and what it was asked to open (for a file, its name and size);
 ' - iexplore.exe: fetches the address it was given and shows the answer;
 ' - calc.exe: a window naming the calculator;
 ' - Actualizador<version>_0_Redist.exe, the updater's installer (<program folder>\Actualizacion):
