@@ -33,6 +33,21 @@ Public Class ProgramasExternosTests
         Assert.Null(fallo)
     End Sub
 
+    ' Outside Windows a document goes to the desktop's opener, by the path the file has on disk:
+    ' the code's backslashes would name no file there.
+    <Fact>
+    Public Sub UnDocumentoVaAlProgramaDelEscritorioPorSuRuta()
+        Dim carpeta As String = Path.Combine(Path.GetTempPath(), "docs" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllText(Path.Combine(carpeta, "Manual.txt"), "Manual")
+        Dim inicio As New ProcessStartInfo(carpeta & "\Manual.txt") With {.UseShellExecute = True}
+
+        Comun.WindowsAPI.PrepararAperturaConProgramaAsociado(inicio)
+
+        Assert.Equal("xdg-open", inicio.FileName)
+        Assert.Equal("""" & Path.Combine(carpeta, "Manual.txt") & """", inicio.Arguments)
+    End Sub
+
     ' A process that has ended but is still listed (a child of sh that sh never waits for) has no
     ' name to give: the main window's close goes on past it.
     <Fact>

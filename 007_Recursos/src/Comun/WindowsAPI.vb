@@ -207,13 +207,13 @@ Namespace Comun
         ''' <summary>
         ''' Prepara el inicio de un proceso que abre un documento con el programa asociado a su tipo.
         ''' Fuera de Windows ese programa es el del escritorio (xdg-open), al que Mono no llega a pasar
-        ''' el documento: se le pasa aquí. En Windows, con un verbo (imprimir) o si no es un archivo
-        ''' existente, el inicio queda como está.
+        ''' el documento: se le pasa aquí, con su ruta escrita con las barras del sistema. En Windows,
+        ''' con un verbo (imprimir) o si no es un archivo existente, el inicio queda como está.
         ''' </summary>
         Public Sub PrepararAperturaConProgramaAsociado(ByVal inicio As ProcessStartInfo)
             If Environment.OSVersion.Platform <> PlatformID.Unix OrElse Not inicio.UseShellExecute OrElse Not String.IsNullOrEmpty(inicio.Verb) OrElse Not File.Exists(inicio.FileName) Then Exit Sub
 
-            inicio.Arguments = """" & inicio.FileName & """"
+            inicio.Arguments = """" & inicio.FileName.Replace("\"c, Path.DirectorySeparatorChar) & """"
             inicio.FileName = "xdg-open"
         End Sub
 
