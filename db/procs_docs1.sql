@@ -1077,6 +1077,8 @@ BEGIN
   ORDER BY NumRecepcion, IdDocumentacionEnvio;
 END//
 
+-- The justification date of a shipment is its course's, which the applicant's dates form sends
+-- the user to change here.
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioCurso_Insert(
   INOUT p_IdDocumentacionEnvio INT, IN p_IdCurso INT, IN p_numrecepcion INT, IN p_fecharecepcion DATETIME,
   IN p_resultado INT, IN p_fechaverificacion DATETIME, IN p_fechaincompleta DATETIME, IN p_fechajustificado DATETIME)
@@ -1086,6 +1088,7 @@ BEGIN
   VALUES (p_IdCurso, p_numrecepcion, p_fecharecepcion, p_resultado, p_fechaverificacion, p_fechaincompleta,
           p_fechajustificado);
   SET p_IdDocumentacionEnvio = LAST_INSERT_ID();
+  UPDATE Cursos SET FechaJustificado = p_fechajustificado WHERE IdCurso = p_IdCurso;
 END//
 
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioCurso_Update(
@@ -1096,6 +1099,7 @@ BEGIN
   SET IdCurso = p_IdCurso, NumRecepcion = p_numrecepcion, FechaRecepcion = p_fecharecepcion, RespuestaValor = p_resultado,
       FechaVerificacion = p_fechaverificacion, FechaIncompleta = p_fechaincompleta, FechaJustificado = p_fechajustificado
   WHERE IdDocumentacionEnvio = p_IdDocumentacionEnvio;
+  UPDATE Cursos SET FechaJustificado = p_fechajustificado WHERE IdCurso = p_IdCurso;
 END//
 
 CREATE OR REPLACE PROCEDURE up_fx_DocumentacionEnvioCurso_Delete(IN p_IdDocumentacionEnvio INT)

@@ -178,10 +178,10 @@ Public Class DocumentacionFechaSolicitanteModiForm
     End Function
 
     ''' <summary>
-    ''' Toggling the checkbox also raises ValueChanged, so the delivery note fields are shown only
-    ''' while a dispatch date is set.
+    ''' Toggling the checkbox also raises ValueChanged (under Mono only the click does), so the
+    ''' delivery note fields are shown only while a dispatch date is set.
     ''' </summary>
-    Private Sub uxpckFechaSalida_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxpckFechaSalida.ValueChanged
+    Private Sub uxpckFechaSalida_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxpckFechaSalida.ValueChanged, uxpckFechaSalida.MouseUp
         If Not uxpckFechaSalida.Checked Then
             uxlblNumeroAlbaran.Visible = False
             uxtxtNumeroAlbaran.Visible = False

@@ -477,6 +477,17 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
     Next
   End Sub
 
+  ''' <summary>
+  ''' Under Mono a combo cell below the first row commits the name of the state chosen, which the
+  ''' state column refuses: the id of the state chosen is kept instead.
+  ''' </summary>
+  Private Sub uxgrd_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles uxgrdCurso.DataError, uxgrdAlumnos.DataError, uxgrdDocentes.DataError, uxgrdEmpresas.DataError
+    Dim combo As ComboBox = TryCast(DirectCast(sender, DataGridView).EditingControl, ComboBox)
+    If combo Is Nothing OrElse combo.SelectedValue Is Nothing Then Exit Sub
+    DirectCast(sender, DataGridView).Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
+    DirectCast(sender, DataGridView).CancelEdit()
+  End Sub
+
   Private Sub PintarCeldaDocumentacion(celda As DataGridViewCell)
     Dim iValor As Integer
     Dim oColor As Color

@@ -225,21 +225,25 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                     myComboColumn.DataPropertyName = myDataRow("iddocumentacionnecesariacurso")
 
                     uxgrdCurso.Columns.Add(myComboColumn)
+                End If
 
-                    ' A column added by name alone is of type String, so IdEstadoTexto must also
-                    ' be String for the relation below to be accepted.
-                    myDataTableCurso.Columns.Add(CStr(myDataRow("iddocumentacionnecesariacurso")))
+                ' A column added by name alone is of type String, so IdEstadoTexto must also
+                ' be String for the relation below to be accepted.
+                myDataTableCurso.Columns.Add(CStr(myDataRow("iddocumentacionnecesariacurso")))
 
-                    ' The relation also puts a unique constraint on IdEstadoTexto and a foreign
-                    ' key on this column, so any value later written here must already be a status
-                    ' in the states table.
-                    If myDataSetCurso.Relations.Contains("myDataRelation_" & sNombreColumna) = False Then
-                        myDataSetCurso.Relations.Add("myDataRelation_" & sNombreColumna, _
-                                                     myDataSetCurso.Tables(sNombreTablaEstadosDocumentacion).Columns("IdEstadoTexto"), _
-                                                     myDataSetCurso.Tables(sNombreTablaCurso).Columns(CStr(myDataRow("iddocumentacionnecesariacurso"))))
-                    End If
+                ' The relation also puts a unique constraint on IdEstadoTexto and a foreign
+                ' key on this column, so any value later written here must already be a status
+                ' in the states table.
+                If myDataSetCurso.Relations.Contains("myDataRelation_" & sNombreColumna) = False Then
+                    myDataSetCurso.Relations.Add("myDataRelation_" & sNombreColumna, _
+                                                 myDataSetCurso.Tables(sNombreTablaEstadosDocumentacion).Columns("IdEstadoTexto"), _
+                                                 myDataSetCurso.Tables(sNombreTablaCurso).Columns(CStr(myDataRow("iddocumentacionnecesariacurso"))))
                 End If
             Next
+            ' The grid is bound again, so that on a reload it picks up the document columns added to
+            ' the new table after CargaGrid.
+            uxgrdCurso.DataSource = Nothing
+            uxgrdCurso.DataSource = myDataTableCurso
 
             FormatoRapidoGrid(uxgrdCurso, Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells, DataGridViewColumnSortMode.Automatic)
 

@@ -245,4 +245,82 @@ Public Class DocumentacionControlTests
         lector.Close()
     End Sub
 
+    ''' <summary>
+    ''' In the documentation detail, the state chosen for a student below the first one is saved,
+    ''' with a record added for a document that had none.
+    ''' </summary>
+    <Fact>
+    Public Sub ElEstadoElegidoParaElSegundoAlumnoSeGuardaEnElDetalle()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CA2")
+        For Each nombre In {"Alba", "Bruno"}
+            Sql("INSERT INTO AlumnosCurso (IdCurso, IdAlumno) VALUES (@p0, @p1)", curso, Insertar("INSERT INTO Alumnos (Nombre, Apellidos) VALUES (@p0, 'Prueba')", nombre))
+        Next
+        Dim documento As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES ('Ficha', 2, @p0)", curso)
+
+        Dim segunda As Integer
+        Using detalle As New DocumentacionPresencialControlDetalleForm With {.IdCurso = curso}
+            detalle.Show()
+            Dim alumnos = Miembro(Of DataGridView)(detalle, "uxgrdAlumnos")
+            Dim columna As Integer = alumnos.Columns("uxColumnAlumno" & documento).Index
+            segunda = CInt(alumnos.Rows(1).Cells("uxColumnIdAlumnoCurso").Value)
+            alumnos.CurrentCell = alumnos.Rows(1).Cells(columna)
+            Invocar(detalle, "EditarDocumentacion", alumnos, New DataGridViewCellEventArgs(columna, 1))
+            CType(alumnos.EditingControl, ComboBox).SelectedIndex = 3
+            Assert.Empty(RespondiendoSi(Sub() Invocar(detalle, "GuardarDatos")))
+        End Using
+        Assert.Equal(3, CInt(Sql("SELECT Recibido FROM DocumentacionRegistro WHERE IdAlumnoCurso = @p0 AND IdDocumentacion = @p1", segunda, documento)))
+    End Sub
+
+    ''' <summary>
+    ''' Salida a solicitante, from the documentation detail, saves the departure date with the
+    ''' delivery note typed in the box that ticking the date shows, and the course keeps showing its
+    ''' documents' states after the refresh.
+    ''' </summary>
+    <Fact>
+    Public Sub LaSalidaASolicitanteGuardaElAlbaranYElCursoSigueMostrandoSusDocumentos()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CS1")
+        Dim documento As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES ('Acta', 1, @p0)", curso)
+        Sql("INSERT INTO DocumentacionRegistro (IdDocumentacion, IdCurso, Recibido) VALUES (@p0, @p1, 3)", documento, curso)
+
+        Using detalle As New DocumentacionPresencialControlDetalleForm With {.IdCurso = curso}
+            detalle.Show()
+            Invocar(detalle, "FechasSolicitantes", Nothing, EventArgs.Empty)
+            Dim salida = Miembro(Of DocumentacionFechaSolicitanteModiForm)(detalle, "myDocumentacionFechaSolicitanteModiForm")
+            Dim fecha = Miembro(Of DateTimePicker)(salida, "uxpckFechaSalida")
+            ' The form is activated, which hides the box while no date is ticked; then the user ticks
+            ' the date's box.
+            Invocar(salida, "DocumentacionFechaSolicitanteModiForm_Activated", salida, EventArgs.Empty)
+            Dim clic As New MouseEventArgs(MouseButtons.Left, 1, 8, fecha.Height \ 2, 0)
+            Invocar(fecha, "OnMouseDown", clic) : Invocar(fecha, "OnMouseUp", clic)
+            Assert.True(fecha.Checked)
+            Dim albaran = Miembro(Of TextBox)(salida, "uxtxtNumeroAlbaran")
+            Assert.True(albaran.Visible)
+            albaran.Text = "ALB-S1"
+            Assert.Empty(RespondiendoSi(Sub() Invocar(salida, "uxbtnGuardar_Click", Nothing, EventArgs.Empty)))
+
+            Assert.Equal("ALB-S1", CStr(Sql("SELECT NAlbaranDoc FROM Cursos WHERE IdCurso = @p0", curso)))
+            Assert.Equal("3", CStr(Miembro(Of DataGridView)(detalle, "uxgrdCurso").Rows(0).Cells("uxColumnCurso" & documento).Value))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A shipment saved with a justification date justifies its course on that date.
+    ''' </summary>
+    <Fact>
+    Public Sub UnEnvioConFechaDeJustificacionJustificaElCurso()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CJ1")
+        Using envio As New DocumentacionEnvioCursoPresencialModiForm With {.IdCurso = curso}
+            envio.Show()
+            Dim justificado = Miembro(Of DateTimePicker)(envio, "uxpckFechaJustificado")
+            justificado.Value = New Date(2026, 3, 9)
+            justificado.Checked = True
+            Assert.Empty(RespondiendoSi(Sub() Invocar(envio, "uxButtonGuardar_Click", Nothing, EventArgs.Empty)))
+        End Using
+        Assert.Equal(New Date(2026, 3, 9), CDate(Sql("SELECT FechaJustificado FROM Cursos WHERE IdCurso = @p0", curso)))
+        Assert.Equal(5, CInt(Sql("SELECT EstadoCur FROM Cursos WHERE IdCurso = @p0", curso)))
+    End Sub
+
 End Class
