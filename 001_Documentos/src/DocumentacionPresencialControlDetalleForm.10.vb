@@ -479,7 +479,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
   ''' <summary>
   ''' Under Mono a combo cell below the first row commits the name of the state chosen, which the
-  ''' state column refuses: the id of the state chosen is kept instead.
+  ''' state column refuses: the id of the state chosen is kept instead, and the edit ends.
   ''' </summary>
   Private Sub uxgrd_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles uxgrdCurso.DataError, uxgrdAlumnos.DataError, uxgrdDocentes.DataError, uxgrdEmpresas.DataError
     Dim combo As ComboBox = TryCast(DirectCast(sender, DataGridView).EditingControl, ComboBox)
