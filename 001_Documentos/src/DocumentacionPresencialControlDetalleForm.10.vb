@@ -397,6 +397,8 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
           Else
             ' Pongo el ComboBox BackColor='white' ya que por defecto si el combo tiene valor le asigna a, BackColor=DataGridView
             DirectCast(dataGridView.EditingControl, ComboBox).BackColor = Color.White
+            ' Under Mono the list opens on its first state: it starts on the cell's own.
+            DirectCast(dataGridView.EditingControl, ComboBox).SelectedValue = dataGridView.CurrentCell.Value
             DirectCast(dataGridView.EditingControl, ComboBox).DroppedDown = True
 
             oCeldaModificada.IdDocumentacion = CInt(dataGridView.Columns(e.ColumnIndex).Tag)

@@ -323,4 +323,26 @@ Public Class DocumentacionControlTests
         Assert.Equal(5, CInt(Sql("SELECT EstadoCur FROM Cursos WHERE IdCurso = @p0", curso)))
     End Sub
 
+    ''' <summary>
+    ''' In the documentation detail, a document's list of states opens on its own state, so leaving
+    ''' it without choosing keeps that state when saving.
+    ''' </summary>
+    <Fact>
+    Public Sub AbrirLaListaDeEstadosSinElegirConservaElEstado()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CL1")
+        Dim documento As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES ('Acta', 1, @p0)", curso)
+        Sql("INSERT INTO DocumentacionRegistro (IdDocumentacion, IdCurso, Recibido) VALUES (@p0, @p1, 3)", documento, curso)
+
+        Using detalle As New DocumentacionPresencialControlDetalleForm With {.IdCurso = curso}
+            detalle.Show()
+            Dim cursos = Miembro(Of DataGridView)(detalle, "uxgrdCurso")
+            Dim columna As Integer = cursos.Columns("uxColumnCurso" & documento).Index
+            cursos.CurrentCell = cursos.Rows(0).Cells(columna)
+            Invocar(detalle, "EditarDocumentacion", cursos, New DataGridViewCellEventArgs(columna, 0))
+            Assert.Empty(RespondiendoSi(Sub() Invocar(detalle, "GuardarDatos")))
+        End Using
+        Assert.Equal(3, CInt(Sql("SELECT Recibido FROM DocumentacionRegistro WHERE IdCurso = @p0 AND IdDocumentacion = @p1", curso, documento)))
+    End Sub
+
 End Class
