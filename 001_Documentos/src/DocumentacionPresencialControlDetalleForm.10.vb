@@ -397,6 +397,8 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
           Else
             ' Pongo el ComboBox BackColor='white' ya que por defecto si el combo tiene valor le asigna a, BackColor=DataGridView
             DirectCast(dataGridView.EditingControl, ComboBox).BackColor = Color.White
+            ' Under Mono the list opens on its first state: it starts on the cell's own.
+            DirectCast(dataGridView.EditingControl, ComboBox).SelectedValue = dataGridView.CurrentCell.Value
             DirectCast(dataGridView.EditingControl, ComboBox).DroppedDown = True
 
             oCeldaModificada.IdDocumentacion = CInt(dataGridView.Columns(e.ColumnIndex).Tag)
@@ -467,6 +469,17 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
   Private Sub uxgrd_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles uxgrdCurso.CellFormatting, uxgrdAlumnos.CellFormatting, uxgrdDocentes.CellFormatting, uxgrdEmpresas.CellFormatting
     ControlUX.MostrarNombreCeldaCombo(DirectCast(sender, DataGridView), e)
+  End Sub
+
+  ''' <summary>
+  ''' Under Mono a combo cell below the first row commits the name of the state chosen, which the
+  ''' state column refuses: the id of the state chosen is kept instead, and the edit ends.
+  ''' </summary>
+  Private Sub uxgrd_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles uxgrdCurso.DataError, uxgrdAlumnos.DataError, uxgrdDocentes.DataError, uxgrdEmpresas.DataError
+    Dim combo As ComboBox = TryCast(DirectCast(sender, DataGridView).EditingControl, ComboBox)
+    If combo Is Nothing OrElse combo.SelectedValue Is Nothing Then Exit Sub
+    DirectCast(sender, DataGridView).Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
+    DirectCast(sender, DataGridView).CancelEdit()
   End Sub
 
   Private Sub PintarCeldaDocumentacion(celda As DataGridViewCell)
