@@ -476,10 +476,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
   ''' state column refuses: the id of the state chosen is kept instead, and the edit ends.
   ''' </summary>
   Private Sub uxgrd_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles uxgrdCurso.DataError, uxgrdAlumnos.DataError, uxgrdDocentes.DataError, uxgrdEmpresas.DataError
-    Dim combo As ComboBox = TryCast(DirectCast(sender, DataGridView).EditingControl, ComboBox)
-    If combo Is Nothing OrElse combo.SelectedValue Is Nothing Then Exit Sub
-    DirectCast(sender, DataGridView).Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
-    DirectCast(sender, DataGridView).CancelEdit()
+    ControlUX.GuardarValorElegidoCeldaCombo(DirectCast(sender, DataGridView), e)
   End Sub
 
   Private Sub PintarCeldaDocumentacion(celda As DataGridViewCell)

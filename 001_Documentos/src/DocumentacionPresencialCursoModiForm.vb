@@ -256,12 +256,8 @@ Public Class DocumentacionPresencialCursoModiForm
 
     End Sub
 
-    ''' <summary>
-    ''' Under Mono the list of a state being edited opens on the first state: it starts on the
-    ''' cell's own, so leaving it without choosing keeps it.
-    ''' </summary>
     Private Sub uxgrdDocumentos_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles uxgrdDocumentos.EditingControlShowing
-        If TypeOf e.Control Is ComboBox Then DirectCast(e.Control, ComboBox).SelectedValue = uxgrdDocumentos.CurrentCell.Value
+        ControlUX.IniciarListaCeldaCombo(uxgrdDocumentos, e)
     End Sub
 #End Region
 

@@ -182,6 +182,10 @@ Public Class DocumentacionPresencialDocenteModiForm
         ControlUX.GuardarValorElegidoCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
+    Private Sub uxgrdDocumentos_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles uxgrdDocumentos.EditingControlShowing
+        ControlUX.IniciarListaCeldaCombo(uxgrdDocumentos, e)
+    End Sub
+
     Private Sub DocumentacionPresencialAlumnoModiForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Me.PintaGrid()
     End Sub

@@ -157,6 +157,10 @@ Public Class DocumentacionPresencialEmpresaModiForm
         ControlUX.GuardarValorElegidoCeldaCombo(uxgrdDocumentos, e)
     End Sub
 
+    Private Sub uxgrdDocumentos_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles uxgrdDocumentos.EditingControlShowing
+        ControlUX.IniciarListaCeldaCombo(uxgrdDocumentos, e)
+    End Sub
+
     Private Sub DocumentacionPresencialAlumnoModiForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 
         PintaGrid()

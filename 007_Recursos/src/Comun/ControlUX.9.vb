@@ -691,6 +691,16 @@ Partial Public Class ControlUX
         Dim combo As ComboBox = TryCast(grid.EditingControl, ComboBox)
         If e.ColumnIndex < 0 OrElse Not TypeOf grid.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn OrElse combo Is Nothing OrElse combo.SelectedValue Is Nothing Then Exit Sub
         grid.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = combo.SelectedValue
+        ' The edit ends with the value kept: the list's text would be refused again.
+        grid.CancelEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the list of a combo cell opens on its first item: it starts on the cell's own
+    ''' value, so leaving it without choosing keeps it. For the grid's EditingControlShowing.
+    ''' </summary>
+    Public Shared Sub IniciarListaCeldaCombo(ByVal grid As DataGridView, ByVal e As DataGridViewEditingControlShowingEventArgs)
+        If TypeOf e.Control Is ComboBox Then DirectCast(e.Control, ComboBox).SelectedValue = grid.CurrentCell.Value
     End Sub
 
 #End Region
