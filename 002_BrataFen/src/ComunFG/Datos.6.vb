@@ -143,6 +143,7 @@ Namespace ComunFG
                 Proc.StartInfo.UseShellExecute = True
                 Proc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 
+                WindowsAPI.PrepararAperturaConProgramaAsociado(Proc.StartInfo)
                 Proc.Start()
                 ' Disposing only frees the Process object; the opened application keeps running.
                 Proc.Dispose()
