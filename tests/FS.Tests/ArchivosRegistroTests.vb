@@ -14,12 +14,6 @@ Imports Documentos
 Public Class ArchivosRegistroTests
 
     ''' <summary>The connection, with the program's application and its grid settings.</summary>
-    Private Shared Sub Conectar()
-        Ayudantes.Conectar()
-        Declaraciones.GLOBAL_IdAplicacion = 33
-        Declaraciones.GLOBAL_NombreProcMenuGridSelect = "up_ConfiguracionGridsNet_Select"
-    End Sub
-
     Private Shared Function Hijo(Of T As Windows.Forms.Control)(padre As Windows.Forms.Control, nombre As String) As T
         Return CType(padre.Controls.Find(nombre, True)(0), T)
     End Function

@@ -22,6 +22,9 @@ Friend Module Ayudantes
         Declaraciones.GLOBAL_IdUsuario = 1
         Declaraciones.GLOBAL_IdTipoUsuario = 1
         Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        ' As the login sets them: the program's application and where grids keep their layout.
+        Declaraciones.GLOBAL_IdAplicacion = 33
+        Declaraciones.GLOBAL_NombreProcMenuGridSelect = "up_ConfiguracionGridsNet_Select"
     End Sub
 
     ''' <summary>SQL text with @p0, @p1... through the stand-in; the first value it returns.</summary>
