@@ -111,7 +111,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxcmbResultado
         '
-        Me.uxcmbResultado.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxcmbResultado.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxcmbResultado.ColorFoco = System.Drawing.Color.LightCyan
         CustomTableRowColeccion1.Nombre = "Completa"
         CustomTableRowColeccion1.Valor = 0
@@ -140,7 +140,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxpckFechaRecepcion
         '
-        Me.uxpckFechaRecepcion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxpckFechaRecepcion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxpckFechaRecepcion.Checked = False
         Me.uxpckFechaRecepcion.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaRecepcion.Location = New System.Drawing.Point(256, 42)
@@ -153,7 +153,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxlblResultado
         '
-        Me.uxlblResultado.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxlblResultado.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxlblResultado.AutoSize = True
         Me.uxlblResultado.Location = New System.Drawing.Point(15, 99)
         Me.uxlblResultado.Name = "uxlblResultado"
@@ -163,7 +163,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxlblFechaComprobacion
         '
-        Me.uxlblFechaComprobacion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxlblFechaComprobacion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxlblFechaComprobacion.AutoSize = True
         Me.uxlblFechaComprobacion.Location = New System.Drawing.Point(15, 72)
         Me.uxlblFechaComprobacion.Name = "uxlblFechaComprobacion"
@@ -173,7 +173,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxpckFechaVerificacion
         '
-        Me.uxpckFechaVerificacion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxpckFechaVerificacion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxpckFechaVerificacion.Checked = False
         Me.uxpckFechaVerificacion.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.uxpckFechaVerificacion.Location = New System.Drawing.Point(256, 69)
@@ -186,7 +186,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxlblFechaRecepcion
         '
-        Me.uxlblFechaRecepcion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxlblFechaRecepcion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxlblFechaRecepcion.AutoSize = True
         Me.uxlblFechaRecepcion.Location = New System.Drawing.Point(15, 45)
         Me.uxlblFechaRecepcion.Name = "uxlblFechaRecepcion"
@@ -196,7 +196,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxlblRecepcion
         '
-        Me.uxlblRecepcion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxlblRecepcion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxlblRecepcion.AutoSize = True
         Me.uxlblRecepcion.Location = New System.Drawing.Point(15, 18)
         Me.uxlblRecepcion.Name = "uxlblRecepcion"
@@ -206,7 +206,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxtxtNumRecepcion
         '
-        Me.uxtxtNumRecepcion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxtxtNumRecepcion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxtxtNumRecepcion.Enabled = False
         Me.uxtxtNumRecepcion.Location = New System.Drawing.Point(231, 15)
         Me.uxtxtNumRecepcion.Name = "uxtxtNumRecepcion"
@@ -244,7 +244,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxcmbEstadoFinal
         '
-        Me.uxcmbEstadoFinal.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxcmbEstadoFinal.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxcmbEstadoFinal.ColorFoco = System.Drawing.Color.LightCyan
         CustomTableRowColeccion2.Nombre = "Sin asignar"
         CustomTableRowColeccion2.Valor = 0
@@ -277,7 +277,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxcmbEstadoFinalTelrivel
         '
-        Me.uxcmbEstadoFinalTelrivel.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxcmbEstadoFinalTelrivel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxcmbEstadoFinalTelrivel.ColorFoco = System.Drawing.Color.LightCyan
         CustomTableRowColeccion10.Nombre = "Sin asignar"
         CustomTableRowColeccion10.Valor = 0
@@ -307,7 +307,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'uxpckFechaJustificacion
         '
-        Me.uxpckFechaJustificacion.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.uxpckFechaJustificacion.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.uxpckFechaJustificacion.Checked = False
         Me.uxpckFechaJustificacion.Enabled = False
         Me.uxpckFechaJustificacion.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
@@ -321,7 +321,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'Label1
         '
-        Me.Label1.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Label1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(15, 76)
         Me.Label1.Name = "Label1"
@@ -331,7 +331,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'Label2
         '
-        Me.Label2.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Label2.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(15, 49)
         Me.Label2.Name = "Label2"
@@ -341,7 +341,7 @@ Partial Class DocumentacionEnvioAlumnoCursoModiForm
         '
         'Label3
         '
-        Me.Label3.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Label3.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(15, 22)
         Me.Label3.Name = "Label3"
