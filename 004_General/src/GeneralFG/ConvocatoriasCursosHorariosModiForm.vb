@@ -17,6 +17,12 @@ Namespace Global.GeneralFG
         Public Overrides Sub GuardarOtrosDatos()
             uxgrdHorarios.EndEdit()
             BindingContext(myDataTableHorarios).EndCurrentEdit()
+            ' Mono's grid adds an empty row of its own whenever its new row becomes the current one, even
+            ' while this saves: it lets go of the table first, and the empty rows are dropped.
+            uxgrdHorarios.DataSource = Nothing
+            For Each fila As DataRow In myDataTableHorarios.Select("Dias IS NULL AND HoraInicio IS NULL AND HoraFin IS NULL", "", DataViewRowState.Added)
+                fila.Delete()
+            Next
             With New Recursos.Comun.Datos.GestorEnlaces
                 .DataSource = myDataTableHorarios
                 .Add("IdConvocatoriaCursoHorario", "@IdConvocatoriaCursoHorario", True)
