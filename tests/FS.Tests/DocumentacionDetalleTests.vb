@@ -260,4 +260,87 @@ Public Class DocumentacionDetalleTests
         Assert.Empty(mensajes)
     End Sub
 
+    ''' <summary>
+    ''' The students' documentation search counts, for each student, the mails and SMS the mailing page
+    ''' sent, not those only queued.
+    ''' </summary>
+    <Fact>
+    Public Sub ConsultaDeAlumnosCuentaLosMailsEnviadosNoLosEnCola()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer
+        Dim conCorreo As Integer = NuevoAlumnoCurso(curso, marca, "Ana", marca & "@correo.example")
+        Dim sinCorreo As Integer = NuevoAlumnoCurso(curso, marca, "Luis", Nothing)
+        Dim envio As DataRow
+        Using gp As New Datos.GestorParametros
+            gp.Add("@CadenaIDS", conCorreo & "," & sinCorreo)
+            gp.Add("@Asunto", "Documentación Pendiente")
+            gp.Add("@idTipoEnvio", 1)
+            gp.Add("@idOrigen", 1)
+            gp.Add("@TextoDocPendienteSistemaNuevo", 1)
+            envio = Datos.SelectRegistro("UP_EnvioMailsSMS_Insertar", gp)
+        End Using
+        Dim configuracion As DataRow = Datos.SelectRegistro("up_EnvioMailsSms_Configuracion_Select")
+        Call New WebClient().DownloadString(CStr(configuracion.Item("RutaWebEnvios")) & "?codenvio=" & CInt(envio.Item(0)))
+
+        Dim enviados = {conCorreo, sinCorreo}.Select(Function(id) Datos.Select("up_fx_DocumentacionAlumnosConsulta_Select_Dinamico", "@IdAlumnoCurso", id).
+                                                         Select("Id = " & id)(0)).Select(Function(f) CInt(f("MailEnviados")))
+        Assert.Equal({1, 0}, enviados)
+    End Sub
+
+    ''' <summary>
+    ''' The timetable of a call saves the rows typed in its grid, not the empty row that Mono's grid adds
+    ''' of its own when a row is typed into its new row.
+    ''' </summary>
+    <Fact>
+    Public Sub HorariosDeLaConvocatoriaGuardanLasFilasEscritasNoLaVacia()
+        Conectar()
+        Dim convocatoria As Integer = Insertar("INSERT INTO Convocatorias (Nombre) VALUES (@p0)", "Convocatoria " & Guid.NewGuid().ToString("N").Substring(0, 8))
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using formulario As New GeneralFG.ConvocatoriasCursosHorariosModiForm With {.Id = convocatoria}
+                    formulario.Show()
+                    Application.DoEvents()
+                    Dim horarios As DataTable = CType(GetType(GeneralFG.ConvocatoriasCursosHorariosModiForm).GetField("myDataTableHorarios", Privado).GetValue(formulario), DataTable)
+                    horarios.Rows.Add(horarios.NewRow())
+                    Dim fila As DataRow = horarios.NewRow()
+                    fila("Dias") = "Lunes a viernes" : fila("HoraInicio") = "09:00" : fila("HoraFin") = "14:00"
+                    horarios.Rows.Add(fila)
+                    Miembro(Of Button)(formulario, "uxbtnGuardar").PerformClick()
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal("Lunes a viernes 09:00-14:00", CStr(Sql("SELECT GROUP_CONCAT(CONCAT(Dias, ' ', HoraInicio, '-', HoraFin)) FROM ConvocatoriasCursosHorarios WHERE IdConvocatoria = @p0", convocatoria)))
+        Assert.Equal(1L, Convert.ToInt64(Sql("SELECT COUNT(*) FROM ConvocatoriasCursosHorarios WHERE IdConvocatoria = @p0", convocatoria)))
+    End Sub
+
+    ''' <summary>
+    ''' The shipment dialog of a student shows its reception number and its labels inside their boxes,
+    ''' under Mono too.
+    ''' </summary>
+    <Fact>
+    Public Sub EnvioDelAlumnoMuestraElNumeroDeRecepcionDentroDeSuCaja()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim curso As Integer
+        Dim alumnoCurso As Integer = NuevoAlumnoCurso(curso, marca, "Ana", Nothing)
+
+        Dim mensajes = RespondiendoSi(
+            Sub()
+                Using formulario As New DocumentacionEnvioAlumnoCursoModiForm With {.IdAlumnoCurso = alumnoCurso}
+                    formulario.Show()
+                    Application.DoEvents()
+                    For Each caja As GroupBox In {Miembro(Of GroupBox)(formulario, "uxgbxDatos"), Miembro(Of GroupBox)(formulario, "GroupBox1")}
+                        For Each control As Control In caja.Controls
+                            Assert.True(control.Top >= caja.DisplayRectangle.Top, control.Name & " en " & control.Top)
+                        Next
+                    Next
+                    Assert.Equal("1", Miembro(Of TextBox)(formulario, "uxtxtNumRecepcion").Text)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
 End Class
