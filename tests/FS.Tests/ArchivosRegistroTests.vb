@@ -46,7 +46,8 @@ Public Class ArchivosRegistroTests
             registro.InformacionArchivos.ListaPropiedadesArchivoForm = New List(Of PropiedadesDatosBusqueda) From {
                 New PropiedadesDatosBusqueda With {.IdTipoPropietario = 16, .CadenaIdsPropietario = CStr(docenteCurso), .CadenaNombresPropietario = "Elena Ruiz Curso: Ofimática"},
                 New PropiedadesDatosBusqueda With {.IdTipoPropietario = 13, .CadenaIdsPropietario = CStr(docenteCurso + 1), .CadenaNombresPropietario = "Elena Ruiz"}}
-            registro.myBotonVerArchivos_Click(Nothing, Nothing)
+            ' A window missing from General ends in an error box: it is closed and fails the test.
+            Assert.Empty(CerrandoMensajes(Sub() registro.myBotonVerArchivos_Click(Nothing, Nothing)))
         End Using
 
         Dim ventana As Form = Application.OpenForms.OfType(Of General.Archivos2MultipleForm)().Single()
