@@ -8,7 +8,8 @@ Imports ZalviVio
 ''' The search screens as the user drives them (GalvaraFormBusqueda20): Modificar opens the chosen
 ''' record and keeps its id among the open ones until the edit form closes, the filter summary
 ''' of the status bar describes only the last search, and Nuevo on the time entries of a task opens
-''' a new entry of that task. Each test adds the rows it needs (db/trabajos.sql).
+''' a new entry of that task; the open-windows bar brings up the window behind. Each test adds the
+''' rows it needs (db/trabajos.sql).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class BusquedaTests
@@ -166,6 +167,34 @@ Public Class BusquedaTests
                 End Using
             End Sub)
         Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
+    ''' The open-windows bar follows the window brought to the front: after the other window is
+    ''' activated, the button of the one behind brings it up instead of minimizing it.
+    ''' </summary>
+    <Fact>
+    Public Sub LaBarraDeVentanasTraeDelanteLaVentanaDeDetras()
+        Using principal As New Form With {.IsMdiContainer = True}, barra As New BarraVentanasAbiertas
+            principal.Controls.Add(barra)
+            Declaraciones.GLOBAL_BarraVentanasAbiertas = barra
+            Try
+                principal.Show()
+                Dim primera As New GalvaraForm With {.Text = "Primera", .MdiParent = principal}
+                Dim segunda As New GalvaraForm With {.Text = "Segunda", .MdiParent = principal}
+                primera.Show()
+                segunda.Show()
+                primera.Activate()
+                Application.DoEvents()
+
+                barra.Items.OfType(Of ToolStripButton)().Single(Function(b) b.Text = "Segunda").PerformClick()
+                Application.DoEvents()
+                Assert.Equal(FormWindowState.Normal, segunda.WindowState)
+                Assert.Same(segunda, principal.ActiveMdiChild)
+            Finally
+                Declaraciones.GLOBAL_BarraVentanasAbiertas = Nothing
+            End Try
+        End Using
     End Sub
 
 End Class

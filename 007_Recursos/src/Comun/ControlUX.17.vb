@@ -128,10 +128,11 @@ Namespace Comun
 #Region "Sub Main"
 
 #Region "Generales"
-            Private Sub GalvaraForm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+            Private Sub GalvaraForm_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
                 Try
                     ' Only MDI children that are not hosted inside a control, and only outside
-                    ' design time, have a button on the open-windows bar.
+                    ' design time, have a button on the open-windows bar. Mono raises no Enter
+                    ' for an MDI child that is brought to the front, only Activated.
                     If Not GLOBAL_TiempoDiseno AndAlso GLOBAL_BarraVentanasAbiertas IsNot Nothing AndAlso Not Me.bAcopladoAControl AndAlso Not Me.MdiParent Is Nothing Then
                         GLOBAL_BarraVentanasAbiertas.SeleccionarBoton(Me)
                     End If
