@@ -17,7 +17,8 @@ OUT=$(mktemp)
 set +e
 timeout 1500 xvfb-run -a mono "$RUNNER" tests/FS.Tests/bin/Debug/net48/FS.Tests.dll -noshadow -parallel none -verbose > "$OUT" 2>&1 &
 RUN=$!
-tail -f --pid=$RUN "$OUT" | grep -v "\[STARTING\]\|\[FINISHED\]" &
+# Mono's user32 stand-in (libMonoSupportW) prints each SendMessage the code makes; left out here.
+tail -f --pid=$RUN "$OUT" | grep -v "\[STARTING\]\|\[FINISHED\]\|^SendMessage (" &
 # Mono can hang unloading the tests' AppDomain after the last test (its timer thread aborted while
 # sorting): a minute after "Finished:" the runner is stopped, and the totals are counted from the
 # per-test lines that -verbose prints.
@@ -28,6 +29,10 @@ wait $RUN
 RC=$?
 sleep 1
 set -e
+# A test that started and never finished (the runner was stopped by the timeout) is named.
+for t in $(grep "\[STARTING\]" "$OUT" | awk '{print $1}'); do
+  grep -q "^ *$t \[FINISHED\]" "$OUT" || echo "Not finished: $t"
+done
 LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" "$OUT" | tail -1)
 if [ -z "$LINE" ] && grep -q "^  Finished:" "$OUT"; then
   LINE="Total: $(grep -c "\[FINISHED\]" "$OUT"), Errors: 0, Failed: $(grep -c "\[FAIL\]" "$OUT"), Skipped: $(grep -c "\[SKIP\]" "$OUT")"

@@ -156,7 +156,9 @@ Public Class DocumentacionControlTests
         Using seleccion As New DocumentacionSeleccionaPropietariosModiForm With {.CadenaIdsCursos = CStr(curso)}
             seleccion.Show()
             Miembro(Of CheckBox)(seleccion, "uxchkAlumnosCurso").Checked = True
-            ' The user saves the combined PDF where the save dialog asks.
+            ' The user saves the combined PDF where the save dialog asks. Mono's dialog opens on the
+            ' desktop folder and stops on a warning box when a fresh machine has none.
+            IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
             Using reloj As New Timer With {.Interval = 300}
                 AddHandler reloj.Tick, Sub()
                                            For Each dialogo As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "DialogForm").ToList()
