@@ -30,8 +30,8 @@ RC=$?
 sleep 1
 set -e
 # A test that started and never finished (the runner was stopped by the timeout) is named.
-for t in $(grep "\[STARTING\]" "$OUT" | awk '{print $1}'); do
-  grep -q "^ *$t \[FINISHED\]" "$OUT" || echo "Not finished: $t"
+grep "\[STARTING\]" "$OUT" | sed -E 's/^ *(.*) \[STARTING\].*/\1/' | while IFS= read -r t; do
+  grep -qF "$t [FINISHED]" "$OUT" || echo "Not finished: $t"
 done
 LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+" "$OUT" | tail -1)
 if [ -z "$LINE" ] && grep -q "^  Finished:" "$OUT"; then
