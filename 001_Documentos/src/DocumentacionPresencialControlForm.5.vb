@@ -35,9 +35,9 @@ Partial Public Class DocumentacionPresencialControlForm
             Dim RowCurso As DataRow
             Dim sClave As String
             For Each RowCurso In ListaRegistros
-                ' The row's position in the selection prefixes every key added to infoRango for
-                ' this course. infoRango is never cleared between courses, so the same cell on the
-                ' next course gets a different key.
+                ' Each course's workbook holds that course's cells only, so infoRango starts afresh.
+                ' The row's position in the selection prefixes every key added for this course.
+                infoRango.Clear()
                 sClave = ListaRegistros.IndexOf(RowCurso)
 
                 infoRango.Add(sClave & " - 2,3", 2, 3, RowCurso("CodAutonomico"), "", , , False, , , InfoRangoExcel.ColorExcel.Violeta, InfoRangoExcel.ColorExcel.Rosa)

@@ -118,7 +118,7 @@ Partial Public Class DocumentacionPresencialControlForm
             ' 3 * 60 gives 180. It is put back to 0 straight after the call, so only this query
             ' gets the longer wait.
             Recursos.Comun.Conexion.TiempoEspera = 3 * 60
-            sqlDataTableDatos = Recursos.Comun.Datos.Select("up_fx_DocumentacionRegistro_Select_Pivot_Curso", "@CadenaIdsCurso", cadenaIdsCursos, "@ObtenerCabeceras", 1)
+            sqlDataTableDatos = Recursos.Comun.Datos.Select("up_fx_DocumentacionRegistro_Select_Pivot_Curso", gestorParam)
             Recursos.Comun.Conexion.TiempoEspera = 0
 
             Comun.ControlUX.UnirColumnasTablas(sqlDataTableCursos, sqlDataTableDatos, "IdCurso", "Id", "0", True)

@@ -160,7 +160,7 @@ Public Class DocumentacionSeleccionaPropietariosModiForm
             For Each idPropietario As String In vPropietarios
                 If idPropietario <> String.Empty Then
                     propietario = New Recursos.ModuloArchivos.Propietario
-                    propietario.IdTipoPropietario = 12
+                    propietario.IdTipoPropietario = 11
                     propietario.IdPropietario = CInt(idPropietario)
                     propietarios.Add(propietario)
                 End If

@@ -84,6 +84,12 @@ Friend Module Ayudantes
         Return mensajes
     End Function
 
+    ''' <summary>The workbooks the Excel stand-in showed since the moment given, the last one last.</summary>
+    Friend Function LibrosMostrados(patron As String, desde As DateTime) As List(Of String)
+        Return IO.Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, patron).Where(Function(f) IO.File.GetLastWriteTime(f) >= desde).
+            OrderBy(Function(f) IO.File.GetLastWriteTime(f)).ToList()
+    End Function
+
     ''' <summary>Lets the forms' work run until the condition holds, 30 seconds at the most.</summary>
     Friend Sub EsperarHasta(condicion As Func(Of Boolean))
         Dim limite As DateTime = DateTime.Now.AddSeconds(30)

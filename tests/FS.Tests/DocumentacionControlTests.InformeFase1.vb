@@ -27,15 +27,7 @@ Partial Public Class DocumentacionControlTests
 
         Using formulario As New DocumentacionPresencialControlForm
             formulario.Show()
-            Miembro(Of CheckBox)(formulario, "uxchkAlbaran").Checked = True
-            Miembro(Of TextBox)(formulario, "uxtxtAlbaran").Text = "ALB-F1"
-            Invocar(formulario, "Busqueda")
-            Dim hilo = Miembro(Of Threads.ThreadConsulta)(formulario, "myThreadConsulta")
-            Dim limite As DateTime = DateTime.Now.AddSeconds(20)
-            Do
-                Application.DoEvents()
-            Loop Until hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado OrElse DateTime.Now > limite
-            Dim cursos = Miembro(Of DataGridView)(formulario, "uxgrdCursos")
+            Dim cursos = BuscarCursos(formulario, "ALB-F1")
             cursos.CurrentCell = cursos.Rows.Cast(Of DataGridViewRow).Single(Function(f) CInt(CType(f.DataBoundItem, DataRowView)("IdCurso")) = elegido).Cells(0)
 
             Invocar(formulario, "InformeFase1", Nothing, EventArgs.Empty)

@@ -1,3 +1,4 @@
+Imports ClosedXML.Excel
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -27,6 +28,16 @@ Public Class DocumentacionControlTests
             documento.Close()
             Return memoria.ToArray()
         End Using
+    End Function
+
+    ''' <summary>The control form's search of the courses of the delivery note; the grid of those found.</summary>
+    Private Shared Function BuscarCursos(formulario As DocumentacionPresencialControlForm, albaran As String) As DataGridView
+        Miembro(Of CheckBox)(formulario, "uxchkAlbaran").Checked = True
+        Miembro(Of TextBox)(formulario, "uxtxtAlbaran").Text = albaran
+        Invocar(formulario, "Busqueda")
+        Dim hilo = Miembro(Of Threads.ThreadConsulta)(formulario, "myThreadConsulta")
+        EsperarHasta(Function() hilo.Estado = Threads.ThreadConsulta.EstadoThread.Parado)
+        Return Miembro(Of DataGridView)(formulario, "uxgrdCursos")
     End Function
 
     ''' <summary>The control form opens with the default course states selected in its filter.</summary>
@@ -140,22 +151,25 @@ Public Class DocumentacionControlTests
     End Sub
 
     ''' <summary>
-    ''' Combinar pdf of the course's students ends in one PDF holding the pages of their files.
+    ''' Combinar pdf of the course's students and of the course ("De cursos") ends in one PDF holding
+    ''' the pages of their files: the students' (owner type 15) and the course's own (type 11).
     ''' </summary>
     <Fact>
-    Public Sub CombinarPdfDeLosAlumnosDelCursoDaUnSoloPdf()
+    Public Sub CombinarPdfDeLosAlumnosYDelCursoDaUnSoloPdf()
         Conectar()
         Dim curso As Integer = NuevoCurso("CP1")
+        Dim archivo = Function(nombre As String) Insertar("INSERT INTO Archivos (Documento, Archivo, Nombre, ModoTrabajo, ModoGuardado) VALUES (@p0, @p1, @p2, 1, 2)", nombre & ".pdf", Pdf(nombre), nombre)
         For Each nombre In {"Ficha uno", "Ficha dos"}
             Dim alumno As Integer = Insertar("INSERT INTO Alumnos (Nombre) VALUES (@p0)", nombre)
             Dim matricula As Integer = Insertar("INSERT INTO AlumnosCurso (IdCurso, IdAlumno) VALUES (@p0, @p1)", curso, alumno)
-            Dim archivo As Integer = Insertar("INSERT INTO Archivos (Documento, Archivo, Nombre, ModoTrabajo, ModoGuardado) VALUES (@p0, @p1, @p2, 1, 2)", nombre & ".pdf", Pdf(nombre), nombre)
-            Sql("INSERT INTO ArchivosPropietarios (IdArchivo, IdTipoPropietario, IdPropietario) VALUES (@p0, 15, @p1)", archivo, matricula)
+            Sql("INSERT INTO ArchivosPropietarios (IdArchivo, IdTipoPropietario, IdPropietario) VALUES (@p0, 15, @p1)", archivo(nombre), matricula)
         Next
+        Sql("INSERT INTO ArchivosPropietarios (IdArchivo, IdTipoPropietario, IdPropietario) VALUES (@p0, 11, @p1)", archivo("Acta del curso"), curso)
         Dim combinado As String = IO.Path.Combine(IO.Path.GetTempPath(), "Combinado" & curso & ".pdf")
         Using seleccion As New DocumentacionSeleccionaPropietariosModiForm With {.CadenaIdsCursos = CStr(curso)}
             seleccion.Show()
             Miembro(Of CheckBox)(seleccion, "uxchkAlumnosCurso").Checked = True
+            Miembro(Of CheckBox)(seleccion, "uxchkCursos").Checked = True
             ' The user saves the combined PDF where the save dialog asks. Mono's dialog opens on the
             ' desktop folder and stops on a warning box when a fresh machine has none.
             IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
@@ -176,11 +190,54 @@ Public Class DocumentacionControlTests
         End Using
 
         Dim lector As New iTextSharp.text.pdf.PdfReader(combinado)
-        Assert.Equal(2, lector.NumberOfPages)
-        Dim paginas As String = Text.Encoding.ASCII.GetString(lector.GetPageContent(1)) & Text.Encoding.ASCII.GetString(lector.GetPageContent(2))
+        Assert.Equal(3, lector.NumberOfPages)
+        Dim paginas As String = String.Concat(Enumerable.Range(1, 3).Select(Function(p) Text.Encoding.ASCII.GetString(lector.GetPageContent(p))))
         Assert.Contains("(Ficha uno)", paginas)
         Assert.Contains("(Ficha dos)", paginas)
+        Assert.Contains("(Acta del curso)", paginas)
         lector.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The Excel reports of the courses selected among those found: the course documentation gives
+    ''' each document's state by its name, and Documentación pendiente gives one workbook per course
+    ''' holding that course's documents only.
+    ''' </summary>
+    <Fact>
+    Public Sub LosExcelDeLosCursosSeleccionadosDanLosEstadosPorSuNombreYCadaCursoSusDocumentos()
+        Conectar()
+        Dim primero As Integer = NuevoCurso("CX1")
+        Dim segundo As Integer = NuevoCurso("CX2")
+        Sql("UPDATE Cursos SET NAlbaranDoc = CONCAT('ALB-X', @p0) WHERE IdCurso IN (@p0, @p1)", primero, segundo)
+        For Each documento In {New With {.Curso = primero, .Nombre = "Acta", .Recibido = CObj(3)},
+                               New With {.Curso = primero, .Nombre = "Parte", .Recibido = CObj(1)},
+                               New With {.Curso = segundo, .Nombre = "Acta", .Recibido = CObj(Nothing)}}
+            Dim id As Integer = Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES (@p0, 1, @p1)", documento.Nombre, documento.Curso)
+            If documento.Recibido IsNot Nothing Then Sql("INSERT INTO DocumentacionRegistro (IdDocumentacion, IdCurso, Recibido) VALUES (@p0, @p1, @p2)", id, documento.Curso, documento.Recibido)
+        Next
+        Dim antes As DateTime = DateTime.Now.AddSeconds(-1)
+
+        Using formulario As New DocumentacionPresencialControlForm
+            formulario.Show()
+            BuscarCursos(formulario, "ALB-X" & primero).SelectAll()
+            Assert.Empty(CerrandoMensajes(Sub()
+                                              Invocar(formulario, "ExcelDocumentacionCurso", Nothing, EventArgs.Empty)
+                                              Invocar(formulario, "ExcelDocumentacionPendiente", Nothing, EventArgs.Empty)
+                                          End Sub))
+        End Using
+
+        Using xl As New XLWorkbook(LibrosMostrados("Libro*.xlsx", antes).Last())
+            Dim hoja = xl.Worksheet(1)
+            Dim estado = Function(fila As Integer, documento As String) hoja.Cell(fila, hoja.Row(4).CellsUsed().Single(Function(c) c.GetString() = documento).Address.ColumnNumber).GetString()
+            Assert.Equal({"Recibida", "Revisada OK", "No recibida"}, {estado(5, "Acta"), estado(5, "Parte"), estado(6, "Acta")})
+        End Using
+        Dim documentos = LibrosMostrados("InformeDocumentacionPendiente*.xlsx", antes).Select(
+            Function(libro)
+                Using xl As New XLWorkbook(libro)
+                    Return String.Join("|", xl.Worksheet(1).Row(13).CellsUsed().Where(Function(c) c.Address.ColumnNumber > 11).Select(Function(c) c.GetString()))
+                End Using
+            End Function)
+        Assert.Equal({"Acta|Parte", "Acta"}, documentos)
     End Sub
 
     ''' <summary>

@@ -150,8 +150,7 @@ Public Class DocumentacionDetalleTests
             End Sub)
 
         Assert.Empty(mensajes)
-        Dim libro As String = Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, "InformeSolicitudVidaLaboralSS*.xlsx").
-            Where(Function(f) File.GetLastWriteTime(f) >= antes).OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
+        Dim libro As String = LibrosMostrados("InformeSolicitudVidaLaboralSS*.xlsx", antes).Last()
         Using xl As New XLWorkbook(libro)
             Dim alumnos = xl.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).Where(Function(t) t.EndsWith(" " & marca)).ToList()
             Assert.Equal({"Ana " & marca}, alumnos)

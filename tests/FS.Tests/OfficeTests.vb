@@ -25,8 +25,7 @@ Public Class OfficeTests
 
         Office.ExportaAExcel(rejilla, "Cursos", String.Empty, False)
 
-        Dim libro As String = Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, "*.xlsx").
-            Where(Function(f) File.GetLastWriteTime(f) >= antes).OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
+        Dim libro As String = LibrosMostrados("*.xlsx", antes).Last()
         Using xl As New XLWorkbook(libro)
             Dim hoja = xl.Worksheet(1)
             Assert.Equal("Cursos", hoja.Cell(2, 2).GetString())
@@ -118,8 +117,7 @@ Public Class OfficeTests
             Dim mensajes = CerrandoMensajes(Sub() BrataFen.ComunFG.Datos.GenerarExcelPlantillaAlumnos(idPlan))
             Assert.Empty(mensajes)
 
-            Dim libro As String = Directory.GetFiles(StandIn.Excel.Application.CarpetaMostrados, "*.xlsx").
-                Where(Function(f) File.GetLastWriteTime(f) >= antes).OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
+            Dim libro As String = LibrosMostrados("*.xlsx", antes).Last()
             Using xl As New XLWorkbook(libro)
                 Dim hoja As IXLWorksheet = xl.Worksheet("Alumnos")
                 Assert.Equal("Alumno", hoja.Cell("A1").GetString())
