@@ -129,6 +129,18 @@ Public Class InformesGeneradosPersonalizadosModiForm
 
             uxDesigner.Report = myinforme
 
+            ' Each detail box of the loaded report marks its column (paired by text, as the
+            ' removal handlers do) and takes its place in mylstListIndices, in the report's order.
+            For Each myControl As DataDynamics.ActiveReports.TextBox In uxDesigner.Report.Sections("Detail1").Controls
+                For Each myItem As ListViewItem In uxlstAgrupamiento.Items
+                    If myItem.Text = myControl.Text Then
+                        myItem.ForeColor = Color.Salmon
+                        mylstListIndices.Add(CInt(myItem.Tag))
+                        Exit For
+                    End If
+                Next
+            Next
+
             ' On load, the title text is read back from the first header control when that control
             ' is a TextBox.
             If uxDesigner.Report.Sections("PageHeader1").Controls.Count > 0 Then

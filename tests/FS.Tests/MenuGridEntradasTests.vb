@@ -4,8 +4,8 @@ Imports Recursos.Comun
 
 ''' <summary>
 ''' Entries of the grid menu that end in a saved row or a changed grid: Apariencia > Guardar
-''' configuración, Ocultar columna and Exportaciones de usuario > Guardar, on a window of tasks of
-''' the test's own.
+''' configuración, Ocultar columna, Exportaciones de usuario > Guardar and Informes generados (a
+''' report with plantilla saved and reopened), on a window of tasks of the test's own.
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class MenuGridEntradasTests
@@ -87,6 +87,58 @@ Public Class MenuGridEntradasTests
 
         Assert.Empty(mensajes)
         Assert.Equal("Tareas de prueba", Datos.SelectRegistro("up_ExportacionesUsuario_Select", "@Nombre", nombre)("Formulario"))
+    End Sub
+
+    ' Informes generados > Nuevo informe con plantilla, three columns chosen and saved; reopened
+    ' from Gestión de informes (Modificar, con plantilla), the three are marked again.
+    <Fact>
+    Public Sub InformeConPlantillaReabiertoMarcaSusCampos()
+        Conectar()
+        Dim nombre As String = "Informe " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim marcados As New List(Of String)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form With {.Text = nombre}, menu As New MenuGrid
+                    Dim grid = CrearGrid(formulario, menu)
+                    grid.AllowUserToAddRows = False
+                    Dim tabla = CType(grid.DataSource, DataTable).Copy()
+                    tabla.Columns.Add("Fecha", GetType(Date))
+                    grid.DataSource = tabla
+                    Invocar(menu, "InformeGeneradoPersonalizado_Click", menu, EventArgs.Empty)
+                    Using nuevo = Application.OpenForms.OfType(Of InformesGeneradosPersonalizadosModiForm).Single()
+                        Application.DoEvents()
+                        Dim lista = Miembro(Of ListView)(nuevo, "uxlstAgrupamiento")
+                        For Each campo As ListViewItem In lista.Items
+                            campo.Selected = True
+                            Invocar(nuevo, "uxlstAgrupamiento_MouseDoubleClick", lista, Nothing)
+                        Next
+                        nuevo.PreguntarAlGuardar = False
+                        Miembro(Of LabelText)(nuevo, "uxtxtInformeGenerado").Valor = nombre
+                        nuevo.GuardarDatosInterno()
+                    End Using
+
+                    Invocar(menu, "InformeGeneradoGestion_Click", menu, EventArgs.Empty)
+                    Using gestion = Application.OpenForms.OfType(Of InformesGeneradosForm).Single(), reloj As New Timer With {.Interval = 200}
+                        EsperarHasta(Function() Miembro(Of DataGridView)(gestion, "uxgrd").Rows.Count > 0)
+                        AddHandler reloj.Tick, Sub()
+                                                   For Each selector In Application.OpenForms.OfType(Of SelectorInformes).ToList()
+                                                       Miembro(Of RadioButton)(selector, "uxRadioButtonInformePlantilla").Checked = True
+                                                       Miembro(Of Button)(selector, "uxbtnAceptar").PerformClick()
+                                                   Next
+                                               End Sub
+                        reloj.Start()
+                        gestion.Modificar(gestion, EventArgs.Empty)
+                        Using reabierto = Application.OpenForms.OfType(Of InformesGeneradosPersonalizadosModiForm).Single()
+                            Application.DoEvents()
+                            marcados = Miembro(Of ListView)(reabierto, "uxlstAgrupamiento").Items.Cast(Of ListViewItem).Where(Function(c) c.ForeColor = Color.Salmon).Select(Function(c) c.Text).ToList()
+                        End Using
+                    End Using
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal({"Descripcion", "Horas", "Fecha"}, marcados)
     End Sub
 
 End Class
