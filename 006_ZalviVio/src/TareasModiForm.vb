@@ -64,6 +64,7 @@ Public Class TareasModiForm
                 PonerValor(myDataTable.Rows(0).Item(uxcmbCreadaPor.NombreCampo), uxcmbCreadaPor)
                 PonerValor(myDataTable.Rows(0).Item(uxcmbAsignadaA.NombreCampo), uxcmbAsignadaA)
                 PonerValor(myDataTable.Rows(0).Item(uxcmbTipoTarea.NombreCampo), uxcmbTipoTarea)
+                PonerValor(myDataTable.Rows(0).Item(uxcmbFase.NombreCampo), uxcmbFase)
             End If
 
             ' Según el parámetro AsignarTiempos muestra / oculta

@@ -161,7 +161,7 @@ Partial Public Class BarraVentanasAbiertas
         ' Clicking the already active button toggles that window between minimised and normal.
         If boton.Checked Then
             If formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).WindowState = FormWindowState.Minimized Then
-                formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).WindowState = FormWindowState.Normal
+                Restaurar(formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1))
             Else
                 formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).WindowState = FormWindowState.Minimized
             End If
@@ -175,11 +175,22 @@ Partial Public Class BarraVentanasAbiertas
                 End If
             Next
             boton.Checked = True
-            formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).WindowState = FormWindowState.Normal
+            Restaurar(formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1))
             formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).BringToFront()
             formularioPadre.MdiChildren(CType(boton.Tag, Integer) - 1).Focus()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Sets the window Normal. Under Mono a minimized MDI child keeps its normal size and place as
+    ''' its Bounds, and set Normal it stays the 160x24 bar of its icon: they are set again.
+    ''' </summary>
+    Private Sub Restaurar(ByVal formulario As Form)
+        Dim limites As Rectangle = formulario.Bounds
+        Dim bMinimizado As Boolean = formulario.WindowState = FormWindowState.Minimized
+        formulario.WindowState = FormWindowState.Normal
+        If bMinimizado AndAlso Environment.OSVersion.Platform = PlatformID.Unix Then formulario.Bounds = limites
     End Sub
 
     ''' <summary>

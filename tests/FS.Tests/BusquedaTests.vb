@@ -86,6 +86,31 @@ Public Class BusquedaTests
     End Sub
 
     ''' <summary>
+    ''' A task whose project is not the first of the list keeps its phase when it is opened and saved,
+    ''' though the project, set after the phase, reloads the phases.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaTareaDeOtroProyectoQueSeGuardaConservaSuFase()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim tarea As Integer = NuevaTarea("Fase " & marca)
+        Insertar("INSERT INTO Proyectos (Codigo, Nombre) VALUES (@p0, 'Primero de la lista')", "0" & marca)
+        Dim fase As Integer = Insertar("INSERT INTO FasesProyectos (IdProyecto, Codigo, Nombre) SELECT IdProyecto, 'F1', 'Fase de la tarea' FROM Tareas WHERE IdTarea = @p0", tarea)
+        Sql("UPDATE Tareas SET IdFase = @p0 WHERE IdTarea = @p1", fase, tarea)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using edicion As New TareasModiForm With {.Id = tarea}
+                    edicion.Show()
+                    edicion.PreguntarAlGuardar = False
+                    edicion.GuardarDatosInterno()
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal(CStr(fase), Convert.ToString(Sql("SELECT IdFase FROM Tareas WHERE IdTarea = @p0", tarea)))
+    End Sub
+
+    ''' <summary>
     ''' The filter summary of the status bar is rebuilt on each search: the same filters give the
     ''' same text, and no checked filter gives "Sin filtro".
     ''' </summary>
@@ -171,7 +196,8 @@ Public Class BusquedaTests
 
     ''' <summary>
     ''' The open-windows bar follows the window brought to the front: after the other window is
-    ''' activated, the button of the one behind brings it up instead of minimizing it.
+    ''' activated, the button of the one behind brings it up instead of minimizing it; once
+    ''' minimized, its button brings it back to its size and place.
     ''' </summary>
     <Fact>
     Public Sub LaBarraDeVentanasTraeDelanteLaVentanaDeDetras()
@@ -191,6 +217,11 @@ Public Class BusquedaTests
                 Application.DoEvents()
                 Assert.Equal(FormWindowState.Normal, segunda.WindowState)
                 Assert.Same(segunda, principal.ActiveMdiChild)
+
+                Dim limites As Rectangle = segunda.Bounds
+                segunda.WindowState = FormWindowState.Minimized
+                barra.Items.OfType(Of ToolStripButton)().Single(Function(b) b.Text = "Segunda").PerformClick()
+                Assert.Equal(limites, segunda.Bounds)
             Finally
                 Declaraciones.GLOBAL_BarraVentanasAbiertas = Nothing
             End Try
