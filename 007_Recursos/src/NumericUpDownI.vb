@@ -205,6 +205,17 @@ Public Class NumericUpDownI
     End Sub
 
     ''' <summary>
+    ''' Mono sets ChangingText before writing the value's text and clears it only on the TextChanged
+    ''' that follows; when that text is already shown (0,00 written again by ThousandsSeparator) it
+    ''' stays set, and the user's first keystroke is taken for the control's own: Value keeps the
+    ''' old value.
+    ''' </summary>
+    Protected Overrides Sub UpdateEditText()
+        MyBase.UpdateEditText()
+        ChangingText = False
+    End Sub
+
+    ''' <summary>
     ''' Borra el valor del control si IgnorarBorrarValor = False.
     ''' </summary>
     Public Sub BorrarValor() Implements Comun.ControlUX.IControlBorrable.BorrarValor

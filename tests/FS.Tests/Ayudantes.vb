@@ -84,6 +84,13 @@ Friend Module Ayudantes
         Return mensajes
     End Function
 
+    ''' <summary>Types the text into the control as the keyboard does: a WM_CHAR for each character.</summary>
+    Friend Sub Teclear(control As Control, texto As String)
+        For Each letra As Char In texto
+            Invocar(control, "WndProc", Message.Create(control.Handle, &H102, New IntPtr(AscW(letra)), IntPtr.Zero))
+        Next
+    End Sub
+
     ''' <summary>Lets the forms' work run until the condition holds, 30 seconds at the most.</summary>
     Friend Sub EsperarHasta(condicion As Func(Of Boolean))
         Dim limite As DateTime = DateTime.Now.AddSeconds(30)

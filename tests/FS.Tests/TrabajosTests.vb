@@ -122,6 +122,52 @@ Public Class TrabajosTests
         Assert.Empty(mensajes)
     End Sub
 
+    ''' <summary>
+    ''' One digit typed over the 0,00 of a new task's estimated hours is the hours the form reads.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaCifraTecleadaEnLasHorasEsSuValor()
+        Conectar()
+        Using formulario As New ZalviVio.TareasModiForm
+            AbrirTarea(formulario)
+            Dim horas = Miembro(Of LabelNumeric)(formulario, "uxnudHorasEstimadas")
+            horas.NumericUpDown.Select()
+            Teclear(horas.NumericUpDown, "3")
+            Assert.Equal(3D, horas.Valor)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A letter typed in a search-as-you-type list picks the first item that starts with it; in
+    ''' the empty list of a project with no staff it finds nothing, with no error.
+    ''' </summary>
+    <Fact>
+    Public Sub TeclearEnUnaListaEligeLaPrimeraQueEmpiezaPorLoTecleado()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim proyecto As Integer = NuevoProyecto("L" & marca)
+        NuevaPersona(proyecto, "Ana")
+        Dim bruno As Integer = NuevaPersona(proyecto, "Bruno")
+        Dim sinPersonal As Integer = NuevoProyecto("V" & marca)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New ZalviVio.TareasModiForm
+                    AbrirTarea(formulario)
+                    Dim proyectos = Miembro(Of LabelCombo)(formulario, "uxcmbProyecto")
+                    Dim asignada = Miembro(Of LabelCombo)(formulario, "uxcmbAsignadaA")
+                    proyectos.Valor = proyecto
+                    Teclear(asignada.ComboBox, "b")
+                    Assert.Equal(bruno, CInt(asignada.Valor))
+
+                    proyectos.Valor = sinPersonal
+                    Teclear(asignada.ComboBox, "b")
+                    Assert.Equal(-1, asignada.ComboBox.SelectedIndex)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
 #End Region
 
 #Region "Documentación (001_Documentos)"

@@ -78,8 +78,9 @@ Public Class Eventos
             Ln = Left(cbo.Text, cbo.SelectionStart) _
                 & ChrW(KeyAscii)
         End If
-        lngIndex = WindowsAPI.SendMessage _
-(cbo.Handle, 332, -1, Ln)
+        ' FindString is CB_FINDSTRING's search (the first item that starts with the text, case
+        ' aside; -1 when none); Mono's user32 answers that message 0 without searching.
+        lngIndex = cbo.FindString(Ln)
         If lngIndex <> -1 Then
             lngResult = WindowsAPI.SendMessageLong _
 (cbo.Handle, 335, 0, 0)
