@@ -398,6 +398,7 @@ Partial Public Class MenuGrid
                 End If
 
                 ' calculamos algunas cifras sobre las filas seleccionadas, si las hubiera
+                RestauraSeleccion()
                 If myDataGridView.SelectedCells.Count <> 0 Then
 
                     ComprobarRealizarLlamada(e)
@@ -577,6 +578,12 @@ Partial Public Class MenuGrid
         Try
             If e.Button = Windows.Forms.MouseButtons.Right Then
 
+                ' Under Mono the grid goes on, after this event, to select the clicked cell alone (on
+                ' Windows a right click leaves the selection as it is): the cells selected now are
+                ' selected again once the click is over, and for the figures of CellMouseDown.
+                myCeldasSeleccionadas = myDataGridView.SelectedCells.Cast(Of DataGridViewCell)().ToList()
+                myDataGridView.BeginInvoke(New MethodInvoker(AddressOf RestauraSeleccion))
+
                 ' 20090915
                 ' creamos el handle de manera executiva para tener disponible la propiedad this.Invokerequired, de este
                 ' modo controlamos que el menú de acciones no retrase la apertura de este menú
@@ -609,6 +616,17 @@ Partial Public Class MenuGrid
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Selects again the cells that were selected when the right button went down.
+    ''' </summary>
+    Private Sub RestauraSeleccion()
+        If myCeldasSeleccionadas Is Nothing Then Exit Sub
+        myDataGridView.ClearSelection()
+        For Each celda As DataGridViewCell In myCeldasSeleccionadas
+            celda.Selected = True
+        Next
     End Sub
 
     Private Sub myDataGridView_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles myDataGridView.ColumnHeaderMouseClick

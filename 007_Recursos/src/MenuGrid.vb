@@ -202,6 +202,10 @@ Partial Public Class MenuGrid
     ''' Referencia a la fila de la celda que se ha pinchado
     ''' </summary>
     Private myRegistroActual As DataGridViewRow
+    ''' <summary>
+    ''' Cells selected when the right button went down on the grid
+    ''' </summary>
+    Private myCeldasSeleccionadas As List(Of DataGridViewCell)
 
     Private myDataTableConfiguracion As DataTable
 

@@ -102,4 +102,10 @@ Friend Class GridPrueba
     Public Sub PulsarBotonDerecho(ByVal columna As Integer, Optional ByVal fila As Integer = 0)
         OnCellMouseDown(New DataGridViewCellMouseEventArgs(columna, fila, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
     End Sub
+
+    ''' <summary>The right button going down on the cell, as Mono hands it to the grid (its own selection included).</summary>
+    Public Sub BajarBotonDerecho(ByVal columna As Integer, ByVal fila As Integer)
+        Dim celda As Rectangle = GetCellDisplayRectangle(columna, fila, False)
+        OnMouseDown(New MouseEventArgs(MouseButtons.Right, 1, celda.X + 2, celda.Y + 2, 0))
+    End Sub
 End Class

@@ -50,4 +50,40 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' Three rows chosen, then the right button goes down on one of them as Mono hands it over (it
+    ' selects the clicked cell alone): Generar correspondencia writes a letter to each of the three.
+    <Fact>
+    Public Sub GenerarCorrespondenciaEscribeUnaCartaPorCadaFilaElegida()
+        Declaraciones.GLOBAL_Ruta = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        Dim antes As DateTime = DateTime.Now.AddSeconds(-1)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form, menu As New MenuGrid
+                    Dim grid = CrearGrid(formulario, menu)
+                    CType(grid.DataSource, DataTable).Rows.Add("C", 10D)
+                    CType(grid.DataSource, DataTable).Rows.Add("D", 10D)
+                    menu.CrearHandle()
+                    grid.ClearSelection()
+                    For fila As Integer = 0 To 2
+                        grid.Rows(fila).Selected = True
+                    Next
+                    grid.BajarBotonDerecho(0, 1)
+                    Application.DoEvents()
+                    menu.myMenuGenerarCorrespondencia_Click(menu, EventArgs.Empty)
+                    Using cartas = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType().Name = "CorrespondenciaForm")
+                        cartas.Controls.OfType(Of TextBox)().Single().Text = "[Nombre]"
+                        cartas.Controls.OfType(Of Panel)().Single().Controls.OfType(Of Button)().Single().PerformClick()
+                    End Using
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Dim documento As String = IO.Directory.GetFiles(StandIn.Word.Application.CarpetaMostrados, "*.docx").
+            Where(Function(f) IO.File.GetLastWriteTime(f) >= antes).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()
+        Using word = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(documento, False)
+            Assert.Equal("ABC", word.MainDocumentPart.Document.Body.InnerText)
+        End Using
+    End Sub
+
 End Class

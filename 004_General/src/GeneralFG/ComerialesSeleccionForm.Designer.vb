@@ -37,7 +37,6 @@ Namespace Global.GeneralFG
             Me.uxgbxFiltros = New System.Windows.Forms.GroupBox()
             Me.uxbtnBuscar = New System.Windows.Forms.Button()
             Me.uxToolStripGeneral = New System.Windows.Forms.ToolStrip()
-            Me.uxToolStripButtonAsignar = New System.Windows.Forms.ToolStripButton()
             Me.uxToolStripButtonSalir = New System.Windows.Forms.ToolStripButton()
             Me.uxToolStripDatos = New System.Windows.Forms.ToolStrip()
             Me.uxToolStripButtonFiltrar = New System.Windows.Forms.ToolStripButton()
@@ -185,25 +184,13 @@ Namespace Global.GeneralFG
             '
             Me.uxToolStripGeneral.Dock = System.Windows.Forms.DockStyle.None
             Me.uxToolStripGeneral.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-            Me.uxToolStripGeneral.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.uxToolStripButtonAsignar, Me.uxToolStripButtonSalir})
+            Me.uxToolStripGeneral.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.uxToolStripButtonSalir})
             Me.uxToolStripGeneral.Location = New System.Drawing.Point(3, 0)
             Me.uxToolStripGeneral.Name = "uxToolStripGeneral"
             Me.uxToolStripGeneral.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
             Me.uxToolStripGeneral.Size = New System.Drawing.Size(51, 27)
             Me.uxToolStripGeneral.TabIndex = 0
             Me.uxToolStripGeneral.Text = "General"
-            '
-            'uxToolStripButtonAsignar
-            '
-            Me.uxToolStripButtonAsignar.AutoSize = False
-            Me.uxToolStripButtonAsignar.AutoToolTip = False
-            Me.uxToolStripButtonAsignar.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-            Me.uxToolStripButtonAsignar.ImageTransparentColor = System.Drawing.Color.Magenta
-            Me.uxToolStripButtonAsignar.Name = "uxToolStripButtonAsignar"
-            Me.uxToolStripButtonAsignar.Size = New System.Drawing.Size(24, 24)
-            Me.uxToolStripButtonAsignar.Text = "CheckSi16"
-            Me.uxToolStripButtonAsignar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
-            Me.uxToolStripButtonAsignar.ToolTipText = "Asignar"
             '
             'uxToolStripButtonSalir
             '
@@ -260,7 +247,6 @@ Namespace Global.GeneralFG
             Me.Ancho = 300
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-            Me.BotonAsignar = Me.uxToolStripButtonAsignar
             Me.GridModoSeleccion = Me.uxgrd
             Me.BotonBuscar = Me.uxbtnBuscar
             Me.ClientSize = New System.Drawing.Size(520, 460)
@@ -318,7 +304,6 @@ Namespace Global.GeneralFG
         Friend WithEvents uxgbxFiltros As System.Windows.Forms.GroupBox
         Friend WithEvents uxbtnBuscar As System.Windows.Forms.Button
         Friend WithEvents uxToolStripGeneral As System.Windows.Forms.ToolStrip
-        Friend WithEvents uxToolStripButtonAsignar As System.Windows.Forms.ToolStripButton
         Friend WithEvents uxToolStripButtonSalir As System.Windows.Forms.ToolStripButton
         Friend WithEvents uxToolStripDatos As System.Windows.Forms.ToolStrip
         Friend WithEvents uxToolStripButtonFiltrar As System.Windows.Forms.ToolStripButton
