@@ -607,6 +607,13 @@ Partial Public Class MenuGrid
                 ' The point is in grid coordinates, so the menu opens at the pointer.
                 Me.Show(Me.myDataGridView, New Point(e.X, e.Y))
 
+            ElseIf e.Button = Windows.Forms.MouseButtons.Left AndAlso myDataGridView.HitTest(e.X, e.Y).Type = DataGridViewHitTestType.RowHeader Then
+
+                ' Under Mono a click on a row header selects the row (with Shift and Ctrl too) but leaves
+                ' the current row where it was; on Windows the row becomes current: once the grid has
+                ' selected it, it is made current here.
+                Dim fila As Integer = myDataGridView.HitTest(e.X, e.Y).RowIndex
+                myDataGridView.BeginInvoke(New MethodInvoker(Sub() HazActualFilaCabecera(fila)))
 
             End If
 
@@ -627,6 +634,21 @@ Partial Public Class MenuGrid
         For Each celda As DataGridViewCell In myCeldasSeleccionadas
             celda.Selected = True
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Makes current the row whose header was clicked, at its first visible cell, as Windows does if the
+    ''' click left it selected (a Ctrl+click that unselects it moves nothing). Setting CurrentCell clears
+    ''' Mono's selection: the rows and the cells outside them are selected again.
+    ''' </summary>
+    Private Sub HazActualFilaCabecera(ByVal fila As Integer)
+        Dim columna As DataGridViewColumn = myDataGridView.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
+        If columna Is Nothing OrElse fila >= myDataGridView.RowCount OrElse fila = myDataGridView.CurrentCellAddress.Y OrElse Not myDataGridView.Rows(fila).Selected Then Exit Sub
+        Dim filas As List(Of DataGridViewRow) = myDataGridView.SelectedRows.Cast(Of DataGridViewRow)().ToList()
+        Dim celdas As List(Of DataGridViewCell) = myDataGridView.SelectedCells.Cast(Of DataGridViewCell)().Where(Function(c) Not c.OwningRow.Selected).ToList()
+        myDataGridView.CurrentCell = myDataGridView.Rows(fila).Cells(columna.Index)
+        filas.ForEach(Sub(f) f.Selected = True)
+        celdas.ForEach(Sub(c) c.Selected = True)
     End Sub
 
     Private Sub myDataGridView_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles myDataGridView.ColumnHeaderMouseClick

@@ -121,4 +121,10 @@ Friend Class GridPrueba
         Dim celda As Rectangle = GetCellDisplayRectangle(columna, fila, False)
         OnMouseDown(New MouseEventArgs(MouseButtons.Right, 1, celda.X + 2, celda.Y + 2, 0))
     End Sub
+
+    ''' <summary>The left button going down on the row's header, as Mono hands it to the grid.</summary>
+    Public Sub PulsarCabeceraFila(ByVal fila As Integer)
+        Dim cabecera As Rectangle = GetCellDisplayRectangle(-1, fila, False)
+        OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, cabecera.X + 2, cabecera.Y + 2, 0))
+    End Sub
 End Class

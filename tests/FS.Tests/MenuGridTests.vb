@@ -50,6 +50,20 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' A left click on the third row's header as Mono hands it over (it selects the row and leaves the
+    ' current row on the first): the row becomes current, the record the forms' actions take.
+    <Fact>
+    Public Sub PulsarLaCabeceraDeUnaFilaLaHaceActual()
+        Using formulario As New Form, menu As New MenuGrid
+            Dim grid = CrearGrid(formulario, menu)
+            CType(grid.DataSource, DataTable).Rows.Add("C", 10D)
+            grid.PulsarCabeceraFila(2)
+            Application.DoEvents()
+            Assert.Equal("C", Comun.ControlUX.CogeRegistroActual(CType(grid, DataGridView))("Nombre"))
+            Assert.True(grid.Rows(2).Selected)
+        End Using
+    End Sub
+
     ' Three rows chosen, then the right button goes down on one of them as Mono hands it over (it
     ' selects the clicked cell alone): Generar correspondencia writes a letter to each of the three.
     <Fact>
