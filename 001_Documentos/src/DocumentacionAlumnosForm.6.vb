@@ -97,6 +97,8 @@ Partial Public Class DocumentacionAlumnosForm
                 Dim myIdComercial As Integer = frm.IdComercial
 
                 uxcmbCentroCaptador.SelectedValue = myIdComercial
+                ' Handled: Mono's combo drops the selected item on a key press left to its text box.
+                e.Handled = True
 
             End If
 

@@ -186,6 +186,8 @@ Partial Public Class DocumentacionPresencialControlForm
                 Me.Cursor = Cursors.Default
                 Dim id As Integer = frm.IdComercial
                 uxFiltroCursos.ComboBoxCentro.SelectedValue = id
+                ' Handled: Mono's combo drops the selected item on a key press left to its text box.
+                e.Handled = True
             End If
 
         Catch ex As Exception
@@ -206,6 +208,7 @@ Partial Public Class DocumentacionPresencialControlForm
                 Me.Cursor = Cursors.Default
                 Dim id As Integer = frm.IdComercial
                 uxcmbCentroCaptador.SelectedValue = id
+                e.Handled = True
             End If
 
         Catch ex As Exception

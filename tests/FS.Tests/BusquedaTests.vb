@@ -8,8 +8,8 @@ Imports ZalviVio
 ''' The search screens as the user drives them (GalvaraFormBusqueda20): Modificar opens the chosen
 ''' record and keeps its id among the open ones until the edit form closes, the filter summary
 ''' of the status bar describes only the last search, and Nuevo on the time entries of a task opens
-''' a new entry of that task; the academy picker hands back the chosen academy; the open-windows bar
-''' brings up the window behind. Each test adds the rows it needs (db/trabajos.sql).
+''' a new entry of that task; the academy picker hands the chosen academy to the Centro field; the
+''' open-windows bar brings up the window behind. Each test adds the rows it needs (db/trabajos.sql).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class BusquedaTests
@@ -195,38 +195,43 @@ Public Class BusquedaTests
     End Sub
 
     ''' <summary>
-    ''' Selección de academia, opened as the Centro field of the documentation search opens it, has
-    ''' one Asignar, and it hands the chosen academy to the caller.
+    ''' Selección de academia, opened by Enter in the Centro field of the documentation search, has
+    ''' one Asignar, and the academy it assigns stays chosen in the field.
     ''' </summary>
     <Fact>
     Public Sub LaSeleccionDeAcademiaAsignaLaElegida()
         Conectar()
         Insertar("INSERT INTO Comerciales (Nombre) VALUES ('Academia de selección 1')")
         Dim academia As Integer = Insertar("INSERT INTO Comerciales (Nombre) VALUES ('Academia de selección 2')")
-        Dim frm As New GeneralFG.ComerialesSeleccionForm
+        Dim frm As GeneralFG.ComerialesSeleccionForm = Nothing
         Dim asignar As List(Of ToolStripButton) = Nothing
+        Using control As New Documentos.DocumentacionPresencialControlForm
+            control.Show()
+            Dim centro = Miembro(Of BrataFen.FiltroCursos)(control, "uxFiltroCursos")
+            centro.CheckBoxCentro.Checked = True
 
-        Dim mensajes = CerrandoMensajes(
-            Sub()
-                Using reloj As New Timer With {.Interval = 200}
-                    AddHandler reloj.Tick, Sub()
-                                               reloj.Stop()
-                                               Esperar(frm)
-                                               Elegir(Miembro(Of DataGridView)(frm, "uxgrd"), "idcomercial", academia)
-                                               asignar = frm.ToolStripContainer.TopToolStripPanel.Controls.OfType(Of ToolStrip)().
-                                                   SelectMany(Function(barra) barra.Items.OfType(Of ToolStripButton)()).Where(Function(boton) boton.ToolTipText = "Asignar").ToList()
-                                               asignar.First().PerformClick()
-                                               If frm.Visible Then frm.Close()
-                                           End Sub
-                    reloj.Start()
-                    frm.ShowDialog()
-                End Using
-                frm.Dispose()
-            End Sub)
+            Dim mensajes = CerrandoMensajes(
+                Sub()
+                    Using reloj As New Timer With {.Interval = 200}
+                        AddHandler reloj.Tick, Sub()
+                                                   reloj.Stop()
+                                                   frm = Abierto(Of GeneralFG.ComerialesSeleccionForm)()
+                                                   Esperar(frm)
+                                                   Elegir(Miembro(Of DataGridView)(frm, "uxgrd"), "idcomercial", academia)
+                                                   asignar = frm.ToolStripContainer.TopToolStripPanel.Controls.OfType(Of ToolStrip)().
+                                                       SelectMany(Function(barra) barra.Items.OfType(Of ToolStripButton)()).Where(Function(boton) boton.ToolTipText = "Asignar").ToList()
+                                                   asignar.First().PerformClick()
+                                                   If frm.Visible Then frm.Close()
+                                               End Sub
+                        reloj.Start()
+                        Teclear(centro.ComboBoxCentro, vbCr)
+                    End Using
+                End Sub)
 
-        Assert.Empty(mensajes)
-        Assert.Single(asignar)
-        Assert.Equal(academia, frm.IdComercial)
+            Assert.Empty(mensajes)
+            Assert.Single(asignar)
+            Assert.Equal(academia, CInt(centro.ComboBoxCentro.SelectedValue))
+        End Using
     End Sub
 
     ''' <summary>
