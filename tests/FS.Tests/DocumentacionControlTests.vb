@@ -54,6 +54,23 @@ Public Class DocumentacionControlTests
     End Sub
 
     ''' <summary>
+    ''' The delivery-note box, hidden until its checkbox is ticked, shows beside the checkbox in the
+    ''' form fitted to the window (its filter group narrower than designed).
+    ''' </summary>
+    <Fact>
+    Public Sub ElNumeroDeAlbaranSeVeJuntoASuCasillaEnElFormularioAjustado()
+        Conectar()
+        Using formulario As New DocumentacionPresencialControlForm
+            formulario.Show()
+            Application.DoEvents()
+            Dim casilla = Miembro(Of CheckBox)(formulario, "uxchkAlbaran")
+            casilla.Checked = True
+
+            Assert.InRange(Miembro(Of TextBox)(formulario, "uxtxtAlbaran").Left - casilla.Right, 0, 20)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The course search filters by what the form sends (here centre, delivery note and "pending
     ''' review", beside the default states) and gives the columns the reports read.
     ''' </summary>

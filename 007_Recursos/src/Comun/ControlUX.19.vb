@@ -60,6 +60,22 @@ Namespace Comun
                             End If
                         End If
                     Next
+
+                    ' Mono lays out only the visible controls of a group that is resized (the form
+                    ' fitted to the main window): a filter's box, hidden until its checkbox is
+                    ' ticked and anchored right, stayed behind past the group's edge. Each one
+                    ' keeps here its distance to the group's right edge, as Windows keeps it.
+                    Dim distanciasDerecha As New Dictionary(Of Control, Integer)
+                    For Each hijo As Control In myGroupBoxFiltros.Controls
+                        If (hijo.Anchor And (AnchorStyles.Left Or AnchorStyles.Right)) = AnchorStyles.Right Then
+                            distanciasDerecha(hijo) = myGroupBoxFiltros.Width - hijo.Left
+                        End If
+                    Next
+                    AddHandler myGroupBoxFiltros.Resize, Sub()
+                                                             For Each distancia In distanciasDerecha
+                                                                 If Not distancia.Key.Visible Then distancia.Key.Left = myGroupBoxFiltros.Width - distancia.Value
+                                                             Next
+                                                         End Sub
                 End If
 
                 ' Both flags are read only once, here. Setting them after Load does not add or
