@@ -79,6 +79,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             FormatoRapidoGrid(uxgrdCurso)
 
         Catch myExcepcion As Exception
+            Log(myExcepcion, Me)
 
         End Try
 
@@ -132,7 +133,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
         Try
 
-            ' Layout is resumed only on the normal path.
+            ' Layout is resumed on the normal path and after a caught error.
             uxgrdDocentes.SuspendLayout()
 
             For Each C As DataGridViewColumn In uxgrdDocentes.Columns
@@ -156,6 +157,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
         Catch myExcepcion As Exception
             Log(myExcepcion, Me)
+            uxgrdDocentes.ResumeLayout()
         End Try
 
     End Sub
@@ -196,6 +198,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
         Catch myExcepcion As Exception
             Log(myExcepcion, Me)
+            uxgrdEmpresas.ResumeLayout()
         End Try
 
     End Sub
@@ -321,7 +324,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             If myDataTableDocentes.Rows.Count = 0 Then Exit Sub
 
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
-                myDataTableAux = Datos.Select("up_fx_DocumentacionDocente_Select", "@CadenaIdsDocenteCurso", CreaListaEnterosVisibles(uxgrdDocentes, "IdDocenteCurso", ","))
+                myDataTableAux = Datos.Select("up_fx_DocumentacionDocente_Select", "@CadenaIdsDocentesCurso", CreaListaEnterosVisibles(uxgrdDocentes, "IdDocenteCurso", ","))
             Else
                 myDataTableAux = Datos.Select("up_fx_DocumentacionDocente_Select", "@CadenaIdsDocentesCurso", iIdDocenteCurso)
             End If
