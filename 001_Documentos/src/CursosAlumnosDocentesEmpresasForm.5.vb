@@ -156,7 +156,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                     Pasos2 = 0
                 End If
 
-                If MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
+                If Pasos <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
                     Execute("up_fx_Alumnos_Update_BloquearDesbloquear", "@IdAlumno", myDataRow("IdAlumno"), "@Bloqueado", Pasos2)
                     ' The row is updated in place instead of reloading, so the grid shows the
                     ' change at once. BloqueadoAlumno keeps the 0/1 value and sBloqueadoAlumno the
@@ -194,10 +194,10 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                     Pasos2 = 0
                 End If
 
-                If MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado en el curso?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
+                If Pasos <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado en el curso?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
                     Execute("up_fx_AlumnoCursoBloqueo_Update", "@IdAlumnoCurso", myDataRow("IdAlumnoCurso"), "@Bloqueado", Pasos2)
                     myDataRow("BloqueadoAlumnoCurso") = Pasos2
-                    myDataRow("BloqueadoAlumnoCurso") = IIf(Pasos2 = 1, "Sí", "No")
+                    myDataRow("sBloqueadoAlumnoCurso") = IIf(Pasos2 = 1, "Sí", "No")
                 End If
             End If
 

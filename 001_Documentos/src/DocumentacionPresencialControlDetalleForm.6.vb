@@ -361,7 +361,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                 End If
 
                 '' Dialogo de confirmación
-                If MsgBox("¿Confirma que desea " + sConfirmacion + " al alumno seleccionado?", vbQuestion + vbYesNo, "Confirmación") = MsgBoxResult.Yes Then
+                If sConfirmacion <> String.Empty AndAlso MsgBox("¿Confirma que desea " + sConfirmacion + " al alumno seleccionado?", vbQuestion + vbYesNo, "Confirmación") = MsgBoxResult.Yes Then
                     Datos.Execute("up_fx_Alumnos_Update_BloquearDesbloquear", "@IdAlumno", dRowAlumno!IdAlumno, "@Bloqueado", iBloqueado)
                     ' The numeric flag and its "Sí"/"No" display text are updated together in the
                     ' local row, so the grid matches the database without a reload.
@@ -396,7 +396,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                 End If
 
                 '' Dialogo de confirmación
-                If MsgBox("¿Confirma que desea " + sConfirmacion + " al alumno seleccionado en el curso?", vbQuestion + vbYesNo, "Confirmación") = MsgBoxResult.Yes Then
+                If sConfirmacion <> String.Empty AndAlso MsgBox("¿Confirma que desea " + sConfirmacion + " al alumno seleccionado en el curso?", vbQuestion + vbYesNo, "Confirmación") = MsgBoxResult.Yes Then
                     Datos.Execute("up_fx_AlumnoCursoBloqueo_Update", "@IdAlumnoCurso", dRowAlumno!IdAlumnoCurso, "@Bloqueado", iBloqueado)
                     ' The numeric flag and its "Sí"/"No" display text are updated together in the
                     ' local row, so no reload is needed.

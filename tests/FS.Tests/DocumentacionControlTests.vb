@@ -357,4 +357,25 @@ Public Class DocumentacionControlTests
         Assert.Equal(3, CInt(Sql("SELECT Recibido FROM DocumentacionRegistro WHERE IdCurso = @p0 AND IdDocumentacion = @p1", curso, documento)))
     End Sub
 
+    ''' <summary>
+    ''' In the documentation of a course, locking a student in the course stores the lock and the
+    ''' students' grid shows it at once.
+    ''' </summary>
+    <Fact>
+    Public Sub BloquearAlAlumnoEnElCursoLoGuardaYLaRejillaLoMuestra()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CB1")
+        Dim alumnoCurso As Integer = Insertar("INSERT INTO AlumnosCurso (IdAlumno, IdCurso) VALUES (@p0, @p1)",
+                                              Insertar("INSERT INTO Alumnos (Nombre, Apellidos) VALUES ('Ana', 'CB1')"), curso)
+
+        Using formulario As New CursosAlumnosDocentesEmpresasForm With {.IdCurso = curso}
+            CerrandoMensajes(Sub() formulario.Show())
+            Dim alumnos = Miembro(Of DataGridView)(formulario, "uxgrdAlumnos")
+            alumnos.CurrentCell = alumnos.Rows(0).Cells("uxColumnNombreAlumno")
+            Assert.Empty(RespondiendoSi(Sub() Invocar(formulario, "BloqueoAlumnoCurso", Nothing, EventArgs.Empty)))
+            Assert.Equal("Sí", CStr(alumnos.Rows(0).Cells("uxColumnSBloqueadoAlumnoCurso").Value))
+        End Using
+        Assert.Equal(1, CInt(Sql("SELECT Bloqueado FROM AlumnosCurso WHERE IdAlumnoCurso = @p0", alumnoCurso)))
+    End Sub
+
 End Class
