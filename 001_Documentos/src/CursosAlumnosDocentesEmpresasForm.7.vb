@@ -11,10 +11,10 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     ''' cell visited.
     ''' </summary>
     Private Sub GuardarDatos()
+        Dim sTextoFormulario As String = Me.Text
         Try
 
             Me.Cursor = Cursors.WaitCursor
-            Dim sTextoFormulario As String = Me.Text
             Me.Text = Me.Text & " (guardando datos, por favor, espere...)"
 
             uxProgressBarGuardar.Visible = True
@@ -209,6 +209,8 @@ siguienteColumnaEmpresa:
             Log(ex, Me)
             ' Any exception ends the save here, after it has been logged.
             uxProgressBarGuardar.Visible = False
+            uxProgressBarGuardar.Value = uxProgressBarGuardar.Minimum
+            Me.Text = sTextoFormulario
         End Try
     End Sub
 
