@@ -164,6 +164,14 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
         ' Reselects the record whose id was stored under this helper. The entry is then removed,
         ' so a stored id is used for one closing only.
+        If uxgrdAlumnos.InvokeRequired Then
+            uxgrdAlumnos.Invoke(New MethodInvoker(AddressOf SeleccionaAlumnoGuardado))
+        Else
+            SeleccionaAlumnoGuardado()
+        End If
+    End Sub
+
+    Private Sub SeleccionaAlumnoGuardado()
         ControlUX.SeleccionaRegistro(uxgrdAlumnos, uxColumnIdAlumno.Name, myListaIds.Item(myCallFormHelperFrmAlumnos))
         myListaIds.Remove(myCallFormHelperFrmAlumnos)
     End Sub
@@ -191,6 +199,14 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             PintaGridDocentes()
         End If
         ' Same reselection as for students, keyed by the teacher-edit helper.
+        If uxgrdDocentes.InvokeRequired Then
+            uxgrdDocentes.Invoke(New MethodInvoker(AddressOf SeleccionaDocenteGuardado))
+        Else
+            SeleccionaDocenteGuardado()
+        End If
+    End Sub
+
+    Private Sub SeleccionaDocenteGuardado()
         ControlUX.SeleccionaRegistro(uxgrdDocentes, uxColumnIdDocente.Name, myListaIds.Item(myCallFormHelperFrmDocentesModi))
         myListaIds.Remove(myCallFormHelperFrmDocentesModi)
     End Sub
