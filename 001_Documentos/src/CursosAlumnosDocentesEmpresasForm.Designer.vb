@@ -743,6 +743,7 @@ Partial Class CursosAlumnosDocentesEmpresasForm
         'uxgrdEmpresas
         '
         Me.uxgrdEmpresas.AllowUserToAddRows = False
+        Me.uxgrdEmpresas.AllowUserToDeleteRows = False
         Me.uxgrdEmpresas.AllowUserToResizeRows = False
         Me.uxgrdEmpresas.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
