@@ -177,6 +177,8 @@ Partial Public Class DocumentacionAlumnosForm
             FormateaDataTable(drTemp, uxgrdAlumnos)
             If myDataTable.Rows.Count = 0 Then
                 myDataTable = drTemp
+                uxgrdAlumnos.DataSource = Nothing
+                CargaGrid(myDataTable, uxgrdAlumnos, True, MetodoFormato.Nuevo)
             Else
                 ' ImportRow copies into the existing table, so myDataTable keeps its own schema
                 ' and binding.
