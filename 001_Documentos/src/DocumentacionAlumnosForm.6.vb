@@ -287,6 +287,7 @@ Partial Public Class DocumentacionAlumnosForm
                 uxchkSMSEnviado.Enabled = True
             Else
                 uxchkLlamadaReclDocumentacion.Enabled = False
+                uxchkMailEnviado.Enabled = False
                 uxchkSMSEnviado.Enabled = False
             End If
 
@@ -521,6 +522,9 @@ Partial Public Class DocumentacionAlumnosForm
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
+
+        Finally
+            frm.Dispose()
 
         End Try
 
