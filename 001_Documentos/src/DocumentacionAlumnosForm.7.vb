@@ -273,7 +273,9 @@ Partial Public Class DocumentacionAlumnosForm
     Private Sub VerDocumentacionPresencial(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Reuses the double-click logic on the currently selected tree node, with a synthetic left
         ' click.
-        ConsultaArbol_DoubleClick(uxArbolConsulta, New TreeNodeMouseClickEventArgs(uxArbolConsulta.SelectedNode, MouseButtons.Left, 0, 0, 0))
+        If uxArbolConsulta.SelectedNode IsNot Nothing Then
+            ConsultaArbol_DoubleClick(uxArbolConsulta, New TreeNodeMouseClickEventArgs(uxArbolConsulta.SelectedNode, MouseButtons.Left, 0, 0, 0))
+        End If
     End Sub
 
     Private Delegate Sub ActualizarDatosAlumnoCursoDelegate(ByRef myDataRow As DataRow)
