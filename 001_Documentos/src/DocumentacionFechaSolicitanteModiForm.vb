@@ -108,7 +108,10 @@ Public Class DocumentacionFechaSolicitanteModiForm
             ' Rellenamos el Registro con los datos del Formulario
             If myDataTable.Rows.Count = 0 Then
                 myDataRow = myDataTable.NewRow
+                myDataRow(NombreIdRegistro) = Id
                 myDataTable.Rows.Add(myDataRow)
+                ' The course exists: the row counts as loaded, so the save below updates it.
+                myDataRow.AcceptChanges()
             Else
                 myDataRow = myDataTable.Rows(0)
             End If

@@ -378,4 +378,23 @@ Public Class DocumentacionControlTests
         Assert.Equal(1, CInt(Sql("SELECT Bloqueado FROM AlumnosCurso WHERE IdAlumnoCurso = @p0", alumnoCurso)))
     End Sub
 
+    ''' <summary>
+    ''' Salida a solicitante saves the departure date of a course that the documentation query does not
+    ''' return (its action is not stored).
+    ''' </summary>
+    <Fact>
+    Public Sub LaSalidaASolicitanteSeGuardaParaUnCursoQueLaConsultaNoDevuelve()
+        Conectar()
+        Dim curso As Integer = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (0, 'CS2', 4)")
+
+        Using salida As New DocumentacionFechaSolicitanteModiForm With {.Id = curso}
+            salida.Show()
+            Dim fecha = Miembro(Of DateTimePicker)(salida, "uxpckFechaSalida")
+            fecha.Value = New Date(2026, 3, 9)
+            fecha.Checked = True
+            Assert.Empty(RespondiendoSi(Sub() Invocar(salida, "uxbtnGuardar_Click", Nothing, EventArgs.Empty)))
+        End Using
+        Assert.Equal(New Date(2026, 3, 9), CDate(Sql("SELECT FDocSolicitante FROM Cursos WHERE IdCurso = @p0", curso)).Date)
+    End Sub
+
 End Class
