@@ -110,8 +110,8 @@ Public Class DocumentacionMarcacionAutomaticaModiForm
 
         Catch ex As Exception
             ' An exception stops the loop. Rows before it are already saved, and later ones are
-            ' not sent.
-            Log(ex, Me)
+            ' not sent. The save's caller logs it and leaves the form open.
+            Throw
         End Try
 
     End Sub
@@ -156,7 +156,7 @@ Public Class DocumentacionMarcacionAutomaticaModiForm
             End If
 
 
-            If MsgBox("¿Confirma la eliminación de la línea seleccionada?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Confirmación") = MsgBoxResult.Yes Then
+            If MsgBox("¿Confirma la eliminación de la línea seleccionada?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
 
                 EliminarRegistro(uxgrd)
                 RestablecerDatos()
