@@ -40,7 +40,7 @@ Public Class DocumentacionNecesariaCursoModiForm
                     PonerValor(.Item("valorsinmodalidad"), uxchkSinModalidad)
                     PonerValor(.Item("valorsolicitudvarios"), uxchkVariosMeses)
 
-                    Dim planes As String = CStr(.Item("valortiposplanes"))
+                    Dim planes As String = CStr(DATOS.IsNullOrNothing(.Item("valortiposplanes"), String.Empty))
                     SeleccionaListBoxPorId(uxlstTipoPlan, planes, "/")
 
                     PonerValor(.Item("ImprimirEnDocumentos"), uxchkImprimirEnDocumentos)
@@ -155,21 +155,21 @@ Public Class DocumentacionNecesariaCursoModiForm
     Private Function Validacion() As Boolean
         Try
             Validacion = True
-            If String.IsNullOrEmpty(uxtxtNombre.Text) Then
+            If String.IsNullOrEmpty(uxtxtNombre.Text.Trim) Then
                 uxErrorProvider.SetError(uxtxtNombre, "Por favor, introduzca un nombre.")
                 Validacion = False
             Else
                 uxErrorProvider.SetError(uxtxtNombre, String.Empty)
             End If
 
-            Dim dt As DataTable = Recursos.Comun.DATOS.Select("up_fx_DocumentacionNecesariaCurso_Select", "@IdDocumentacionNecesariaCursoTipo", uxcmbTipo.SelectedValue, "@Nombre", uxtxtNombre.Text)
+            Dim dt As DataTable = Recursos.Comun.DATOS.Select("up_fx_DocumentacionNecesariaCurso_Select", "@IdDocumentacionNecesariaCursoTipo", uxcmbTipo.SelectedValue, "@Nombre", uxtxtNombre.Text.Trim)
             If dt IsNot Nothing Then
                 Dim ok As Boolean = True
                 For Each dr As DataRow In dt.Rows
                     ' Rows carrying this form's own Id are skipped, so re-saving an edited record
-                    ' does not clash with itself. The name match is exact, including case and any
-                    ' surrounding spaces.
-                    If CInt(dr.Item(NombreIdRegistro)) <> Id AndAlso CStr(dr.Item("nombre")) = uxtxtNombre.Text Then
+                    ' does not clash with itself. The name match is exact, including case, against
+                    ' the name with surrounding spaces removed, as it is saved.
+                    If CInt(dr.Item(NombreIdRegistro)) <> Id AndAlso CStr(dr.Item("nombre")) = uxtxtNombre.Text.Trim Then
                         uxErrorProvider.SetError(uxtxtNombre, "Ya existe otro registro con el mismo nombre para el tipo de documentación seleccionado. Por favor, cambie el nombre.")
                         Validacion = False
                         ok = False
