@@ -233,6 +233,7 @@ Public Class DocumentacionPresencialAlumnoModiForm
                         ControlUX.PonerValor(myDataRowCurso("Hoy"), uxpckFechaOrden)
                     Else
                         ControlUX.PonerValor(myDataRowCurso("FechaFin"), uxpckFechaOrden)
+                        If Not myDataRowCurso.IsNull("FechaFin") Then dtFechaFinCurso = CDate(myDataRowCurso("FechaFin"))
                         uxpckFechaDescargaDiploma.Enabled = False
                     End If
 

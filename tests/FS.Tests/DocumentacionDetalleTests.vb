@@ -99,6 +99,25 @@ Public Class DocumentacionDetalleTests
     End Sub
 
     ''' <summary>
+    ''' The documentation of all the students of a course not yet ended keeps the diploma order date
+    ''' on the course's end date when the user changes it.
+    ''' </summary>
+    <Fact>
+    Public Sub LaFechaDeOrdenDeTodosLosAlumnosDeUnCursoSinTerminarEsSuFechaDeFin()
+        Conectar()
+        Dim fin As Date = Date.Today.AddDays(10)
+        Dim curso As Integer = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur, FechaFin) VALUES (1, 'CF1', 3, @p0)", fin)
+
+        Using formulario As New DocumentacionPresencialAlumnoModiForm With {.Id = curso}
+            Assert.Empty(CerrandoMensajes(Sub() formulario.Show()))
+            Dim orden = Miembro(Of DateTimePicker)(formulario, "uxpckFechaOrden")
+            orden.Value = Date.Today.AddDays(3)
+
+            Assert.Equal(fin, orden.Value.Date)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The shipments of a student list, for each, the verification's result by name and the person
     ''' who recorded it.
     ''' </summary>
