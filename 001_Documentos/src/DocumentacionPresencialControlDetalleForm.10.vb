@@ -236,7 +236,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
   ''' <summary>
   ''' Reloads the students grid and puts the cursor back on the same student and column. The id and
   ''' column name are read before reloading, because the reload replaces the rows. If there is no
-  ''' current cell, the exception is logged and nothing is reloaded.
+  ''' current cell, the grid is still reloaded and no column is restored.
   ''' </summary>
   Private Sub ActualizarGridAlumnos()
 
@@ -245,7 +245,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       Dim iIdRegistroGridAlumnos As Integer
       Dim sColumnActive As String
 
-      sColumnActive = uxgrdAlumnos.CurrentCell.OwningColumn.Name
+      If uxgrdAlumnos.CurrentCell IsNot Nothing Then sColumnActive = uxgrdAlumnos.CurrentCell.OwningColumn.Name
       rRegistroActual = CogeRegistroActual(uxgrdAlumnos)
 
       ' Ids of 0 or less are not reselected after the reload.
@@ -257,7 +257,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       CargaDocumentacionAlumnosPivot()
       PintaGridAlumnos()
 
-      If iIdRegistroGridAlumnos > 0 Then
+      If iIdRegistroGridAlumnos > 0 AndAlso Not String.IsNullOrEmpty(sColumnActive) Then
         SeleccionaRegistro(uxgrdAlumnos, uxColumnIdAlumnoCurso.Name, iIdRegistroGridAlumnos)
         ' The full-row selection is cleared before moving to the saved column, so only that cell
         ' ends up selected.
@@ -281,7 +281,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       Dim iIdRegistroGridDocentes As Integer
       Dim sColumnActive As String
 
-      sColumnActive = uxgrdDocentes.CurrentCell.OwningColumn.Name
+      If uxgrdDocentes.CurrentCell IsNot Nothing Then sColumnActive = uxgrdDocentes.CurrentCell.OwningColumn.Name
       rRegistroActual = CogeRegistroActual(uxgrdDocentes)
 
       If rRegistroActual IsNot Nothing AndAlso CInt(rRegistroActual(uxColumnIdDocenteCurso.DataPropertyName)) > 0 Then
@@ -292,7 +292,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       CargaDocumentacionDocentesPivot()
       PintaGridDocentes()
 
-      If iIdRegistroGridDocentes > 0 Then
+      If iIdRegistroGridDocentes > 0 AndAlso Not String.IsNullOrEmpty(sColumnActive) Then
         SeleccionaRegistro(uxgrdDocentes, uxColumnIdDocenteCurso.Name, iIdRegistroGridDocentes)
         uxgrdDocentes.CurrentRow.Selected = False
         uxgrdDocentes.CurrentCell = uxgrdDocentes.Rows(uxgrdDocentes.CurrentRow.Index).Cells(sColumnActive)

@@ -285,6 +285,26 @@ Public Class DocumentacionControlTests
     End Sub
 
     ''' <summary>
+    ''' When the teachers' assignment closes on a course that had none, the documentation detail
+    ''' shows the teachers just assigned.
+    ''' </summary>
+    <Fact>
+    Public Sub LosDocentesAsignadosAUnCursoSinDocentesSeVenEnElDetalle()
+        Conectar()
+        Dim curso As Integer = NuevoCurso("CD1")
+
+        Using detalle As New DocumentacionPresencialControlDetalleForm With {.IdCurso = curso}
+            detalle.Show()
+            Dim docentes = Miembro(Of DataGridView)(detalle, "uxgrdDocentes")
+            Assert.Equal(0, docentes.Rows.Count)
+            Sql("INSERT INTO DocentesCurso (IdDocente, IdCurso) VALUES (@p0, @p1)", Insertar("INSERT INTO Docentes (Nombre, Apellidos) VALUES ('Diego', 'Prueba')"), curso)
+
+            Assert.Empty(CerrandoMensajes(Sub() Invocar(detalle, "myProcessFrmAsignaDocenteCurso_Exited", Nothing, EventArgs.Empty)))
+            Assert.Equal(1, docentes.Rows.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Salida a solicitante, from the documentation detail, saves the departure date with the
     ''' delivery note typed in the box that ticking the date shows, and the course keeps showing its
     ''' documents' states after the refresh.
