@@ -363,6 +363,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
+            uxgrdAlumnos.DataSource = Nothing
+            uxgrdAlumnos.DataSource = myDataTableAlumnos
+            uxgrdAlumnos.ResumeLayout()
             bCargando = False
         End Try
 
@@ -451,6 +454,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
+            uxgrdDocentes.DataSource = Nothing
+            uxgrdDocentes.DataSource = myDataTableDocentes
+            uxgrdDocentes.ResumeLayout()
             bCargando = False
         End Try
 
@@ -539,6 +545,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
+            uxgrdEmpresas.DataSource = Nothing
+            uxgrdEmpresas.DataSource = myDataTableEmpresas
+            uxgrdEmpresas.ResumeLayout()
             bCargando = False
         End Try
 
