@@ -249,6 +249,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                 uxProgressBar.Visible = True
 
                 uxlblInformacionEnvios.Visible = True
+                Me.Enabled = False
 
                 For i = 0 To GridRegistros.Count - 1
                     'avanzamos la barra
@@ -260,9 +261,11 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                     ' DoEvents lets the label and bar repaint while each notice is sent one by one
                     ' on the UI thread.
                     System.Windows.Forms.Application.DoEvents()
+                    If Me.IsDisposed Then Return
                 Next
 
                 'finalizamos
+                Me.Enabled = True
                 uxProgressBar.Visible = False
                 uxlblInformacionEnvios.Visible = False
             End If
@@ -270,6 +273,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
         Catch ex As Exception
             Log(ex, Me)
             ' Hide the progress controls after a failure so they do not stay on screen.
+            Me.Enabled = True
             uxProgressBar.Visible = False
             uxlblInformacionEnvios.Visible = False
         End Try
@@ -348,11 +352,11 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 #End Region
 
     Private Sub NuevoArchivoDocumentacion(ByVal sender As Object, ByVal e As EventArgs)
+        Dim GestorParam As New Datos.GestorParametros
         Try
             'averiguo que grid esta seleccionado y que columna tiene el foco, en cada uno de los 4 caos
             Dim grid As DataGridView = Nothing
             Dim iColumnaPadre As Integer
-            Dim GestorParam As New Datos.GestorParametros
             ' celdaModi is filled field by field and never created with New. It is only queued
             ' when the documentation record is missing.
             Dim celdaModi As CeldaModificada
@@ -458,6 +462,8 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
         Catch ex As Exception
             Log(ex, Me)
+        Finally
+            GestorParam.Dispose()
         End Try
     End Sub
 End Class
