@@ -659,6 +659,7 @@ Partial Class DocumentacionPresencialControlDetalleForm
         'uxgrdEmpresas
         '
         Me.uxgrdEmpresas.AllowUserToAddRows = False
+        Me.uxgrdEmpresas.AllowUserToDeleteRows = False
         Me.uxgrdEmpresas.AllowUserToResizeRows = False
         Me.uxgrdEmpresas.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
