@@ -242,11 +242,12 @@ Partial Public Class DocumentacionPresencialControlForm
     Private Sub VerFasesDocumentacion(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             ' A new instance is created on each call and is not kept in a field.
-            Dim myFaseModiForm As New DocumentacionFasesControlForm
+            Using myFaseModiForm As New DocumentacionFasesControlForm
 
-            ' ShowDialog is modal, unlike the Show calls elsewhere, so this screen is blocked
-            ' until the phases form closes.
-            myFaseModiForm.ShowDialog()
+                ' ShowDialog is modal, unlike the Show calls elsewhere, so this screen is blocked
+                ' until the phases form closes.
+                myFaseModiForm.ShowDialog()
+            End Using
 
         Catch ex As Exception
             Log(ex, Me)
