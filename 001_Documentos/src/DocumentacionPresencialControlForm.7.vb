@@ -328,6 +328,7 @@ Partial Public Class DocumentacionPresencialControlForm
 
         uxtblLayout.RowStyles.Item(0).Height = 100
         uxtblLayout.RowStyles.Item(0).SizeType = SizeType.Percent
+        uxtblLayout.RowStyles.Item(1).SizeType = SizeType.AutoSize
 
         ' Styles are applied after the controls are added, so every control placed in the layout
         ' gets them.
@@ -381,15 +382,15 @@ Partial Public Class DocumentacionPresencialControlForm
 
         uxtblLayout.Controls.Clear()
         uxtblLayout.Controls.Add(myPanel_Arriba)
-        uxtblLayout.Controls.Add(myPanel_Centro)
+        If Not myDr Is Nothing Then uxtblLayout.Controls.Add(myPanel_Centro)
         uxtblLayout.Controls.Add(Me.myBotonDocumentacion)
 
-        ' Both file rows are set to 100 percent, so they split the free height evenly above the
-        ' button.
+        ' When the course link exists, both file rows are set to 100 percent, so they split the
+        ' free height evenly above the button.
         uxtblLayout.RowStyles.Item(0).Height = 100
         uxtblLayout.RowStyles.Item(0).SizeType = SizeType.Percent
         uxtblLayout.RowStyles.Item(1).Height = 100
-        uxtblLayout.RowStyles.Item(1).SizeType = SizeType.Percent
+        uxtblLayout.RowStyles.Item(1).SizeType = If(myDr Is Nothing, SizeType.AutoSize, SizeType.Percent)
 
         For Each card As Control In uxtblLayout.Controls
             AplicaEstilosPersonalizados(card)
