@@ -121,14 +121,17 @@ Public Class DocumentacionPresencialCursoModiForm
             ' Guarda DocumentacionRegistro (GRID)
             For Each dr As DataRow In myDataTable.Rows
                 Dim Enlace As New Datos.GestorEnlaces
-                Enlace.ProcedimientoUpdate = ProcUpdate
-                Enlace.Add(NombreIdRegistro, NombreId, True)
-                Enlace.Add("iddocumentacionnecesariacurso", "@iddocumentacion")
-                Enlace.Add("recibido", "@recibido")
-                Enlace.ParametrosExtra.Add("@IdIdentidad", Declaraciones.GLOBAL_IdIdentidad)
-                Enlace.DataSource = dr
-                Enlace.Actualiza()
-                Enlace.Dispose()
+                Try
+                    Enlace.ProcedimientoUpdate = ProcUpdate
+                    Enlace.Add(NombreIdRegistro, NombreId, True)
+                    Enlace.Add("iddocumentacionnecesariacurso", "@iddocumentacion")
+                    Enlace.Add("recibido", "@recibido")
+                    Enlace.ParametrosExtra.Add("@IdIdentidad", Declaraciones.GLOBAL_IdIdentidad)
+                    Enlace.DataSource = dr
+                    Enlace.Actualiza()
+                Finally
+                    Enlace.Dispose()
+                End Try
             Next
 
             ' Guarda DocumentacionCurso
@@ -203,8 +206,10 @@ Public Class DocumentacionPresencialCursoModiForm
             ' The combo opens only on cells that already hold a value.
             If Not Datos.IsNullOrNothingOrEmpty(uxgrdDocumentos.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 uxgrdDocumentos.BeginEdit(True)
-                CType(uxgrdDocumentos.EditingControl, ComboBox).BackColor = Color.White
-                CType(uxgrdDocumentos.EditingControl, ComboBox).DroppedDown = True
+                If TypeOf uxgrdDocumentos.EditingControl Is ComboBox Then
+                    CType(uxgrdDocumentos.EditingControl, ComboBox).BackColor = Color.White
+                    CType(uxgrdDocumentos.EditingControl, ComboBox).DroppedDown = True
+                End If
             End If
 
         Catch ex As Exception
