@@ -109,24 +109,27 @@ Public Class DocumentacionPresencialDocenteModiForm
             ' Every row is sent to the update procedure, whether or not it was changed.
             For Each myDataRow As DataRow In Me.myDataTable.Rows
                 With New Datos.GestorEnlaces()
-                    .ProcedimientoUpdate = Me.ProcUpdate
-                    .Add("iddocumentacionnecesariacurso", "@iddocumentacion")
-                    .Add("recibido", "@recibido")
+                    Try
+                        .ProcedimientoUpdate = Me.ProcUpdate
+                        .Add("iddocumentacionnecesariacurso", "@iddocumentacion")
+                        .Add("recibido", "@recibido")
 
-                    ' With no teacher id, the course id from the record is bound instead of
-                    ' @iddocente.
-                    If Me.IdDocente = 0 Then
-                        .Add(Me.NombreIdRegistro, Me.NombreId, True)
-                    Else
-                        .ParametrosExtra.Add("@iddocente", Me.IdDocente)
-                    End If
+                        ' With no teacher id, the course id from the record is bound instead of
+                        ' @iddocente.
+                        If Me.IdDocente = 0 Then
+                            .Add(Me.NombreIdRegistro, Me.NombreId, True)
+                        Else
+                            .ParametrosExtra.Add("@iddocente", Me.IdDocente)
+                        End If
 
-                    .ParametrosExtra.Add("@IdIdentidad", Recursos.Declaraciones.GLOBAL_IdIdentidad)
+                        .ParametrosExtra.Add("@IdIdentidad", Recursos.Declaraciones.GLOBAL_IdIdentidad)
 
-                    .DataSource = myDataRow
+                        .DataSource = myDataRow
 
-                    .Actualiza()
-                    .Dispose()
+                        .Actualiza()
+                    Finally
+                        .Dispose()
+                    End Try
 
                 End With
             Next
