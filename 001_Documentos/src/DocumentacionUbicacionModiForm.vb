@@ -50,6 +50,7 @@ Public Class DocumentacionUbicacionModiForm
             ' A record with any box data opens with the box option selected.
             If uxtxtCaja.Text.Trim <> String.Empty Or uxtxtArmarioCaja.Text.Trim <> String.Empty Then
                 uxoptCaja.Checked = True
+                HabilitaDeshabilitaCampos(uxoptCaja, EventArgs.Empty)
             End If
 
             Me.Cursor = Cursors.Default
@@ -61,7 +62,7 @@ Public Class DocumentacionUbicacionModiForm
     End Sub
 
     Private Sub uxButtonGuardar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxbtnGuardar.Click
-        Dim myDR As DataRow
+        Dim myDR As DataRow = Nothing
         Dim myEnlaces As New Recursos.Comun.Datos.GestorEnlaces(myDataTable)
 
         Try
@@ -124,6 +125,7 @@ Public Class DocumentacionUbicacionModiForm
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If myDR IsNot Nothing AndAlso myDR.RowState = DataRowState.Added Then myDataTable.Rows.Remove(myDR)
             Recursos.Comun.ControlErrores.Log(ex, Me)
         End Try
     End Sub
