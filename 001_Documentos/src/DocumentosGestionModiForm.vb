@@ -221,7 +221,7 @@ Public Class DocumentosGestionModiForm
                     .Item("versiondocumento") = 0
                 End If
 
-                .Item("fechadocumento") = uxpckFecha.Value
+                .Item("fechadocumento") = IIf(uxpckFecha.Checked, uxpckFecha.Value, DBNull.Value)
                 .Item("ConCodigoQR") = ((uxchkConCodigoQR.Checked) * -1)
                 .Item("DocumentoSubidoFtpPortales") = ((uxchkDocumentoSubidoFtpPortales.Checked) * -1)
                 If uxchkGeneraDocumentacion.Checked Then
@@ -387,6 +387,7 @@ Public Class DocumentosGestionModiForm
                 processFTP.Start()
                 processFTP.WaitForExit()
             End If
+            processFTP.Dispose()
 
             ' The portal upload starts after both installer uploads have finished.
             If uxchkDocumentoSubidoFtpPortales.Checked Then
@@ -420,7 +421,7 @@ Public Class DocumentosGestionModiForm
 
             ' Empezamos a quitar la versión del nombre (la versión estará en el lugar antes de la extensión
             ' y habitualmente tendrá formato xx). Si no es así miramos si estaría un caracter en vez de 2.
-            If IsNumeric(CStr(uxtxtArchivo.Tag).Substring(Len(uxtxtArchivo.Tag) - 2)) Then
+            If Len(uxtxtArchivo.Tag) >= 2 AndAlso IsNumeric(CStr(uxtxtArchivo.Tag).Substring(Len(uxtxtArchivo.Tag) - 2)) Then
                 uxtxtVersion.Text = CStr(uxtxtArchivo.Tag).Substring(Len(uxtxtArchivo.Tag) - 2)
                 uxtxtArchivo.Tag = CStr(uxtxtArchivo.Tag).Substring(0, Len((uxtxtArchivo.Tag)) - 2)
             Else

@@ -82,4 +82,27 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A new managed document saved with its date left unticked is stored with no date.
+    ''' </summary>
+    <Fact>
+    Public Sub DocumentoGuardadoSinFechaQuedaSinFecha()
+        Conectar()
+        Declaraciones.GLOBAL_UsuarioNombre = "demo"
+        Sql("INSERT INTO TiposDocumentos (Nombre, TipoDocumento) VALUES ('Contratos', 'Contratos')")
+        Sql("INSERT INTO DocumentosAmbito (NombreAmbito) VALUES ('Interno')")
+        Sql("INSERT INTO Extensiones (Extension) VALUES ('.pdf')")
+
+        Dim documento As Integer
+        Using formulario As New DocumentosGestionModiForm
+            formulario.Show()
+            Miembro(Of TextBox)(formulario, "uxtxtNombre").Text = "Contrato sin fecha"
+            Miembro(Of DateTimePicker)(formulario, "uxpckFecha").Checked = False
+            Assert.Empty(CerrandoMensajes(Sub() Invocar(formulario, "uxButtonGuardar_Click", Nothing, EventArgs.Empty)))
+            documento = formulario.Id
+        End Using
+        Assert.Equal("Contrato sin fecha", CStr(Sql("SELECT NombreDocumento FROM DocumentosGestion WHERE IdDocumentoGestion = @p0", documento)))
+        Assert.Equal(DBNull.Value, Sql("SELECT FechaDocumento FROM DocumentosGestion WHERE IdDocumentoGestion = @p0", documento))
+    End Sub
+
 End Class
