@@ -58,10 +58,10 @@ Public Class HistoricoCambiosDocumentacionForm
             End If
 
             'Si se llama desde la ventana de dialogo para la creación de nuevos documentos necesarios
-            If Me.IdAlumnoCurso > 0 Then
-                Dim dr As DataRow
+            If Me.IdAlumnoCurso > 0 Or Me.IdDocumentacionNecesariaCurso > 0 Then
+                Dim dr As DataRow = Nothing
 
-                dr = SelectRegistro("up_fx_AlumnosCurso_Select_Corto", "@CadenaIdsAlumnosCurso", Me.IdAlumnoCurso)
+                If Me.IdAlumnoCurso > 0 Then dr = SelectRegistro("up_fx_AlumnosCurso_Select_Corto", "@CadenaIdsAlumnosCurso", Me.IdAlumnoCurso)
 
                 If dr IsNot Nothing Then
                     ' Null fields become empty strings, so the title can show empty parentheses.
@@ -102,7 +102,7 @@ Public Class HistoricoCambiosDocumentacionForm
                     Me.uxfltFechaModificacion.Checked = False
                 End If
 
-                ' This is checked only inside the student branch. If the row is not found, the
+                ' This is checked with or without a student id. If the row is not found, the
                 ' title keeps just the student part.
                 If Me.IdDocumentacionNecesariaCurso > 0 Then
                     dr = SelectRegistro("up_fx_DocumentacionNecesariaCurso_Select_Corto", "@IdDocumentacionNecesariaCurso", Me.IdDocumentacionNecesariaCurso)
