@@ -63,7 +63,7 @@ Partial Public Class Datos
     Public Shared Sub GenerarExcelInformeSolicitudVidaLaboral(ByVal parametros As Recursos.Comun.Datos.GestorParametros)
         Dim tabla As DataTable
         Dim rangos As New Recursos.Comun.Office.InfoRangoExcelColeccion
-        Dim aplicacionExcel As Object
+        Dim aplicacionExcel As Object = Nothing
         Dim parametrosActualizacion As Recursos.Comun.Datos.GestorParametros
         Dim idsAlumnoCurso As String = String.Empty
         Dim columnas() As String
@@ -116,6 +116,10 @@ Partial Public Class Datos
             tabla.Clear()
         Catch ex As Exception
             Recursos.Comun.ControlErrores.LogModulo(ex, True)
+            If aplicacionExcel IsNot Nothing AndAlso Not aplicacionExcel.Visible Then
+                aplicacionExcel.DisplayAlerts = False
+                aplicacionExcel.Quit()
+            End If
         End Try
     End Sub
 
@@ -227,7 +231,7 @@ Partial Public Class Datos
         Dim plan As DataRow
         Dim acciones As DataTable
         Dim rangos As New Recursos.Comun.Office.InfoRangoExcelColeccion
-        Dim aplicacionExcel, hoja As Object
+        Dim aplicacionExcel As Object = Nothing, hoja As Object
         Dim columnas() As String
 
         Try
@@ -284,6 +288,10 @@ Partial Public Class Datos
             Recursos.Comun.Office.ExportaAExcel(acciones, columnas, rangos, "Plantilla_Alumnos" & Recursos.Comun.Office.GeneraNombreArchivo(), False, True, aplicacionExcel, 70, 2)
         Catch ex As Exception
             Recursos.Comun.ControlErrores.LogModulo(ex)
+            If aplicacionExcel IsNot Nothing Then
+                aplicacionExcel.DisplayAlerts = False
+                aplicacionExcel.Quit()
+            End If
         End Try
     End Sub
 
