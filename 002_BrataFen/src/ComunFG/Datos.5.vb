@@ -114,16 +114,16 @@ Partial Public Class Datos
                 Hoja.cells(Fila, 7).value = drCentros("HorasCertificado")
                 Hoja.cells(Fila, 8).value = drCentros("HorasTeoricas")
                 Hoja.cells(Fila, 9).value = drCentros("HorasModuloPracticas")
-                Hoja.cells(Fila, 10).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 10).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 10).value = drCentros("ModuloPresencial")
-                Hoja.cells(Fila, 11).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 11).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 11).value = drCentros("CosteHoraAlumnoBaja")
-                Hoja.cells(Fila, 12).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 12).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 12).value = drCentros("CosteAlumno")
                 Hoja.cells(Fila, 13).value = drCentros("NumeroAlumnosOcupados")
                 Hoja.cells(Fila, 14).value = drCentros("NumeroAlumnosDesempleados")
                 Hoja.cells(Fila, 15).value = drCentros("NumeroAlumnosProyecto")
-                Hoja.cells(Fila, 16).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 16).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 16).value = drCentros("Euros")
                 Hoja.cells(Fila, 17).value = drCentros("NumeroDocentes")
                 Hoja.cells(Fila, 18).value = drCentros("PorcentajeFinanciacion")
@@ -160,7 +160,7 @@ Partial Public Class Datos
                 Hoja.cells(Fila, 13).value = drCentros("NumeroAlumnosOcupados")
                 Hoja.cells(Fila, 14).value = drCentros("NumeroAlumnosDesempleados")
                 Hoja.cells(Fila, 15).value = drCentros("NumeroAlumnosProyecto")
-                Hoja.cells(Fila, 16).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 16).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 16).value = drCentros("Euros")
                 Hoja.cells(Fila, 17).value = drCentros("NumeroDocentes")
 
@@ -213,9 +213,9 @@ Partial Public Class Datos
                 Hoja.cells(Fila, 5).value = drCentros("CodigoCentro")
                 Hoja.cells(Fila, 6).value = drCentros("Provincia")
                 Hoja.cells(Fila, 7).value = drCentros("PlantillaMediaAnual")
-                Hoja.cells(Fila, 8).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 8).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 8).value = drCentros("CapacidadEconomica")
-                Hoja.cells(Fila, 9).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 9).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 9).value = drCentros("Euros")
                 Hoja.cells(Fila, 10).value = drCentros("NumeroDocentes")
                 Hoja.cells(Fila, 11).value = drCentros("PorcentajeFinanciacion")
@@ -235,9 +235,9 @@ Partial Public Class Datos
             ' The second copy of the totals shows only economic capacity, euros and teachers
             ' (columns 8–10).
             For Each drCentros As DataRow In DTCentros.Select("Nivel=3")
-                Hoja.cells(Fila, 8).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 8).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 8).value = drCentros("CapacidadEconomica")
-                Hoja.cells(Fila, 9).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 9).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 9).value = drCentros("Euros")
                 Hoja.cells(Fila, 10).value = drCentros("NumeroDocentes")
 
@@ -277,9 +277,9 @@ Partial Public Class Datos
 
                 Hoja.cells(Fila, 4).value = drCentros("DocumentoCentro")
                 Hoja.cells(Fila, 5).value = drCentros("SolicitanteRazonSocial")
-                Hoja.cells(Fila, 6).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 6).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 6).value = drCentros("Euros")
-                Hoja.cells(Fila, 7).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 7).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 7).value = drCentros("CapacidadEconomica")
                 Hoja.cells(Fila, 8).value = drCentros("PorcentajeFinanciacion")
 
@@ -297,9 +297,9 @@ Partial Public Class Datos
             For Each drCentros As DataRow In DTCentros.Select("Nivel=3")
                 ' The last copy of the totals puts euros in column 6 and CapacidadEconomicaTotal
                 ' in column 7, not the per-row CapacidadEconomica.
-                Hoja.cells(Fila, 6).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 6).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 6).value = drCentros("Euros")
-                Hoja.cells(Fila, 7).NumberFormat = "#.##0,00 €"
+                Hoja.cells(Fila, 7).NumberFormat = "#,##0.00 €"
                 Hoja.cells(Fila, 7).value = drCentros("CapacidadEconomicaTotal")
 
                 Hoja.cells(Fila, 6).BorderAround(1, 3)
