@@ -273,6 +273,7 @@ Namespace ComunFG
                 End If
             End If
 
+            Try
             For Each datosMatriculacion In dtMatriculaciones.Rows
 
                 ' And, not AndAlso, so GenerarDireccionCampusPlataforma runs for every row in both
@@ -281,7 +282,7 @@ Namespace ComunFG
                 If GenerarDireccionCampusPlataforma(CInt(datosMatriculacion("IdCurso"))) = False And calculoFechaFinPlataforma = ModoCalculoFechaFinPlataforma.MatriculacionNormal Then
                     ' The course code is listed and the alert sent only the first time the code
                     ' appears in this run.
-                    If error_al_guardar_url_plataforma.Contains(CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim) = False Then
+                    If (vbCrLf & error_al_guardar_url_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim & vbCrLf) = False Then
                         error_al_guardar_url_plataforma &= CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim & vbCrLf
                         Recursos.Comun.Datos.Execute("up_EnvioAvisoPorEvento", "@IdAviso", 58, "@IdAuxiliar", CInt(datosMatriculacion("IdCurso")))
                     End If
@@ -293,17 +294,17 @@ Namespace ComunFG
                     If CStr(datosMatriculacion.Item("CadenaInicioMatriculacion")).Trim = String.Empty Then
                         ' The checks run in this order, and the first that fails decides the
                         ' single list the row goes to.
-                        If sin_codigo_plataforma.Contains(CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim) = False Then
+                        If (vbCrLf & sin_codigo_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim & vbCrLf) = False Then
                             sin_codigo_plataforma &= CStr(datosMatriculacion("CodigoPlanAccionCurso")).Trim & vbCrLf
                         End If
                     ElseIf datosMatriculacion.Item("FechaFin") Is DBNull.Value Then
-                        If fecha_de_cancelacion_no_valida.Contains(CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = False Then
+                        If (vbCrLf & fecha_de_cancelacion_no_valida).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = False Then
                             fecha_de_cancelacion_no_valida &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
                         End If
                     ElseIf (CInt(datosMatriculacion("AltaPlataforma")) <> EstadosPlataforma.GestionMasPlataforma And calculoFechaFinPlataforma = ModoCalculoFechaFinPlataforma.AmpliacionMatricula) Or
                            (CInt(datosMatriculacion("AltaPlataforma")) <> EstadosPlataforma.OkDinamizador And calculoFechaFinPlataforma = ModoCalculoFechaFinPlataforma.MatriculacionNormal) Then
                         'El alumno no puede acceder.
-                        If sin_estado_ok_dinamizador_gestion_mas_plataforma.Contains(CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = False Then
+                        If (vbCrLf & sin_estado_ok_dinamizador_gestion_mas_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = False Then
                             ' The required state depends on the mode: normal enrolment needs
                             ' OkDinamizador, extension needs GestionMasPlataforma.
                             sin_estado_ok_dinamizador_gestion_mas_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
@@ -376,12 +377,12 @@ Namespace ComunFG
                                     ' Only this number is listed as a duplicate email; any other
                                     ' failure goes to the creation error list.
                                     If Err.Number = -2147219647 Then
-                                        If correo_electronico_alumno_duplicado.Contains(CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = False Then
+                                        If (vbCrLf & correo_electronico_alumno_duplicado).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & " --> ") = False Then
                                             correo_electronico_alumno_duplicado &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & _
                                                                                   " --> " & CStr(datosMatriculacion("EmailAlumno")).Trim & vbCrLf
                                         End If
                                     Else
-                                        If InStr(error_en_crear_usuario_en_plataforma, CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = 0 Then
+                                        If InStr(vbCrLf & error_en_crear_usuario_en_plataforma, vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = 0 Then
                                             error_en_crear_usuario_en_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
                                         End If
                                     End If
@@ -396,6 +397,11 @@ Namespace ComunFG
                                 ' the next run tries to create the account again.
                                 If entidadAlumno <> 0 Then
                                     Recursos.Comun.Datos.Execute("up_fx_Alumnos_Update_IdVirtualia", "@IdAlumno", idAlumnoCursoAux, "@IdVirtualiaAlu", entidadAlumno)
+                                Else
+                                    If InStr(vbCrLf & error_en_crear_usuario_en_plataforma, vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = 0 Then
+                                        error_en_crear_usuario_en_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
+                                    End If
+                                    Continue For
                                 End If
                             Else
                                 'El alumno ya existe, no lo damos de alta de nuevo.
@@ -408,7 +414,7 @@ Namespace ComunFG
                                     Objeto.SOAPJoinUserToCoursesById2(entidadAlumno, intervaloCaracteresInicioVisibles, intervaloCaracteresFinVisibles, "")
                                 Catch ex As Exception
                                     If Err.Number <> 0 Then
-                                        If error_en_matriculacion_en_curso_en_plataforma.Contains(CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = False Then
+                                        If (vbCrLf & error_en_matriculacion_en_curso_en_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = False Then
                                             error_en_matriculacion_en_curso_en_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
                                         End If
                                     End If
@@ -451,10 +457,10 @@ Namespace ComunFG
                                 grupos = Split(gruposVisiblesCurso, "|")
                                 ' Group ids are separated by "|". For example, "12|0|34" joins
                                 ' groups 12 and 34, and entries of 0 or less are skipped. Every
-                                ' entry must convert with CInt; an empty list splits into one
-                                ' empty entry, which CInt rejects.
+                                ' non-empty entry must convert with CInt; empty entries, such as
+                                ' the one an empty list splits into, are skipped.
                                 For contadorBucleGrupo = 0 To UBound(grupos)
-                                    If CInt(grupos(contadorBucleGrupo)) > 0 Then
+                                    If grupos(contadorBucleGrupo).Trim <> String.Empty AndAlso CInt(grupos(contadorBucleGrupo)) > 0 Then
                                         Try
                                             'Matriculamos al alumno en el grupo
                                             Objeto.SOAPAddUsersToGroup(CInt(grupos(contadorBucleGrupo)), CStr(entidadAlumno))
@@ -462,7 +468,7 @@ Namespace ComunFG
                                             ' to three groups adds 3.
                                             contadorGruposAltaEnPlan += 1
                                         Catch ex As Exception
-                                            If error_en_alta_de_usuario_en_grupo_plataforma.Contains(CStr(datosMatriculacion("NombreApellidosAlumno")).Trim) = False Then
+                                            If (vbCrLf & error_en_alta_de_usuario_en_grupo_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = False Then
                                                 error_en_alta_de_usuario_en_grupo_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
                                             End If
                                         End Try
@@ -522,11 +528,13 @@ Namespace ComunFG
                 MsgBox(mensaje, MsgBoxStyle.Information, "Informe de resultados")
             End If
 
+            Finally
             If cerrarSesion = True Then
                 Objeto.SOAPLogOutUser()
             End If
-            ' An exception leaving the loop skips the logout and this Dispose.
+            ' The logout and this Dispose also run when an exception leaves the loop.
             Objeto.Dispose()
+            End Try
 
             ' True only when every row counted as processed was also updated. A row the user
             ' declines to recreate, or one that fails on the platform, makes it False. Rows
