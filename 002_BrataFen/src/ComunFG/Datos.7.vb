@@ -54,6 +54,7 @@ Partial Public Class Datos
             barraProgreso.Maximum = tabla.Rows.Count
         End If
 
+        Try
         SelfUsers.CookieContainer = New CookieContainer()
         If tabla.Rows.Count > 0 Then
             tablaCursos = [Select]("up_fx_Config_Select_ConexionPlataforma")
@@ -70,7 +71,7 @@ Partial Public Class Datos
         'Creamos los usuarios que no tengan, y la matriculación, tanto si se crea el usuario como si ya ha sido creado
         For Each fila In tabla.Rows
             ' Called once per row. It may create the platform groups for that course. Any
-            ' exception it raises leaves this function with no summary and no logout.
+            ' exception it raises leaves this function with no summary.
             If Datos.GenerarSecuenciaCursosGruposPlataforma(fila("IdCurso")) Then
                 cantidadRegistros += 1
                 ' Only students with AltaPlataforma = 1 are enrolled. The others are just listed
@@ -78,7 +79,7 @@ Partial Public Class Datos
                 If CInt(fila("AltaPlataforma")) <> 1 Then
                     ' A student can appear in several rows, and this keeps each name once in the
                     ' alert list.
-                    If Not usuariosNoPlataforma.Contains(CType(fila("NombreApellidosAlumno"), String).Trim) Then
+                    If Not (vbNewLine & usuariosNoPlataforma).Contains(vbNewLine & CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine) Then
                         usuariosNoPlataforma += CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine
                     End If
                 Else
@@ -93,7 +94,7 @@ Partial Public Class Datos
                         SelfUsers.SOAPJoinUserToCoursesById2(idVirtualiaAlumno, matriculacionPlataforma, finMatriculacionPlataforma, "")
                     Catch ex As Exception
                         If Err.Number Then
-                            If Not usuariosErrorCurso.Contains(CType(fila("NombreApellidosAlumno"), String).Trim) Then
+                            If Not (vbNewLine & usuariosErrorCurso).Contains(vbNewLine & CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine) Then
                                 usuariosErrorCurso += CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine
                             End If
                         End If
@@ -105,17 +106,17 @@ Partial Public Class Datos
 
                     'Si tiene grupos, los alumnos son matriculados en los mismos.
                     arrayGruposMatriculacion = Split(gruposMatriculacion, "|")
-                    ' Each piece must convert to Integer, and pieces of zero or less are skipped.
+                    ' Each non-empty piece must convert to Integer, and empty pieces or pieces of zero or less are skipped.
                     ' For example, "12|0|15" joins groups 12 and 15.
                     For idGrupo = 0 To UBound(arrayGruposMatriculacion)
-                        If CType(arrayGruposMatriculacion(idGrupo), Integer) > 0 Then
+                        If arrayGruposMatriculacion(idGrupo) <> String.Empty AndAlso CType(arrayGruposMatriculacion(idGrupo), Integer) > 0 Then
                             Try
                                 SelfUsers.SOAPAddUsersToGroup(arrayGruposMatriculacion(idGrupo), idVirtualiaAlumno)
                                 ' This counts group joins, not students, so one student added to
                                 ' two groups adds 2.
                                 altasGrupoPlataforma += 1
                             Catch exc As Exception
-                                If Not usuariosErrorGrupo.Contains(CType(fila("NombreApellidosAlumno"), String).Trim) Then
+                                If Not (vbNewLine & usuariosErrorGrupo).Contains(vbNewLine & CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine) Then
                                     usuariosErrorGrupo += CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine
                                 End If
                             End Try
@@ -163,9 +164,11 @@ Partial Public Class Datos
             MsgBox(cadenaMensaje, MsgBoxStyle.Information, "Informe de resultados")
         End If
 
+        Finally
         ' The proxy is disposed whether or not a login happened.
         If desconectar Then SelfUsers.SOAPLogOutUser()
         SelfUsers.Dispose()
+        End Try
 
         ' Returns True only when every counted row was enrolled. An empty selection gives 0 = 0
         ' and so returns True. Rows sent to cursoGruposNoPlataforma are not counted and cannot
@@ -217,10 +220,12 @@ Partial Public Class Datos
             ' SOAP errors are shown to the user and the method returns False. Other errors are
             ' logged through ControlErrores.
             MsgBox("Se ha producido un error en el servicio web." & vbNewLine & ControlErroresPlataforma(ex_SOAP), MsgBoxStyle.Exclamation, "Error")
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             SelfUsersMgmt = Nothing
             Return False
         Catch ex As Exception
             ControlErrores.LogModulo(ex, True)
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             SelfUsersMgmt = Nothing
             Return False
         End Try
@@ -261,11 +266,11 @@ Partial Public Class Datos
 
         Catch ex_SOAP As SoapException
             MsgBox("Se ha producido un error en el servicio web." & vbNewLine & ControlErroresPlataforma(ex_SOAP), MsgBoxStyle.Exclamation, "Error")
-            SelfUsersMgmt.Dispose()
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Return False
         Catch ex As Exception
             ControlErrores.LogModulo(ex, True)
-            SelfUsersMgmt.Dispose()
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Return False
         End Try
 
@@ -366,10 +371,11 @@ Partial Public Class Datos
     Public Shared Function AltaGruposPlataforma(ByVal idCursoCursoPlataforma As Integer, _
                                                 ByVal idCursoPlataforma As Integer, _
                                                 ByVal nombreGrupo As String) As Boolean
+        Dim SelfUsersMgmt As New SelfUsersMgmt
+        Dim desconectar As Boolean
         Try
             Dim idGrupoPlataforma As Integer
             Dim tabla As DataTable
-            Dim SelfUsersMgmt As New SelfUsersMgmt
 
             SelfUsersMgmt.CookieContainer = New Net.CookieContainer()
 
@@ -379,6 +385,7 @@ Partial Public Class Datos
                 If SelfUsersMgmt.SOAPValidateUser(tabla.Rows(0)("UsuarioPlataforma"), tabla.Rows(0)("PasswordPlataforma")) <> True Then
                     Throw New Exception("No se ha validado el acceso a la plataforma. El nombre de usuario o la contraseña son incorrectos.")
                 End If
+                desconectar = True
             End If
 
             ' The new platform group id is what gets stored. If the update below fails, the group
@@ -396,8 +403,10 @@ Partial Public Class Datos
 
         Catch ex_SOAP As SoapException
             ' SOAP errors reach the caller as a plain Exception carrying the translated text.
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Throw New System.Exception("Se ha producido un error en el servicio web." & vbNewLine & ControlErroresPlataforma(ex_SOAP))
         Catch ex As Exception
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Throw ex
         End Try
 
@@ -405,9 +414,10 @@ Partial Public Class Datos
 
     Public Shared Function ModificarGruposPlataforma(ByVal idGrupoPlataforma As Integer, _
                                                      ByVal nombreGrupo As String) As Boolean
+        Dim SelfUsersMgmt As New SelfUsersMgmt
+        Dim desconectar As Boolean
         Try
             Dim tabla As DataTable
-            Dim SelfUsersMgmt As New SelfUsersMgmt
 
             SelfUsersMgmt.CookieContainer = New CookieContainer()
 
@@ -417,6 +427,7 @@ Partial Public Class Datos
                 If SelfUsersMgmt.SOAPValidateUser(tabla.Rows(0)("UsuarioPlataforma"), tabla.Rows(0)("PasswordPlataforma")) <> True Then
                     Throw New Exception("No se ha validado el acceso a la plataforma. El nombre de usuario o la contraseña son incorrectos.")
                 End If
+                desconectar = True
             End If
 
             ' The group is renamed by its platform id, and nothing is written to the database.
@@ -428,11 +439,21 @@ Partial Public Class Datos
             Return True
 
         Catch ex_SOAP As SoapException
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Throw New System.Exception("Se ha producido un error en el servicio web." & vbNewLine & ControlErroresPlataforma(ex_SOAP))
         Catch ex As Exception
+            CerrarSesionPlataforma(SelfUsersMgmt, desconectar)
             Throw ex
         End Try
     End Function
+
+    Private Shared Sub CerrarSesionPlataforma(ByVal servicio As SelfUsersMgmt, ByVal desconectar As Boolean)
+        Try
+            If desconectar Then servicio.SOAPLogOutUser()
+        Catch
+        End Try
+        servicio.Dispose()
+    End Sub
 
     ''' <summary>
     ''' This maps known service error codes to Spanish user messages.
