@@ -523,18 +523,26 @@ Partial Public Class Datos
             End If
         Next
 
-        ' The group is deleted only when every selected row was unenrolled. With zero rows, both
-        ' counters are 0, so this also runs when the course had no matching students. An exception
-        ' here leaves the method before the summary and the logout.
-        If nAlumnosProcesados = nAlumnosExitos Then
+        ' The group is deleted only when every selected row was unenrolled. With zero rows no login
+        ' was made, so it does not run when the course had no matching students. An exception
+        ' here logs out and is rethrown before the summary.
+        If nAlumnosProcesados = nAlumnosExitos AndAlso nAlumnosProcesados > 0 Then
             parametros = New Recursos.Comun.Datos.GestorParametros
             parametros.Add("@IdCurso", idCurso)
             parametros.Add("@IdCursoPlataforma", idCursoPlataforma)
             'Se da de baja en la plataforma al grupo
-            registroCurso = Recursos.Comun.Datos.SelectRegistro("up_fx_CursosDeAccion_CursosPlataforma_Select", parametros)
-            ' The group id comes from the course-platform record for this course and platform
-            ' course.
-            _ServiceUsers.SOAPDelUserGroup(CInt(registroCurso("IdGrupoPlataforma")))
+            Try
+                registroCurso = Recursos.Comun.Datos.SelectRegistro("up_fx_CursosDeAccion_CursosPlataforma_Select", parametros)
+                ' The group id comes from the course-platform record for this course and platform
+                ' course.
+                If Not registroCurso Is Nothing Then
+                    _ServiceUsers.SOAPDelUserGroup(CInt(registroCurso("IdGrupoPlataforma")))
+                End If
+            Catch
+                _ServiceUsers.SOAPLogOutUser()
+                _ServiceUsers.Dispose()
+                Throw
+            End Try
         End If
 
         If mostrarMensajeResumen Then
@@ -600,7 +608,7 @@ Partial Public Class Datos
     ''' </returns>
     Public Shared Function CogeDatosAlumnoPlataforma(ByVal idAlumnoPlataforma As Integer) As DataTable
 
-        ' SesionCierre is never assigned in this method, so it stays False.
+        ' SesionCierre is set only after a successful login, so only then is the session closed.
         Dim _ServiceUsers As New PlataformaSelf.SelfUsersMgmt()
         Dim _SesionCierre As Boolean
 
@@ -615,6 +623,7 @@ Partial Public Class Datos
             If _ServiceUsers.SOAPValidateUser(CStr(dtConexionPlataforma.Rows(0).Item("UsuarioPlataforma")), CStr(dtConexionPlataforma.Rows(0).Item("PasswordPlataforma"))) <> -1 Then
                 Throw New Exception("No se ha validado el acceso a la plataforma. El nombre de usuario o la contraseña son incorrectos.")
             End If
+            _SesionCierre = True
         End If
 
         xmlResultadosAlumno = _ServiceUsers.SOAPGetUserByUserId(idAlumnoPlataforma)
@@ -638,6 +647,7 @@ Partial Public Class Datos
         If _SesionCierre Then
             _ServiceUsers.SOAPLogOutUser()
         End If
+        _ServiceUsers.Dispose()
         _ServiceUsers = Nothing
 
         Return dtUsuarios
@@ -834,6 +844,9 @@ Partial Public Class Datos
         Dim sReader As New System.IO.StringReader(xmlResultadosAlumno)
         dsCampus.ReadXml(sReader, XmlReadMode.InferSchema)
         dtCampus = dsCampus.Tables("row")
+
+        _ServiceUsers.SOAPLogOutUser()
+        _ServiceUsers.Dispose()
 
         Return dtCampus
     End Function
