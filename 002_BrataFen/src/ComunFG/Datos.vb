@@ -767,7 +767,7 @@ Partial Public Class Datos
             comboBox.ValueMember = "idcausaretraso"
             comboBox.DataSource = cargaTabla
             If cargaTabla.Rows.Count <> 0 Then
-                comboBox.SelectedValue = CargaAnoActual()
+                comboBox.SelectedIndex = 0
             End If
         End If
 
@@ -845,8 +845,7 @@ Partial Public Class Datos
     End Function
 
     ''' <summary>
-    ''' Reads the configured current year. It is used by CargaAnos to preselect that year, and by
-    ''' CargaTiposRetraso.
+    ''' Reads the configured current year. It is used by CargaAnos to preselect that year.
     ''' </summary>
     Public Shared Function CargaAnoActual() As Integer
         Dim cargaTabla As New DataTable

@@ -1284,7 +1284,7 @@ Public Class Datos
             comboBox.ValueMember = "idcausaretraso"
             comboBox.DataSource = dtTiposRetraso
             If dtTiposRetraso.Rows.Count <> 0 Then
-                comboBox.SelectedValue = CargaAnoActual()
+                comboBox.SelectedIndex = 0
             End If
         End If
 
