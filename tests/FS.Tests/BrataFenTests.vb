@@ -29,4 +29,30 @@ Public Class BrataFenTests
         End Try
     End Sub
 
+    ' A course's students imported from XML: every student that is not saved is listed with the
+    ' course, also one with no second surname.
+    <Fact>
+    Public Sub ImportarAlumnosXmlListaLosRechazadosAunqueLesFalteElSegundoApellido()
+        Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "alumnos" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim participante = Function(nombre As String) "<Participante><TipoDocumentoIdentidad>0</TipoDocumentoIdentidad><DocumentoIdentidad>123</DocumentoIdentidad>" &
+            nombre & "<NUSS /><Email /><CodigoPostal /><TelefonoFijo /><TelefonoMovil />" &
+            "<Empresa><CIFEmpresa /><NussEmpresa /><CpEmpresa /><TelefonoEmpresa /></Empresa>" &
+            "<CentroDeTrabajo><NussCentroTrabajo /><CPCentrotrabajo /><TelefonoCentroTrabajo /><FaxCentroTrabajo /></CentroDeTrabajo></Participante>"
+        IO.File.WriteAllText(archivo, "<Importacion><Grupo><NombreAño>2026</NombreAño><CodigoPlan>P1</CodigoPlan><CodigoAccion>A1</CodigoAccion><CodigoCurso>C1</CodigoCurso><Participantes>" &
+            participante("<Nombre>Luis</Nombre><PrimerApellido>Gil</PrimerApellido><SegundoApellido>Sanz</SegundoApellido>") &
+            participante("<Nombre>Ana</Nombre><PrimerApellido>Pérez</PrimerApellido>") &
+            "</Participantes></Grupo></Importacion>")
+        Try
+            Dim gestor As New Recursos.Comun.Impresiones.GestorDocumentos With {.Ruta = archivo}
+
+            Dim mensajes = CerrandoMensajes(Sub() Informes.AlumnosCursoImportarXML(gestor))
+
+            Assert.Single(mensajes)
+            Assert.Contains("- Curso: 2026 - P1 - A1 - C1 - Alumno: Luis Gil Sanz", mensajes(0))
+            Assert.Contains("- Curso: 2026 - P1 - A1 - C1 - Alumno: Ana Pérez ", mensajes(0))
+        Finally
+            IO.File.Delete(archivo)
+        End Try
+    End Sub
+
 End Class

@@ -12,7 +12,7 @@ Namespace ComunFG
         ''' <param name="gestorDocumentos">Gestor de documentos</param>
         Public Shared Sub AlumnosCursoImportarXML(ByRef gestorDocumentos As Impresiones.GestorDocumentos)
             Dim dtsXML As DataSet
-            Dim xmlConfiguracion As XmlReader
+            Dim xmlConfiguracion As XmlReader = Nothing
             Try
                 dtsXML = New DataSet
 
@@ -210,13 +210,13 @@ Namespace ComunFG
                                     ' Validation errors and insert failures both end up here, so
                                     ' the list covers every participant that was not saved.
                                     If errorRegistro <> String.Empty Then
-                                        mensaje &= "- Curso: " & CStr(fila.Item("NombreAño")) & " - " & _
-                                            CStr(fila.Item("CodigoPlan")) & " - " & _
-                                            CStr(fila.Item("CodigoAccion")) & " - " & _
-                                            CStr(fila.Item("CodigoCurso")) & " - " & _
-                                            "Alumno: " & CStr(filaParticipante.Item("Nombre")) & _
-                                            " " & CStr(filaParticipante.Item("PrimerApellido")) & _
-                                            " " & CStr(filaParticipante.Item("SegundoApellido")) & vbCrLf & _
+                                        mensaje &= "- Curso: " & CStr(Recursos.Comun.Datos.IsNullOrNothing(fila.Item("NombreAño"), "")) & " - " & _
+                                            CStr(Recursos.Comun.Datos.IsNullOrNothing(fila.Item("CodigoPlan"), "")) & " - " & _
+                                            CStr(Recursos.Comun.Datos.IsNullOrNothing(fila.Item("CodigoAccion"), "")) & " - " & _
+                                            CStr(Recursos.Comun.Datos.IsNullOrNothing(fila.Item("CodigoCurso"), "")) & " - " & _
+                                            "Alumno: " & CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("Nombre"), "")) & _
+                                            " " & CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("PrimerApellido"), "")) & _
+                                            " " & CStr(Recursos.Comun.Datos.IsNullOrNothing(filaParticipante.Item("SegundoApellido"), "")) & vbCrLf & _
                                             errorRegistro & vbCrLf
                                     End If
 
@@ -240,6 +240,8 @@ Namespace ComunFG
                 ' Participants already inserted stay inserted, and the collected rejection list is
                 ' not shown.
                 ControlErrores.LogModulo(ex, True)
+            Finally
+                If xmlConfiguracion IsNot Nothing Then xmlConfiguracion.Close()
             End Try
         End Sub
 #End Region
