@@ -232,7 +232,7 @@ Namespace ComunFG
                                 i = i + 2
                             Next
                         Else
-                            documento.tables(3).cell(i, 1).Range.Text = "" & oRow("Contenidos_Accion")
+                            documento.tables(3).cell(1, 1).Range.Text = "" & oRow("Contenidos_Accion")
                         End If
 
                         ' With no certification text, the heading placeholder is blanked and table
@@ -317,6 +317,13 @@ Namespace ComunFG
                 End If
             Catch ex As Exception
                 LogModulo(ex)
+                If Not appWord Is Nothing Then
+                    Try
+                        appWord.Quit(False)
+                    Catch exQuit As Exception
+                        LogModulo(exQuit)
+                    End Try
+                End If
             Finally
                 ' Collecting before and after the final release frees the runtime wrappers of the
                 ' Word objects, which is needed for the Word process to end. The document is
