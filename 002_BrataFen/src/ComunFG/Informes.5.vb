@@ -165,8 +165,8 @@ Partial Public Class Informes
             directorioArchivo = Recursos.Comun.Datos.CogeTextoSinNulos(dtConfiguracion("DirectorioArchivos"))
 
             ' The dialog appears only when saving is requested and no export directory is
-            ' configured; every other case overwrites Ruta with the configured directory plus the
-            ' file name.
+            ' configured; when a directory is configured, Ruta is overwritten with that directory
+            ' plus the file name.
             If gestorDocumentos.Guardar = True AndAlso directorioArchivo = String.Empty Then
                 Dim dlgAbrir As New OpenFileDialog
 
@@ -178,7 +178,7 @@ Partial Public Class Informes
                 Else
                     Exit Sub
                 End If
-            Else
+            ElseIf directorioArchivo <> String.Empty Then
                 gestorDocumentos.Ruta = directorioArchivo & "\" & CStr(dtBase("NombreArchivo"))
             End If
 
@@ -203,14 +203,15 @@ Partial Public Class Informes
             ' a doubled separator; the trimmed value is written back into the row.
             dtConfiguracion("DirectorioEjecutableImportacion") = CType(dtConfiguracion("DirectorioEjecutableImportacion"), String).TrimEnd("/"c, "\"c)
 
-            Dim ps As Process = New Process()
-            ps.StartInfo.FileName = CStr(dtConfiguracion("DirectorioEjecutableImportacion")) & "\ASIMPORT.EXE"
+            Using ps As Process = New Process()
+                ps.StartInfo.FileName = CStr(dtConfiguracion("DirectorioEjecutableImportacion")) & "\ASIMPORT.EXE"
 
-            ps.StartInfo.Arguments = "-rSERVIDOR.EXAMPLE -D" & CStr(dtConfiguracion("BaseDatosEjecutableImportacion")) & " -u -~ I -URL" & gestorDocumentos.Ruta & " -Tcreditors -OPT18 -Oauto"
-            ps.Start()
-            ' Blocks the calling thread until the import tool exits, so the caller continues only
-            ' after the import has finished.
-            ps.WaitForExit()
+                ps.StartInfo.Arguments = "-rSERVIDOR.EXAMPLE -D" & CStr(dtConfiguracion("BaseDatosEjecutableImportacion")) & " -u -~ I -URL""" & gestorDocumentos.Ruta & """ -Tcreditors -OPT18 -Oauto"
+                ps.Start()
+                ' Blocks the calling thread until the import tool exits, so the caller continues only
+                ' after the import has finished.
+                ps.WaitForExit()
+            End Using
         Catch ex As Exception
             ' The message includes the supplier id so the user can tell which supplier failed.
             MsgBox("Ha ocurrido una excepción al generar el archivo del proveedor con el Id " & idProveedor)
@@ -239,12 +240,11 @@ Partial Public Class Informes
                 ' The text is in dd/MM/yyyy order and is converted to DateTime under the current
                 ' culture; Mes 3 gives "01/3/" & Año.
                 fechaDesde = "01/" & dr("Mes") & "/" & dr("Año")
-                ' February ends the range on day 28 and every other month on day 30, whatever the
-                ' month's real length.
+                ' The range ends on the last day of the month, taking its real length into account.
                 If IsNullOrNothing(dr("Mes"), 0) = 2 Then
-                    fechaHasta = "28/" & dr("Mes") & "/" & dr("Año")
+                    fechaHasta = DateTime.DaysInMonth(CInt(dr("Año")), 2) & "/" & dr("Mes") & "/" & dr("Año")
                 Else
-                    fechaHasta = "30/" & dr("Mes") & "/" & dr("Año")
+                    fechaHasta = DateTime.DaysInMonth(CInt(dr("Año")), CInt(dr("Mes"))) & "/" & dr("Mes") & "/" & dr("Año")
                 End If
             End If
 
@@ -278,8 +278,8 @@ Partial Public Class Informes
         Else
             'Tipo comunicacion adelantado
             fechaDesde = "01/01/" & dr("Año")
-            ' The yearly range ends on 30 December, not 31.
-            fechaHasta = "30/12/" & dr("Año")
+            ' The yearly range ends on 31 December.
+            fechaHasta = "31/12/" & dr("Año")
             g.Add("@IdAgenciaColocacionComunicacion", IdAgenciaColocacionComunicacion)
             g.Add("@FechaAltaDesde", fechaDesde)
             g.Add("@FechaAltaHasta", fechaHasta)
