@@ -77,10 +77,9 @@ Namespace ComunFG
                             fila_tmp = fila_tmp + 1
                         Next
                         ' Rows 8 to 100 of the visible sheet get the list, one cell at a time. The
-                        ' answer range is the same on every pass; if a question has no answers,
-                        ' fila_tmp - 1 is 7, so the range covers rows 7 to 8 and takes in the
-                        ' question id cell.
-                        For col_tmp = filaRespuesta To 100
+                        ' answer range is the same on every pass; a question with no answers
+                        ' gets no list, so the question id cell is never offered.
+                        For col_tmp = filaRespuesta To If(fila_tmp > filaRespuesta, 100, filaRespuesta - 1)
                             ' Address returns an absolute reference such as $B$8:$B$12, so the
                             ' list source stays fixed whichever cell holds the rule.
                             Address = CType(objApp.Range(lsheet_respuestas.Cells(filaRespuesta, colInicial),
@@ -146,11 +145,19 @@ Namespace ComunFG
                 ' Workbooks(1) is the book opened above, since CreateObject starts a new instance.
                 objApp.Workbooks(1).Save()
                 objApp.Quit()
+                objApp = Nothing
             Catch exc As Exception
                 Recursos.Comun.ControlErrores.LogModulo(exc, True)
             Finally
                 ' The runtime callable wrappers are collected before and after the references are
                 ' cleared, so Excel can exit once Quit has been called.
+                If objApp IsNot Nothing Then
+                    Try
+                        objApp.DisplayAlerts = False
+                        objApp.Quit()
+                    Catch
+                    End Try
+                End If
                 GC.Collect()
                 GC.WaitForPendingFinalizers()
                 lsheet_datos = Nothing
