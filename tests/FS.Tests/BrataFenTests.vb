@@ -1,6 +1,7 @@
 Imports Xunit
 Imports BrataFen.ComunFG
 
+<Collection("GLOBAL_Conexion")>
 Public Class BrataFenTests
 
     ' The barcode-font flag file: GuardarXml writes ConfigCB.xml under GLOBAL_Ruta and
@@ -26,6 +27,39 @@ Public Class BrataFenTests
             Recursos.Declaraciones.GLOBAL_Ruta = rutaAnterior
             If IO.File.Exists(archivo) Then IO.File.Delete(archivo)
             IO.Directory.Delete(ruta, True)
+        End Try
+    End Sub
+
+    ' A plan's actions imported from XML: an action with its materials is inserted in the plan with
+    ' them when no action of the file has e-learning contents.
+    <Fact>
+    Public Sub ImportarAccionesXmlSinContenidosElearningInsertaLaAccionConSusMateriales()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim plan As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim campos() As String = {"Codigo", "CodigoAAFF", "Denominacion", "DenominacionCorta", "IdTipoPrioridadCompetencia", "IdIdioma",
+            "Modalidad", "HorasTeoricas", "HorasPracticas", "HorasPresenciales", "TutoriasPresenciales", "TutoriasADistancia",
+            "HorasTeleformacion", "NivelFormacion", "Objetivos", "ObjetivosEspecificos", "Contenidos", "ContenidosModulosTransversales",
+            "CertificacionParticipacionAprovechamiento", "CualificacionDocente", "AulaTeorica", "TallerDe", "TallerDeTexto",
+            "PuestoTrabajo", "AulaInformatica", "Material", "Instalaciones", "IdManualPrincipal"}
+        Dim valores As New Dictionary(Of String, String) From {{"Codigo", "A" & marca}, {"Denominacion", "Excel básico"},
+            {"IdTipoPrioridadCompetencia", "1"}, {"IdIdioma", "1"}, {"HorasTeoricas", "10"}, {"HorasPracticas", "0"},
+            {"HorasPresenciales", "10"}, {"TutoriasPresenciales", "0"}, {"TutoriasADistancia", "0"}, {"HorasTeleformacion", "0"},
+            {"IdManualPrincipal", "0"}}
+        Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "acciones" & marca & ".xml")
+        IO.File.WriteAllText(archivo, "<Plan><AccionFormativa>" &
+            String.Concat(campos.Select(Function(c) "<" & c & ">" & If(valores.ContainsKey(c), valores(c), "x") & "</" & c & ">")) &
+            "<Materiales><Material><IdMaterial>7</IdMaterial></Material></Materiales></AccionFormativa></Plan>")
+        Try
+            Dim gestor As New Recursos.Comun.Impresiones.GestorDocumentos With {.Ruta = archivo, .Id = plan}
+
+            Dim mensajes = CerrandoMensajes(Sub() Informes.AccionesFormativasImportarXML(gestor))
+
+            Assert.Empty(mensajes)
+            Dim accion As Integer = Convert.ToInt32(Sql("SELECT IdAccion FROM AccionesFormativas WHERE IdPlan = @p0 AND Codigo = @p1", plan, "A" & marca))
+            Assert.Equal("7", CStr(Sql("SELECT GROUP_CONCAT(IdMaterial) FROM AccionesFormativasMateriales WHERE IdAccion = @p0", accion)))
+        Finally
+            IO.File.Delete(archivo)
         End Try
     End Sub
 

@@ -27,7 +27,9 @@ Namespace ComunFG
             Try
                 ' ReadXml infers one table per repeated element and links nested elements to their
                 ' parents through generated "<Parent>_Id" columns, which the loops below match on.
-                myDataSet.ReadXml(Xml.XmlReader.Create(gestorDocumentos.Ruta))
+                Using lectorXML As Xml.XmlReader = Xml.XmlReader.Create(gestorDocumentos.Ruta)
+                    myDataSet.ReadXml(lectorXML)
+                End Using
 
                 For Each filaXML In myDataSet.Tables("AccionFormativa").Rows
                     ' This is the row key the DataSet generates from the XML nesting, not a
@@ -72,26 +74,30 @@ Namespace ComunFG
                     ' Two-level join: each Materiales row owned by this course, then every
                     ' Material row nested under it. With materials 4 and 7 the list becomes
                     ' "4,7,".
-                    For Each filaXML2 In myDataSet.Tables("Materiales").Rows
-                        If CInt(filaXML2.Item("AccionFormativa_Id")) = IdAccionFormativa Then
-                            For Each filaXML3 In myDataSet.Tables("Material").Rows
-                                If CInt(filaXML3.Item("Materiales_Id")) = CInt(filaXML2.Item("Materiales_Id")) Then
-                                    IdMateriales = IdMateriales & CStr(filaXML3.Item("IdMaterial")) & ","
-                                End If
-                            Next
-                        End If
-                    Next
+                    If myDataSet.Tables.Contains("Materiales") AndAlso myDataSet.Tables.Contains("Material") Then
+                        For Each filaXML2 In myDataSet.Tables("Materiales").Rows
+                            If CInt(filaXML2.Item("AccionFormativa_Id")) = IdAccionFormativa Then
+                                For Each filaXML3 In myDataSet.Tables("Material").Rows
+                                    If CInt(filaXML3.Item("Materiales_Id")) = CInt(filaXML2.Item("Materiales_Id")) Then
+                                        IdMateriales = IdMateriales & CStr(filaXML3.Item("IdMaterial")) & ","
+                                    End If
+                                Next
+                            End If
+                        Next
+                    End If
 
                     IdContenidosElearning = String.Empty
-                    For Each filaXML2 In myDataSet.Tables("ContenidosElearning").Rows
-                        If CInt(filaXML2.Item("AccionFormativa_Id")) = IdAccionFormativa Then
-                            For Each filaXML3 In myDataSet.Tables("ContenidoElearning").Rows
-                                If CInt(filaXML3.Item("ContenidosElearning_Id")) = CInt(filaXML2.Item("ContenidosElearning_Id")) Then
-                                    IdContenidosElearning = IdContenidosElearning & CStr(filaXML3.Item("IdContenidoElearning")) & ","
-                                End If
-                            Next
-                        End If
-                    Next
+                    If myDataSet.Tables.Contains("ContenidosElearning") AndAlso myDataSet.Tables.Contains("ContenidoElearning") Then
+                        For Each filaXML2 In myDataSet.Tables("ContenidosElearning").Rows
+                            If CInt(filaXML2.Item("AccionFormativa_Id")) = IdAccionFormativa Then
+                                For Each filaXML3 In myDataSet.Tables("ContenidoElearning").Rows
+                                    If CInt(filaXML3.Item("ContenidosElearning_Id")) = CInt(filaXML2.Item("ContenidosElearning_Id")) Then
+                                        IdContenidosElearning = IdContenidosElearning & CStr(filaXML3.Item("IdContenidoElearning")) & ","
+                                    End If
+                                Next
+                            End If
+                        Next
+                    End If
 
                     ' Drops the trailing comma, so "4,7," becomes "4,7". A course with no links
                     ' keeps an empty string.
