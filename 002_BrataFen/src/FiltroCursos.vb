@@ -143,6 +143,7 @@ Public NotInheritable Class FiltroCursos
         If Not bCargando Then
             bCargando = True
 
+            Try
             Me.Cursor = Cursors.WaitCursor
 
             ' Llenamos el datatable de los centros en función
@@ -214,9 +215,11 @@ Public NotInheritable Class FiltroCursos
             uxcmbCentro.EndUpdate()
             uxcmbCentro.ResumeLayout()
 
+            Finally
             Me.Cursor = Cursors.Default
 
             bCargando = False
+            End Try
 
             RaiseEvent CentrosCargados(Me, New System.EventArgs)
         End If
@@ -230,12 +233,13 @@ Public NotInheritable Class FiltroCursos
     Private Sub CargarLugares()
         If Not bCargando Then
             bCargando = True
+            Try
             Me.Cursor = Cursors.WaitCursor
 
-            ' Setting SelectedIndex to 0 requires the centre combo to hold at least one item. The
+            ' SelectedIndex is set to 0 only when the centre combo holds at least one item. The
             ' SelectedIndexChanged it fires reaches CargarLugares again, but that call returns
             ' because the guard is already set.
-            If uxcmbCentro.SelectedIndex = -1 Then
+            If uxcmbCentro.SelectedIndex = -1 AndAlso uxcmbCentro.Items.Count > 0 Then
                 uxcmbCentro.SelectedIndex = 0
             End If
 
@@ -253,9 +257,11 @@ Public NotInheritable Class FiltroCursos
             uxcmbLugar.EndUpdate()
             uxcmbLugar.ResumeLayout()
 
+            Finally
             Me.Cursor = Cursors.Default
 
             bCargando = False
+            End Try
 
             RaiseEvent LugaresCargados(Me, New System.EventArgs)
         End If
@@ -268,6 +274,7 @@ Public NotInheritable Class FiltroCursos
         If Not bCargando Then
             bCargando = True
 
+            Try
             Me.Cursor = Cursors.WaitCursor
 
             myDataTableEstados = _
@@ -286,9 +293,11 @@ Public NotInheritable Class FiltroCursos
             uxlstEstado.EndUpdate()
             uxlstEstado.ResumeLayout()
 
+            Finally
             Me.Cursor = Cursors.Default
 
             bCargando = False
+            End Try
 
             RaiseEvent EstadosCargados(Me, New System.EventArgs)
         End If
