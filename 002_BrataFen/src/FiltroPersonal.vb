@@ -13,7 +13,7 @@ Imports Recursos.Comun
 ''' <summary>
 ''' Employee filter that passes the IFiltro members through to uxfltPersonal. It loads its list
 ''' once, when the host GalvaraForm raises BeforeLoad. If the host is any other kind of form,
-''' nothing loads by itself and the host must call CargarDatos.
+''' the list loads when the inner filter first needs data, or the host may call CargarDatos.
 ''' </summary>
 Public Class FiltroPersonal
     Implements Recursos.Comun.ControlUX.IFiltro
@@ -313,7 +313,7 @@ Public Class FiltroPersonal
     Private Sub uxfltPersonal_DatosNecesitados(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxfltPersonal.DatosNecesitados
         Try
             If GLOBAL_TiempoDiseno = False Then
-                If bCargado = True Then
+                If bCargado = False Then
                     Call Inicializacion()
                 End If
             End If
