@@ -324,7 +324,10 @@ Public NotInheritable Class FiltroPlanes
             AddHandler uxCheckBoxActivos.Click, AddressOf CargarDatos
             AddHandler uxCheckBoxPropios.Click, AddressOf CargarDatos
             AddHandler uxCheckBoxAño.Click, AddressOf CargarDatos
-        Catch
+        Catch ex As Exception
+            If Process.GetCurrentProcess.ProcessName <> "devenv" Then
+                Recursos.Comun.ControlErrores.LogModulo(ex, Me)
+            End If
         End Try
     End Sub
 
@@ -594,7 +597,7 @@ Public NotInheritable Class FiltroPlanes
     End Sub
 
     'Tablas de datos.
-    Private myDataTableAños As DataTable
-    Private myDataTablePlanes As DataTable
+    Private myDataTableAños As New DataTable
+    Private myDataTablePlanes As New DataTable
 
 End Class
