@@ -1166,6 +1166,7 @@ Public NotInheritable Class FiltroPlanesAcciones
             ' list.
             If uxlstAnos.SelectedItems.Count <> 0 Then
                 CargarPlanes()
+                VaciarAcciones()
             End If
         Else
             bCargando = True
@@ -1256,6 +1257,7 @@ Public NotInheritable Class FiltroPlanesAcciones
 
         Else
             CargarPlanes()
+            VaciarAcciones()
         End If
     End Sub
 
@@ -1265,6 +1267,7 @@ Public NotInheritable Class FiltroPlanesAcciones
 
         Else
             CargarPlanes()
+            VaciarAcciones()
         End If
     End Sub
 
