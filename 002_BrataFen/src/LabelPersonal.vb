@@ -333,11 +333,12 @@ Partial Public Class LabelPersonal
             If Not GLOBAL_TiempoDiseno Then
                 If Me.bCargado Then
                     ' CargarDatos does nothing while bAutoCargarDatos is False, so the flag is
-                    ' forced on to make a checkbox toggle always reload. It is left False
-                    ' afterwards, whatever value the host had set.
+                    ' forced on to make a checkbox toggle always reload. The value the host had
+                    ' set is restored afterwards.
+                    Dim bAutoCargarAnterior As Boolean = Me.bAutoCargarDatos
                     Me.bAutoCargarDatos = True
                     Me.CargarDatos()
-                    Me.bAutoCargarDatos = False
+                    Me.bAutoCargarDatos = bAutoCargarAnterior
                 End If
             End If
         Catch
