@@ -277,9 +277,10 @@ System.ComponentModel.DesignerSerializationVisibility(ComponentModel.DesignerSer
             ' even when AutoCargarDatos is False. CargarDatos catches its own errors, so the reset
             ' below always runs.
             If Not GLOBAL_TiempoDiseno AndAlso Me.bCargado Then
+                Dim bAutoCargarAnterior As Boolean = Me.bAutoCargarDatos
                 Me.bAutoCargarDatos = True
                 Me.CargarDatos()
-                Me.bAutoCargarDatos = False
+                Me.bAutoCargarDatos = bAutoCargarAnterior
             End If
 
         Catch
