@@ -699,7 +699,7 @@ Partial Public Class ImpresionInformes
         Dim del_file As New System.IO.FileInfo(ruta)
 
         Dim datosArchivo As New ModuloArchivos.PropiedadesDatosModi
-        datosArchivo.NombreArchivo = del_file.Name.TrimEnd(del_file.Extension.ToCharArray).TrimEnd("."c)
+        datosArchivo.NombreArchivo = System.IO.Path.GetFileNameWithoutExtension(del_file.Name)
         datosArchivo.IdTipoPropietario = iIdTipoPropietario
         datosArchivo.IdPropietario = idPropietarioArchivo
         datosArchivo.CadenaIdsPropietario = idsPropietarios
@@ -1443,6 +1443,7 @@ Partial Public Class ImpresionInformes
         drInforme = Nothing
 
         Datos.Execute("up_in_Informes_Update_Scripts", myGestor)
+        Return True
     End Function
 
     ''' <summary>

@@ -258,9 +258,7 @@ Namespace ImpresionInformes2
             Dim dtConfiguracion As DataTable
 
             Dim propiedadesDatosModi As New Recursos.ModuloArchivos.PropiedadesDatosModi()
-            ' TrimEnd removes any trailing run of the extension's characters, not the extension as
-            ' one string; "Factura.pdf" loses "fdp" and then the dot, giving "Factura".
-            propiedadesDatosModi.NombreArchivo = fiRuta.Name.TrimEnd(fiRuta.Extension.ToCharArray()).TrimEnd("."c)
+            propiedadesDatosModi.NombreArchivo = Path.GetFileNameWithoutExtension(fiRuta.Name)
             propiedadesDatosModi.IdTipoPropietario = idTipoPropietario
             propiedadesDatosModi.IdPropietario = idPropietario
             propiedadesDatosModi.CadenaIdsPropietario = idsPropietarios

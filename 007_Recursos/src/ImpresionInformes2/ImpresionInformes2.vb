@@ -1065,7 +1065,7 @@ Namespace ImpresionInformes2
             gestor.Add("@CodigoFuncionExterna", dr.Item("CodigoFuncionExterna"))
             dr = Nothing
             Datos.Execute("up_in_Informes_Update_Scripts", gestor)
-
+            Return True
         End Function
 
 
