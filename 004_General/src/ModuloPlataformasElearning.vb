@@ -105,12 +105,14 @@ Public Class ModuloPlataformasElearning
                     ds.ReadXml(sr, XmlReadMode.InferSchema)
                     dt = ds.Tables("row")
                 End If
+                If dt IsNot Nothing Then
                 For Each myDataRowActual As DataRow In dt.Rows
                     Dim myNewDataRow As DataRow = Resultado.NewRow
                     myNewDataRow("uxColumnIdCampus") = myDataRowActual.Item("CampusId").ToString
                     myNewDataRow("uxColumnNombre") = myDataRowActual.Item("Name").ToString
                     Resultado.Rows.Add(myNewDataRow)
                 Next
+                End If
         End Select
 
         ' Sorting only affects DefaultView. The rows in the returned table keep their platform
@@ -198,6 +200,7 @@ Public Class ModuloPlataformasElearning
                     ds.ReadXml(sr, XmlReadMode.InferSchema)
                     dt = ds.Tables("row")
                 End If
+                If dt IsNot Nothing Then
                 For Each myDataRowActual As DataRow In dt.Rows
                     Dim myNewDataRow As DataRow = Resultado.NewRow
                     myNewDataRow("uxColumnIdCurso") = myDataRowActual.Item("CourseId").ToString
@@ -205,6 +208,7 @@ Public Class ModuloPlataformasElearning
                     myNewDataRow("uxColumnCodigoYNombre") = myDataRowActual.Item("CourseId").ToString & " - " & myDataRowActual.Item("CourseName").ToString
                     Resultado.Rows.Add(myNewDataRow)
                 Next
+                End If
         End Select
 
         Return Resultado
@@ -553,6 +557,7 @@ Public Class ModuloPlataformasElearning
                     .CadenaIdsCursos = Recursos.Comun.Datos.CogeCadenaValores(myDataTable, "IdCurso", ","c)
                     .IdTipoPropietario = IdTipoPropietarioCurso
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
 
@@ -578,6 +583,7 @@ Public Class ModuloPlataformasElearning
                 ' and any error text means partial failure (5).
                 HuboErrores = .ClickEnBotonGuardar
                 CadenaErrores = .CadenaResumenErroresMatriculacion
+                .Dispose()
             End With
 
             If CadenaErrores = String.Empty And HuboErrores Then
@@ -648,7 +654,7 @@ Public Class ModuloPlataformasElearning
                 If myResultadoCrearGrupo.NumeroResultado <> 0 Then
                     myResultado.NumeroResultado = 3
                     myResultado.TextoResultado = "Ha ocurrido un error al crear el grupo: " & Recursos.Comun.Datos.IsNullOrNothingOrEmpty(myResultadoCrearGrupo.TextoResultado, "")
-                ElseIf myResultadoCrearUsuario.NumeroResultado <> 0 Then
+                ElseIf myResultadoCrearUsuario.NumeroResultado <> 0 OrElse IdExternoUsuario = 0 Then
                     myResultado.NumeroResultado = 4
                     myResultado.TextoResultado = "Ha ocurrido un error al crear el usuario: " & Recursos.Comun.Datos.IsNullOrNothingOrEmpty(myResultadoCrearUsuario.TextoResultado, "")
                 Else
@@ -753,6 +759,7 @@ Public Class ModuloPlataformasElearning
                 .ShowDialog()
                 HuboErrores = .ClickEnBotonGuardar
                 CadenaErrores = .CadenaResumenErroresMatriculacion
+                .Dispose()
             End With
 
             If CadenaErrores = String.Empty And HuboErrores Then
