@@ -182,7 +182,8 @@ Public Class PlataformasElearningInstanciasAccionesModiForm
                 uxErrorProvider.SetError(uxcmbCodContenido.ComboBox, "Por favor introduzca un código")
             End If
         Else
-            If Not String.IsNullOrEmpty(uxtxtCodContenido.TextBox.Text) And Not String.IsNullOrEmpty(uxtxtNombreContenido.TextBox.Text) Then
+            ' The content code is stored as a number, so a code that is not one is refused like an empty one.
+            If Integer.TryParse(uxtxtCodContenido.TextBox.Text, Nothing) And Not String.IsNullOrEmpty(uxtxtNombreContenido.TextBox.Text) Then
                 Dim rows As DataRow() = myDataTableContenidos.Select("IdExternoContenido = " + uxtxtCodContenido.Valor.ToString)
                 If (rows.Length = 0) Then
                     Dim newRow As DataRow = myDataTableContenidos.NewRow
