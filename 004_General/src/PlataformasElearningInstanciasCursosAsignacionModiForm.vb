@@ -51,6 +51,7 @@ Public Class PlataformasElearningInstanciasCursosAsignacionModiForm
         Dim mensaje As String = String.Empty
         Try
             For Each dtrCurso As DataRow In myDataTableCursos.Rows
+                Try
                 ' Only ticked rows are copied; a null Asignar value counts as unticked.
                 If CBool(Datos.IsNullOrNothing(dtrCurso("Asignar"), 0)) Then
                     Dim myGestorParametros As New Datos.GestorParametros
@@ -75,6 +76,10 @@ Public Class PlataformasElearningInstanciasCursosAsignacionModiForm
                         mensaje = String.Concat(mensaje, CStr(dtrCurso.Item("Curso")), ": " & vbNewLine, myResultado.TextoResultado, vbNewLine)
                     End If
                 End If
+                Catch exCurso As Exception
+                    ControlErrores.Log(exCurso, Me)
+                    mensaje = String.Concat(mensaje, CStr(Datos.IsNullOrNothing(dtrCurso.Item("Curso"), String.Empty)), ": " & vbNewLine, exCurso.Message, vbNewLine)
+                End Try
             Next
 
             ' The message box appears only when at least one course reported a group error.
