@@ -186,6 +186,10 @@ Public Class PlataformasElearningInstanciasCursosMatriculacionesModiForm
 
         Catch ex As Exception
             Recursos.Comun.ControlErrores.Log(ex, Me)
+            CadenaResumenErroresMatriculacion = CadenaResultadoPlataforma & ex.Message & vbCrLf
+            If NumeroUsuariosTratados > 0 Then
+                ClickEnBotonGuardar = True
+            End If
         End Try
 
 
