@@ -164,6 +164,7 @@ Public Class PlataformasElearningInstanciasAccionesModiForm
     Private Sub uxbtnAddContenido_Click(sender As System.Object, e As System.EventArgs) Handles uxbtnAddContenido.Click
         If uxcmbAsistido.Valor.ToString.Equals("1") Then
             If Not String.IsNullOrEmpty(uxcmbCodContenido.ComboBox.Text) Then
+                uxErrorProvider.SetError(uxcmbCodContenido.ComboBox, "")
                 ' Rejects a content whose external id is already in the list.
                 Dim rows As DataRow() = myDataTableContenidos.Select("IdExternoContenido = " + uxcmbCodContenido.Valor.ToString)
                 If (rows.Length = 0) Then

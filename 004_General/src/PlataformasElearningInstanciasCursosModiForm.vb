@@ -271,9 +271,10 @@ Public Class PlataformasElearningInstanciasCursosModiForm
                     CType(uxcmbCampusEmpresa.ComboBox.DataSource, DataTable).Clear()
                 End If
             End If
-            Me.bCargandoCampusInstacia = False
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
+        Finally
+            Me.bCargandoCampusInstacia = False
         End Try
     End Sub
 
@@ -328,6 +329,7 @@ Public Class PlataformasElearningInstanciasCursosModiForm
             Dim Rows() As DataRow
 
             If Not String.IsNullOrEmpty(uxcmbCodContenido.ComboBox.Text) Then
+                Me.uxErrorProvider.SetError(uxcmbCodContenido.ComboBox, String.Empty)
                 ' Duplicates are checked by IdExternoContenido among current rows. A repeated
                 ' content shows an error and adds nothing.
                 Rows = myDataTableContenidos.Select("IdExternoContenido = " + uxcmbCodContenido.Valor.ToString())
