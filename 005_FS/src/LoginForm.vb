@@ -101,6 +101,8 @@ Public Class LoginForm
     ''' </summary>
     Public Overrides Function CargarModulos() As System.Data.DataTable
 
+        iTiempo = 0
+        myDataTable = Nothing
         myWorker = New BackgroundWorker
         myWorker.RunWorkerAsync()
 

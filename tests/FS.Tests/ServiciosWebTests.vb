@@ -22,21 +22,52 @@ Public Class ServiciosWebTests
         End Function
     End Class
 
+    ''' <summary>
+    ''' The login as the program builds it, keeping the module list that the check compared.
+    ''' </summary>
+    Private Class LoginQueGuardaLosModulos
+        Inherits Global.FS.LoginForm
+
+        Public Modulos As DataTable
+
+        Public Overrides Function CargarModulos() As DataTable
+            Modulos = MyBase.CargarModulos()
+            Return Modulos
+        End Function
+    End Class
+
     <Fact>
     Public Sub ElLoginComparaLosModulosDelServicioConLosArchivosInstalados()
-        Using login As New Global.FS.LoginForm
+        Using login As New LoginQueGuardaLosModulos
             login.InicializarVariablesGlobales()
-            Dim modulos As DataTable = login.CargarModulos()
-
-            Assert.NotNull(modulos)
-            Assert.Equal("FS.exe", CStr(modulos.Rows(0)("ArchivoMaestro")))
             Assert.Equal(Actualizacion.NecesitaActualizar.No, login.CompruebaModulos())
-            Assert.Equal("1.0", CStr(modulos.Rows(0)("VersionInstalada")))
+
+            Assert.NotNull(login.Modulos)
+            Assert.Equal("FS.exe", CStr(login.Modulos.Rows(0)("ArchivoMaestro")))
+            Assert.Equal("1.0", CStr(login.Modulos.Rows(0)("VersionInstalada")))
         End Using
 
         Using login As New LoginConModuloNuevo
             login.InicializarVariablesGlobales()
             Assert.Equal(Actualizacion.NecesitaActualizar.Si, login.CompruebaModulos())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Asked again, the login waits for the service's new list: what was changed in the list of
+    ''' the first call is not handed back.
+    ''' </summary>
+    <Fact>
+    Public Sub ElLoginPideLosModulosDeNuevoEnCadaLlamada()
+        Using login As New Global.FS.LoginForm
+            login.InicializarVariablesGlobales()
+            Dim primera As DataTable = login.CargarModulos()
+            primera.Rows(0)("VersionPrincipal") = 2
+
+            Dim segunda As DataTable = login.CargarModulos()
+
+            Assert.NotNull(segunda)
+            Assert.Equal("1", CStr(segunda.Rows(0)("VersionPrincipal")))
         End Using
     End Sub
 
