@@ -158,7 +158,7 @@ Public Class TareasModiForm
             If uxpckFechaFin.DateTimePicker.Checked And (uxnudHorasReales.Valor = 0 And uxnudHorasTiempo.Valor = 0) Then
                 uxErrorProvider.SetError(uxpckFechaFin, "No puede marcar la tarea como realizada porque no tiene tiempos asignados.")
                 result = False
-            Else
+            ElseIf Not (uxpckFechaFin.DateTimePicker.Checked And Not uxpckFechaInicio.DateTimePicker.Checked) Then
                 uxErrorProvider.SetError(uxpckFechaFin, String.Empty)
             End If
             If uxpckFechaComprobacion.DateTimePicker.Checked And Not uxpckFechaFin.DateTimePicker.Checked Then
@@ -172,6 +172,18 @@ Public Class TareasModiForm
                 result = False
             Else
                 uxErrorProvider.SetError(uxtxtDescripcion, String.Empty)
+            End If
+
+            ' Al añadir la tarea, valida las horas reales que se grabarán como primer tiempo.
+            If Me.TipoApertura = ControlUX.TipoAperturaFormularioModificacion.Insercion AndAlso uxnudHorasReales.Enabled = True AndAlso uxnudHorasReales.Valor > 0 Then
+                If ValidarDatosTiempos(uxnudHorasReales.Valor, uxpckFechaInicio.Valor) Then
+                    uxErrorProvider.SetError(uxnudHorasReales, String.Empty)
+                Else
+                    uxErrorProvider.SetError(uxnudHorasReales, uxErrorProvider.GetError(uxnudHorasTiempo))
+                    result = False
+                End If
+            Else
+                uxErrorProvider.SetError(uxnudHorasReales, String.Empty)
             End If
 
             ' Si se asignan tiempos, los valida.

@@ -85,6 +85,48 @@ Public Class TrabajosTests
     End Sub
 
     ''' <summary>
+    ''' A new task's real hours are saved as its first time entry, on its start date: real hours
+    ''' past a day's 8 hours stop the save with the reason on the real hours, as that entry would
+    ''' be refused.
+    ''' </summary>
+    <Fact>
+    Public Sub TareaNuevaConMasHorasRealesQueLaJornadaNoSeValida()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim proyecto As Integer = NuevoProyecto("R" & marca)
+        Dim persona As Integer = NuevaPersona(proyecto, "Reales " & marca)
+        Dim tipo As Integer = Insertar("INSERT INTO TareasTipos (Nombre) VALUES (@p0)", "Tipo " & marca)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New ZalviVio.TareasModiForm
+                    AbrirTarea(formulario)
+                    Miembro(Of LabelCombo)(formulario, "uxcmbProyecto").Valor = proyecto
+                    Miembro(Of LabelCombo)(formulario, "uxcmbCreadaPor").Valor = persona
+                    Miembro(Of LabelCombo)(formulario, "uxcmbAsignadaA").Valor = persona
+                    Miembro(Of LabelCombo)(formulario, "uxcmbTipoTarea").Valor = tipo
+                    Miembro(Of LabelText)(formulario, "uxtxtDescripcion").Valor = "Tarea " & marca
+                    Dim inicio = Miembro(Of LabelDate)(formulario, "uxpckFechaInicio").DateTimePicker
+                    inicio.Checked = True
+                    inicio.Value = Today.AddDays(-1)
+                    Application.DoEvents()
+                    Dim reales = Miembro(Of LabelNumeric)(formulario, "uxnudHorasReales")
+                    Assert.True(reales.Enabled)
+                    Dim errores = Miembro(Of ErrorProvider)(formulario, "uxErrorProvider")
+
+                    reales.Valor = 9D
+                    Assert.False(formulario.ValidarDatos())
+                    Assert.NotEqual(String.Empty, errores.GetError(reales))
+
+                    reales.Valor = 2D
+                    Assert.True(formulario.ValidarDatos())
+                    Assert.Equal(String.Empty, errores.GetError(reales))
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
     ''' A time entry is refused when, with the hours already entered that day for the tasks of the
     ''' person it is assigned to, it passes 8 hours; other days, and the entry being edited, don't
     ''' count.
