@@ -158,7 +158,7 @@ Public Class AgrupadosModiForm
 
             'Borramos del Listview los campos seleccionado agrupacion campos
             For Each DrowCampos In Me.myTableCampos.Rows
-                CompruebaVisiblesFechas(DrowCampos("Campo").ToString)
+                CompruebaVisiblesFechas(If(IsDBNull(DrowCampos("Fecha")), DrowCampos("Campo").ToString, Mid(DrowCampos("Campo").ToString, 1, InStr(DrowCampos("Campo").ToString, "(", CompareMethod.Binary) - 1)))
                 'Si no tiene fecha
                 If IsDBNull(DrowCampos("Fecha")) Then
                     Me.uxlstCampos.Items.RemoveByKey(DrowCampos("Campo").ToString)
@@ -274,9 +274,10 @@ Public Class AgrupadosModiForm
 
                 'Si es un acumulado
                 If myTableValores.Rows(Indice1)("Funcion").ToString = "Acumulado" Then
+                    ContadorAcumulado = 0
                     For Indice2 As Integer = 0 To Me.uxgrdResultados.RowCount - 1
-                        Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + Indice1).Value = ContadorAcumulado + CType(Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + Indice1 - 1).Value, Double)
-                        ContadorAcumulado = ContadorAcumulado + CType(Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + Indice1 - 1).Value, Double)
+                        Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + Indice1).Value = ContadorAcumulado + CType(Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + CType(myTableValores.Rows(Indice1)("IndiceColumna"), Integer)).Value, Double)
+                        ContadorAcumulado = ContadorAcumulado + CType(Me.uxgrdResultados.Rows(Indice2).Cells(myTableCampos.Rows.Count + CType(myTableValores.Rows(Indice1)("IndiceColumna"), Integer)).Value, Double)
                     Next
                 ElseIf myTableValores.Rows(Indice1)("Funcion").ToString = "%" AndAlso myTableValores.Rows(CType(myTableValores.Rows(Indice1)("IndiceColumna"), Integer))("Funcion").ToString = "Acumulado" Then
                     For Indice2 As Integer = 0 To Me.uxgrdResultados.RowCount - 1
@@ -511,11 +512,12 @@ Public Class AgrupadosModiForm
                 Select Case Me.myTableCampos.Rows(i)("Fecha").ToString
                     Case String.Empty
                         For Fila As Integer = 0 To myTableCopy.Rows.Count - 1
-                            ' Only String and DateTime columns are touched; a null there becomes
-                            ' an empty string, so all such rows sort and compare through ToString
-                            ' as one group.
+                            ' Only String and DateTime columns are touched; a null text becomes
+                            ' an empty string (a date column can't hold one, so a null date stays
+                            ' null), so all such rows sort and compare through ToString as one group.
                             If myTableCopy.Columns(Me.myTableCampos.Rows(i)("CampoNombre").ToString) IsNot Nothing AndAlso (myTableCopy.Columns(Me.myTableCampos.Rows(i)("CampoNombre").ToString).DataType.FullName = "System.String" OrElse myTableCopy.Columns(Me.myTableCampos.Rows(i)("CampoNombre").ToString).DataType.FullName = "System.DateTime") Then
-                                If myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) Is DBNull.Value Then
+                                If myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) Is DBNull.Value _
+                                    AndAlso myTableCopy.Columns(Me.myTableCampos.Rows(i)("CampoNombre").ToString).DataType.FullName = "System.String" Then
                                     myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = ""
                                 End If
                             End If
@@ -534,7 +536,7 @@ Public Class AgrupadosModiForm
                             If myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) Is DBNull.Value Then
                                 myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = "01/01/1900"
                             Else
-                                myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "dd/") & Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "MM/yyyy")
+                                myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = "01/" & Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "MM/yyyy")
                             End If
                         Next
                     Case "Años"
@@ -542,7 +544,7 @@ Public Class AgrupadosModiForm
                             If myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) Is DBNull.Value Then
                                 myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = "01/01/1900"
                             Else
-                                myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "dd/MM/") & Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "yyyy")
+                                myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString) = "01/01/" & Format(CType(myTableCopy.Rows(Fila).Item(Me.myTableCampos.Rows(i)("CampoNombre").ToString), Date), "yyyy")
                             End If
                         Next
                 End Select
@@ -640,11 +642,14 @@ Public Class AgrupadosModiForm
                     Next
 
                     For Elto As Integer = 0 To Me.myTableValores.Rows.Count - 1
-                        If Me.myTableValores.Rows(Elto)("Funcion").ToString <> "Mínimo" Then
-                            ' Every aggregate starts at 0 except Mínimo. Its seed of
+                        If Me.myTableValores.Rows(Elto)("Funcion").ToString <> "Mínimo" AndAlso Me.myTableValores.Rows(Elto)("Funcion").ToString <> "Máximo" Then
+                            ' Every aggregate starts at 0 except Mínimo and Máximo. The seed of
                             ' 999999999999999999 is replaced by the first smaller value; a group
-                            ' whose values never fall below the seed keeps it.
+                            ' whose values never fall below the seed keeps it. Máximo starts at
+                            ' -999999999999999999 the same way.
                             NewFila(GroupIndex + Elto) = 0
+                        ElseIf Me.myTableValores.Rows(Elto)("Funcion").ToString = "Máximo" Then
+                            NewFila(GroupIndex + Elto) = -999999999999999999
                         Else
                             'Para que el primer valor del minimo sea el maximo para poder compararlo bien.
                             NewFila(GroupIndex + Elto) = 999999999999999999
@@ -896,11 +901,11 @@ Public Class AgrupadosModiForm
 
         Try
             For i As Integer = 0 To datatable.Rows.Count - 1
-                ' Reads the column immediately to the left, not IndiceColumna; this works because
-                ' an Acumulado row is inserted directly after the value it accumulates. Values 10,
+                ' Reads the source column given by IndiceColumna, which need not be the column
+                ' immediately to the left. Values 10,
                 ' 30, 60 give 10, 40, 100.
-                datatable.Rows(i)(Me.myTableCampos.Rows.Count + indice) = Contador + CType(datatable.Rows(i)(Me.myTableCampos.Rows.Count + indice - 1), Double)
-                Contador = Contador + CType(datatable.Rows(i)(Me.myTableCampos.Rows.Count + indice - 1), Double)
+                datatable.Rows(i)(Me.myTableCampos.Rows.Count + indice) = Contador + CType(datatable.Rows(i)(Me.myTableCampos.Rows.Count + CType(myTableValores.Rows(indice)("IndiceColumna"), Integer)), Double)
+                Contador = Contador + CType(datatable.Rows(i)(Me.myTableCampos.Rows.Count + CType(myTableValores.Rows(indice)("IndiceColumna"), Integer)), Double)
             Next
 
             Return datatable
@@ -1645,7 +1650,7 @@ Public Class AgrupadosModiForm
             myNewRow("Decimales") = 2
             myNewRow("Funcion") = "% de"
             myNewRow("CampoValor") = Me.uxgrdResultados.Columns(Me.iResultadoSeleccionado).HeaderText
-            myNewRow("CampoValor2") = Me.myTableValores.Rows(DirectCast(CType(sender, ToolStripMenuItem).Tag, Integer))("Funcion")
+            myNewRow("CampoValor2") = Me.myTableValores.Rows(DirectCast(CType(sender, ToolStripMenuItem).Tag, Integer))("Funcion").ToString & " " & Me.myTableValores.Rows(DirectCast(CType(sender, ToolStripMenuItem).Tag, Integer))("CampoValor").ToString
             myNewRow("Porcentaje") = 1
             myNewRow("IndiceColumna") = Me.iIndiceValorSeleccionado
             myNewRow("IndiceColumna2") = DirectCast(CType(sender, ToolStripMenuItem).Tag, Integer)
@@ -1751,7 +1756,8 @@ Public Class AgrupadosModiForm
             Next
 
         Catch ex As Exception
-            Log(ex, Me)
+            ' Errors are passed to the caller, which logs them and stops the save.
+            Throw
         End Try
 
     End Sub
