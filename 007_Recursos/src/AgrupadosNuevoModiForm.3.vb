@@ -73,16 +73,17 @@ Partial Public Class AgrupadosNuevoModiForm
 
             Dim total As Double
             ' Value column i sits at grid index myTableCampos.Rows.Count + i, because the grouping
-            ' columns come first. Each Acumulado column is built from the value column just before
-            ' it.
+            ' columns come first. Each Acumulado column is built from the value column given by its
+            ' IndiceColumna.
             For i As Integer = 0 To myTableValores.Rows.Count - 1
                 If myTableValores.Rows(i).Item("Funcion").ToString = "Acumulado" Then
+                    total = 0
                     For j As Integer = 0 To uxgrdResultados.RowCount - 1
                         ' This is a running total over the rows in their current sorted order. For
                         ' example, 2, 3, 5 becomes 2, 5, 10, so it has to be recomputed after
                         ' every sort.
-                        uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + i).Value = total + CType(uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + i - 1).Value, Double)
-                        total += CType(uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + i - 1).Value, Double)
+                        uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + i).Value = total + CType(uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + CInt(myTableValores.Rows(i).Item("IndiceColumna"))).Value, Double)
+                        total += CType(uxgrdResultados.Rows(j).Cells(myTableCampos.Rows.Count + CInt(myTableValores.Rows(i).Item("IndiceColumna"))).Value, Double)
                     Next
                 ElseIf myTableValores.Rows(i).Item("Funcion").ToString = "%" AndAlso _
                         myTableValores.Rows(CType(myTableValores.Rows(i).Item("IndiceColumna"), Integer)).Item("Funcion").ToString = "Acumulado" Then
@@ -140,6 +141,7 @@ Partial Public Class AgrupadosNuevoModiForm
         grafica.DataGrid = uxgrdResultados
         grafica.NombreFormularioProcedencia = Me.Text
         grafica.ShowDialog()
+        grafica.Dispose()
     End Sub
 
 
