@@ -70,7 +70,8 @@ Partial Public Class AgrupadosNuevoModiForm
                             If myTableGrid.Columns(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) IsNot Nothing Then
                                 If myTableGrid.Columns(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString).DataType.FullName = "System.String" _
                                     OrElse myTableGrid.Columns(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString).DataType.FullName = "System.DateTime" Then
-                                    If myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) Is System.DBNull.Value Then
+                                    If myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) Is System.DBNull.Value _
+                                        AndAlso myTableGrid.Columns(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString).DataType.FullName = "System.String" Then
                                         ' Null text keys become empty strings so they sort and
                                         ' compare as one group.
                                         myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) = ""
@@ -91,11 +92,10 @@ Partial Public Class AgrupadosNuevoModiForm
                             If myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) Is System.DBNull.Value Then
                                 myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) = "01/01/1900"
                             Else
-                                ' The rewritten value still holds day, month and year. The
-                                ' month/year key is cut only when rows are compared and when the
-                                ' group row is filled.
+                                ' The day is set to 1, so the sort puts the rows of one month
+                                ' together before the next grouping field.
                                 myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) = _
-                                    Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "dd/") + Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "MM/yyyy")
+                                    "01/" + Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "MM/yyyy")
                             End If
                         Next
                     Case "Años"
@@ -104,7 +104,7 @@ Partial Public Class AgrupadosNuevoModiForm
                                 myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) = "01/01/1900"
                             Else
                                 myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString) = _
-                                    Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "dd/MM/") + Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "yyyy")
+                                    "01/01/" + Format(CDate(myTableGrid.Rows(compro2).Item(myTableCampos.Rows(intOrden).Item("CampoNombre").ToString)), "yyyy")
                             End If
                         Next
                 End Select
@@ -150,6 +150,10 @@ Partial Public Class AgrupadosNuevoModiForm
                     End If
                 Catch ex As Exception
                     'No hago nada Es probable que el objeto IndiceColumna albergue un indice de una columna de Detalle, no de Suma
+                    If myTable.Columns.Count = myTableCampos.Rows.Count + intValores Then
+                        ' Keeps value row n at column campos + n when its column could not be added.
+                        myTable.Columns.Add(String.Empty, Type.GetType("System.Double"))
+                    End If
                 End Try
             Next
 
@@ -225,13 +229,17 @@ Partial Public Class AgrupadosNuevoModiForm
                     'Inicializamos las columnas para los campos de Suma o Media a 0   
                     For intValores As Integer = 0 To myTableValores.Rows.Count - 1
                         Try
-                            If myTableValores.Rows(intValores).Item("Funcion").ToString <> "Mínimo" Then
+                            If myTableValores.Rows(intValores).Item("Funcion").ToString <> "Mínimo" _
+                                AndAlso myTableValores.Rows(intValores).Item("Funcion").ToString <> "Máximo" Then
                                 ' Value columns follow the grouping columns, so value row n lives
                                 ' at column campos + n.
                                 myNewRow.Item(campos + intValores) = 0
+                            ElseIf myTableValores.Rows(intValores).Item("Funcion").ToString = "Máximo" Then
+                                myNewRow.Item(campos + intValores) = -999999999999999999L
                             Else 'Es un mínimo
                                 ' A minimum starts at a very large value so the group's first
-                                ' value always replaces it. Every other function starts at 0.
+                                ' value always replaces it. A maximum starts at a very small value,
+                                ' and every other function starts at 0.
                                 myNewRow.Item(campos + intValores) = 999999999999999999L
                             End If
                         Catch ex As Exception

@@ -141,4 +141,51 @@ Public Class MenuGridEntradasTests
         Assert.Equal({"Descripcion", "Horas", "Fecha"}, marcados)
     End Sub
 
+    ' Agrupar by a date's month and then by a client, with the largest amount of each group: the
+    ' rows of one month and client make one group, whatever their days, and a group of negative
+    ' amounts shows the largest of them.
+    <Fact>
+    Public Sub AgruparPorMesYOtroCampoDaUnGrupoPorMesYCampoConSuMaximo()
+        Conectar()
+        Dim tabla As New DataTable
+        tabla.Columns.Add("Fecha", GetType(DateTime))
+        tabla.Columns.Add("Cliente", GetType(String))
+        tabla.Columns.Add("Importe", GetType(Double))
+        tabla.Rows.Add(#1/3/2026#, "Ana", -5.0)
+        tabla.Rows.Add(#1/10/2026#, "Bruno", -2.0)
+        tabla.Rows.Add(#1/20/2026#, "Ana", -3.0)
+        Dim filas As New List(Of String)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form, grid As New DataGridView
+                    formulario.Controls.Add(grid)
+                    formulario.Show()
+                    grid.DataSource = tabla
+                    Using agrupado As New AgrupadosNuevoModiForm With {.DataTableGeneral = tabla, .DataGridGeneral = grid}
+                        agrupado.Show()
+                        Application.DoEvents()
+                        Dim campos = CType(GetType(AgrupadosNuevoModiForm).GetField("myTableCampos", Privado).GetValue(agrupado), DataTable)
+                        Dim valores = CType(GetType(AgrupadosNuevoModiForm).GetField("myTableValores", Privado).GetValue(agrupado), DataTable)
+                        campos.Rows.Add("Fecha(Meses)", "Fecha", "Meses")
+                        campos.Rows.Add("Cliente", "Cliente", DBNull.Value)
+                        Dim maximo As DataRow = valores.NewRow()
+                        maximo("Funcion") = "Máximo"
+                        maximo("CampoValor") = "Importe"
+                        maximo("CampoValorNombre") = "Importe"
+                        maximo("Decimales") = 2
+                        maximo("Porcentaje") = 0
+                        valores.Rows.Add(maximo)
+                        Invocar(agrupado, "RecalculaResultados")
+
+                        For Each fila As DataRow In CType(Miembro(Of DataGridView)(agrupado, "uxgrdResultados").DataSource, DataTable).Rows
+                            If IsDBNull(fila("Tag")) Then filas.Add(fila(0).ToString & " " & fila(1).ToString & " " & CDbl(fila(2)).ToString(Globalization.CultureInfo.InvariantCulture))
+                        Next
+                    End Using
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal({"01/2026 Ana -3", "01/2026 Bruno -2"}, filas)
+    End Sub
+
 End Class
