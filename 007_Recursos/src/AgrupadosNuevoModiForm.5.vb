@@ -13,10 +13,10 @@ Partial Public Class AgrupadosNuevoModiForm
         Dim total As Double = 0
         Try
             For fila = 0 To datatable.Rows.Count - 1
-                ' The left column is read twice, once for the cell and once for the total, so the
-                ' cell always holds the total including its own row.
-                datatable.Rows(fila)(myTableCampos.Rows.Count + indice) = total + CDbl(datatable.Rows(fila)(myTableCampos.Rows.Count + indice - 1))
-                total = total + CDbl(datatable.Rows(fila)(myTableCampos.Rows.Count + indice - 1))
+                ' The source column given by IndiceColumna is read twice, once for the cell and once
+                ' for the total, so the cell always holds the total including its own row.
+                datatable.Rows(fila)(myTableCampos.Rows.Count + indice) = total + CDbl(datatable.Rows(fila)(myTableCampos.Rows.Count + CInt(myTableValores.Rows(indice).Item("IndiceColumna"))))
+                total = total + CDbl(datatable.Rows(fila)(myTableCampos.Rows.Count + CInt(myTableValores.Rows(indice).Item("IndiceColumna"))))
             Next
             Return datatable
         Catch ex As Exception
@@ -126,7 +126,9 @@ Partial Public Class AgrupadosNuevoModiForm
                 For i = myTableValores.Rows.Count - 1 To 0 Step -1
                     If i = myListValoresBorrar.Item(myListValoresBorrar.Count - 1) Then
                         myTableValores.Rows.RemoveAt(i)
-                        myListValoresBorrar.RemoveAt(myListValoresBorrar.Count - 1)
+                        Do While myListValoresBorrar.Count > 0 AndAlso i = myListValoresBorrar.Item(myListValoresBorrar.Count - 1)
+                            myListValoresBorrar.RemoveAt(myListValoresBorrar.Count - 1)
+                        Loop
                         ' The list always holds at least indice, so it is not empty the first time
                         ' this is checked.
                         If myListValoresBorrar.Count = 0 Then
