@@ -366,16 +366,17 @@ Partial Public Class AgrupadosNuevoModiForm
         End Try
     End Sub
 
-    Private Sub uxToolStripMenuPorcentajeColumna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxToolStripMenuItemPorcentajeColumna.Click
+    Private Sub uxToolStripMenuPorcentajeColumna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
 
             Dim New_dataView As DataView
             New_dataView = myTableValores.DefaultView
             ' The sender's Tag is the index of the divisor row. A "% de" column with the same
-            ' source and divisor function is refused as a duplicate.
-            New_dataView.RowFilter = "Funcion ='% de' AND CampoValor = '" & uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText & "' AND CampoValor2 = '" & CStr(myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("Funcion")) & "'"
+            ' source and divisor column is refused as a duplicate.
+            New_dataView.RowFilter = "Funcion ='% de' AND CampoValor = '" & uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText & "' AND CampoValor2 = '" & CStr(myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("Funcion")) & " " & CStr(myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("CampoValor")) & "'"
             If myTableValores.DefaultView.ToTable.Rows.Count > 0 Then
                 MsgBox("La columna ya existe.", MsgBoxStyle.Information, "Porcentaje")
+                myTableValores.DefaultView.RowFilter = ""
                 Return
             End If
             ' The default view is shared with the table, so the filter has to be cleared before
@@ -387,7 +388,7 @@ Partial Public Class AgrupadosNuevoModiForm
             newRow.Item("Decimales") = 2
             newRow.Item("Funcion") = "% de"
             newRow.Item("CampoValor") = uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText
-            newRow.Item("CampoValor2") = myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("Funcion")
+            newRow.Item("CampoValor2") = myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("Funcion").ToString & " " & myTableValores.Rows(DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)).Item("CampoValor").ToString
             ' IndiceColumna2 keeps the divisor's position and IndiceColumna keeps the source's
             ' position. Both are row indexes in myTableValores.
             newRow.Item("IndiceColumna2") = DirectCast(CType(sender, System.Windows.Forms.ToolStripMenuItem).Tag, Integer)
@@ -396,7 +397,7 @@ Partial Public Class AgrupadosNuevoModiForm
             myTableValores.Rows.InsertAt(newRow, iIndiceValorSeleccionado + 1)
             ActualizarGridFunciones()
         Catch ex As Exception
-
+            Comun.ControlErrores.Log(ex, Me)
         End Try
     End Sub
 
@@ -495,8 +496,8 @@ Partial Public Class AgrupadosNuevoModiForm
             Next
 
         Catch ex As Exception
-            ' Errors are logged here and not passed to the caller.
-            Comun.ControlErrores.Log(ex, Me)
+            ' Errors are passed to the caller, which logs them and stops the save.
+            Throw
         End Try
     End Sub
 
