@@ -140,6 +140,7 @@ Public Class BotonAmpliarTexto
         If Not myControlAsociado Is Nothing Then
             myControlAsociado.Valor = ampliarTextoForm.Texto
         End If
+        ampliarTextoForm.Dispose()
     End Sub
 
 #End Region ' ------------------------------ Manejadores de eventos ----------------------------------- 
