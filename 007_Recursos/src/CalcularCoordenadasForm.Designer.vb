@@ -173,7 +173,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLatitud.TabIndex = 2
         Me.uxtxtMinutosLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.uxtxtMinutosLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
-        Me.uxtxtMinutosLatitud.ValorMaximo = 180
+        Me.uxtxtMinutosLatitud.ValorMaximo = 59
         Me.uxtxtMinutosLatitud.ValorMinimo = 0
         '
         'uxtxtGradosLatitud
@@ -248,8 +248,8 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtLatitud.TabIndex = 0
         Me.uxtxtLatitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.uxtxtLatitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Real
-        Me.uxtxtLatitud.ValorMaximo = 180
-        Me.uxtxtLatitud.ValorMinimo = -180
+        Me.uxtxtLatitud.ValorMaximo = 90
+        Me.uxtxtLatitud.ValorMinimo = -90
         '
         'GroupBox2
         '
@@ -378,7 +378,7 @@ Partial Class CalcularCoordenadasForm
         Me.uxtxtMinutosLongitud.TabIndex = 2
         Me.uxtxtMinutosLongitud.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.uxtxtMinutosLongitud.TipoDatosValidacion = Recursos.TextBoxI.TipoDatos.Entero
-        Me.uxtxtMinutosLongitud.ValorMaximo = 180
+        Me.uxtxtMinutosLongitud.ValorMaximo = 59
         Me.uxtxtMinutosLongitud.ValorMinimo = 0
         '
         'uxtxtGradosLongitud
