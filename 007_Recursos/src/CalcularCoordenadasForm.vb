@@ -122,6 +122,7 @@ Public Class CalcularCoordenadasForm
             End If
             bCargando = False
         Catch ex As Exception
+            bCargando = False
             ControlErrores.LogModulo(ex, Me)
         End Try
     End Sub
@@ -186,9 +187,9 @@ Public Class CalcularCoordenadasForm
 
     Private Sub myLocalizadorForm_AsignarPulsado() Handles myLocalizadorForm.AsignarPulsado
         Try
-            ' Values from the map are stored with seven decimals and a period as separator.
-            uxtxtLatitud.Valor = Replace(Format(CDec(myLocalizadorForm.Latitud), "0.0000000"), ",", ".")
-            uxtxtLongitud.Valor = Replace(Format(CDec(myLocalizadorForm.Longitud), "0.0000000"), ",", ".")
+            ' Values from the map are stored with seven decimals and the same separator the form loads values with.
+            uxtxtLatitud.Valor = Format(CDec(myLocalizadorForm.Latitud), "0.0000000")
+            uxtxtLongitud.Valor = Format(CDec(myLocalizadorForm.Longitud), "0.0000000")
             If uxtxtLatitud.Valor.Length > 0 Then uxtxtLatitud.Label.Visible = False
             If uxtxtLongitud.Valor.Length > 0 Then uxtxtLongitud.Label.Visible = False
         Catch ex As Exception

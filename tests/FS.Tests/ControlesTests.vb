@@ -33,4 +33,23 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' Under the Spanish settings the form works in, coordinates taken from the map keep the comma:
+    ' 42,229 is 42 degrees, not a number read with the comma as a thousands mark.
+    <Fact>
+    Public Sub LasCoordenadasDelMapaDanSusGrados()
+        Conectar()
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New CalcularCoordenadasForm, mapa As New LocalizadorForm With {.Latitud = "42,229", .Longitud = "-8,72"}
+                    formulario.Show()
+                    formulario.GetType().GetProperty("myLocalizadorForm", Privado).SetValue(formulario, mapa, Nothing)
+                    Invocar(formulario, "myLocalizadorForm_AsignarPulsado")
+
+                    Assert.Equal("42", Miembro(Of LabelText)(formulario, "uxtxtGradosLatitud").Valor)
+                    Assert.Equal("8", Miembro(Of LabelText)(formulario, "uxtxtGradosLongitud").Valor)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+    End Sub
+
 End Class
