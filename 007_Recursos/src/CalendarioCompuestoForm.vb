@@ -234,8 +234,8 @@ Public Class CalendarioCompuestoForm
                 ' Both bounds get the same day, so each procedure is queried for a single day. The
                 ' dates are passed as culture-dependent short date strings. They are added to the
                 ' result of Clonar, never to Evento.Parametros itself.
-                Parametros.Add(Evento.ParamFecha, New DateTime(DateTimePicker1.Value.Year(), DateTimePicker1.Value.Month(), DateTimePicker1.Value.Day).ToShortDateString)
-                Parametros.Add(Evento.ParamFechaHasta, New DateTime(DateTimePicker1.Value.Year(), DateTimePicker1.Value.Month(), DateTimePicker1.Value.Day).ToShortDateString)
+                Parametros.Add(Evento.ParamFecha, Dia1.ToShortDateString)
+                Parametros.Add(Evento.ParamFechaHasta, Dia1.ToShortDateString)
                 ' Dts(i) must stay paired with Eventos(i), because the rows below find their
                 ' source through Eventos(Dts.IndexOf(Dt)).
                 Dts.Add(Datos.Select(Evento.ProcSelect, Parametros))
@@ -335,7 +335,7 @@ Public Class CalendarioCompuestoForm
                     For Each Dt As DataTable In Dts
                         For Each Rw As DataRow In Dt.Rows
                             Dim Fecha2 As Date = Nothing
-                            Fecha2 = Date.Parse(Rw(Eventos(Dts.IndexOf(Dt)).CampoFecha.ToString))
+                            If Not Date.TryParse(Rw(Eventos(Dts.IndexOf(Dt)).CampoFecha.ToString).ToString, Fecha2) Then Continue For
                             If Fecha2.Year() = Fecha.Year() And Fecha2.Month() = Fecha.Month() And Fecha2.Day() = Fecha.Day() Then
                                 ' The cell text must start with the day number. Example: "5", two
                                 ' line breaks, "(type) [10:30:00]-> text", then a line break. The
@@ -460,6 +460,7 @@ Public Class CalendarioCompuestoForm
                             Dim Formulario As GalvaraFormModi20 = objetoSinRef
                             Formulario.Id = CInt(Me.DataGridView1.Rows.Item(e.RowIndex).Cells("uxColumnId").Value)
                             Formulario.ShowDialog()
+                            Formulario.Dispose()
                             ' The agenda is rebuilt after the dialog closes so that edits show up.
                             Me.CrearEstructura(Me.DiaActual, Me.MesActual, Me.AñoActual)
                         End If
@@ -472,6 +473,7 @@ Public Class CalendarioCompuestoForm
                                 ' parameter name in ParamId.
                                 Datos.Execute(Evento.ProcDelete, Evento.ParamId, Me.DataGridView1.Rows.Item(e.RowIndex).Cells("uxColumnId").Value)
                                 Me.CrearEstructura(Me.DiaActual, Me.MesActual, Me.AñoActual)
+                                Exit For
                             End If
                         End If
                     Next
