@@ -596,6 +596,8 @@ Public Class ComboBoxI
         Public Overloads Function Insert(ByVal index As Integer, ByVal value As CustomTableRow) As Integer
             ' Para casos sencillos, usamos las facilidades de .NET
             List.Insert(index, value)
+            ' Gestionamos el evento de cambio del elemento insertado
+            AddHandler value.CustomTableRowChanged, AddressOf OnCustomTableRowChanged
             ' Lanzamos el evento.
             RaiseEvent CustomTableChanged(Me, New System.EventArgs)
         End Function
@@ -609,7 +611,7 @@ Public Class ComboBoxI
 
         Public Overloads Sub Sort(ByVal value As CustomTableRow)
             ' Para casos sencillos, usamos las facilidades de .NET
-            InnerList.Sort()
+            InnerList.Sort(New ComparadorFilas)
             ' Lanzamos el evento.
             RaiseEvent CustomTableChanged(Me, New System.EventArgs)
         End Sub
@@ -627,6 +629,13 @@ Public Class ComboBoxI
             ' Para casos sencillos, usamos las facilidades de .NET
             Return List.IndexOf(value)
         End Function
+
+        Private NotInheritable Class ComparadorFilas
+            Implements IComparer
+            Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+                Return String.Compare(CType(x, CustomTableRow).Nombre, CType(y, CustomTableRow).Nombre)
+            End Function
+        End Class
 
         Private Sub OnCustomTableRowChanged(ByVal sender As Object, ByVal e As EventArgs)
             ' Lanzamos el evento.

@@ -57,6 +57,7 @@ Public Class ListBoxI
 
         Public Function Insert(ByVal index As Integer, ByVal value As CustomTableRow) As Integer
             List.Insert(index, CType(value, CustomTableRow))
+            AddHandler value.CustomTableRowChanged, New CustomTableRow.CustomTableRowChangedEventHandler(AddressOf OnCustomTableRowChanged)
             RaiseEvent CustomTableChanged(Me, New EventArgs())
         End Function
 
@@ -66,7 +67,7 @@ Public Class ListBoxI
         End Function
 
         Public Sub Sort(ByVal value As CustomTableRow)
-            InnerList.Sort()
+            InnerList.Sort(New ComparadorFilas)
             RaiseEvent CustomTableChanged(Me, New EventArgs())
         End Sub
 
@@ -82,6 +83,13 @@ Public Class ListBoxI
 
         Public Delegate Sub CustomTableChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)
         Public Event CustomTableChanged As CustomTableChangedEventHandler
+
+        Private NotInheritable Class ComparadorFilas
+            Implements IComparer
+            Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+                Return String.Compare(CType(x, CustomTableRow).Nombre, CType(y, CustomTableRow).Nombre)
+            End Function
+        End Class
 
         Private Sub OnCustomTableRowChanged(ByVal sender As Object, ByVal e As EventArgs)
             RaiseEvent CustomTableChanged(Me, New EventArgs())

@@ -52,4 +52,17 @@ Public Class ControlesTests
         Assert.Empty(mensajes)
     End Sub
 
+    ' A combo's design-time rows are sorted by their names: two rows come back in order.
+    <Fact>
+    Public Sub OrdenarLasFilasDeUnComboLasPoneEnOrden()
+        Dim tabla As New ComboBoxI.CustomTableI
+        tabla.Add(New ComboBoxI.CustomTableRow("Vigo", 2))
+        tabla.Add(New ComboBoxI.CustomTableRow("Lugo", 1))
+
+        tabla.Sort(Nothing)
+
+        Assert.Equal("Lugo", tabla(0).Nombre)
+        Assert.Equal("Vigo", tabla(1).Nombre)
+    End Sub
+
 End Class
