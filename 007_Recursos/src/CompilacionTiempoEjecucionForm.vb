@@ -154,11 +154,14 @@ Public Class CompilacionTiempoEjecucionForm
                             Parametros
 
                         ' The type is matched by a substring of its full name, so "Int" also
-                        ' catches Int16 and Int64, and all of them are converted with CInt. A
-                        ' parameter of any other type gets no value, so its slot stays Nothing.
+                        ' catches Int16 and Int64, and each is converted to its declared integer
+                        ' type. A parameter of any other type gets no value, so its slot stays
+                        ' Nothing.
                         If InfoParametros(i).ParameterType.FullName.Contains("Int") Then
 
-                            ValoresMetodo(i) = CInt(Parametro.Trim)
+                            Dim TipoParametro As Type = If(InfoParametros(i).ParameterType.IsByRef, InfoParametros(i).ParameterType.GetElementType, InfoParametros(i).ParameterType)
+                            TipoParametro = If(Nullable.GetUnderlyingType(TipoParametro), TipoParametro)
+                            ValoresMetodo(i) = Convert.ChangeType(CDec(Parametro.Trim), TipoParametro)
 
                         ElseIf InfoParametros(i).ParameterType.FullName.Contains("Single") Then
 
