@@ -61,4 +61,19 @@ Public Class ProgramasExternosTests
         End Using
     End Sub
 
+    ' The updater may stand in a folder whose name has spaces: it is started and the start is
+    ' reported.
+    <Fact>
+    Public Sub ElActualizadorDeUnaCarpetaConEspaciosArranca()
+        Dim carpeta As String = Path.Combine(Path.GetTempPath(), "Empresa Software " & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        Dim programa As String = Path.Combine(carpeta, "Actualizador31_0_Redist.exe")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Actualizacion", "Actualizador31_0_Redist.exe"), programa)
+        Dim actualizador As New Comun.Actualizacion.Actualizador With {
+            .RutaProgramaActualizador = programa, .Servidor = "servidor", .Archivo = "FS.rar", .Usuario = "usuario",
+            .Contrasena = "clave", .Origen = "/FS/", .Destino = carpeta, .Banner = "FS"}
+
+        Assert.True(actualizador.Actualiza())
+    End Sub
+
 End Class

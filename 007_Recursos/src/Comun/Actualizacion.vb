@@ -171,21 +171,25 @@ Public Class Actualizacion
         peticionFtp.Method = "NLST"
 
         Dim myFtpWebResponse As Net.FtpWebResponse = CType(peticionFtp.GetResponse(), Net.FtpWebResponse)
-        peticionFtp.Proxy = Nothing
-        Dim myStreamReader As New System.IO.StreamReader(peticionFtp.GetResponse().GetResponseStream())
-        Dim cadena As String = myStreamReader.ReadLine()
+        Try
+            peticionFtp.Proxy = Nothing
+            Dim myStreamReader As New System.IO.StreamReader(myFtpWebResponse.GetResponseStream())
+            Dim cadena As String = myStreamReader.ReadLine()
 
-        While Not cadena Is Nothing
-            If cadena = nombreArchivo Then
-                CompruebaArchivo = True
-                Exit While
-            End If
-            cadena = myStreamReader.ReadLine()
-        End While
+            While Not cadena Is Nothing
+                If cadena = nombreArchivo Then
+                    CompruebaArchivo = True
+                    Exit While
+                End If
+                cadena = myStreamReader.ReadLine()
+            End While
 
-        myStreamReader.Close()
-        myStreamReader.Dispose()
-        myStreamReader = Nothing
+            myStreamReader.Close()
+            myStreamReader.Dispose()
+            myStreamReader = Nothing
+        Finally
+            myFtpWebResponse.Close()
+        End Try
         peticionFtp = Nothing
     End Function
 
@@ -220,7 +224,8 @@ Public Class Actualizacion
         a1.Proxy = Nothing
         Dim myFtpWebResponse As Net.FtpWebResponse = CType(a1.GetResponse(), Net.FtpWebResponse)
 
-        Return myFtpWebResponse.ContentLength
+        CogeTamanoArchivo = myFtpWebResponse.ContentLength
+        myFtpWebResponse.Close()
 
     End Function
 
@@ -279,6 +284,7 @@ Public Class Actualizacion
             a1.Method = "MDTM"
             a1.UsePassive = False
             Dim myFtpWebResponse As Net.FtpWebResponse = CType(a1.GetResponse(), Net.FtpWebResponse)
+            myFtpWebResponse.Close()
             Return True
         Catch
             Return False
@@ -370,7 +376,7 @@ Public Class Actualizacion
         End Property
 
         Public Function Actualiza() As Boolean
-            Actualiza(False)
+            Return Actualiza(False)
         End Function
 
         Public Function Actualiza(ByVal esperar As Boolean) As Boolean
@@ -385,7 +391,7 @@ Public Class Actualizacion
             If sBanner = "" Then Throw New Exception("Debe inicializar la propiedad Banner")
 
             Try
-                infoArgumentos.Append(sRutaProgramaActualizador)
+                infoArgumentos.Append("""" & sRutaProgramaActualizador & """")
                 infoArgumentos.Append(" /s ")
                 infoArgumentos.Append(sServidor)
                 infoArgumentos.Append(" /a ")
@@ -395,9 +401,10 @@ Public Class Actualizacion
                 infoArgumentos.Append(" /p ")
                 infoArgumentos.Append(sContrasena)
                 infoArgumentos.Append(" /o ")
-                infoArgumentos.Append(sOrigen)
+                ' A trailing backslash is doubled, so that it does not escape the closing quote.
+                infoArgumentos.Append("""" & sOrigen & If(sOrigen.EndsWith("\"), "\", "") & """")
                 infoArgumentos.Append(" /d ")
-                infoArgumentos.Append(sDestino)
+                infoArgumentos.Append("""" & sDestino & If(sDestino.EndsWith("\"), "\", "") & """")
                 infoArgumentos.Append(" /banner ")
                 infoArgumentos.Append(sBanner)
                 Shell(infoArgumentos.ToString, AppWinStyle.Hide, esperar)
@@ -848,7 +855,8 @@ Public Class Actualizacion
                 rutaOrigen = sRutaDescarga
                 rutaOrigen = Left(rutaOrigen, rutaOrigen.Length - 1)
                 Dim DestinoArchivo As New IO.FileInfo(rutaOrigen)
-                rutaDestino = Replace(sArchivo.TrimStart("/"), iIdArchivo.ToString, "")
+                rutaDestino = sArchivo.TrimStart("/")
+                If Left(rutaDestino, iIdArchivo.ToString.Length) = iIdArchivo.ToString Then rutaDestino = Mid(rutaDestino, iIdArchivo.ToString.Length + 1)
 
                 rutaComienzo = "ftp://" & IIf(Right(sServidor, 1) = "/", sServidor, sServidor & "/").ToString
                 rutaFinal = rutaComienzo & rutaDestino
@@ -900,22 +908,27 @@ Public Class Actualizacion
                 Dim bytesread As Integer
 
 
-                Dim stream As IO.Stream
+                Dim stream As IO.Stream = Nothing
 
                 Dim file As IO.FileStream = DestinoArchivo.OpenRead
-                stream = myFtpWebRequest.GetRequestStream
+                Try
+                    stream = myFtpWebRequest.GetRequestStream
 
-                bytesread = file.Read(buffer, 0, bufferSize)
-                Do While bytesread
-                    stream.Write(buffer, 0, bytesread)
                     bytesread = file.Read(buffer, 0, bufferSize)
-                    Me.lBytesTotales += bytesread
-                    RaiseEvent ProgresoRealizado(Me, New EventArgs)
-                Loop
-                stream.Close()
-                stream.Dispose()
-                file.Close()
-                file.Dispose()
+                    Do While bytesread
+                        stream.Write(buffer, 0, bytesread)
+                        bytesread = file.Read(buffer, 0, bufferSize)
+                        Me.lBytesTotales += bytesread
+                        RaiseEvent ProgresoRealizado(Me, New EventArgs)
+                    Loop
+                Finally
+                    If stream IsNot Nothing Then
+                        stream.Close()
+                        stream.Dispose()
+                    End If
+                    file.Close()
+                    file.Dispose()
+                End Try
             Catch ex As Exception
                 myException = ex
                 ErrorTexto = "No se ha encontrado el archivo " & sArchivo & ", por favor póngase en contacto con su administrador."
@@ -1003,6 +1016,7 @@ Public Class Actualizacion
                             blnSalida = False
                         End If
                     Catch
+                        blnSalida = False
                     End Try
                 End If
 
@@ -1016,7 +1030,7 @@ Public Class Actualizacion
 
             Dim myZipFile As SevenZip.SevenZipExtractor
 
-            If Len(NombreProceso) > 0 Then CerrarProcesos()
+            If Len(NombreProceso) > 0 AndAlso Not CerrarProcesos() Then Exit Sub
 
             If is64BitProcess Then
                 SevenZip.SevenZipBase.SetLibraryPath(GLOBAL_Ruta & "\7z64.dll")
@@ -1030,9 +1044,11 @@ Public Class Actualizacion
             Try
                 myZipFile.ExtractArchive(sRutaDescarga.TrimEnd("\"))
             Catch ex As Exception
+                myZipFile.Dispose()
                 EjecutaArchivoFinal()
                 Exit Sub
             End Try
+            myZipFile.Dispose()
 
             If bEsperarAInstalacion Then
                 RaiseEvent FinInstalacion(Me, New EventArgs)
@@ -1053,7 +1069,7 @@ Public Class Actualizacion
 
         Public Sub Cancela()
             RaiseEvent InicioCancelacion(Me, New EventArgs)
-            myRequest.CancelAsync()
+            If myRequest IsNot Nothing Then myRequest.CancelAsync()
         End Sub
 
         Private Sub myRequest_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles myRequest.DownloadProgressChanged
@@ -1156,7 +1172,7 @@ Public Class Actualizacion
             Catch ex As Exception
                 RaiseEvent ZipError(Me, New EventArgs)
             Finally
-                objZipClass.InvokeMember("Close", Reflection.BindingFlags.InvokeMethod, Nothing, objZipClassInstance, Nothing)
+                If objZipClass IsNot Nothing AndAlso objZipClassInstance IsNot Nothing Then objZipClass.InvokeMember("Close", Reflection.BindingFlags.InvokeMethod, Nothing, objZipClassInstance, Nothing)
                 RaiseEvent ZipFin(Me, New EventArgs)
             End Try
         End Sub
@@ -1195,12 +1211,14 @@ Public Class Actualizacion
             Dim objZipEntryClassInstance As Object = Nothing
             Dim objZipEntryClass As Type = Nothing
 
+            Dim zipStream As System.IO.FileStream = Nothing
             Try
                 If System.IO.File.Exists(fileName) = False Then
                     RaiseEvent UnzipError(Me, New EventArgs)
                     Exit Sub
                 End If
-                CogerObjetosParaInvocacion(Me.zipAsm, objZipClassInstance, objZipClass, "ZipInputStream", New Object() {System.IO.File.OpenRead(fileName)})
+                zipStream = System.IO.File.OpenRead(fileName)
+                CogerObjetosParaInvocacion(Me.zipAsm, objZipClassInstance, objZipClass, "ZipInputStream", New Object() {zipStream})
                 CogerObjetosParaInvocacion(Me.zipAsm, objZipEntryClassInstance, objZipEntryClass, "ZipEntry", Nothing)
 
                 objZipEntryClassInstance = objZipClass.InvokeMember("GetNextEntry", Reflection.BindingFlags.InvokeMethod, Nothing, objZipClassInstance, Nothing)
@@ -1208,8 +1226,12 @@ Public Class Actualizacion
                 Dim entryFileName As String
                 Dim directoryName As String
                 Dim fileOutputName As String
+                Dim rutaBase As String = System.IO.Path.GetFullPath(If(String.IsNullOrEmpty(path), ".", path))
                 Do Until objZipEntryClassInstance Is Nothing
                     fileOutputName = path & objZipEntryClass.GetProperty("Name").GetValue(objZipEntryClassInstance, Nothing)
+                    If Not System.IO.Path.GetFullPath(fileOutputName).StartsWith(rutaBase, StringComparison.OrdinalIgnoreCase) Then
+                        Throw New System.IO.IOException("Ruta de entrada no válida: " & fileOutputName)
+                    End If
 
                     directoryName = System.IO.Path.GetDirectoryName(fileOutputName)
                     entryFileName = System.IO.Path.GetFileName(fileOutputName)
@@ -1245,6 +1267,8 @@ Public Class Actualizacion
                 RaiseEvent UnzipFin(Me, New EventArgs)
             Catch ex As Exception
                 RaiseEvent UnzipError(Me, New EventArgs)
+            Finally
+                If zipStream IsNot Nothing Then zipStream.Close()
             End Try
         End Sub
 
@@ -1437,7 +1461,7 @@ Public Class Actualizacion
             If e.Cancelled Then
                 bFueCancelado = True
                 RaiseEvent FinCancelacion(Me, New EventArgs)
-            Else
+            ElseIf e.Error Is Nothing Then
                 bEstaFinalizado = True
                 RaiseEvent FinSubida(Me, e)
             End If
