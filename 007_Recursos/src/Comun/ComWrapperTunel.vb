@@ -128,6 +128,7 @@ Namespace Comun
                     Next
                     propiedades = misProps
                 End If
+                If TypeOf objformulario Is IDisposable Then DirectCast(objformulario, IDisposable).Dispose()
             End Sub
 
             Private Sub LlamarMetodoInstancia(ByVal ensamblado As String, ByVal clase As String, ByVal metodo As String, ByRef propiedades As Object)
@@ -195,6 +196,10 @@ Namespace Comun
                 tipoFormularioArchivos.GetProperty("ListaPropiedadesDatosArchivosForm").SetValue(objformularioArchivos, lPropiedadesArchivos, Nothing)
                 tipoFormularioArchivos.GetProperty("ListaArchivosForm").SetValue(objformularioArchivos, lFormulariosArchivos, Nothing)
                 tipoFormularioArchivos.InvokeMember("ShowDialog", System.Reflection.BindingFlags.InvokeMethod, Nothing, objformularioArchivos, New Object() {})
+                If TypeOf objformularioArchivos Is IDisposable Then DirectCast(objformularioArchivos, IDisposable).Dispose()
+                For Each formularioVisor As Object In lFormulariosArchivos
+                    If TypeOf formularioVisor Is IDisposable Then DirectCast(formularioVisor, IDisposable).Dispose()
+                Next
 
             End Sub
 
@@ -210,6 +215,7 @@ Namespace Comun
                 propiedades.IdTipoPropietario = CInt(idTipoPropietario)
                 tipoformularioArchivos.GetProperty("PropiedadesDatos").SetValue(objformularioArchivos, propiedades, Nothing)
                 tipoformularioArchivos.InvokeMember("ShowDialog", System.Reflection.BindingFlags.InvokeMethod, Nothing, objformularioArchivos, New Object() {})
+                If TypeOf objformularioArchivos Is IDisposable Then DirectCast(objformularioArchivos, IDisposable).Dispose()
             End Sub
 
         End Class
