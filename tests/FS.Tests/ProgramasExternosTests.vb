@@ -76,4 +76,30 @@ Public Class ProgramasExternosTests
         Assert.True(actualizador.Actualiza())
     End Sub
 
+    ' A caller that hands no process object gets the one the helper starts the legacy form with.
+    <Fact>
+    Public Sub UnFormularioAntiguoSinProcesoDadoArranca()
+        Conectar()
+        Dim proceso As Process = Nothing
+
+        Comun.Compatibilidad.MuestraFormulario(Comun.Compatibilidad.Aplicacion.Telrivel, "frmconsultacursos", proceso, 0, 0)
+
+        Assert.NotNull(proceso)
+        Dim limite As Date = Date.Now.AddSeconds(30)
+        Do While String.IsNullOrEmpty(proceso.StartInfo.FileName) OrElse Not EstaArrancado(proceso)
+            Assert.True(Date.Now < limite)
+            Thread.Sleep(200)
+        Loop
+        proceso.Kill()
+        Assert.EndsWith("femxaca.exe", proceso.StartInfo.FileName)
+    End Sub
+
+    Private Function EstaArrancado(proceso As Process) As Boolean
+        Try
+            Return proceso.Id > 0
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
+
 End Class

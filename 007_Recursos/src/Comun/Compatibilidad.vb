@@ -53,9 +53,12 @@ Namespace Comun
 
         Public Shared NombreODBC As String
 
+        Private Shared ReadOnly bloqueoRutas As New Object()
+
 #End Region
 
         Public Shared Sub EstableceRutas(aplicacionElegida As Aplicacion)
+            SyncLock bloqueoRutas
             Select Case aplicacionElegida
                 Case Aplicacion.Telrivel
                     RutaNormal = Declaraciones.GLOBAL_Ruta & "\Telrivel Captación\femxaca.exe"
@@ -98,18 +101,21 @@ Namespace Comun
                     RutaAlternativa = String.Empty
                     RutaDebug = "\\servidor.example\proyectos informatica\Telrivel\TelrivelEnGForma\Releasea\TelrivelEnGForma.exe"
             End Select
+            End SyncLock
         End Sub
 
         Public Shared Function CompruebaDisponibilidadAplicacion(aplicacionElegida As Aplicacion) As DisponibilidadAplicacion
-            EstableceRutas(aplicacionElegida)
+            SyncLock bloqueoRutas
+                EstableceRutas(aplicacionElegida)
 
-            If My.Computer.FileSystem.FileExists(RutaNormal) Then
-                Return DisponibilidadAplicacion.Normal
-            ElseIf My.Computer.FileSystem.FileExists(RutaDebug) Then
-                Return DisponibilidadAplicacion.Debug
-            Else
-                Return DisponibilidadAplicacion.NoDisponible
-            End If
+                If My.Computer.FileSystem.FileExists(RutaNormal) Then
+                    Return DisponibilidadAplicacion.Normal
+                ElseIf My.Computer.FileSystem.FileExists(RutaDebug) Then
+                    Return DisponibilidadAplicacion.Debug
+                Else
+                    Return DisponibilidadAplicacion.NoDisponible
+                End If
+            End SyncLock
 
         End Function
 
@@ -121,6 +127,7 @@ Namespace Comun
             Dim disponibilidad As DisponibilidadAplicacion
             Dim ruta As String = String.Empty
 
+            SyncLock bloqueoRutas
             'Comprobamos qué rutas están disponibles
             disponibilidad = CompruebaDisponibilidadAplicacion(aplicacionCompatibilidad)
 
@@ -134,6 +141,7 @@ Namespace Comun
                 Case DisponibilidadAplicacion.Debug
                     ruta = RutaDebug
             End Select
+            End SyncLock
 
             Return ruta
 
@@ -230,6 +238,7 @@ Namespace Comun
 
             ComprobarConexionAplicacionCompatibilidad()
 
+            If proceso Is Nothing Then proceso = New Process()
             proceso.EnableRaisingEvents = True
             ayudante.Proceso = proceso
             ayudante.Ejecuta()
@@ -248,6 +257,7 @@ Namespace Comun
 
             ComprobarConexionAplicacionCompatibilidad()
 
+            If proceso Is Nothing Then proceso = New Process()
             proceso.EnableRaisingEvents = True
             ayudante.Proceso = proceso
             ayudante.Ejecuta()
