@@ -186,6 +186,7 @@ Public Class Conexion
             proceso = Process.Start(ps)
             ' The instance must have finished starting before "info" is asked for its pipe name.
             proceso.WaitForExit()
+            proceso.Dispose()
 
             ps = New System.Diagnostics.ProcessStartInfo("sqllocaldb.exe", "info v11.0")
             ps.UseShellExecute = False
@@ -198,6 +199,7 @@ Public Class Conexion
             sr = proceso.StandardOutput
             salida = sr.ReadToEnd
             sr.Close()
+            proceso.Dispose()
             'Llenamos la información del servidor
             pos = InStr(salida, "Nombre de canalización de instancia:")
             ' The pipe name is everything after the label up to the end of the output.
