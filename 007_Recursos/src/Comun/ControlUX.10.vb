@@ -148,6 +148,8 @@ Partial Public Class ControlUX
         If checkBox IsNot Nothing Then
             If valor Is DBNull.Value Then
                 checkBox.Checked = False
+            ElseIf TypeOf valor Is Boolean Then
+                checkBox.Checked = CBool(valor)
             ElseIf IsNumeric(valor) Then
                 ' Only a value that converts to exactly 1 checks the box; 0, 2 or 255 leave it
                 ' unchecked. CByte rounds to the nearest even number (1.4 becomes 1, 1.5 becomes
@@ -164,6 +166,8 @@ Partial Public Class ControlUX
         If radioButton IsNot Nothing Then
             If valor Is DBNull.Value Then
                 radioButton.Checked = False
+            ElseIf TypeOf valor Is Boolean Then
+                radioButton.Checked = CBool(valor)
             ElseIf IsNumeric(valor) Then
                 ' The rule is the same as for CheckBox: only 1 checks the button, and values
                 ' outside 0 to 255 overflow. Non-numeric input throws here.
