@@ -471,7 +471,12 @@ Partial Public Class ControlUX
         ' Fill opens the connection if it is closed and closes it again afterwards; an already
         ' open connection is left open. The columns come from the result set, so miembroMostrar
         ' and miembroValor must match its column names.
-        sqlDataAdapter.Fill(dataTable)
+        Try
+            sqlDataAdapter.Fill(dataTable)
+        Finally
+            ' Releases the parameters so the same instances can be added to a later command.
+            sqlCommand.Parameters.Clear()
+        End Try
 
         If sinAsignar Then
             ' The blank row is added after Fill, so it exists only in this table. It always sits
@@ -804,8 +809,9 @@ Partial Public Class ControlUX
 
         comboBox.BeginUpdate()
         ' Column 1 is shown and column 0 is the value. For example, a table (Id, Nombre) shows
-        ' Nombre and stores Id. The table needs at least two columns. Unlike the overload above,
-        ' the old DataSource stays bound while the members change.
+        ' Nombre and stores Id. The table needs at least two columns. As in the overload above,
+        ' the old DataSource is cleared before the members change.
+        comboBox.DataSource = Nothing
         comboBox.DisplayMember = dataTable.Columns(1).ColumnName
         comboBox.ValueMember = dataTable.Columns(0).ColumnName
         comboBox.DataSource = dataTable
