@@ -441,6 +441,7 @@ Namespace Comun
             ' Carga el listbox
             ' -----------------------------------------------------------------------------------
             listBox.BeginUpdate()
+            listBox.DataSource = Nothing
             ' Column 1 is shown and column 0 is the value, so the table needs at least two columns
             ' with the id first. For example, columns (Id, Nombre) show Nombre and return Id.
             listBox.DisplayMember = dataTable.Columns.Item(1).ColumnName
@@ -814,6 +815,8 @@ Namespace Comun
             Return Image.FromStream(flujo)
         End Function
 
+        Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
         ''' <summary>
         ''' Convierte un objeto de la clase Bitmap en un objeto de la clase Icon.
         ''' </summary>
@@ -821,7 +824,12 @@ Namespace Comun
 
             Dim icono As Icon
 
-            icono = Icon.FromHandle(bitmap.GetHicon)
+            Dim hIcono As IntPtr = bitmap.GetHicon
+            Using iconoTemporal As Icon = Icon.FromHandle(hIcono)
+                icono = CType(iconoTemporal.Clone, Icon)
+            End Using
+            ' Mono's user32 has no DestroyIcon; its icons hold no native handle to release.
+            If Environment.OSVersion.Platform <> PlatformID.Unix Then DestroyIcon(hIcono)
             ' -----------------------------------------------------------------------------------
             Return icono
             ' -----------------------------------------------------------------------------------
@@ -1043,8 +1051,8 @@ Namespace Comun
                     ' both "Recursos.Comun.TiposForm" and "Externo+TiposForm". The first match in
                     ' GetTypes order wins, so equal names in different namespaces cannot be told
                     ' apart.
-                    If (tipoActual.IsClass AndAlso tipoActual.FullName.EndsWith("." & nombreTipo)) _
-                        OrElse tipoActual.FullName.EndsWith("+" & nombreTipo) Then
+                    If tipoActual IsNot Nothing AndAlso ((tipoActual.IsClass AndAlso tipoActual.FullName.EndsWith("." & nombreTipo)) _
+                        OrElse tipoActual.FullName.EndsWith("+" & nombreTipo)) Then
                         ' CreateInstance needs a public parameterless constructor, and that
                         ' constructor runs here.
                         objeto = Activator.CreateInstance(tipoActual)
