@@ -766,6 +766,8 @@ Namespace Comun
       ''' again.
       ''' </summary>
       Public Sub Iniciar()
+        iContadorRepeticiones = 0
+        If myLabel Is Nothing Then myLabel = New Label
         myTimer.Interval = iIntervalo
         myTimer.Start()
       End Sub
