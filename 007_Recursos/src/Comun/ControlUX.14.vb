@@ -262,6 +262,7 @@ Partial Public Class ControlUX
             bDrawOutline = False
           End If
       End Select
+      g.Dispose()
 
       ' The edge is only hit-tested while the button is up. During a drag, iEdge stays fixed, so
       ' the resize continues even if the cursor leaves the grip band.
@@ -408,6 +409,8 @@ Partial Public Class ControlUX
         ' Disabling it drops the timer and unsubscribes.
         If Me.bOpacityFader Then
           Me.myTimer = New System.Windows.Forms.Timer
+          RemoveHandler Me.Deactivate, AddressOf GalvaraForm_Deactivate
+          RemoveHandler Me.Activated, AddressOf GalvaraForm_Activate
           AddHandler Me.Deactivate, AddressOf GalvaraForm_Deactivate
           AddHandler Me.Activated, AddressOf GalvaraForm_Activate
         Else
