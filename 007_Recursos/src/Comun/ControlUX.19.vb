@@ -381,7 +381,7 @@ Namespace Comun
                 ' sent as well. Otherwise the filters are hidden first and the embedded browser is
                 ' animated in.
                 If GLOBAL_ContenedorHerramientas IsNot Nothing AndAlso GLOBAL_EtiquetaAyuda IsNot Nothing Then
-                    MostrarAyudaEnContenedorHerramientas("http://help.example/mostrar.aspx?IdPrograma=" & GLOBAL_IdAplicacionDistribucion & "&NombreFormulario=" & Me.Name & "&Usuario=" & GLOBAL_UsuarioNombre)
+                    MostrarAyudaEnContenedorHerramientas("http://help.example/mostrar.aspx?IdPrograma=" & GLOBAL_IdAplicacionDistribucion & "&NombreFormulario=" & Me.Name & "&Usuario=" & HttpUtility.UrlEncode(GLOBAL_UsuarioNombre))
                 Else
 
                     If myGroupBoxFiltros IsNot Nothing Then
@@ -409,7 +409,7 @@ Namespace Comun
             ''' <remarks></remarks>
             Public Overridable Sub myBotonEditarAyudaOnline_Click(sender As Object, e As EventArgs) Handles myBotonEditarAyudaOnline.Click
                 If GLOBAL_ContenedorHerramientas IsNot Nothing AndAlso GLOBAL_EtiquetaAyuda IsNot Nothing Then
-                    MostrarAyudaEnContenedorHerramientas("http://help.example/default.aspx?IdPrograma=" & GLOBAL_IdAplicacionDistribucion & "&NombreFormulario=" & Me.Name & "&Usuario=" & GLOBAL_UsuarioNombre)
+                    MostrarAyudaEnContenedorHerramientas("http://help.example/default.aspx?IdPrograma=" & GLOBAL_IdAplicacionDistribucion & "&NombreFormulario=" & Me.Name & "&Usuario=" & HttpUtility.UrlEncode(GLOBAL_UsuarioNombre))
                 Else
 
                     If myGroupBoxFiltros IsNot Nothing Then
@@ -674,6 +674,9 @@ Namespace Comun
                     ' A new Timer is created on every call. Because the field is declared with
                     ' Handles, assigning it reconnects myTimerAtenuacionFiltros_Tick to the new
                     ' instance.
+                    If myTimerAtenuacionFiltros IsNot Nothing Then
+                        myTimerAtenuacionFiltros.Dispose()
+                    End If
                     myTimerAtenuacionFiltros = New Timer
 
                     myTimerAtenuacionFiltros.Interval = 5
@@ -709,6 +712,10 @@ Namespace Comun
                         If myControl.Location.Y - myControlFiltros.Location.Y <= 10 Then
                             myTimerAtenuacionFiltros.Enabled = False
                             myControlFiltros.Visible = False
+                            If myControl2 IsNot Nothing Then
+                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y - (myControl.Location.Y - myControlFiltros.Location.Y))
+                                myControl2.Height += myControl.Location.Y - myControlFiltros.Location.Y
+                            End If
                             myControl.Size = New Size(myControl.Size.Width, myControl.Size.Height + (myControl.Location.Y - myControlFiltros.Location.Y))
                             myControl.Location = myControlFiltros.Location
 
@@ -731,6 +738,11 @@ Namespace Comun
                             myTimerAtenuacionFiltros.Enabled = False
                             myControl.Location = New Point(myControl.Location.X, myControl.Location.Y + 10)
                             myControl.Height -= 10
+
+                            If myControl2 IsNot Nothing Then
+                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y + 10)
+                                myControl2.Height -= 10
+                            End If
 
                             bRealizandoAtenuacionFiltros = False
                         Else
