@@ -560,7 +560,7 @@ Namespace Comun
                         .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
                         .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
                         .Tag = New EventHandler(AddressOf formulario.myBotonAsignaInformeConArchivos_Click)
-                        .Image = CType(GLOBAL_ResourceManager.GetObject("CarpetaAmarilla16"), Image)
+                        .Image = CType(GLOBAL_ResourceManager.GetObject("CarpetaNaranja16"), Image)
                         .Name = "uxToolStripMenuAsignarInformeConArchivos"
                     End With
                     botonInformesBasico.DropDownItems.Add(botonAsignarInformeComoArchivoBasico)
