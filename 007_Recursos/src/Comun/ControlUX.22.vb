@@ -387,7 +387,7 @@ Namespace Comun
                     tipoAvisos.GetProperty("IdTipoAvisoPorEvento").SetValue(objAvisos, 62, Nothing)
                     ' CInt throws on a value that is not numeric, and the notices form is then
                     ' never shown.
-                    tipoAvisos.GetProperty("IdPropietario").SetValue(objAvisos, CInt(IsNullOrNothing(myInformacionAvisos.CampoIdPropietario, drSeleccionado.Item(NombreIdRegistro))), Nothing)
+                    tipoAvisos.GetProperty("IdPropietario").SetValue(objAvisos, CInt(drSeleccionado.Item(CStr(IsNullOrNothing(myInformacionAvisos.CampoIdPropietario, NombreIdRegistro)))), Nothing)
                     tipoAvisos.GetProperty("IdTipoPropietario").SetValue(objAvisos, myInformacionAvisos.IdTipoPropietario, Nothing)
                     tipoAvisos.GetProperty("EsDestinatario").SetValue(objAvisos, myInformacionAvisos.EsDestinatario, Nothing)
                     tipoAvisos.GetProperty("CadenaParaAñadirATitulo").SetValue(objAvisos, cadenaUnida, Nothing)
