@@ -318,8 +318,8 @@ Namespace Comun
                 If GridPrincipal IsNot Nothing Then SuspendDrawing(GridPrincipal)
 
                 ' This check reads the design-time lateral values. The permission read in
-                ' CargarConfiguracionFormulario runs later, so it can change LateralDobleClick but
-                ' never decides whether this handler is attached.
+                ' CargarConfiguracionFormulario runs later, so it can change LateralDobleClick and
+                ' the check is repeated after it.
                 If Not GLOBAL_TiempoDiseno AndAlso Me.bHabilitarFormularioModificacionEnLateral AndAlso bLateralDobleClick Then AddHandler myDataGridView.DoubleClick, AddressOf myDataGridView_DoubleClick
 
                 ' Resolves the design-time choice into the effective access type. For example,
@@ -376,6 +376,10 @@ Namespace Comun
 
                 'Cargar la configuración del formulario
                 CargarConfiguracionFormulario()
+                If Not GLOBAL_TiempoDiseno AndAlso Me.bHabilitarFormularioModificacionEnLateral AndAlso bLateralDobleClick Then
+                    RemoveHandler myDataGridView.DoubleClick, AddressOf myDataGridView_DoubleClick
+                    AddHandler myDataGridView.DoubleClick, AddressOf myDataGridView_DoubleClick
+                End If
 
                 'Cargar la configuración de los filtros
                 CargarConfiguracionFiltros(myGroupBoxFiltros)
@@ -530,6 +534,9 @@ Namespace Comun
                     ' Any failure before this point is logged, and the settings not yet applied
                     ' keep their design-time values.
                     ControlErrores.Log(ex, Me)
+                Finally
+                    If GLOBAL_ConfiguracionGrids IsNot Nothing Then GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = String.Empty
+                    If GLOBAL_ConfiguracionFormulario IsNot Nothing Then GLOBAL_ConfiguracionFormulario.DefaultView.RowFilter = String.Empty
                 End Try
 
             End Sub
