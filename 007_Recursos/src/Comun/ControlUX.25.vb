@@ -140,16 +140,20 @@ Namespace Comun
 
                                 Case Threads.ThreadBasico.EstadoThread.Parado
 
-                                    If myToolStripProgressBar.Owner.InvokeRequired Then
-                                        myToolStripProgressBar.Owner.Invoke(New Threads.TareaBasicaParametro(AddressOf ActualizarBarraProgreso), 10)
-                                    Else
-                                        myToolStripProgressBar.Value = 10
+                                    If Not myToolStripProgressBar.Owner Is Nothing Then
+                                        If myToolStripProgressBar.Owner.InvokeRequired Then
+                                            myToolStripProgressBar.Owner.Invoke(New Threads.TareaBasicaParametro(AddressOf ActualizarBarraProgreso), 10)
+                                        Else
+                                            myToolStripProgressBar.Value = 10
+                                        End If
                                     End If
 
-                                    If myToolStripStatusLabelFiltro.Owner.InvokeRequired Then
-                                        myToolStripStatusLabelFiltro.Owner.Invoke(New Threads.TareaBasicaParametroReferencia(AddressOf InicializaCadenaFiltro), myToolStripStatusLabelFiltro.Text)
-                                    Else
-                                        InicializaCadenaFiltro(myToolStripStatusLabelFiltro.Text)
+                                    If Not myToolStripStatusLabelFiltro.Owner Is Nothing Then
+                                        If myToolStripStatusLabelFiltro.Owner.InvokeRequired Then
+                                            myToolStripStatusLabelFiltro.Owner.Invoke(New Threads.TareaBasicaParametroReferencia(AddressOf InicializaCadenaFiltro), myToolStripStatusLabelFiltro.Text)
+                                        Else
+                                            InicializaCadenaFiltro(myToolStripStatusLabelFiltro.Text)
+                                        End If
                                     End If
 
                                     'Asociamos Valores
@@ -160,10 +164,12 @@ Namespace Comun
                                     Dim gParamNulo As Datos.GestorParametros = Nothing
                                     CogeInformacionFiltros(gParamNulo, myToolStripStatusLabelFiltro.Text)
 
-                                    If myToolStripStatusLabelFiltro.Owner.InvokeRequired Then
-                                        myToolStripStatusLabelFiltro.Owner.Invoke(New Threads.TareaBasicaParametroReferencia(AddressOf FinalizaCadenaFiltro), myToolStripStatusLabelFiltro.Text)
-                                    Else
-                                        FinalizaCadenaFiltro(myToolStripStatusLabelFiltro.Text)
+                                    If Not myToolStripStatusLabelFiltro.Owner Is Nothing Then
+                                        If myToolStripStatusLabelFiltro.Owner.InvokeRequired Then
+                                            myToolStripStatusLabelFiltro.Owner.Invoke(New Threads.TareaBasicaParametroReferencia(AddressOf FinalizaCadenaFiltro), myToolStripStatusLabelFiltro.Text)
+                                        Else
+                                            FinalizaCadenaFiltro(myToolStripStatusLabelFiltro.Text)
+                                        End If
                                     End If
 
                                     'Lanzamos el hilo
@@ -622,9 +628,9 @@ Namespace Comun
                             myDataTableGeneradorEnvios.DefaultView.RowFilter = "IdTipo=2"
 
                             If myDataTableGeneradorEnvios.DefaultView.ToTable().Rows.Count > 0 Then
-                                ' The index runs over the unfiltered table's row count but is
+                                ' The index runs over the filtered view's row count and is
                                 ' passed with the filtered table to GenerarAviso.
-                                For iCont As Integer = 0 To myDataTableGeneradorEnvios.Rows.Count - 1
+                                For iCont As Integer = 0 To myDataTableGeneradorEnvios.DefaultView.Count - 1
                                     ' Each notice gets its own detached copy of the deleted
                                     ' record's values.
                                     Dim rowEliminador As DataRow = row.Table.NewRow
