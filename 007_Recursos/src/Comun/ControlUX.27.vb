@@ -149,6 +149,7 @@ Namespace Comun
                     ' accept Nothing.
                     If Not IsNothing(myToolStripStatusLabelRegistros) Then
                         iSegundos = 0
+                        If Not myTimer Is Nothing Then myTimer.Dispose()
                         myTimer = New System.Timers.Timer
                         With myTimer
                             .Interval = 1000
@@ -179,7 +180,7 @@ Namespace Comun
                                 ' A null id compares as 0, and the starting id is 0, so leading
                                 ' rows with id 0 or null add no entry.
                                 If iIdSociedadAnterior <> CType(IsNullOrNothing(drTemp(sCampoIdSociedadBloqueo), 0), Integer) Then
-                                    iIdSociedadAnterior = CType(drTemp(sCampoIdSociedadBloqueo), Integer)
+                                    iIdSociedadAnterior = CType(IsNullOrNothing(drTemp(sCampoIdSociedadBloqueo), 0), Integer)
                                     'llamamos a una función que nos devuelva la FechaFinBloqueo de la sociedad con Id=iIdSociedadAnterior y se la asignamos a dFechaFinBloqueoSociedad
                                     Dim myParametros As New GestorParametros
                                     myParametros.Add("@IdSociedad", iIdSociedadAnterior)
@@ -260,7 +261,7 @@ Namespace Comun
                                         myDataGridView.ClearSelection()
                                         myDataGridView.Rows(myIdFila).Cells(myIdColumna).Selected = True
                                         myDataGridView.CurrentCell = myDataGridView.Rows(myIdFila).Cells(myIdColumna)
-                                        If myIdFila < myDataGridView.FirstDisplayedScrollingRowIndex OrElse myIdFila > myDataGridView.FirstDisplayedScrollingRowIndex + myDataGridView.DisplayedRowCount(False) Then myDataGridView.FirstDisplayedScrollingRowIndex = myIdFila - myDataGridView.DisplayedRowCount(False)
+                                        If myIdFila < myDataGridView.FirstDisplayedScrollingRowIndex OrElse myIdFila > myDataGridView.FirstDisplayedScrollingRowIndex + myDataGridView.DisplayedRowCount(False) Then myDataGridView.FirstDisplayedScrollingRowIndex = Math.Max(0, myIdFila - myDataGridView.DisplayedRowCount(False))
                                     End If
                                 End If
                             Case Keys.OemMinus, Keys.Up, Keys.Subtract
@@ -424,6 +425,7 @@ Namespace Comun
 
                                     Dim myTHreadAccion As New System.ComponentModel.BackgroundWorker
                                     AddHandler myTHreadAccion.DoWork, AddressOf myThreadAccion_DoWork
+                                    AddHandler myTHreadAccion.RunWorkerCompleted, AddressOf myThreadAccion_RunWorkerCompleted
                                     ' The send runs on a worker thread. Errors thrown there do not
                                     ' reach this method's Try, which covers only starting the
                                     ' worker.
@@ -453,6 +455,10 @@ Namespace Comun
                     ' or parameter list fails only when an alert fires.
                     myType.GetMethod("EnviarCorreo").Invoke(myObjeto, parametrosControl)
 
+                End Sub
+
+                Private Sub myThreadAccion_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
+                    If Not e.Error Is Nothing Then Log(e.Error, Me)
                 End Sub
 
                 Public Overrides Sub myBotonDuplicar_Click(sender As Object, e As EventArgs) Handles myBotonDuplicar.Click
