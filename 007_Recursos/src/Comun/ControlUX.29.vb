@@ -180,12 +180,13 @@ Partial Public Class ControlUX
         <Description("Obtiene o establece un DataTable en el que se pueden exponer datos adicionales del formulario.")> _
         Public Property DataTableAuxiliar() As DataTable
             Get
-                Return myDataTable
+                Return myDataTableAuxiliarInterno
             End Get
             Set(ByVal value As DataTable)
-                myDataTable = value
+                myDataTableAuxiliarInterno = value
             End Set
         End Property
+        Private myDataTableAuxiliarInterno As DataTable
 
 
         ''' <summary>
