@@ -111,7 +111,7 @@ Partial Public Class ControlUX
             indexColumnaToolStrip += barraDestino.Width
             If indexColumnaToolStrip > MaximoAnchoBarrasBotones Then
                 indexFilaToolStrip += 1
-                indexColumnaToolStrip = 0
+                indexColumnaToolStrip = barraDestino.Width
             End If
             barraDestino.CanOverflow = True
             barra.Join(barraDestino, indexFilaToolStrip)
@@ -193,10 +193,10 @@ Partial Public Class ControlUX
                             Catch ex As Exception
                             End Try
                             AddHandler splitboton.ButtonClick, CType(splitboton.Tag, EventHandler)
-                            ' Every dropdown item is cast to ToolStripMenuItem, so any other item
-                            ' type here throws.
-                            For Each botonSplit As ToolStripMenuItem In splitboton.DropDownItems
-                                botonSplitFormulario = botonSplit
+                            ' Dropdown items that are not a ToolStripMenuItem are skipped.
+                            For Each botonSplit As ToolStripItem In splitboton.DropDownItems
+                                botonSplitFormulario = TryCast(botonSplit, ToolStripMenuItem)
+                                If botonSplitFormulario Is Nothing Then Continue For
                                 Try
                                     RemoveHandler botonSplitFormulario.Click, CType(botonSplitFormulario.Tag, EventHandler)
                                 Catch ex As Exception
