@@ -134,7 +134,7 @@ Partial Public Class ControlUX
 			End Set
 		End Property
 
-		<Category("Varios (guardar)"), Browsable(True), Description("Obtiene o establece si al guardar y seguir, se mantiene el formulario o si se vuelve a abrir."), DefaultValue(True)>
+		<Category("Varios (guardar)"), Browsable(True), Description("Obtiene o establece si al guardar y seguir, se mantiene el formulario o si se vuelve a abrir."), DefaultValue(False)>
 		Public Property GuardarSeguirVolverAbrir() As Boolean
 			Get
 				Return _GuardarSeguirVolverAbrir
