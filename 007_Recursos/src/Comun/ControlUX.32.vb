@@ -329,8 +329,8 @@ Namespace Comun
 
             Private Sub EliminaBloqueoDocumento()
                 Try
-                    ' The delete is skipped only when both ids are zero.
-                    If IdTipoDocumento = 0 AndAlso Id = 0 Then Exit Try
+                    ' The delete is skipped when either id is zero.
+                    If IdTipoDocumento = 0 OrElse Id = 0 Then Exit Try
                     Datos.Execute("up_BloqueosDocumentos_Delete", "@IdBloqueoDocumento", iIdBloqueoDocumento)
                 Catch ex As Exception
                     ControlErrores.Log(ex, Me)
