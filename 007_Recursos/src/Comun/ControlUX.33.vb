@@ -207,7 +207,7 @@ Namespace Comun
                     Me.myToolStripOpciones.Visible = False
 
                 Catch ex As Exception
-
+                    ControlErrores.Log(ex, Me)
                 End Try
 
             End Sub
