@@ -741,6 +741,7 @@ Namespace Comun
                     End If
 
                 Catch ex As Exception
+                    ControlErrores.Log(ex, Me)
 
                 End Try
 
