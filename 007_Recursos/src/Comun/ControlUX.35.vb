@@ -200,7 +200,7 @@ Partial Public Class ControlUX
                 myToolStripLabelMantenerDatosAviso.Visible = False
             End If
             ' Closing after a save is the inverse of keep-form.
-            bCerrarFormularioAlGuardar = Not myToolStripButtonMantenerFormulario.Checked
+            bCerrarFormularioAlGuardar = Not (myToolStripButtonMantenerFormulario.Checked AndAlso (bUsarNuevaBarra = False OrElse myToolStripButtonMostrarOpciones.Checked))
             ' Re-syncs the keep-data markers after keep-form changes.
             myToolStripButtonMantenerDatosMarcarTodo_CheckedChanged(Me, EventArgs.Empty)
         End Sub
@@ -292,6 +292,7 @@ Partial Public Class ControlUX
             myExportarExcelForm = New ExportarExcelForm()
             myExportarExcelForm.Formulario = Me
             myExportarExcelForm.ShowDialog()
+            myExportarExcelForm.Dispose()
         End Sub
 
         Private Sub MostrarAvisoVisualMantenerDatos(ByVal control As Control)
@@ -468,8 +469,8 @@ Partial Public Class ControlUX
                 ' Fills the panel the same way as the click handler. It then clears
                 ' FormularioBusqueda and hides the panel if it is visible.
                 If Not IsNullOrNothing(Me.myInformacionArchivos.NombreMostrarModuloArchivos, String.Empty) = String.Empty AndAlso Not myDataTable Is Nothing AndAlso myDataTable.Rows.Count > 0 Then
-                    myPanelArchivosAsignados.CadenaNombresPropietarios = myDataTable.Rows(0)(Me.myInformacionArchivos.NombreMostrarModuloArchivos)
-                    myPanelArchivosAsignados.CadenaDescripcion = myDataTable.Rows(0)(Me.myInformacionArchivos.NombreMostrarModuloArchivos)
+                    myPanelArchivosAsignados.CadenaNombresPropietarios = IsNullOrNothing(myDataTable.Rows(0)(Me.myInformacionArchivos.NombreMostrarModuloArchivos), "")
+                    myPanelArchivosAsignados.CadenaDescripcion = IsNullOrNothing(myDataTable.Rows(0)(Me.myInformacionArchivos.NombreMostrarModuloArchivos), "")
                 Else
                     myPanelArchivosAsignados.CadenaNombresPropietarios = String.Empty
                     myPanelArchivosAsignados.CadenaDescripcion = String.Empty
