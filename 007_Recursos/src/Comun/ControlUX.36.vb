@@ -147,6 +147,8 @@ Namespace Comun
                     If Not IsNullOrNothing(myPanelObservaciones) Then
                         ResumeDrawing(myPanelObservaciones)
                         myPanelObservaciones.Visible = False
+                        Controls.Remove(myPanelObservaciones)
+                        myPanelObservaciones.Dispose()
                     End If
                     myPanelObservaciones = Nothing
 
@@ -540,6 +542,7 @@ Namespace Comun
 
                             frmErrores.Validacion = True
                             frmErrores.ShowDialog()
+                            frmErrores.Dispose()
                         End If
 
                         ' The method exits after a failed validation whether or not the dialog was
@@ -583,8 +586,10 @@ Namespace Comun
                             ' choose to save. If configuration row 30 suppresses the dialog, the
                             ' pending suggestions are ignored and the save goes on.
                             If frmErrores.Guardar = False Then
+                                frmErrores.Dispose()
                                 Exit Sub
                             End If
+                            frmErrores.Dispose()
                         End If
 
                     End If
@@ -614,6 +619,9 @@ Namespace Comun
                         CerrarObligatorio = True
                     End If
 
+                    ' Until the write below ends, a failure counts as a failed save for the
+                    ' callers that read bResultadoValidacion.
+                    bResultadoValidacion = False
                     Select Case iTipoAccesoDatos
                         Case TipoAccesoDatosFormulario.Directo
                             oGestorEnlaces = New GestorEnlaces(myDataTable)
@@ -655,6 +663,7 @@ Namespace Comun
                             GuardarDatos()
                             GuardarOtrosDatos()
                     End Select
+                    bResultadoValidacion = True
 
                     ' Only iOpcionGuardado = 2 leaves bModificacionDetectada True after the save.
                     ' The plain button (0) and the save offered from the files and observations
