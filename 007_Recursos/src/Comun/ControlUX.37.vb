@@ -537,10 +537,17 @@ Namespace Comun
                 End If
             End Sub
 
+            Private myErrorProviderAuditorias As New ErrorProvider
+
+            Private Sub LiberarErrorProviderAuditorias(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+                myErrorProviderAuditorias.Dispose()
+            End Sub
+
             Public Function ValidacionAuditorias() As Boolean
 
                 ' Objeto errorProvider
-                Dim MyErrorProvider As New ErrorProvider
+                Dim MyErrorProvider As ErrorProvider = myErrorProviderAuditorias
+                MyErrorProvider.Clear()
                 Dim Respuesta As String
                 Dim bRespuestaValidacion As Boolean = True
                 Dim myControl As Control
@@ -642,11 +649,11 @@ Namespace Comun
 
                                 Respuesta = CType(CType(myControl, FiltroNumeric).Valor, String)
 
-                            ElseIf NombreTipo = "LabelBusca" Then
+                            ElseIf NombreTipo = "LabelBuscar" Then
 
                                 Respuesta = CType(CType(myControl, LabelBuscar).Valor, String)
 
-                            ElseIf NombreTipo = "FiltroBusca" Then
+                            ElseIf NombreTipo = "FiltroBuscar" Then
 
                                 Respuesta = CType(CType(myControl, FiltroBuscar).Valor, String)
 
