@@ -31,6 +31,9 @@ Partial Public Class ControlUX
 
             Me.Cursor = Cursors.WaitCursor
 
+            ' Se guarda la base de datos actual para restaurarla después de la prueba.
+            Dim sTempBaseDatosActual As String = Declaraciones.GLOBAL_Conexion.BaseDatos
+
             If myTextBoxBaseDatos IsNot Nothing Then
                 Declaraciones.GLOBAL_Conexion.BaseDatos = myTextBoxBaseDatos.Text
                 ' The "BaseDatos" table is created on first use with one "Valor" column and one
@@ -77,10 +80,11 @@ Partial Public Class ControlUX
                 MsgBox("No se ha conseguido conectar con el servidor, compruebe que los datos de conexión son correctos y de que dispone de acceso desde su equipo al servidor.", vbExclamation, "Error de conexión")
             Finally
 
-                ' The Finally block puts the global connection back on the server saved above,
+                ' The Finally block puts the global connection back on the database and server saved above,
                 ' whether or not the test succeeded, so testing never switches the live
                 ' connection. The same case-insensitive "localdb" check picks which configuration
                 ' call to use.
+                Declaraciones.GLOBAL_Conexion.BaseDatos = sTempBaseDatosActual
                 If LCase(sTempServeActual) <> "localdb" Then
                     Declaraciones.GLOBAL_Conexion.Configurar(sTempServeActual, bProbarConUsuarioLimitado)
                 Else
@@ -238,7 +242,9 @@ Partial Public Class ControlUX
                         ' keeps its previous server and database.
                         Configuracion.Guardar(myDataSet)
 
-                        Declaraciones.GLOBAL_Conexion.BaseDatos = myTextBoxBaseDatos.Text
+                        If myTextBoxBaseDatos IsNot Nothing Then
+                            Declaraciones.GLOBAL_Conexion.BaseDatos = myTextBoxBaseDatos.Text
+                        End If
 
                         If LCase(myComboBoxConexion.Text) <> "localdb" Then
                             Declaraciones.GLOBAL_Conexion.Configurar(myComboBoxConexion.Text, bProbarConUsuarioLimitado)
