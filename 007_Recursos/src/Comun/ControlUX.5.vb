@@ -497,6 +497,7 @@ Namespace Comun
 
                 comboBox.Visible = checkBox.Checked
                 comboBox.Focus()
+                If comboEscribe Then RemoveHandler comboBox.KeyPress, AddressOf Eventos.ComboEscribe
                 If comboEscribe Then AddHandler comboBox.KeyPress, AddressOf Eventos.ComboEscribe
                 Return dataTable
             End If
@@ -505,7 +506,7 @@ Namespace Comun
                     dataTable = DirectCast(listBoxDelegate.DynamicInvoke(New Object() {listBox}), DataTable)
                 End If
 
-                If listBoxODelegate IsNot Nothing AndAlso comboBox.Items.Count = 0 Then
+                If listBoxODelegate IsNot Nothing AndAlso listBox.Items.Count = 0 Then
                     dataTable = DirectCast(listBoxODelegate.DynamicInvoke(New Object() {listBox, objeto}), DataTable)
                 End If
 

@@ -222,8 +222,9 @@ Namespace Comun
                     comboBox.DataSource = dtCarga
 
                     If comboEscribe Then
-                        ' Attached only in the load branch. Emptying the combo's items and calling
-                        ' again adds a second handler.
+                        ' Attached only in the load branch; removed first, so a combo left empty
+                        ' and toggled again keeps one handler.
+                        RemoveHandler comboBox.KeyPress, AddressOf Eventos.ComboEscribe
                         AddHandler comboBox.KeyPress, AddressOf Eventos.ComboEscribe
                     End If
 
