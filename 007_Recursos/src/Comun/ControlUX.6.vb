@@ -991,12 +991,13 @@ Namespace Comun
                     End If
 
                     columna = grid.Columns(columnaOrdenacion).DataPropertyName
-                    ' Swaps the order values only when they are consecutive. If the current row
+                    ' Swaps the order values of the two rows. If the current row
                     ' has 5 and the previous one has 4, the previous row becomes 5 and the current
                     ' one 4. CInt throws if the column holds DBNull or a value that can't convert
                     ' to an integer.
+                    Dim valorAnterior As Object = registroAnterior(columna)
                     registroAnterior(columna) = CInt(registroActual(columna))
-                    registroActual(columna) = CInt(registroActual(columna)) - 1
+                    registroActual(columna) = valorAnterior
 
                     ' Sorting again after changing both values makes the two rows show in their
                     ' new positions. It also leaves the grid sorted by the order column in the
@@ -1037,10 +1038,11 @@ Namespace Comun
 
                     columna = grid.Columns(columnaOrdenacion).DataPropertyName
                     ' Mirror of the move up. If the current row has 5 and the next one has 6, the
-                    ' next row becomes 5 and the current one 6. This only swaps cleanly when the
-                    ' two values are consecutive.
+                    ' next row becomes 5 and the current one 6. The two values are swapped as
+                    ' they are.
+                    Dim valorSiguiente As Object = registroSiguiente(columna)
                     registroSiguiente(columna) = CInt(registroActual(columna))
-                    registroActual(columna) = CInt(registroActual(columna)) + 1
+                    registroActual(columna) = valorSiguiente
 
                     grid.Sort(grid.Columns(columnaOrdenacion), direccion)
 
