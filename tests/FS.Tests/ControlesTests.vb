@@ -65,4 +65,23 @@ Public Class ControlesTests
         Assert.Equal("Vigo", tabla(1).Nombre)
     End Sub
 
+    ' The marked rows of a grid whose check column allows nulls: a row with no mark is left out.
+    <Fact>
+    Public Sub FilaSinMarcaNoCuentaComoMarcada()
+        Using formulario As New Form, grid As New DataGridView With {.AllowUserToAddRows = False}
+            Dim tabla As New DataTable
+            tabla.Columns.Add("Marcado", GetType(Boolean))
+            tabla.Columns.Add("Nombre", GetType(String))
+            tabla.Rows.Add(True, "marcada")
+            tabla.Rows.Add(DBNull.Value, "sin marca")
+            tabla.Rows.Add(False, "desmarcada")
+            formulario.Controls.Add(grid)
+            formulario.Show()
+            grid.DataSource = tabla
+
+            Dim marcadas = Comun.ControlUX.CogeListaRegistrosMarcados(grid, "Marcado")
+            Assert.Equal({"marcada"}, marcadas.Select(Function(fila) CStr(fila("Nombre"))))
+        End Using
+    End Sub
+
 End Class

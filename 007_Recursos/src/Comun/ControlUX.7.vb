@@ -582,7 +582,7 @@ Partial Public Class ControlUX
             ' counts as unticked.
             cb = CType(filaGrid.Cells.Item(columnaID), DataGridViewCheckBoxCell)
 
-            If CType(cb.Value, Boolean) Then
+            If cb.Value IsNot DBNull.Value AndAlso CType(cb.Value, Boolean) Then
                 filaVista = TryCast(filaGrid.DataBoundItem, DataRowView)
 
                 If filaVista IsNot Nothing Then
@@ -629,6 +629,11 @@ Partial Public Class ControlUX
 
         Dim row As DataGridViewRow
         Dim cell As DataGridViewCell
+
+        If grid.InvokeRequired Then
+            Dim gridInvocado As DataGridView = grid
+            Return CBool(gridInvocado.Invoke(New System.Func(Of Boolean)(Function() SeleccionaRegistro(gridInvocado, columnaId, valorColumnaId))))
+        End If
 
         ' Clearing first leaves only the matching row selected.
         grid.ClearSelection()
