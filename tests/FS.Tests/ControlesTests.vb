@@ -33,36 +33,26 @@ Public Class ControlesTests
         End Using
     End Sub
 
-    ' Under the Spanish settings the form works in, coordinates taken from the map keep the comma:
-    ' 42,229 is 42 degrees, not a number read with the comma as a thousands mark.
+    ' A grid of ranges checked against its bounds (ValidacionGrid with desde/hasta columns): ranges
+    ' that end at the maximum pass, a last range that ends past it is refused.
     <Fact>
-    Public Sub LasCoordenadasDelMapaDanSusGrados()
-        Conectar()
-        Dim mensajes = CerrandoMensajes(
-            Sub()
-                Using formulario As New CalcularCoordenadasForm, mapa As New LocalizadorForm With {.Latitud = "42,229", .Longitud = "-8,72"}
-                    formulario.Show()
-                    formulario.GetType().GetProperty("myLocalizadorForm", Privado).SetValue(formulario, mapa, Nothing)
-                    Invocar(formulario, "myLocalizadorForm_AsignarPulsado")
+    Public Sub RangoQueAcabaPasadoElMaximoNoValida()
+        Using formulario As New Form, grid As New DataGridView With {.AllowUserToAddRows = False}
+            Dim tabla As New DataTable
+            tabla.Columns.Add("Desde", GetType(Double))
+            tabla.Columns.Add("Hasta", GetType(Double))
+            tabla.Rows.Add(1, 5)
+            tabla.Rows.Add(7, 10)
+            formulario.Controls.Add(grid)
+            formulario.Show()
+            grid.DataSource = tabla
 
-                    Assert.Equal("42", Miembro(Of LabelText)(formulario, "uxtxtGradosLatitud").Valor)
-                    Assert.Equal("8", Miembro(Of LabelText)(formulario, "uxtxtGradosLongitud").Valor)
-                End Using
-            End Sub)
-        Assert.Empty(mensajes)
-    End Sub
-
-    ' A combo's design-time rows are sorted by their names: two rows come back in order.
-    <Fact>
-    Public Sub OrdenarLasFilasDeUnComboLasPoneEnOrden()
-        Dim tabla As New ComboBoxI.CustomTableI
-        tabla.Add(New ComboBoxI.CustomTableRow("Vigo", 2))
-        tabla.Add(New ComboBoxI.CustomTableRow("Lugo", 1))
-
-        tabla.Sort(Nothing)
-
-        Assert.Equal("Lugo", tabla(0).Nombre)
-        Assert.Equal("Vigo", tabla(1).Nombre)
+            Assert.Equal(Comun.ControlUX.ResultadoValidacionGrid.Correcto,
+                         Comun.ControlUX.ValidacionGrid(grid.Columns("Desde"), grid.Columns("Hasta"), Comun.ControlUX.TipoDatoValidacionGrid.Numerico, "", "1", "10"))
+            tabla.Rows(1)("Hasta") = 12
+            Assert.Equal(Comun.ControlUX.ResultadoValidacionGrid.Error,
+                         Comun.ControlUX.ValidacionGrid(grid.Columns("Desde"), grid.Columns("Hasta"), Comun.ControlUX.TipoDatoValidacionGrid.Numerico, "", "1", "10"))
+        End Using
     End Sub
 
     ' The marked rows of a grid whose check column allows nulls: a row with no mark is left out.
@@ -82,6 +72,38 @@ Public Class ControlesTests
             Dim marcadas = Comun.ControlUX.CogeListaRegistrosMarcados(grid, "Marcado")
             Assert.Equal({"marcada"}, marcadas.Select(Function(fila) CStr(fila("Nombre"))))
         End Using
+    End Sub
+
+    ' A combo's design-time rows are sorted by their names: two rows come back in order.
+    <Fact>
+    Public Sub OrdenarLasFilasDeUnComboLasPoneEnOrden()
+        Dim tabla As New ComboBoxI.CustomTableI
+        tabla.Add(New ComboBoxI.CustomTableRow("Vigo", 2))
+        tabla.Add(New ComboBoxI.CustomTableRow("Lugo", 1))
+
+        tabla.Sort(Nothing)
+
+        Assert.Equal("Lugo", tabla(0).Nombre)
+        Assert.Equal("Vigo", tabla(1).Nombre)
+    End Sub
+
+    ' Under the Spanish settings the form works in, coordinates taken from the map keep the comma:
+    ' 42,229 is 42 degrees, not a number read with the comma as a thousands mark.
+    <Fact>
+    Public Sub LasCoordenadasDelMapaDanSusGrados()
+        Conectar()
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New CalcularCoordenadasForm, mapa As New LocalizadorForm With {.Latitud = "42,229", .Longitud = "-8,72"}
+                    formulario.Show()
+                    formulario.GetType().GetProperty("myLocalizadorForm", Privado).SetValue(formulario, mapa, Nothing)
+                    Invocar(formulario, "myLocalizadorForm_AsignarPulsado")
+
+                    Assert.Equal("42", Miembro(Of LabelText)(formulario, "uxtxtGradosLatitud").Valor)
+                    Assert.Equal("8", Miembro(Of LabelText)(formulario, "uxtxtGradosLongitud").Valor)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
     End Sub
 
 End Class

@@ -252,7 +252,7 @@ Partial Public Class ControlUX
             If Not fila.IsNewRow Then
                 ' DBNull and the empty string both count as a missing value. Hidden rows are
                 ' checked too, because grid.Rows includes them.
-                If fila.Cells(columna.Index).Value Is DBNull.Value OrElse CStr(fila.Cells(columna.Index).Value).Length = 0 Then
+                If fila.Cells(columna.Index).Value Is Nothing OrElse fila.Cells(columna.Index).Value Is DBNull.Value OrElse CStr(fila.Cells(columna.Index).Value).Length = 0 Then
                     If datoRequerido Then
                         fila.Cells(columna.Index).ErrorText = mensajeError
                         errores = True
@@ -390,12 +390,12 @@ Partial Public Class ControlUX
                 ' Validación del valor máximo de todas las filas de la columna
                 If Not String.IsNullOrEmpty(valorMaximo) AndAlso IsNumeric(valorMaximo) AndAlso _
                         grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1)) >= 0 AndAlso Not grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).IsNewRow AndAlso _
-                        IsNumeric(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaDesde.Index).Value) AndAlso _
-                        CDbl(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaDesde.Index).Value) > CDbl(valorMaximo) Then
+                        IsNumeric(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaHasta.Index).Value) AndAlso _
+                        CDbl(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaHasta.Index).Value) > CDbl(valorMaximo) Then
                     ' The last data row is at RowCount - 2 when the grid shows the new-row
                     ' placeholder, and at RowCount - 1 otherwise. For example, 5 rows with
-                    ' AllowUserToAddRows gives index 3. That row's start value, the largest after
-                    ' the sort, must not exceed valorMaximo.
+                    ' AllowUserToAddRows gives index 3. That row's end value, the largest of a
+                    ' valid sorted range list, must not exceed valorMaximo.
                     errores = True
                 End If
             Case TipoDatoValidacionGrid.Fecha
@@ -421,9 +421,9 @@ Partial Public Class ControlUX
                 ' Validación del valor máximo de todas las filas de la columna
                 If Not String.IsNullOrEmpty(valorMaximo) AndAlso IsDate(valorMaximo) AndAlso _
                         grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1)) >= 0 AndAlso Not grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).IsNewRow AndAlso _
-                        IsDate(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaDesde.Index).Value) AndAlso _
-                        DateDiff(DateInterval.Day, CDate(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaDesde.Index).Value), CDate(valorMaximo)) < 0 Then
-                    ' Fails when the latest start date is at least one whole day after
+                        IsDate(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaHasta.Index).Value) AndAlso _
+                        DateDiff(DateInterval.Day, CDate(grid.Rows(grid.RowCount - CInt(IIf(grid.AllowUserToAddRows, 2, 1))).Cells(columnaHasta.Index).Value), CDate(valorMaximo)) < 0 Then
+                    ' Fails when the last row's end date is at least one whole day after
                     ' valorMaximo.
                     errores = True
                 End If
