@@ -462,7 +462,7 @@ Partial Public Class ControlUX
         dt = TryCast(grid.DataSource, DataTable)
         If dt Is Nothing Then
             dv = TryCast(grid.DataSource, DataView)
-            dt = dv.ToTable
+            If dv IsNot Nothing Then dt = dv.ToTable
             If dt Is Nothing Then
                 'No lo sabemos evaluar no hay tabla
                 Throw New Exception("Esta función solo admite grids asignados a objetos DataTable o DataView.")
