@@ -73,8 +73,9 @@ Partial Public Class ControlUX
 
                         Catch ex As Exception
 
-                            ' A failed preset query leaves silently without logging, and all
+                            ' A failed preset query is logged and the method leaves, and all
                             ' controls keep their current state.
+                            ControlErrores.Log(ex, Me)
                             Exit Sub
 
                         End Try
@@ -327,6 +328,7 @@ Partial Public Class ControlUX
 
                             ' If the header cannot be read, the method leaves before any startup
                             ' action. The filter values already set stay in place.
+                            ControlErrores.Log(ex, Me)
                             Exit Sub
                         End Try
 
