@@ -282,10 +282,10 @@ Partial Public Class ControlUX
         If frm IsNot Nothing Then
             'Quita las imágenes del formulario
             If Not String.IsNullOrEmpty(CStr(frm.Tag)) Then
-                Dim Imagen As System.Drawing.Bitmap = CType(GLOBAL_ResourceManager.GetObject(CStr(IsNullOrNothing(frm.Tag, String.Empty))), System.Drawing.Bitmap)
-                Dim h As IntPtr = Imagen.GetHicon()
-                Dim icono As Icon = Icon.FromHandle(h)
-                frm.Icon = icono
+                Dim Imagen As System.Drawing.Bitmap = TryCast(GLOBAL_ResourceManager.GetObject(CStr(IsNullOrNothing(frm.Tag, String.Empty))), System.Drawing.Bitmap)
+                If Imagen IsNot Nothing Then
+                    frm.Icon = ConvierteBitmapAIcono(Imagen)
+                End If
             End If
         End If
 
