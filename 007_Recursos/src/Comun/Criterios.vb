@@ -475,10 +475,11 @@ Namespace Comun
                     ' The owner ID is read from the grid's CampoID column and searched in the
                     ' marks table under its IdPropietario column. The join paired these two
                     ' columns.
-                    Dim sIdPropietario As Object = uxDt.Rows(e.RowIndex).Item(Me.sCampoID)
-                    Dim Valor As Object = uxDt.Rows(e.RowIndex).Item(Me.sIdMarcadorValor)
+                    Dim uxFilaDt As DataRow = CType(myFormulario.GridPrincipal.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+                    Dim sIdPropietario As Object = uxFilaDt.Item(Me.sCampoID)
+                    Dim Valor As Object = uxFilaDt.Item(Me.sIdMarcadorValor)
                     ' A null observation is stored as an empty string.
-                    Dim sObservacion As Object = Datos.IsNullOrNothing(uxDt.Rows(e.RowIndex).Item(Me.sObservaciones), String.Empty)
+                    Dim sObservacion As Object = Datos.IsNullOrNothing(uxFilaDt.Item(Me.sObservaciones), String.Empty)
 
                     Dim uxDataRow As DataRow = Datos.CompruebaValorRegistro(myDataTableMarcas, Me.sIdPropietario, CStr(sIdPropietario))
 
