@@ -163,14 +163,23 @@ Public Class Detalles
                 Me.gGridDetalles.ReadOnly = True
                 Me.gGridDetalles.Visible = False
 
+                RemoveHandler Me.gGridPrincipal.CellMouseClick, AddressOf MostrarGrid
                 AddHandler Me.gGridPrincipal.CellMouseClick, AddressOf MostrarGrid
+                RemoveHandler Me.gGridPrincipal.Sorted, AddressOf OcultarGridSorted
                 AddHandler Me.gGridPrincipal.Sorted, AddressOf OcultarGridSorted
+                RemoveHandler Me.gGridPrincipal.Scroll, AddressOf OcultarGridScroll
                 AddHandler Me.gGridPrincipal.Scroll, AddressOf OcultarGridScroll
+                RemoveHandler Me.gGridPrincipal.DataBindingComplete, AddressOf OcultarGridDataBinding
                 AddHandler Me.gGridPrincipal.DataBindingComplete, AddressOf OcultarGridDataBinding
+                RemoveHandler Me.gGridPrincipal.CellToolTipTextNeeded, AddressOf gGridPrincipal_CellToolTipTextNeeded
                 AddHandler Me.gGridPrincipal.CellToolTipTextNeeded, AddressOf gGridPrincipal_CellToolTipTextNeeded
+                RemoveHandler formulario.ResizeEnd, AddressOf OcultarGridResizeEnd
                 AddHandler formulario.ResizeEnd, AddressOf OcultarGridResizeEnd
+                RemoveHandler Me.gGridDetalles.Paint, AddressOf PaintGrid
                 AddHandler Me.gGridDetalles.Paint, AddressOf PaintGrid
+                RemoveHandler Me.gGridDetalles.ColumnWidthChanged, AddressOf CambiarTamano
                 AddHandler Me.gGridDetalles.ColumnWidthChanged, AddressOf CambiarTamano
+                RemoveHandler Me.gGridPrincipal.CurrentCellChanged, AddressOf OcultarGridCurrentCellChanged
                 AddHandler Me.gGridPrincipal.CurrentCellChanged, AddressOf OcultarGridCurrentCellChanged
 
                 ' Cargado becomes true only when a detail grid exists and the handlers were
