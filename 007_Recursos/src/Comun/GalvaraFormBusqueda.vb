@@ -402,7 +402,7 @@ Partial Public Class ControlUX
         ''' <returns>Comprobar seguridad</returns>
         <Category("Varios (seguridad)")>
         <Browsable(True)>
-        <DefaultValue(True)>
+        <DefaultValue(GetType(ComprobarSeguridadFormulario), "Heredar")>
         <Description("Obtiene o establece si se habilitará la comprobación de seguridad. Heredar: Se utilizará la configuración general de la aplicación (se almacena en la variable GLOBAL_ComprobarSeguridadFormulario). Habilitado: Se habilita la comprobación de seguridad. Deshabilitado: Se deshabilita la comprobación de seguridad.")>
         Public Property ComprobarSeguridad() As ComprobarSeguridadFormulario
             Get
