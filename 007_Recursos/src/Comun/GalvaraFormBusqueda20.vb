@@ -50,8 +50,13 @@ Namespace Comun
                   myPanel.Parent = ToolStripContainer.ContentPanel
                   ToolStripContainer.ContentPanel.Controls.Add(myPanel)
                   myModiFormLateral = CogeFormularioAccion(tipoAccion)
+                  If myModiFormLateral Is Nothing Then
+                     ToolStripContainer.ContentPanel.Controls.Remove(myPanel)
+                     myPanel.Dispose()
+                     myPanel = Nothing
+                     Exit Sub
+                  End If
                   myModiFormLateral.EsPanelLateral = True
-                  If myModiFormLateral Is Nothing Then Exit Sub
                   myModiFormLateral.SuspendLayout()
                   Select Case tipoAccion
                      Case TipoAccionEstandarFormulario.Nuevo
@@ -128,6 +133,10 @@ Namespace Comun
                         myModiFormLateral.Id = CInt(drSeleccion(NombreIdRegistro))
                         myModiFormLateral.ModoVer = True
                      Case TipoAccionEstandarFormulario.Modificar
+                        myModiFormLateral.DataRowPrevioModificacion = drSeleccion.Table.NewRow
+                        For i As Integer = 0 To drSeleccion.Table.Columns.Count - 1
+                           myModiFormLateral.DataRowPrevioModificacion(i) = drSeleccion(i)
+                        Next
                         myModiFormLateral.Id = CInt(drSeleccion(NombreIdRegistro))
                         myModiFormLateral.ModoVer = False
                   End Select
