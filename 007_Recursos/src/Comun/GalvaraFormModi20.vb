@@ -51,8 +51,11 @@ Partial Public Class ControlUX
                             ' not asked twice, then set back to its earlier value.
                             bPreguntarAlGuardarAnterior = bPreguntarAlGuardar
                             bPreguntarAlGuardar = False
-                            LlamadaGuardar()
-                            bPreguntarAlGuardar = bPreguntarAlGuardarAnterior
+                            Try
+                                LlamadaGuardar()
+                            Finally
+                                bPreguntarAlGuardar = bPreguntarAlGuardarAnterior
+                            End Try
                             ' The outcome comes from bResultadoValidacion as it stands after
                             ' saving. A failed validation makes the caller stop.
                             If Not bResultadoValidacion Then
@@ -102,10 +105,13 @@ Partial Public Class ControlUX
                 ' Modal, so the cursor is reset only once the dialog closes.
                 CType(form, Form).ShowDialog()
 
-                Cursor = Cursors.Default
-
             Catch ex As Exception
                 ControlErrores.Log(ex, Me, False)
+            Finally
+                Cursor = Cursors.Default
+                If TypeOf form Is Form Then
+                    CType(form, Form).Dispose()
+                End If
             End Try
 
         End Sub
