@@ -52,7 +52,7 @@ Namespace Comun
         Private sXMLTareaIntercambio As String
         Private iTipoEstado As TipoEstado
         Private myConexion As New Conexion.ConexionSQL
-        Private Shared iIdTarea As Integer
+        Private iIdTarea As Integer
 
 #End Region
 
@@ -123,6 +123,8 @@ Namespace Comun
                 hilo.Start()
             Catch ex As Exception
                 LogModulo(ex, False)
+                Me.iTipoEstado = TipoEstado.Erroneo
+                RaiseEvent TareaFinalizada(Me, EventArgs.Empty)
             End Try
         End Sub
 
@@ -158,7 +160,7 @@ Namespace Comun
 
                 End While
 
-                ' EstadoTarea only changes here, once the task is in a final state.
+                ' Once the task is in a final state, EstadoTarea is set here.
                 Me.iTipoEstado = CType(iTipoEstado, TipoEstado)
 
                 RaiseEvent TareaFinalizada(Me, EventArgs.Empty)
