@@ -158,12 +158,16 @@ Friend Class VisualizadorReportForm
                         myReport.SetDatabaseLogon(GLOBAL_Conexion.Usuario, GLOBAL_Conexion.Contrasena)
                     End If
 
-                    ' The report's own formula is kept and ANDed with the filter. For example,
-                    ' "{A.x}=1" and "{A.y}=2" give "{A.x}=1 AND {A.y}=2".
-                    If myReport.RecordSelectionFormula <> String.Empty Then
-                        myReport.RecordSelectionFormula = myReport.RecordSelectionFormula & " AND "
+                    ' The report's own formula is kept and ANDed with the filter, each in
+                    ' parentheses; an empty filter leaves it as it is. For example,
+                    ' "{A.x}=1" and "{A.y}=2" give "({A.x}=1) AND ({A.y}=2)".
+                    If Not String.IsNullOrEmpty(sFiltro) Then
+                        If myReport.RecordSelectionFormula <> String.Empty Then
+                            myReport.RecordSelectionFormula = "(" & myReport.RecordSelectionFormula & ") AND (" & sFiltro & ")"
+                        Else
+                            myReport.RecordSelectionFormula = sFiltro
+                        End If
                     End If
-                    myReport.RecordSelectionFormula = myReport.RecordSelectionFormula & sFiltro
                     If Not myDataSet Is Nothing Then
                         myReport.SetDataSource(myDataSet)
                     End If

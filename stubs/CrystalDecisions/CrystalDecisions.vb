@@ -255,6 +255,11 @@ Namespace CrystalDecisions.CrystalReports.Engine
             If myConsulta <> String.Empty Then myDatos = Nothing
         End Sub
 
+        ''' <summary>Closes the report: its rows are let go.</summary>
+        Public Sub Close()
+            myDatos = Nothing
+        End Sub
+
         ''' <summary>There is no printer driver here: printing does nothing.</summary>
         Public Sub PrintToPrinter(ByVal copies As Integer, ByVal collated As Boolean, ByVal startPage As Integer, ByVal endPage As Integer)
         End Sub
@@ -313,13 +318,14 @@ Namespace CrystalDecisions.CrystalReports.Engine
         ''' <summary>
         ''' The selection formula as a filter of the query's columns: each of its terms joined by
         ''' AND, "{Tabla.Campo} = valor" (or &lt;&gt;, &lt;, &gt;, &lt;=, &gt;=; a number or a quoted
-        ''' text), is a condition on the column Campo; a formula of another form is refused.
+        ''' text), in parentheses or not, is a condition on the column Campo; a formula of another
+        ''' form is refused.
         ''' </summary>
         Private Function FiltroDeFilas(ByVal datos As DataTable) As String
             If RecordSelectionFormula.Trim() = String.Empty Then Return String.Empty
             Dim condiciones As New List(Of String)
             For Each termino As String In Regex.Split(RecordSelectionFormula, "\s+AND\s+", RegexOptions.IgnoreCase)
-                Dim partes As Match = Regex.Match(termino, "^\s*\{\w+\.(\w+)\}\s*(=|<>|<=|>=|<|>)\s*(-?\d+(?:\.\d+)?|'[^']*'|""[^""]*"")\s*$")
+                Dim partes As Match = Regex.Match(termino, "^[\s(]*\{\w+\.(\w+)\}\s*(=|<>|<=|>=|<|>)\s*(-?\d+(?:\.\d+)?|'[^']*'|""[^""]*"")[\s)]*$")
                 If Not partes.Success OrElse Not datos.Columns.Contains(partes.Groups(1).Value) Then
                     Throw New NotSupportedException("El informe no puede aplicar la selección: " & termino.Trim())
                 End If

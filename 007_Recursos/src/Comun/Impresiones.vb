@@ -204,6 +204,7 @@ Public Class Impresiones
     e.MarginBounds.Size, StringFormat.GenericTypographic, _
     chars, lines)
         e.Graphics.DrawString(printDoc.CadenaAImprimir, letra, Brushes.Black, e.MarginBounds, StringFormat.GenericTypographic)
+        letra.Dispose()
         printDoc.CadenaAImprimir = printDoc.CadenaAImprimir.Substring(chars)
         ' Pages keep coming until the text is used up; an empty file still prints one blank page.
         e.HasMorePages = (printDoc.CadenaAImprimir.Length > 0)
@@ -279,17 +280,27 @@ Public Class Impresiones
                     Next i
                 End If
 
+                If ReportEnCache IsNot Nothing Then
+                    ReportEnCache.Close()
+                    ReportEnCache.Dispose()
+                End If
                 ReportEnCache = varReportCargado
                 ' The formula is saved before the filter is appended below, so it holds only the
                 ' report's own selection.
                 ReportEnCacheSelectionFormulaInicial = varReportCargado.RecordSelectionFormula
             End If
 
-            ' The filter is joined to the report's own formula with AND, or used alone when the
-            ' report has none. Example: a saved formula "{T.Activo} = 1" and filtro "{T.Id} = 5"
-            ' give "{T.Activo} = 1 AND {T.Id} = 5".
-            If varReportCargado.RecordSelectionFormula <> String.Empty Then varReportCargado.RecordSelectionFormula += " AND "
-            varReportCargado.RecordSelectionFormula += filtro
+            ' The filter is joined to the report's own formula with AND, each side in parentheses,
+            ' or used alone when the report has none; an empty filter leaves the formula as it is.
+            ' Example: a saved formula "{T.Activo} = 1" and filtro "{T.Id} = 5"
+            ' give "({T.Activo} = 1) AND ({T.Id} = 5)".
+            If Not String.IsNullOrEmpty(filtro) Then
+                If varReportCargado.RecordSelectionFormula <> String.Empty Then
+                    varReportCargado.RecordSelectionFormula = "(" & varReportCargado.RecordSelectionFormula & ") AND (" & filtro & ")"
+                Else
+                    varReportCargado.RecordSelectionFormula = filtro
+                End If
+            End If
 
             If dataSet IsNot Nothing Then
                 varReportCargado.SetDataSource(dataSet)
@@ -418,12 +429,21 @@ Public Class Impresiones
                     Next i
                 End If
 
+                If ReportEnCache IsNot Nothing Then
+                    ReportEnCache.Close()
+                    ReportEnCache.Dispose()
+                End If
                 ReportEnCache = varReportCargado
                 ReportEnCacheSelectionFormulaInicial = varReportCargado.RecordSelectionFormula
             End If
 
-            If varReportCargado.RecordSelectionFormula <> String.Empty Then varReportCargado.RecordSelectionFormula += " AND "
-            varReportCargado.RecordSelectionFormula += filtro
+            If Not String.IsNullOrEmpty(filtro) Then
+                If varReportCargado.RecordSelectionFormula <> String.Empty Then
+                    varReportCargado.RecordSelectionFormula = "(" & varReportCargado.RecordSelectionFormula & ") AND (" & filtro & ")"
+                Else
+                    varReportCargado.RecordSelectionFormula = filtro
+                End If
+            End If
 
             If dataSet IsNot Nothing Then
                 varReportCargado.SetDataSource(dataSet)
@@ -886,7 +906,7 @@ mostrarFormulario:
 
             If abrir Then
                 Dim sOrden As String
-                sOrden = "explorer.exe root = " & nombreCompletoPdfCombinado
+                sOrden = "explorer.exe /select,""" & nombreCompletoPdfCombinado & """"
                 Shell(sOrden, AppWinStyle.NormalFocus, False)
             End If
 
@@ -900,6 +920,22 @@ mostrarFormulario:
             End If
         Catch ex As Exception
             'Liberamos recursos.
+            If objLectorPdf IsNot Nothing Then
+                objLectorPdf.Close()
+                objLectorPdf = Nothing
+            End If
+
+            Try
+                If objDocumento IsNot Nothing AndAlso objDocumento.IsOpen Then objDocumento.Close()
+                If objCopiadorPdf IsNot Nothing Then objCopiadorPdf.Close()
+            Catch
+            End Try
+
+            If objFicheroSalida IsNot Nothing Then
+                objFicheroSalida.Close()
+                objFicheroSalida = Nothing
+            End If
+
             If bookWord IsNot Nothing Then
                 bookWord = Nothing
             End If
@@ -993,6 +1029,9 @@ mostrarFormulario:
             reportViewer.ReportSource = objReport
 
             reportViewer = Nothing
+
+            objReport.Close()
+            objReport.Dispose()
         Catch ex As Exception
 
         End Try
@@ -1225,10 +1264,10 @@ mostrarFormulario:
             Set(ByVal value As String)
                 MyBase.DocumentName = value
 
-                ' FileStream with FileMode.Open asks for read and write access, so a read-only
-                ' file, or one another program holds open for writing, throws here. The whole file
+                ' The file is opened for reading only and shared for reading and writing, so a
+                ' read-only file, or one another program holds open, can still be read. The whole file
                 ' is read into memory at once.
-                Using reader = New System.IO.FileStream(MyBase.DocumentName, System.IO.FileMode.Open)
+                Using reader = New System.IO.FileStream(MyBase.DocumentName, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     Using texto = New System.IO.StreamReader(reader)
                         sCadenaAImprimir = texto.ReadToEnd
                     End Using
