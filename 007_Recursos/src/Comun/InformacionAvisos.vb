@@ -135,7 +135,7 @@ Public Class Avisos
 
         <System.ComponentModel.Description("Obtiene o establece el nombre del origen de envío de los avisos a enviar."), _
             System.ComponentModel.Category("Varios (módulo de avisos)"), _
-            System.ComponentModel.DefaultValue(0), _
+            System.ComponentModel.DefaultValue(""), _
             System.ComponentModel.Browsable(True)> _
         Public Property NombreOrigenEnvio() As String
             Get
@@ -152,7 +152,7 @@ Public Class Avisos
         ''' </summary>
         <System.ComponentModel.Description("Obtiene o establece la cadena de ids de los avisos que se desean mostrar en el formulario de envío manual de avisos. Si el valor de esta propiedad es cadena vacía, en el formulario aparecerán todos los avisos asignados al origen de envío."), _
             System.ComponentModel.Category("Varios (módulo de avisos)"), _
-            System.ComponentModel.DefaultValue(0), _
+            System.ComponentModel.DefaultValue(""), _
             System.ComponentModel.Browsable(True)> _
         Public Property CadenaIdsAvisosFormOrigen() As String
             Get
