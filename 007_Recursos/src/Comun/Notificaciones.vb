@@ -54,7 +54,7 @@ Namespace Comun
                 End Set
             End Property
 
-            <Category("Varios (módulo de notificaciones)"), Browsable(True), DefaultValue(0), Description("Obtiene o establece el IdSociedad de registro.")> _
+            <Category("Varios (módulo de notificaciones)"), Browsable(True), DefaultValue(""), Description("Obtiene o establece el IdSociedad de registro.")> _
             Public Property CampoIdSociedad() As String
                 Get
                     Return sCampoIdSociedad
