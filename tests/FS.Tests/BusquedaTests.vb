@@ -7,8 +7,9 @@ Imports ZalviVio
 ''' <summary>
 ''' The search screens as the user drives them (GalvaraFormBusqueda20): Modificar opens the chosen
 ''' record and keeps its id among the open ones until the edit form closes, the filter summary
-''' of the status bar describes only the last search, and Nuevo on the time entries of a task opens
-''' a new entry of that task; the academy picker hands the chosen academy to the Centro field; the
+''' of the status bar describes only the last search, Nuevo on the time entries of a task opens
+''' a new entry of that task, and a Punteos mark chosen in the sorted grid goes to its row's
+''' record; the academy picker hands the chosen academy to the Centro field; the
 ''' open-windows bar brings up the window behind. Each test adds the rows it needs (db/trabajos.sql).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
@@ -192,6 +193,48 @@ Public Class BusquedaTests
                 End Using
             End Sub)
         Assert.Empty(mensajes)
+    End Sub
+
+    ''' <summary>
+    ''' With the task search sorted by id, a mark chosen in the Punteos column of a task's row is
+    ''' saved for that task.
+    ''' </summary>
+    <Fact>
+    Public Sub UnPunteoElegidoConLaBusquedaOrdenadaSeGuardaParaLaTareaDeSuFila()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        NuevaTarea("Punteo " & marca)
+        Dim tarea As Integer = NuevaTarea("Punteo " & marca)
+        Dim tipoPropietario As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim marcador As Integer = Insertar("INSERT INTO Marcadores (Nombre, IdTipoMarcador, IdTipoPropietario, VerAlInicio) VALUES (@p0, 1, @p1, 1)", "Punteo " & marca, tipoPropietario)
+        Dim valor As Integer = Insertar("INSERT INTO MarcadoresValores (IdMarcador, Nombre, Color) VALUES (@p0, 'Revisada', -16711936)", marcador)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New TareasForm
+                    formulario.Show()
+                    ' The module is turned on after the form loads: its bar, docked right in the
+                    ' top panel, sends Mono's tool strip layout into endless recursion.
+                    formulario.InformacionPunteos.ModuloActivo = True
+                    formulario.InformacionPunteos.IdTipoPropietario = tipoPropietario
+                    formulario.InformacionPunteos.CampoID = "IdTarea"
+                    formulario.MenuStrip.Items.Add(New ToolStripMenuItem("Punteos"))
+                    formulario.InformacionPunteos.CargaMenuMostrarMarcador(formulario)
+                    formulario.Busqueda()
+                    Esperar(formulario)
+                    Dim grid = Miembro(Of DataGridView)(formulario, "uxgrd")
+                    grid.Sort(grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = "IdTarea"), ComponentModel.ListSortDirection.Ascending)
+                    Elegir(grid, "IdTarea", tarea)
+                    Dim fila As Integer = grid.CurrentRow.Index
+                    Assert.NotEqual(tarea, CInt(CType(grid.DataSource, DataTable).Rows(fila)("IdTarea")))
+
+                    Dim punteo As DataGridViewColumn = grid.Columns("uxColumnPunteos")
+                    grid.Rows(fila).Cells(punteo.Index).Value = valor
+                    Invocar(formulario.InformacionPunteos, "grid_CellEndEdit", grid, New DataGridViewCellEventArgs(punteo.Index, fila))
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal(CStr(tarea), Convert.ToString(Sql("SELECT IdPropietario FROM Marcas WHERE IdMarcadorValor = @p0", valor)))
     End Sub
 
     ''' <summary>

@@ -332,11 +332,12 @@ Public Class Punteos
         Private Sub grid_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
             Try
                 Dim dtGrid As DataTable = CType(myFormulario.GridPrincipal.DataSource, DataTable)
-                Dim IdPropietario As Object = dtGrid.Rows(e.RowIndex).Item(CampoID)
-                Dim ValorPunteo As Object = dtGrid.Rows(e.RowIndex).Item(sIdMarcadorValor)
+                Dim drFila As DataRow = CType(myFormulario.GridPrincipal.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+                Dim IdPropietario As Object = drFila.Item(CampoID)
+                Dim ValorPunteo As Object = drFila.Item(sIdMarcadorValor)
                 ' A null observation is stored as an empty string, so mark rows never receive
                 ' DBNull in this field.
-                Dim Observación As Object = IsNullOrNothing(dtGrid.Rows(e.RowIndex).Item(sObservaciones), String.Empty)
+                Dim Observación As Object = IsNullOrNothing(drFila.Item(sObservaciones), String.Empty)
                 Dim drRegistroValorPunteos As DataRow = CompruebaValorRegistro(myDataTableMarcas, sIdPropietario, IdPropietario)
 
 
