@@ -159,7 +159,7 @@ Private sColumnaObservacion As String = "uxColumnObservacionPunteosAvanzados"
                                 ' Checked is set before the handler is attached, so markers shown
                                 ' at start do not trigger a rebuild for each item.
                                 myMenuMarcador.Checked = True
-                                myListIdsMarcadoresActivos.Add(CInt(dr("IdMarcador")), dr("Nombre").ToString)
+                                myListIdsMarcadoresActivos(CInt(dr("IdMarcador"))) = dr("Nombre").ToString
                             End If
                             AddHandler myMenuMarcador.CheckedChanged, AddressOf Me.MenuSeleccionMarcador_CheckedChanged
                         Next
@@ -374,9 +374,10 @@ Private sColumnaObservacion As String = "uxColumnObservacionPunteosAvanzados"
                 If myGrid.Columns(e.ColumnIndex).Name.Contains(sColumnaValor) OrElse myGrid.Columns(e.ColumnIndex).Name.Contains(sColumnaObservacion) Then
 
                     Dim idMarcador As Integer = CInt(myGrid.Columns(e.ColumnIndex).Tag)
-                    idPropietario = fuente.Rows(e.RowIndex).Item(CampoID)
-                    valorRegistro = fuente.Rows(e.RowIndex).Item(sCampoIdMarcadorValor & idMarcador)
-                    observaciones = Datos.IsNullOrNothing(fuente.Rows(e.RowIndex).Item(sCampoObservaciones & idMarcador), String.Empty)
+                    Dim myRowEditada As DataRow = CType(myGrid.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+                    idPropietario = myRowEditada.Item(CampoID)
+                    valorRegistro = myRowEditada.Item(sCampoIdMarcadorValor & idMarcador)
+                    observaciones = Datos.IsNullOrNothing(myRowEditada.Item(sCampoObservaciones & idMarcador), String.Empty)
                     ' Buscamos el registro
                     myRowSelect = Datos.CompruebaValorRegistro(myListDataTableMarcas(idMarcador), sCampoIdPropietario & idMarcador, CStr(idPropietario))
                     ' DBNull here means "Sin Asignar" was chosen. Any existing mark for this owner
