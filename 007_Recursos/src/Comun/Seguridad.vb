@@ -550,13 +550,13 @@ Public Class Seguridad
             rndGen.GetBytes(bytAleatorio)
             intNum = bytAleatorio(0)
 
-            If intNum > 65 And intNum < 90 Then 'Si esta entre A y Z 
+            If intNum >= 65 And intNum <= 90 Then 'Si esta entre A y Z 
                 Nuevo = Nuevo + (ChrW(intNum))
                 intCont = intCont + 1
-            ElseIf intNum > 97 And intNum < 122 Then 'Si esta entre a y z 
+            ElseIf intNum >= 97 And intNum <= 122 Then 'Si esta entre a y z 
                 Nuevo = Nuevo + (ChrW(intNum))
                 intCont = intCont + 1
-            ElseIf intNum > 48 And intNum < 57 Then 'Si esta entre 0 y 9 
+            ElseIf intNum >= 48 And intNum <= 57 Then 'Si esta entre 0 y 9 
                 Nuevo = Nuevo + (ChrW(intNum))
                 intCont = intCont + 1
             End If
