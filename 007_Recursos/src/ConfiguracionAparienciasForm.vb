@@ -119,7 +119,8 @@ Public Class ConfiguracionAparienciasForm
             CargaGrid(myDataTable, uxgrd)
             GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = ""
         Catch ex As Exception
-
+            GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = ""
+            Log(ex, Me)
         End Try
     End Sub
 End Class
