@@ -102,7 +102,8 @@ Public Class ConfiguracionAparienciasModiForm
                 Datos.Execute(ProcUpdate, parameters)
             End If
         Catch ex As Exception
-            Log(ex, Me)
+            ' The save (GuardarDatosInterno) logs it and reports the save as failed.
+            Throw
         End Try
     End Sub
 
