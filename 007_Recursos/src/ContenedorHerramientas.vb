@@ -52,6 +52,10 @@ Public Class ContenedorHerramientas
                 myTimer.Interval = 5
                 myTimer.Enabled = True
             ElseIf value = False AndAlso bDesplegado = True Then
+                If myTimer.Enabled Then
+                    myTimer.Enabled = False
+                    Me.uxFlowLayoutPanel.ResumeLayout()
+                End If
                 ' Closing leaves only the tab strip visible.
                 Me.Width = Me.uxFlowLayoutPanel.Width
                 If Not GLOBAL_FormularioPrincipalInstancia Is Nothing Then

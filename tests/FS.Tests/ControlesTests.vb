@@ -106,4 +106,35 @@ Public Class ControlesTests
         Assert.Empty(mensajes)
     End Sub
 
+    ' The Navegador/Ayuda side panel closed while its opening is still animated stays folded to its
+    ' tab strip, and opens in full when asked again.
+    <Fact>
+    Public Sub PanelCerradoDuranteLaAperturaQuedaPlegado()
+        Using ventana As New Form With {.Width = 800, .Height = 600}, panel As New ContenedorHerramientas With {.Dock = DockStyle.Right}
+            ventana.Controls.Add(panel)
+            ventana.Show()
+            ' Folded, as the panel starts in the program.
+            panel.Desplegado = False
+            Application.DoEvents()
+
+            panel.Desplegado = True
+            panel.Desplegado = False
+            Dim limite As DateTime = DateTime.Now.AddSeconds(1)
+            Do While DateTime.Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.False(panel.Desplegado)
+            Assert.Equal(panel.FlowLayoutPanel.Width, panel.Width)
+
+            panel.Desplegado = True
+            limite = DateTime.Now.AddSeconds(1)
+            Do While DateTime.Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.Equal(400, panel.Width)
+        End Using
+    End Sub
+
 End Class
