@@ -88,6 +88,9 @@ Imports System.Net
 
     Dim _Comprimido As Boolean
 
+    Dim sFechaCreacionRegistro As String
+    Dim myToolTip As ToolTip
+
 #End Region
 
 #Region " Métodos "
@@ -110,7 +113,7 @@ Imports System.Net
             Select Case iModoTrabajo
                 Case 1, 2
                     If IsNothing(myOpenFileDialog) Then myOpenFileDialog = New OpenFileDialog
-                    myOpenFileDialog.ShowDialog()
+                    If myOpenFileDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
                     If myOpenFileDialog.FileName <> "" Then
                         ' Keep the old name before the next line, because setting NombreArchivo
                         ' goes through Nombre and overwrites sNombreDocumento with the new file's
@@ -124,8 +127,8 @@ Imports System.Net
                         myGestorParametros.Add("@Documento", sNombreDocumento)
                         myGestorParametros.Add("@Nombre", sNombreDocumento)
                         myGestorParametros.Add("@Tamano", fFile.Length)
-                        myGestorParametros.Add("@FechaCreacionArchivo", fFile.LastWriteTime.ToShortDateString & " " & fFile.LastWriteTime.ToShortTimeString)
-                        myGestorParametros.Add("@FechaModificacionArchivo", fFile.CreationTime.ToShortDateString & " " & fFile.CreationTime.ToShortTimeString)
+                        myGestorParametros.Add("@FechaCreacionArchivo", fFile.CreationTime.ToShortDateString & " " & fFile.CreationTime.ToShortTimeString)
+                        myGestorParametros.Add("@FechaModificacionArchivo", fFile.LastWriteTime.ToShortDateString & " " & fFile.LastWriteTime.ToShortTimeString)
                         myGestorParametros.Add("@IdIdentidad", GLOBAL_IdIdentidad)
                         Execute("up_Archivos_Update_Corto", myGestorParametros)
 
@@ -173,7 +176,7 @@ Imports System.Net
 
                             Select Case iModoGuardado
                                 Case 1
-                                    If My.Computer.FileSystem.FileExists(sRutaDestino & sNombreArchivoAnterior) Then _
+                                    If Not String.Equals(sNombreArchivoAnterior, sNombreDocumento, StringComparison.OrdinalIgnoreCase) AndAlso My.Computer.FileSystem.FileExists(sRutaDestino & sNombreArchivoAnterior) Then _
                                         My.Computer.FileSystem.DeleteFile(sRutaDestino & sNombreArchivoAnterior)
                                 Case 3
                                     Dim req As WebRequest
@@ -185,6 +188,8 @@ Imports System.Net
                                     req = WebRequest.Create(Replace(sDireccionWeb, "/" & iIdArchivo & "/", "/") & "BorrarCarpeta.aspx?IdArchivo=" & iIdArchivo)
                                     res = req.GetResponse
                                     stream = res.GetResponseStream
+                                    stream.Close()
+                                    res.Close()
                                 Case 4
                                     Dim sRutaBorrar As String = "ftp://" & sUsuarioFtp & ":" & sContrasenaFtp & "@" & sServidorFtp & sNombreArchivoAnterior
                                     If EliminaArchivo(sRutaBorrar) Then
@@ -219,6 +224,7 @@ Imports System.Net
                     If myFolderBrowserDialog.ShowDialog() = DialogResult.Cancel Then Exit Sub
                     If myFolderBrowserDialog.SelectedPath <> String.Empty Then
                         Execute("up_Archivos_Update_RutaDestino", "@IdArchivo", iIdArchivo, "@RutaDestino", myFolderBrowserDialog.SelectedPath)
+                        sRutaDestino = myFolderBrowserDialog.SelectedPath
                         uxPictureBoxIcono.Image = ObtenerIconoArchivo(sNombreArchivo, 1)
 
                         sRutaArchivoGuardado = ""
@@ -287,6 +293,8 @@ Imports System.Net
                                 req = WebRequest.Create(Replace(Me.DireccionWeb, "/" & iIdArchivo & "/", "/") & "BorrarCarpeta.aspx?IdArchivo=" & iIdArchivo)
                                 res = req.GetResponse
                                 stream = res.GetResponseStream
+                                stream.Close()
+                                res.Close()
 
                             Case 4
 
@@ -316,9 +324,9 @@ Imports System.Net
                     ' Borramos los campos dinámicos del archivo
                     Execute("up_CamposEspecificosDatos_Delete", "@IdCampoEspecificoTipoPropietario", iIdCampoEspecificoTipoPropietarioArchivosTipos, "@IdPropietarioDato", iIdArchivo)
 
+                    RaiseEvent Eliminar(Me)
                 End If
 
-                RaiseEvent Eliminar(Me)
             End If
 
         Catch ex As Exception
@@ -344,8 +352,8 @@ Imports System.Net
             oDatos.Add("@Documento", sNombreDocumento)
             oDatos.Add("@Nombre", sNombreDocumento)
             oDatos.Add("@Tamano", fFile.Length)
-            oDatos.Add("@FechaCreacionArchivo", fFile.LastWriteTime.ToShortDateString & " " & fFile.LastWriteTime.ToShortTimeString)
-            oDatos.Add("@FechaModificacionArchivo", fFile.CreationTime.ToShortDateString & " " & fFile.CreationTime.ToShortTimeString)
+            oDatos.Add("@FechaCreacionArchivo", fFile.CreationTime.ToShortDateString & " " & fFile.CreationTime.ToShortTimeString)
+            oDatos.Add("@FechaModificacionArchivo", fFile.LastWriteTime.ToShortDateString & " " & fFile.LastWriteTime.ToShortTimeString)
             oDatos.Add("@IdIdentidad", GLOBAL_IdIdentidad)
             oDatos.Add("@VersionPrincipal", 1)
             oDatos.Add("@VersionSecundaria", 0)
@@ -463,6 +471,10 @@ Imports System.Net
             Dim MiPropiedadHumanaException As Exception = ex
             LogModulo(MiPropiedadHumanaException, Me)
         End Try
+    End Sub
+
+    Private Sub ControlArchivo_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If myToolTip IsNot Nothing Then myToolTip.Dispose()
     End Sub
 
     Private Sub ControlArchivo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -899,10 +911,10 @@ Imports System.Net
 
     Public Property FechaCreacionRegistro() As String
         Get
-            Return uxlblTamaño.Text
+            Return sFechaCreacionRegistro
         End Get
         Set(ByVal Value As String)
-            uxlblTamaño.Text = Value
+            sFechaCreacionRegistro = Value
         End Set
     End Property
 
@@ -921,8 +933,8 @@ Imports System.Net
         End Get
         Set(ByVal Value As String)
             uxlblNombre.Text = Value
-            ' A new ToolTip is created on every assignment.
-            Dim myToolTip As New ToolTip
+            ' The ToolTip is created on the first assignment and reused afterwards.
+            If myToolTip Is Nothing Then myToolTip = New ToolTip
             myToolTip.ShowAlways = False
             myToolTip.SetToolTip(uxlblNombre, Value)
             ' Setting Nombre also sets the document name used for storage, uploads and temporary

@@ -42,4 +42,52 @@ Public Class ArchivosTests
         IO.Directory.Delete(carpeta, True)
     End Sub
 
+    ''' <summary>
+    ''' A stored file whose modify dialog is cancelled stays as it is, though the dialog still holds
+    ''' the name of a file chosen before: the record keeps its name and its bytes. The control needs
+    ''' a display (xvfb-run).
+    ''' </summary>
+    <Fact>
+    Public Sub ModificarCanceladoDejaElArchivoGuardado()
+        Conectar()
+        Dim propietario As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "archivos" & propietario)
+        IO.Directory.CreateDirectory(carpeta)
+        Dim contenido As Byte() = Text.Encoding.UTF8.GetBytes("Acta de la reunión " & propietario)
+        IO.File.WriteAllBytes(IO.Path.Combine(carpeta, "acta.txt"), contenido)
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "borrador.txt"), "Borrador")
+        Dim archivo As New Archivo With {.IdTipoPropietario = 26, .IdPropietario = propietario, .ModoGuardado = TipoModoGuardado.BaseDatos}
+        archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "acta.txt")
+        Dim id As Integer = New GestorArchivos2().CrearArchivo(archivo, Nothing, False)
+
+        Using control As New ControlArchivo
+            control.InitializeComponent(id)
+            control.Nombre = "acta.txt"
+            control.ModoTrabajo = 1
+            control.ModoGuardado = 2
+            ' The dialog of an earlier modify, which chose borrador.txt.
+            control.GetType().GetField("myOpenFileDialog", Privado).SetValue(control, New OpenFileDialog With {.FileName = IO.Path.Combine(carpeta, "borrador.txt")})
+            Using reloj As New Timer With {.Interval = 300}
+                AddHandler reloj.Tick, Sub()
+                                           For Each dialogo As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                               dialogo.Close()
+                                           Next
+                                       End Sub
+                reloj.Start()
+                Invocar(control, "uxbtnModificar_Click", Nothing, EventArgs.Empty)
+            End Using
+            ' A new upload, had there been one, goes on in the background.
+            Dim limite As DateTime = DateTime.Now.AddSeconds(3)
+            Do While DateTime.Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+        End Using
+
+        Assert.Equal("acta.txt", Datos.SelectRegistro("up_Archivos_Select", "@IdArchivo", id)("Documento"))
+        Call New GestorArchivos2().DescargarArchivo(id, IO.Path.Combine(carpeta, "descargado.txt"), Nothing, False, False)
+        Assert.Equal(contenido, IO.File.ReadAllBytes(IO.Path.Combine(carpeta, "descargado.txt")))
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
 End Class
