@@ -411,6 +411,11 @@ Public Class ControlBase
                 Exit Sub
             End If
 
+            CambiandoTamanosXY = False
+            CambiandoTamanoXYIzquierda = False
+            CambiandoTamanoXDerecha = False
+            CambiandoTamanoY = False
+            CambiandoTamanoXIzquierda = False
             If Math.Abs(e.X - Me.Width) <= IMargen And Math.Abs(e.Y - Me.Height) <= IMargen Then
                 ' With AnchoFijo, every zone that changes the width is ignored; only the bottom
                 ' edge still resizes.
@@ -611,13 +616,13 @@ Public Class ControlBase
     End Sub
 
     ''' <summary>
-    ''' Only these four click flags route to BordesControlBase. Any other move goes to
+    ''' Only these five click flags route to BordesControlBase. Any other move goes to
     ''' MoverControlBase, which moves the panel only while BMovible is set and the left button is
     ''' held.
     ''' </summary>
     Private Sub ControlBase_MouseMove(sender As Object, e As MouseEventArgs) Handles Me.MouseMove
         'si no se está cambiando el tamaño en alguna coordenada, movemos el control
-        If Not (ClickCambiandoTamanosXY Or ClickCambiandoTamanoXDerecha Or ClickCambiandoTamanoXIzquierda Or ClickCambiandoTamanoY) Then
+        If Not (ClickCambiandoTamanosXY Or ClickCambiandoTamanoXDerecha Or ClickCambiandoTamanoXIzquierda Or ClickCambiandoTamanoY Or ClickCambiandoTamanosXYIzquierda) Then
             MoverControlBase(sender, e)
         Else
             BordesControlBase(sender, e)
