@@ -11,6 +11,7 @@ Public Class ControlDirectorio
     Private iIdTipoArchivo As Integer
     Private sNombreDocumento As String
     Public bExpandido As Boolean = False
+    Private toolTip1 As ToolTip
 
 #End Region
 
@@ -42,7 +43,7 @@ Public Class ControlDirectorio
         Set(ByVal value As String)
             uxlblNombre.Text = value
             ' The label has a fixed width, so the tooltip shows names that would be cut off.
-            Dim toolTip1 As ToolTip = New ToolTip
+            If toolTip1 Is Nothing Then toolTip1 = New ToolTip
             toolTip1.ShowAlways = False
             toolTip1.SetToolTip(uxlblNombre, value)
             sNombreDocumento = value
@@ -138,6 +139,10 @@ Public Class ControlDirectorio
     Private Sub OcultaPictureBox(ByVal visible As Boolean)
         uxPictureBoxBola.Visible = visible
 
+    End Sub
+
+    Private Sub ControlDirectorio_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        If toolTip1 IsNot Nothing Then toolTip1.Dispose()
     End Sub
 
 #End Region
