@@ -544,7 +544,7 @@ END//
 CREATE OR REPLACE PROCEDURE up_fx_AlumnosCurso_Select(IN p_IdCurso INT, IN p_IdAlumnoCurso INT, IN p_IdAlumno INT)
 BEGIN
   SELECT ROW_NUMBER() OVER (ORDER BY al.Apellidos, al.Apellidos2, al.Nombre) AS NumeroFila,
-         ac.IdAlumnoCurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
+         ac.IdAlumnoCurso AS idalumnocurso, ac.IdCurso, ac.IdAlumno, ac.IdEmpresa,
          (SELECT ec.IdEmpresaCurso FROM EmpresasCurso ec WHERE ec.IdCurso = ac.IdCurso AND ec.IdEmpresa = ac.IdEmpresa LIMIT 1) AS IdEmpresaCurso,
          CONCAT_WS(' ', al.Nombre, al.Apellidos, al.Apellidos2) AS nombre, al.Bloqueado AS BloqueadoAlumno,
          ac.Bloqueado AS BloqueadoAlumnoCurso, IF(al.Bloqueado = 1, 'Sí', 'No') AS sBloqueadoAlumno,
