@@ -161,13 +161,7 @@ Friend Class VisualizadorReportForm
                     ' The report's own formula is kept and ANDed with the filter, each in
                     ' parentheses; an empty filter leaves it as it is. For example,
                     ' "{A.x}=1" and "{A.y}=2" give "({A.x}=1) AND ({A.y}=2)".
-                    If Not String.IsNullOrEmpty(sFiltro) Then
-                        If myReport.RecordSelectionFormula <> String.Empty Then
-                            myReport.RecordSelectionFormula = "(" & myReport.RecordSelectionFormula & ") AND (" & sFiltro & ")"
-                        Else
-                            myReport.RecordSelectionFormula = sFiltro
-                        End If
-                    End If
+                    myReport.RecordSelectionFormula = Comun.Impresiones.UneFiltroAFormula(myReport.RecordSelectionFormula, sFiltro)
                     If Not myDataSet Is Nothing Then
                         myReport.SetDataSource(myDataSet)
                     End If

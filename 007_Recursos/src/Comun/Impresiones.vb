@@ -294,13 +294,7 @@ Public Class Impresiones
             ' or used alone when the report has none; an empty filter leaves the formula as it is.
             ' Example: a saved formula "{T.Activo} = 1" and filtro "{T.Id} = 5"
             ' give "({T.Activo} = 1) AND ({T.Id} = 5)".
-            If Not String.IsNullOrEmpty(filtro) Then
-                If varReportCargado.RecordSelectionFormula <> String.Empty Then
-                    varReportCargado.RecordSelectionFormula = "(" & varReportCargado.RecordSelectionFormula & ") AND (" & filtro & ")"
-                Else
-                    varReportCargado.RecordSelectionFormula = filtro
-                End If
-            End If
+            varReportCargado.RecordSelectionFormula = UneFiltroAFormula(varReportCargado.RecordSelectionFormula, filtro)
 
             If dataSet IsNot Nothing Then
                 varReportCargado.SetDataSource(dataSet)
@@ -437,13 +431,7 @@ Public Class Impresiones
                 ReportEnCacheSelectionFormulaInicial = varReportCargado.RecordSelectionFormula
             End If
 
-            If Not String.IsNullOrEmpty(filtro) Then
-                If varReportCargado.RecordSelectionFormula <> String.Empty Then
-                    varReportCargado.RecordSelectionFormula = "(" & varReportCargado.RecordSelectionFormula & ") AND (" & filtro & ")"
-                Else
-                    varReportCargado.RecordSelectionFormula = filtro
-                End If
-            End If
+            varReportCargado.RecordSelectionFormula = UneFiltroAFormula(varReportCargado.RecordSelectionFormula, filtro)
 
             If dataSet IsNot Nothing Then
                 varReportCargado.SetDataSource(dataSet)
@@ -504,6 +492,17 @@ Public Class Impresiones
     Public Shared Function ExportarReportAPDF(ByVal rutaCompleta As String, ByVal filtro As String, ByVal rutaExportado As String, _
                                               ByVal nombreExportado As String) As String
         Return ExportarReportAPDF(rutaCompleta, filtro, Nothing, Nothing, rutaExportado, nombreExportado)
+    End Function
+
+    ''' <summary>
+    ''' Joins a filter to a report's own selection formula with AND, each side in parentheses,
+    ''' or gives the filter alone when the report has none; an empty filter leaves the formula
+    ''' as it is. Example: "{T.Activo} = 1" and "{T.Id} = 5" give "({T.Activo} = 1) AND ({T.Id} = 5)".
+    ''' </summary>
+    Public Shared Function UneFiltroAFormula(ByVal formula As String, ByVal filtro As String) As String
+        If String.IsNullOrEmpty(filtro) Then Return formula
+        If formula <> String.Empty Then Return "(" & formula & ") AND (" & filtro & ")"
+        Return filtro
     End Function
 
     ''' <summary>

@@ -563,13 +563,7 @@ Namespace ImpresionInformes2
             informe.CogerFiltroYParametros(filtro, parametros)
             ' The generated filter is appended to any formula already stored in the template, each
             ' in parentheses, so both conditions apply; an empty filter leaves the formula as it is.
-            If Not String.IsNullOrEmpty(filtro) Then
-                If objReport.RecordSelectionFormula <> String.Empty Then
-                    objReport.RecordSelectionFormula = "(" & objReport.RecordSelectionFormula & ") AND (" & filtro & ")"
-                Else
-                    objReport.RecordSelectionFormula = filtro
-                End If
-            End If
+            objReport.RecordSelectionFormula = Impresiones.UneFiltroAFormula(objReport.RecordSelectionFormula, filtro)
             ' When a DataSet is supplied, the report reads from it instead of the database.
             If Not myObjetoImpresion.DataSet Is Nothing Then
                 objReport.SetDataSource(myObjetoImpresion.DataSet)
