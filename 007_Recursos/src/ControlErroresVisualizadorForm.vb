@@ -81,7 +81,7 @@ Public Class ControlErroresVisualizadorForm : Inherits Recursos.Comun.ControlUX.
         End If
         ' Runs only when Detalles is non-empty (the button is otherwise hidden), so validation
         ' messages open with the details already shown.
-        If Me.Validacion AndAlso Me.uxbtnVerDetalles.Visible Then _
+        If Me.Validacion AndAlso Me.Detalles <> String.Empty Then _
             Me.uxbtnVerDetalles_Click(Nothing, Nothing)
         If Me.Sugerencia Then
             Me.uxbtnAceptar.Text = "Sí"
