@@ -10,10 +10,10 @@ Public Class ControlNavegador
             InitializeComponent()
 
             ' The default address comes from the general configuration row, and the fixed address
-            ' below is used only when no row is returned.
+            ' below is used when no row is returned or its address field is empty.
             Dim drConfiguracionGeneral As DataRow = Datos.SelectRegistro("up_pnlct_ConfiguracionGeneral_Select")
             If Not drConfiguracionGeneral Is Nothing Then
-                sDireccionURLPorDefecto = Datos.IsNullOrNothingOrEmpty(drConfiguracionGeneral.Item("URLNavegador"), DeclaracionesPanelDeControl.pnlct_TiposDeSolapas.PanelDeControl)
+                sDireccionURLPorDefecto = Datos.IsNullOrNothingOrEmpty(drConfiguracionGeneral.Item("URLNavegador"), "http://www.google.com")
             Else
                 sDireccionURLPorDefecto = "http://www.google.com"
             End If
