@@ -62,6 +62,7 @@ Public Class CtrlRichTextBox
         Dim oFamilies() As FontFamily
 
         oFamilies = oInstalledFonts.Families
+        oInstalledFonts.Dispose()
 
         Try
             ' almacena todos los tipos de letra en el combo
@@ -189,9 +190,9 @@ Public Class CtrlRichTextBox
 
     Private Sub uxcmbTFuente_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles uxcmbTFuente.KeyPress
         Try
-            If IsNumeric(e.KeyChar) = False Then
-                ' Replacing the key with Chr(0) discards it, so only characters IsNumeric accepts
-                ' reach the size box.
+            If IsNumeric(e.KeyChar) = False AndAlso e.KeyChar <> ControlChars.Back AndAlso e.KeyChar.ToString <> Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then
+                ' Replacing the key with Chr(0) discards it, so only characters IsNumeric accepts,
+                ' Backspace and the decimal separator reach the size box.
                 e.KeyChar = Chr(0)
             End If
         Catch ex As Exception
