@@ -54,7 +54,9 @@ Friend Class DiseñadorActiveReportForm : Inherits GalvaraForm
                 Exit Sub
             End If
 
-            rep.LoadLayout(New Xml.XmlTextReader(Ruta))
+            Using reader As New Xml.XmlTextReader(Ruta)
+                rep.LoadLayout(reader)
+            End Using
             ' The layout's data source must be a SqlDBDataSource. Any other type fails the cast,
             ' and a missing one fails on the next line. Both are logged, and no report reaches the
             ' designer.
@@ -86,11 +88,15 @@ Friend Class DiseñadorActiveReportForm : Inherits GalvaraForm
                     saveReportDialog.Filter = "RPX files (*.rpx)|*.rpx"
                     ' Cancelling the dialog saves nothing.
                     If saveReportDialog.ShowDialog() = DialogResult.OK Then
-                        Me.uxDesigner.Report.SaveLayout(New Xml.XmlTextWriter(saveReportDialog.FileName, Nothing))
+                        Using writer As New Xml.XmlTextWriter(saveReportDialog.FileName, Nothing)
+                            Me.uxDesigner.Report.SaveLayout(writer)
+                        End Using
                     End If
                 Else
                     ' Overwrites the file the layout was opened from.
-                    Me.uxDesigner.Report.SaveLayout(New Xml.XmlTextWriter(Ruta, Nothing))
+                    Using writer As New Xml.XmlTextWriter(Ruta, Nothing)
+                        Me.uxDesigner.Report.SaveLayout(writer)
+                    End Using
                 End If
             End If
 
