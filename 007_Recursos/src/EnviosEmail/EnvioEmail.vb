@@ -67,8 +67,8 @@ Public Class EnvioEmail
                     strAsunto = Replace(strAsunto, "<#" + myDataGridViewRow.DataGridView.Columns(i).HeaderText + "#>", myDataGridViewRow.Cells(i).Value.ToString)
                     ' The body is stored as HTML, so its placeholders appear escaped. A header
                     ' "Código" is looked for as "&lt;#C&oacute;digo#&gt;". Cell values go in
-                    ' without HTML escaping.
-                    strMensaje = Replace(strMensaje, "&lt;#" + HtmlEncode(myDataGridViewRow.DataGridView.Columns(i).HeaderText) + "#&gt;", myDataGridViewRow.Cells(i).Value.ToString)
+                    ' HTML-escaped.
+                    strMensaje = Replace(strMensaje, "&lt;#" + HtmlEncode(myDataGridViewRow.DataGridView.Columns(i).HeaderText) + "#&gt;", Net.WebUtility.HtmlEncode(myDataGridViewRow.Cells(i).Value.ToString))
                     strAdjunto = Replace(strAdjunto, "<#" + myDataGridViewRow.DataGridView.Columns(i).HeaderText + "#>", myDataGridViewRow.Cells(i).Value.ToString)
                     strCc = Replace(strCc, "<#" + myDataGridViewRow.DataGridView.Columns(i).HeaderText + "#>", myDataGridViewRow.Cells(i).Value.ToString)
                     strCco = Replace(strCco, "<#" + myDataGridViewRow.DataGridView.Columns(i).HeaderText + "#>", myDataGridViewRow.Cells(i).Value.ToString)
@@ -126,7 +126,7 @@ Public Class EnvioEmail
     End Sub
 
     Private Sub Enviar(ByVal myDataTableEnvio As DataTable)
-        Dim mySmtpClient As SmtpClient
+        Dim mySmtpClient As SmtpClient = Nothing
         Dim myMailMessage As MailMessage
         Dim strAdjunto() As String
         Dim i As Integer
@@ -140,14 +140,15 @@ Public Class EnvioEmail
         Dim myAlternateView As AlternateView
         Dim myMailAddress As MailAddress
         Dim myDataRow As DataRow
+        Dim fallosSeguidos As Integer = 0
         Try
             myArray = New ArrayList
             myNetworkCredential = New Net.NetworkCredential
             mySmtpClient = New SmtpClient
             i = 0
             ' Rows are consumed from the front. A successful send drops row 0. A failed send
-            ' appends a copy of row 0 at the end and then drops it. The loop therefore ends only
-            ' once every row has been sent.
+            ' appends a copy of row 0 at the end and then drops it. The loop ends once every row
+            ' has been sent, or once every queued row has failed in turn since the last success.
             While myDataTableEnvio.Rows.Count > 0
                 strRemitente = Split(myDataTableEnvio.Rows(0)("Remitente").ToString, ";")
                 ' Host and credentials are set again only when they differ from the previous row.
@@ -237,10 +238,13 @@ Public Class EnvioEmail
                 Try
                     mySmtpClient.Send(myMailMessage)
                     i = i + 1
+                    fallosSeguidos = 0
                 Catch ex As Exception
                     ' Wait one second before queuing the copy. The copy is added before row 0 is
                     ' deleted, because the values are read from row 0.
                     Thread.Sleep(1000)
+                    fallosSeguidos = fallosSeguidos + 1
+                    ControlErrores.LogModulo(ex)
                     myDataRow = myDataTableEnvio.NewRow
                     For indice = 0 To myDataTableEnvio.Columns.Count - 1
                         If myDataTableEnvio.Rows.Count > 0 Then
@@ -260,11 +264,19 @@ Public Class EnvioEmail
                     myDataTableEnvio.Rows(0).Delete()
                     myDataTableEnvio.AcceptChanges()
                 End If
+                If fallosSeguidos > 0 AndAlso fallosSeguidos >= myDataTableEnvio.Rows.Count Then
+                    Exit While
+                End If
             End While
 
+            mySmtpClient.Dispose()
             mySmtpClient = Nothing
         Catch ex As Exception
             ControlErrores.LogModulo(ex)
+        Finally
+            If Not mySmtpClient Is Nothing Then
+                mySmtpClient.Dispose()
+            End If
         End Try
     End Sub
 
