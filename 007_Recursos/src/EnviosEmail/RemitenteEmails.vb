@@ -154,7 +154,7 @@ Public MustInherit Class RemitenteEmails
 
                             ' Añadimos el email del contacto al email del elemento correspondiente.
                             If Datos.CogeTextoSinNulos(dataRowContacto("Email")) <> String.Empty Then
-                                If Not Datos.CogeTextoSinNulos(dataRowElemento(strTipoCampoEmailBase)).ToLower.Contains(Datos.CogeTextoSinNulos(dataRowContacto("Email")).ToLower) Then
+                                If Not Array.Exists(Datos.CogeTextoSinNulos(dataRowElemento(strTipoCampoEmailBase)).ToLower.Split(";"c), Function(s) s.Trim = Datos.CogeTextoSinNulos(dataRowContacto("Email")).ToLower.Trim) Then
                                     If Datos.CogeTextoSinNulos(dataRowElemento(strTipoCampoEmailBase)) = String.Empty Then
                                         dataRowElemento(strTipoCampoEmailBase) = dataRowContacto("Email")
                                     Else
@@ -256,6 +256,7 @@ Public MustInherit Class RemitenteEmails
 
             ' Creamos un nuevo e-mail.
             email = CrearEmailBasicoDesdeArchivoGenerado(archivoGeneradoEnProceso)
+            listRegistrosElementosOrigen = New List(Of DataRow)
             If Me.ConfiguracionEnvios.AgruparEmail Then
                 ' With AgruparEnBlanco, all files whose Para is empty are gathered into a single
                 ' e-mail. Without it, empty-Para files fall through to grouping by record or to
@@ -279,8 +280,8 @@ Public MustInherit Class RemitenteEmails
                         email.Adjuntos.Add(archivoGeneradoRelacionado.Ruta, archivoGeneradoRelacionado.Nombre)
                         ' Stored attachments are added at most once per source row, and never in
                         ' simulated runs.
-                        If Not listRegistrosElementosOrigen.Contains(archivoGeneradoRelacionado.DataRowElementoOrigen) AndAlso Me.ConfiguracionEnvios.IncluirAdjuntosModuloArchivos AndAlso Not simulado Then
-                            AdjuntarDesdeModuloArchivos(email, archivoGeneradoEnProceso.DataRowElementoOrigen(CampoId))
+                        If archivoGeneradoRelacionado.DataRowElementoOrigen IsNot Nothing AndAlso Not listRegistrosElementosOrigen.Contains(archivoGeneradoRelacionado.DataRowElementoOrigen) AndAlso Me.ConfiguracionEnvios.IncluirAdjuntosModuloArchivos AndAlso Not simulado Then
+                            AdjuntarDesdeModuloArchivos(email, archivoGeneradoRelacionado.DataRowElementoOrigen(CampoId))
                         End If
                         ' Añadimos el registro relacionado a la lista de de registros añadidos.
                         listRegistrosElementosOrigen.Add(archivoGeneradoRelacionado.DataRowElementoOrigen)
@@ -313,7 +314,7 @@ noAgrupar:
             End If
             ' Añadimos el adjunto.
             email.Adjuntos.Add(archivoGeneradoEnProceso.Ruta, archivoGeneradoEnProceso.Nombre)
-            If Not listRegistrosElementosOrigen.Contains(archivoGeneradoEnProceso.DataRowElementoOrigen) AndAlso Me.ConfiguracionEnvios.IncluirAdjuntosModuloArchivos AndAlso Not simulado Then
+            If archivoGeneradoEnProceso.DataRowElementoOrigen IsNot Nothing AndAlso Not listRegistrosElementosOrigen.Contains(archivoGeneradoEnProceso.DataRowElementoOrigen) AndAlso Me.ConfiguracionEnvios.IncluirAdjuntosModuloArchivos AndAlso Not simulado Then
                 AdjuntarDesdeModuloArchivos(email, archivoGeneradoEnProceso.DataRowElementoOrigen(CampoId))
             End If
             ' Añadimos el registro relacionado a la lista de de registros añadidos.
