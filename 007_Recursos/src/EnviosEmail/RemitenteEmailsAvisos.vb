@@ -126,7 +126,7 @@ Namespace EnviosEmail
                         dataRowAdjunto.Item("Ruta") = Adjunto.Ruta
                         ' The name is taken from the path, and Adjunto.Nombre is not used by this
                         ' sender.
-                        dataRowAdjunto.Item("Nombre") = Microsoft.VisualBasic.Right(Adjunto.Ruta, Adjunto.Ruta.Length - Adjunto.Ruta.LastIndexOf("\"c))
+                        dataRowAdjunto.Item("Nombre") = Microsoft.VisualBasic.Right(Adjunto.Ruta, Adjunto.Ruta.Length - Adjunto.Ruta.LastIndexOf("\"c) - 1)
                         dataRowAdjunto.Item("Binario") = DBNull.Value
 
                         dataTableAdjuntos.Rows.Add(dataRowAdjunto)
