@@ -326,9 +326,10 @@ Partial Public Class ExportacionesUsuarioModiForm
             Contador = -1
             AltoAgrupador = 0
             ContadorAgrupador = myTableCampos.Rows.Count
-            ' Each row of the sorted table produces one output row. Contador is that row's index
-            ' in myDataTableExportar, starting at -1 so that the first increment gives 0.
+            ' Each run of sorted rows with equal grouping values produces one output row. Contador
+            ' is that row's index in myDataTableExportar, starting at -1 so that the first increment gives 0.
             For x As Integer = 0 To DataTableAgrupador.Rows.Count - 1
+                If x = 0 OrElse Not MismoGrupo(DataTableAgrupador, x) Then
                 AltoAgrupador = 0
                 Contador += 1
                 Dr = myDataTableExportar.NewRow
@@ -362,6 +363,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 Next
 
                 myDataTableExportar.Rows.Add(Dr)
+                End If
                 AltoAgrupador = AltoAgrupador + 1
 
                 For y As Integer = 0 To myTableValores.Rows.Count - 1
@@ -371,7 +373,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                         Case "Suma"
                             myDataTableExportar.Rows(Contador)(ContadorAgrupador + y) = CType(myDataTableExportar.Rows(Contador)(ContadorAgrupador + y), Double) + CType(IsNullOrNothing(DataTableAgrupador.Rows(x)(myTableValores.Rows(y)("CampoValorNombre").ToString), 0), Double)
                         Case "Máximo"
-                            If CType(myDataTableExportar.Rows(Contador)(ContadorAgrupador + y), Double) < CType(IsNullOrNothing(DataTableAgrupador.Rows(x)(myTableValores.Rows(y)("CampoValorNombre").ToString), 0), Double) Then
+                            If AltoAgrupador = 1 OrElse CType(myDataTableExportar.Rows(Contador)(ContadorAgrupador + y), Double) < CType(IsNullOrNothing(DataTableAgrupador.Rows(x)(myTableValores.Rows(y)("CampoValorNombre").ToString), 0), Double) Then
                                 myDataTableExportar.Rows(Contador)(ContadorAgrupador + y) = CType(IsNullOrNothing(DataTableAgrupador.Rows(x)(myTableValores.Rows(y)("CampoValorNombre").ToString), 0), Double)
                             End If
                         Case "Mínimo"
@@ -411,6 +413,16 @@ Partial Public Class ExportacionesUsuarioModiForm
             Log(ex, CType(Me, ControlUX.GalvaraFormModi))
         End Try
     End Sub
+
+    Private Function MismoGrupo(ByVal Tabla As DataTable, ByVal x As Integer) As Boolean
+        For t As Integer = 0 To myTableCampos.Rows.Count - 1
+            Dim Campo As String = myTableCampos.Rows(t)("CampoNombre").ToString
+            If Not Object.Equals(Tabla.Rows(x)(Campo), Tabla.Rows(x - 1)(Campo)) Then
+                Return False
+            End If
+        Next
+        Return True
+    End Function
 
     Public Sub RecalculaResultadosNuevos(ByVal sender As Object, e As System.EventArgs)
         Try

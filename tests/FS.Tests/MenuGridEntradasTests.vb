@@ -188,4 +188,45 @@ Public Class MenuGridEntradasTests
         Assert.Equal({"01/2026 Ana -3", "01/2026 Bruno -2"}, filas)
     End Sub
 
+    ' Exportaciones de usuario grouped by a client, with the sum, the largest amount and the
+    ' running total of the sum: one row per client, the largest of negative amounts, and the
+    ' running total of the column it was asked for.
+    <Fact>
+    Public Sub ExportacionAgrupaPorCampoConMaximoYAcumulado()
+        Conectar()
+        Dim tabla As New DataTable
+        tabla.Columns.Add("Cliente", GetType(String))
+        tabla.Columns.Add("Importe", GetType(Double))
+        tabla.Rows.Add("Ana", -5.0)
+        tabla.Rows.Add("Bruno", -2.0)
+        tabla.Rows.Add("Ana", -3.0)
+        Dim filas As New List(Of String)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form, grid As New DataGridView
+                    formulario.Controls.Add(grid)
+                    formulario.Show()
+                    grid.DataSource = tabla
+                    Using exportacion As New ExportacionesUsuarioModiForm With {.DataTableGeneral = tabla, .DataGridGeneral = grid}
+                        exportacion.Show()
+                        Application.DoEvents()
+                        Dim campo = Function(n As String) GetType(ExportacionesUsuarioModiForm).GetField(n, Privado).GetValue(exportacion)
+                        CType(campo("myTableCampos"), DataTable).Rows.Add("Cliente", "Cliente")
+                        Dim valores = CType(campo("myTableValores"), DataTable)
+                        valores.Rows.Add("Suma", "Importe", Nothing, "Importe")
+                        valores.Rows.Add("Máximo", "Importe", Nothing, "Importe")
+                        valores.Rows.Add("Acumulado", "Suma Importe", Nothing, Nothing, 0, 2, 0)
+                        Invocar(exportacion, "CargarDataTableExportar")
+
+                        For Each fila As DataRow In CType(campo("myDataTableExportar"), DataTable).Rows
+                            filas.Add(String.Join(" ", fila.ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))))
+                        Next
+                    End Using
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal({"Ana -8 -3 -8", "Bruno -2 -2 -10"}, filas)
+    End Sub
+
 End Class
