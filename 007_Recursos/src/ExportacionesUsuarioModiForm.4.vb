@@ -66,10 +66,10 @@ Partial Public Class ExportacionesUsuarioModiForm
         Try
             dblAcumulado = 0
             For contador = 0 To tabla.Rows.Count - 1
-                ' A running total always reads the value column immediately to its left (indice -
-                ' 1), not IndiceColumna. Example: 5, 3, 2 becomes 5, 8, 10.
-                tabla.Rows(contador)(myTableCampos.Rows.Count + indice) = dblAcumulado + CDbl(tabla.Rows(contador)(myTableCampos.Rows.Count + indice - 1))
-                dblAcumulado = dblAcumulado + CDbl(tabla.Rows(contador)(myTableCampos.Rows.Count + indice - 1))
+                ' A running total reads the value column referenced by IndiceColumna. Example: 5,
+                ' 3, 2 becomes 5, 8, 10.
+                tabla.Rows(contador)(myTableCampos.Rows.Count + indice) = dblAcumulado + CDbl(tabla.Rows(contador)(myTableCampos.Rows.Count + CInt(myTableValores.Rows(indice).Item("IndiceColumna"))))
+                dblAcumulado = dblAcumulado + CDbl(tabla.Rows(contador)(myTableCampos.Rows.Count + CInt(myTableValores.Rows(indice).Item("IndiceColumna"))))
             Next
             Return tabla
         Catch ex As Exception
