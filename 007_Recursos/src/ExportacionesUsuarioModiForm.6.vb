@@ -96,7 +96,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             Loop
             sRutaActual = mySaveFileDialog.FileName
             'Creamos el archivo
-            Dim writerCsv As New IO.StreamWriter(sRutaActual, False, System.Text.Encoding.Default)
+            Using writerCsv As New IO.StreamWriter(sRutaActual, False, System.Text.Encoding.Default)
             writerCsv.Flush()
             'Pasamos los datos
             'Primero las cabeceras:
@@ -133,6 +133,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             Next
             writerCsv.Close()
             writerCsv.Dispose()
+            End Using
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = sRutaActual
             myProcess.StartInfo.CreateNoWindow = True
@@ -274,7 +275,7 @@ Partial Public Class ExportacionesUsuarioModiForm
         End Try
     End Sub
 
-    Private Sub uxToolStripMenuPorcentajeColumna_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxToolStripMenuItemPorcentajeColumna.Click
+    Private Sub uxToolStripMenuPorcentajeColumna_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim dvNewView As DataView, oRow As DataRow
             dvNewView = myTableValores.DefaultView
@@ -301,6 +302,8 @@ Partial Public Class ExportacionesUsuarioModiForm
             myTableValores.Rows.InsertAt(oRow, iIndiceValorSeleccionado + 1)
             ActualizarGridFunciones()
         Catch ex As Exception
+            myTableValores.DefaultView.RowFilter = ""
+            Recursos.Comun.ControlErrores.Log(ex, Me)
         End Try
     End Sub
 
