@@ -108,7 +108,7 @@ Public Class FiltrarConfigForm
         ' buttons each time the form regains focus. A Color that equals Nothing is Color.Empty,
         ' meaning none has been picked.
         If myColorFondo <> Nothing Then uxButtonColorFondo.BackColor = myColorFondo
-        If myColorFondo <> Nothing Then uxButtonColorLetra.BackColor = myColorLetra
+        If myColorLetra <> Nothing Then uxButtonColorLetra.BackColor = myColorLetra
     End Sub
 
     Private Sub uxcmbHabilitado2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxcmbHabilitado2.SelectedIndexChanged
@@ -122,6 +122,7 @@ Public Class FiltrarConfigForm
             uxcmbUnionCondicion1.Enabled = False
             uxgbxCondicion2.Enabled = False
             uxcmbHabilitado3.SelectedValue = 0
+            uxcmbHabilitado3.Enabled = False
         End If
     End Sub
     Private Sub uxcmbHabilitado3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxcmbHabilitado3.SelectedIndexChanged
@@ -184,9 +185,9 @@ Public Class FiltrarConfigForm
             Else
                 If uxRadioButtonQueCumplan1.Checked Then
                     ' With an empty text box this is LIKE '%%', which keeps every non-null row.
-                    lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & uxTextBoxValor1.Text.Replace("'", "''") & "%'"
+                    lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & EscapaLike(uxTextBoxValor1.Text) & "%'"
                 Else
-                    lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & uxTextBoxValor1.Text.Replace("'", "''") & "%'"
+                    lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & EscapaLike(uxTextBoxValor1.Text) & "%'"
                 End If
             End If
             lFiltro += ")"
@@ -217,9 +218,9 @@ Public Class FiltrarConfigForm
                     End If
                 Else
                     If uxRadioButtonQueCumplan2.Checked Then
-                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & uxTextBoxValor2.Text.Replace("'", "''") & "%'"
+                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & EscapaLike(uxTextBoxValor2.Text) & "%'"
                     Else
-                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & uxTextBoxValor2.Text.Replace("'", "''") & "%'"
+                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & EscapaLike(uxTextBoxValor2.Text) & "%'"
                     End If
                 End If
                 lFiltro += ")"
@@ -248,9 +249,9 @@ Public Class FiltrarConfigForm
                     End If
                 Else
                     If uxRadioButtonQueCumplan3.Checked Then
-                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & uxTextBoxValor3.Text.Replace("'", "''") & "%'"
+                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " LIKE '%" & EscapaLike(uxTextBoxValor3.Text) & "%'"
                     Else
-                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & uxTextBoxValor3.Text.Replace("'", "''") & "%'"
+                        lFiltro &= "[" & myColumnaActual.DataPropertyName & "]" & " NOT LIKE '%" & EscapaLike(uxTextBoxValor3.Text) & "%'"
                     End If
                 End If
                 lFiltro += ")"
@@ -376,6 +377,21 @@ Public Class FiltrarConfigForm
             uxButtonColorLetra.BackColor = myCeldaActual.Style.ForeColor
         End If
     End Sub
+
+    Private Function EscapaLike(ByVal texto As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In texto
+            Select Case c
+                Case "["c, "]"c, "*"c, "%"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString()
+    End Function
 
 #End Region
 

@@ -100,4 +100,28 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' Filtrar/pintar líneas, "que contenga" a name with a star: the star is taken as text, so
+    ' the row holding the name is the one kept.
+    <Fact>
+    Public Sub FiltrarQueContengaUnaEstrellaDejaSuFila()
+        Using formulario As New Form, menu As New MenuGrid, filtrar As New FiltrarConfigForm
+            Dim grid = CrearGrid(formulario, menu)
+            Dim tabla = CType(grid.DataSource, DataTable)
+            tabla.Rows.Add("A*B", 1D)
+            filtrar.MenuGrid = menu
+            filtrar.Grid = grid
+            filtrar.ColumnaActual = grid.Columns("Nombre")
+            Dim mensajes = CerrandoMensajes(
+                Sub()
+                    filtrar.Show()
+                    Miembro(Of RadioButton)(filtrar, "uxRadioButtonQueContenga1").Checked = True
+                    Miembro(Of TextBox)(filtrar, "uxTextBoxValor1").Text = "A*B"
+                    Miembro(Of Button)(filtrar, "uxButtonFiltrar").PerformClick()
+                End Sub)
+
+            Assert.Empty(mensajes)
+            Assert.Equal("A*B", Assert.Single(tabla.Rows.Cast(Of DataRow))("Nombre"))
+        End Using
+    End Sub
+
 End Class
