@@ -96,8 +96,8 @@ Partial Public Class FiltroBase
         End Get
         Set(ByVal Value As Integer)
             iMargenPanelControles = Value
-            ' Moves and resizes the panel immediately, whatever the current Estilo is.
-            CalculaPosicionPanelControles()
+            ' Moves and resizes the panel immediately when the current Estilo is horizontal.
+            If iEstiloControl = EstiloControl.Horizontal Then CalculaPosicionPanelControles()
         End Set
     End Property
 
