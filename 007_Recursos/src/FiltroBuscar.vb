@@ -214,7 +214,7 @@ Public Class FiltroBuscar
         End Set
     End Property
 
-    <Browsable(True), DefaultValue(100), Description("Obtiene o establece el ancho del control ListBox que mostrará las coincidencias cuando el control actúa en modo buscador, si es 0 se pondrá el ancho del control.")> _
+    <Browsable(True), DefaultValue(0), Description("Obtiene o establece el ancho del control ListBox que mostrará las coincidencias cuando el control actúa en modo buscador, si es 0 se pondrá el ancho del control.")> _
     Public Property AnchoListBox() As Integer
         Get
             Return iAnchoListBox
@@ -616,7 +616,7 @@ Public Class FiltroBuscar
         ' only hides the list.
         If e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Tab Then
             e.SuppressKeyPress = True
-            myListBox_Click(Me, System.EventArgs.Empty)
+            If Not myListBox Is Nothing Then myListBox_Click(Me, System.EventArgs.Empty)
         End If
         If e.KeyCode = Keys.F4 Then
             If bLanzarClickBotonF4 = True Then
@@ -711,7 +711,7 @@ Public Class FiltroBuscar
                     If Not bMetodoBusquedaNuevo Then 'Busqueda como la de siempre (LIKE '%texto%')
                         ' Single quotes are removed so the text cannot close the string literal
                         ' inside the RowFilter expression.
-                        Dim sTexto As String = uxtxtFiltro.Text.Replace("'", String.Empty)
+                        Dim sTexto As String = EscaparLike(uxtxtFiltro.Text.Replace("'", String.Empty))
                         If bIgnorarAcentos = False Then
                             myDataTable.DefaultView.RowFilter = IIf(String.IsNullOrEmpty(sMiembroFiltrar), IIf(String.IsNullOrEmpty(sMiembroMostrar), myDataTable.Columns(1).ColumnName, sMiembroMostrar), sMiembroFiltrar) & " LIKE '%" & sTexto & "%'"
                         Else
@@ -720,7 +720,7 @@ Public Class FiltroBuscar
                     Else 'Busqueda por palabras (un LIKE por palabra y encadenado con AND)
                         Dim sFiltro As String = String.Empty
                         Dim sCadFiltroNoAcentos As String
-                        Dim sTexto As String = uxtxtFiltro.Text
+                        Dim sTexto As String = uxtxtFiltro.Text.Replace("'", "''")
                         ' Builds one LIKE per word joined by AND. "ana lo" on column Nombre gives
                         ' "Nombre LIKE '%ana%' AND Nombre LIKE '%lo%'".
                         If bIgnorarAcentos = False Then sCadFiltroNoAcentos = IIf(String.IsNullOrEmpty(sMiembroFiltrar), IIf(String.IsNullOrEmpty(sMiembroMostrar), myDataTable.Columns(1).ColumnName, sMiembroMostrar), sMiembroFiltrar) & " LIKE '%" Else sCadFiltroNoAcentos = "ColumnaFiltrarIgnorarAcentos LIKE '%"
@@ -752,15 +752,17 @@ Public Class FiltroBuscar
                 'Ajuste automático ancho del listbox si está activada la propiedad AnchoTexto
                 Dim ancho As Single = 0
                 If bAnchoTexto = True AndAlso Not myListBox.DataSource Is Nothing AndAlso Not Datos.IsNullOrNothing(MiembroMostrar) Then
+                    Using g As Drawing.Graphics = Me.CreateGraphics
                     For i = 0 To CType(myListBox.DataSource, DataTable).Rows.Count - 1
                         ' ancho ends as the widest MiembroMostrar text plus 20. Measuring only
                         ' runs when MiembroMostrar is set, even though the list can fall back to
                         ' the second column.
-                        Dim sizeItem As Drawing.SizeF = Me.CreateGraphics.MeasureString(CType(myListBox.DataSource, DataTable).Rows(i)(MiembroMostrar), myListBox.Font)
+                        Dim sizeItem As Drawing.SizeF = g.MeasureString(CType(myListBox.DataSource, DataTable).Rows(i)(MiembroMostrar), myListBox.Font)
                         If ancho < sizeItem.Width Then
                             ancho = sizeItem.Width + 20
                         End If
                     Next
+                    End Using
                 End If
 
                 'Ajuste ancho ListBox
@@ -950,6 +952,8 @@ Public Class FiltroBuscar
             Cursor = Cursors.Default
         Catch ex As System.Exception
             ControlErrores.LogModulo(ex, Me)
+        Finally
+            Cursor = Cursors.Default
         End Try
     End Sub
     Private Sub myControlEnlazado_AsignacionCompletada(ByVal sender As Object, ByVal e As System.EventArgs) Handles myControlEnlazado.AsignacionCompletada
@@ -1001,6 +1005,18 @@ Public Class FiltroBuscar
         Catch ex As System.Exception
             Return String.Empty
         End Try
+    End Function
+
+    Private Function EscaparLike(ByVal cadena As String) As String
+        Dim sb As New StringBuilder
+        For Each c As Char In cadena
+            If c = "*"c OrElse c = "%"c OrElse c = "["c OrElse c = "]"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
     End Function
 #End Region
 
