@@ -590,9 +590,9 @@ Public Class FiltroCombo
 
         Try
 
-            ' The Nothing transitions are tested before the DBNull ones and before the numeric
-            ' comparison, so a change to or from an empty value never reaches the Int32
-            ' conversion.
+            ' The Nothing transitions are tested before the DBNull ones and before the value
+            ' comparison, so a change to or from an empty value never reaches that
+            ' comparison.
             If Me.uxcmbFiltro.SelectedValue Is Nothing AndAlso Me.mySelectedValue IsNot Nothing Then
                 Me.mySelectedValue = Me.uxcmbFiltro.SelectedValue()
                 RaiseEvent SelectedValueChanged(sender, e)
@@ -607,7 +607,7 @@ Public Class FiltroCombo
                 RaiseEvent SelectedValueChanged(sender, e)
             ElseIf Not Comun.Datos.IsNullOrNothing(Me.uxcmbFiltro.SelectedValue()) AndAlso _
                    Not Comun.Datos.IsNullOrNothing(Me.mySelectedValue) AndAlso _
-                   CType(Me.uxcmbFiltro.SelectedValue(), Int32) <> CType(Me.mySelectedValue, Int32) Then
+                   Not Object.Equals(Me.uxcmbFiltro.SelectedValue(), Me.mySelectedValue) Then
                 Me.mySelectedValue = Me.uxcmbFiltro.SelectedValue()
                 RaiseEvent SelectedValueChanged(sender, e)
             End If
