@@ -47,9 +47,9 @@ Public ReadOnly Property DateTimePicker() As DateTimePickerI
             If GenerarParametros Then
                 If uxchkFiltro.Checked = True Then
                     If uxpckFiltro.Checked = True Then
-                        ' The date is sent as text from CStr, which uses the current culture's
-                        ' format, not as a Date value.
-                        parametrosFiltro.Add(sNombreParametro, CStr(uxpckFiltro.Value))
+                        ' The date is sent as a Date value, independent of the current culture's
+                        ' format.
+                        parametrosFiltro.Add(sNombreParametro, uxpckFiltro.Value)
                     Else
                         parametrosFiltro.Add(sNombreParametro, DBNull.Value)
                     End If
@@ -252,13 +252,14 @@ Public Property CambiarColorEnFoco() As Boolean
     Private Sub uxpckFiltro_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles uxpckFiltro.KeyDown
         Try
             If e.KeyCode = Keys.F5 Then
-                Dim frm As New AsignarFechaFiltroForm
-                frm.TipoDiaInicial = uxpckFiltro.DiaInicial
-                frm.ShowDialog()
-                ' A TipoDia of -1 leaves the current DiaInicial unchanged.
-                If frm.TipoDia <> -1 Then
-                    uxpckFiltro.DiaInicial = CType(frm.TipoDia, DateTimePickerI.TipoDiaInicial)
-                End If
+                Using frm As New AsignarFechaFiltroForm
+                    frm.TipoDiaInicial = uxpckFiltro.DiaInicial
+                    frm.ShowDialog()
+                    ' A TipoDia of -1 leaves the current DiaInicial unchanged.
+                    If frm.TipoDia <> -1 Then
+                        uxpckFiltro.DiaInicial = CType(frm.TipoDia, DateTimePickerI.TipoDiaInicial)
+                    End If
+                End Using
             End If
         Catch ex As Exception
             ' Errors are logged and not rethrown, so a failure in the dialog never escapes the key
