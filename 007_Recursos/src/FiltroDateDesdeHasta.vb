@@ -260,12 +260,12 @@ Public Class FiltroDateDesdeHasta
             If uxchkFiltro.Checked AndAlso valorChecked Then
                 _valor = valorDate
             Else
-                ' The fallback here is identical to the desde property: Nothing, or the date
-                ' parsed from ValorMinimoFecha.
+                ' The fallback here mirrors the desde property: Nothing, or the date
+                ' parsed from ValorMaximoFecha.
                 If Me.DevolverNulos Then
                     _valor = Nothing
                 Else
-                    _valor = CDate(FiltroDateDesdeHasta.ValorMinimoFecha)
+                    _valor = CDate(FiltroDateDesdeHasta.ValorMaximoFecha)
                 End If
             End If
 
@@ -560,6 +560,7 @@ Public Class FiltroDateDesdeHasta
                 If AsignarFechaFiltroForm.TipoDia <> -1 Then
                     uxpckFiltroHasta.DiaInicial = AsignarFechaFiltroForm.TipoDia
                 End If
+                AsignarFechaFiltroForm.Dispose()
             End If
         Catch ex As Exception
             Comun.ControlErrores.LogModulo(ex)
@@ -578,6 +579,7 @@ Public Class FiltroDateDesdeHasta
                 If AsignarFechaFiltroForm.TipoDia <> -1 Then
                     uxpckFiltroDesde.DiaInicial = AsignarFechaFiltroForm.TipoDia
                 End If
+                AsignarFechaFiltroForm.Dispose()
             End If
         Catch ex As Exception
             Comun.ControlErrores.LogModulo(ex)
