@@ -221,18 +221,18 @@ Public Class FiltroText
             Select Case uxtxtFiltro.TipoDatosValidacion
                 Case TextBoxI.TipoDatos.Caracter
                     uxtxtFiltro.ForzarCero = False
-                    If Text = "0" Then
-                        Text = ""
+                    If uxtxtFiltro.Text = "0" Then
+                        uxtxtFiltro.Text = ""
                     End If
                 Case TextBoxI.TipoDatos.Entero
                     uxtxtFiltro.ForzarCero = True
-                    If Text.Length = 0 Then
-                        Text = "0"
+                    If uxtxtFiltro.Text.Length = 0 Then
+                        uxtxtFiltro.Text = "0"
                     End If
                 Case TextBoxI.TipoDatos.Real
                     uxtxtFiltro.ForzarCero = True
-                    If Text.Length = 0 Then
-                        Text = "0"
+                    If uxtxtFiltro.Text.Length = 0 Then
+                        uxtxtFiltro.Text = "0"
                     End If
                 Case TextBoxI.TipoDatos.Dni
                     uxtxtFiltro.ForzarCero = False
