@@ -536,7 +536,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
             Me.Cursor = Cursors.Default
 
             For Each UnControl In uxGroupBoxFiltros.Controls
-                If TypeName(UnControl) = "DateTimePickeri" Then
+                If TypeName(UnControl) = "DateTimePickerI" Then
                     UnDateTimePicker = CType(UnControl, DateTimePickerI)
                     UnDateTimePicker.DiaInicial = UnDateTimePicker.DiaInicial
                 End If
@@ -867,7 +867,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
 
     <System.ComponentModel.Description("Muestra el control al usuario.")> _
     Public Overloads Function ShowDialog() As System.Windows.Forms.DialogResult Implements Comun.ControlUX.IRegistroSeleccionable.ShowDialog
-        MyBase.ShowDialog()
+        Return MyBase.ShowDialog()
     End Function
 
 
@@ -902,6 +902,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
                 myFormularioModi.ShowDialog()
 
                 myFormularioModi.ShowInTaskbar = False
+                myFormularioModi.Dispose()
                 myFormularioModi = Nothing
             Else
                 myFormularioModi.MdiParent = Declaraciones.GLOBAL_FormularioPrincipalInstancia
@@ -957,6 +958,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
                 If bAbrirModal Then
                     myFormularioModi.ShowDialog()
                     myFormularioModi.ShowInTaskbar = False
+                    myFormularioModi.Dispose()
                     myFormularioModi = Nothing
                 Else
                     myFormularioModi.MdiParent = Declaraciones.GLOBAL_FormularioPrincipalInstancia
@@ -1020,6 +1022,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
                     myFormularioModi.ShowDialog()
 
                     myFormularioModi.ShowInTaskbar = False
+                    myFormularioModi.Dispose()
                     myFormularioModi = Nothing
                 Else
                     myFormularioModi.MdiParent = Declaraciones.GLOBAL_FormularioPrincipalInstancia
@@ -1655,6 +1658,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
                     myFormularioModiLateral.AcopladoAControl = True
 
 
+                    AddHandler myFormularioModiLateral.FinGuardado, AddressOf ModiForm_FinGuardado_Modi
                     AddHandler myFormularioModiLateral.FinGuardado, AddressOf CerrarPanel
                     AddHandler myFormularioModiLateral.FormClosed, AddressOf CerrarPanel
                     AddHandler uxDataGridView.CellEnter, AddressOf uxDataGridView_CellEnter
@@ -1723,7 +1727,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
     ''' panel. The Nothing check turns the second of the two calls into a no-op.
     ''' </summary>
     Private Sub CerrarPanel(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' The handlers added when the panel opens stay attached after it closes. Each of them
+        ' The handlers added when the panel opens are removed here when it closes. Each of them
         ' checks myPanel, so they do nothing while no panel exists.
         If Not IsNothing(myPanel) Then
             myPanel.Visible = False
@@ -1734,6 +1738,14 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
             uxDataGridView.Left = uxDataGridView.Left - myPanel.Width
 
             myPanel.Controls.Clear()
+
+            RemoveHandler myFormularioModiLateral.FinGuardado, AddressOf ModiForm_FinGuardado_Modi
+            RemoveHandler myFormularioModiLateral.FinGuardado, AddressOf CerrarPanel
+            RemoveHandler myFormularioModiLateral.FormClosed, AddressOf CerrarPanel
+            RemoveHandler uxDataGridView.CellEnter, AddressOf uxDataGridView_CellEnter
+            RemoveHandler ResizeEnd, AddressOf Form_ResizeEnd
+            RemoveHandler uxDataGridView.Move, AddressOf uxDataGridView_Move
+            RemoveHandler uxDataGridView.Resize, AddressOf uxDataGridView_Resize
 
             myFormularioModiLateral.Dispose()
             myPanel.Dispose()
