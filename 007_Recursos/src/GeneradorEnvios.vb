@@ -52,7 +52,7 @@ Public Class GeneradorEnvios
         If Not myDataTable Is Nothing AndAlso myDataTable.Rows.Count = 0 Then
             For i = 0 To 2
                 myRow = myDataTable.NewRow
-                myRow("IdGeneradorAviso") = 0
+                myRow("IdGeneradorEnvios") = 0
                 myRow("IdTipo") = i
                 myRow("NombreFormulario") = NombreFormulario
                 ' 0 is "Iniciales" for modification and 1 is "Finales" for the other two, as in
@@ -136,6 +136,7 @@ Public Class GeneradorEnvios
         Dim myform As New AgrupadosFormulaLeyendaForm
 
         myform.ShowDialog()
+        myform.Dispose()
 
     End Sub
 
