@@ -165,10 +165,11 @@ Public Class GenerarCorreosEnviosForm
         Dim aFiles As New ArrayList
         Dim mynetwork As New NetworkCredential
         Dim iContadorCorreos As Integer = 0
+        Dim smtp As SmtpClient = Nothing
         Try
 
             dt = uxgrd.DataSource
-            Dim smtp As New SmtpClient
+            smtp = New SmtpClient
 
             ' Each pass always works on row 0. RefrescaGrid logs that row and deletes it whether
             ' or not the send worked, which moves the loop forward.
@@ -275,7 +276,7 @@ Public Class GenerarCorreosEnviosForm
 
                     Next
 
-                    dt.Rows.Add(dr)
+                    uxgrd.Invoke(New ReencolaFila_Delegate(AddressOf ReencolaFila), dr)
 
                 End Try
 
@@ -304,6 +305,7 @@ Public Class GenerarCorreosEnviosForm
 
             End While
 
+            smtp.Dispose()
             smtp = Nothing
 
             ' Clearing Hilo makes the next Iniciar start a new thread instead of resuming this
@@ -312,6 +314,10 @@ Public Class GenerarCorreosEnviosForm
             Hilo = Nothing
 
         Catch ex As Exception
+            If mymsg IsNot Nothing Then mymsg.Dispose()
+            If smtp IsNot Nothing Then smtp.Dispose()
+            bParado = True
+            Hilo = Nothing
             Comun.ControlErrores.Log(ex, Me)
         End Try
 
@@ -368,6 +374,12 @@ Public Class GenerarCorreosEnviosForm
     End Sub
 
     Private Delegate Sub RefrescaGrid_Delegate()
+
+    Private Sub ReencolaFila(ByVal dr As DataRow)
+        dr.Table.Rows.Add(dr)
+    End Sub
+
+    Private Delegate Sub ReencolaFila_Delegate(ByVal dr As DataRow)
 
     Private Sub PonTextoLabelCorreo(ByVal numero As Integer)
 
