@@ -314,6 +314,7 @@ Public Class GenerarInformePersonalizado
         Try
             If uxchkRefrescar.Checked Then
                 myDataGrid = CType(sender, DataGridView)
+                uxDesigner.Report.DataSource = FormateaDatos(myDataGrid)
                 ActualizarCrystal()
             End If
         Catch ex As Exception
@@ -330,14 +331,29 @@ Public Class GenerarInformePersonalizado
             If uxchkRefrescar.Checked AndAlso Not (CType(sender, DataGridView).DataSource Is Nothing) Then
                 uxlstAgrupamiento.Clear()
                 mylstListIndices.Clear()
+                ' Quitamos las columnas del informe, dejando los tres controles fijos de la cabecera
+                RemoveHandler uxDesigner.Report.Sections("PageHeader1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Cabecera
+                RemoveHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
+                While uxDesigner.Report.Sections("Detail1").Controls.Count > 0
+                    uxDesigner.Report.Sections("Detail1").Controls.RemoveAt(0)
+                End While
+                While uxDesigner.Report.Sections("PageHeader1").Controls.Count > 3
+                    uxDesigner.Report.Sections("PageHeader1").Controls.RemoveAt(3)
+                End While
+                AddHandler uxDesigner.Report.Sections("PageHeader1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Cabecera
+                AddHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
                 If Not myDataGrid Is Nothing Then
                     For Each myColumn As DataGridViewColumn In myDataGrid.Columns
                         If myColumn.Visible AndAlso uxlstAgrupamiento.Items.Count < 9 Then
                             uxlstAgrupamiento.Items.Add(myColumn.HeaderText)
-                            uxlstAgrupamiento.Items(uxlstAgrupamiento.Items.Count - 1).ForeColor = Color.Salmon
-                            mylstListIndices.Add(myColumn.Index)
+                            uxlstAgrupamiento.Items(uxlstAgrupamiento.Items.Count - 1).ForeColor = Color.Black
                             uxlstAgrupamiento.Items(uxlstAgrupamiento.Items.Count - 1).Tag = myColumn.Index
                         End If
+                    Next
+                    ' Añadimos cada columna listada al informe igual que con un doble clic, que la marca en Salmon y la registra
+                    For Each myItem As ListViewItem In uxlstAgrupamiento.Items
+                        myItem.Selected = True
+                        uxlstAgrupamiento_MouseDoubleClick(uxlstAgrupamiento, Nothing)
                     Next
                 End If
                 myDataGrid = CType(sender, DataGridView)
@@ -364,9 +380,9 @@ Public Class GenerarInformePersonalizado
         Try
             RemoveHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
             For i As Integer = 0 To uxDesigner.Report.Sections("Detail1").Controls.Count - 1
-                blnEncontrado = False
+                blnEncontrado = Not TypeOf uxDesigner.Report.Sections("Detail1").Controls(i) Is DataDynamics.ActiveReports.TextBox
                 For j As Integer = 0 To uxDesigner.Report.Sections("PageHeader1").Controls.Count - 1
-                    If uxDesigner.Report.Sections("PageHeader1").Controls(j).GetType().Name = "TextBox" AndAlso CType(uxDesigner.Report.Sections("PageHeader1").Controls(j), DataDynamics.ActiveReports.TextBox).Text <> uxtxtTitulo.Valor Then
+                    If Not blnEncontrado AndAlso uxDesigner.Report.Sections("PageHeader1").Controls(j).GetType().Name = "TextBox" AndAlso CType(uxDesigner.Report.Sections("PageHeader1").Controls(j), DataDynamics.ActiveReports.TextBox).Text <> uxtxtTitulo.Valor Then
                         If CType(uxDesigner.Report.Sections("Detail1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("PageHeader1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
                             blnEncontrado = True
                             Exit For
@@ -393,7 +409,8 @@ Public Class GenerarInformePersonalizado
                     End If
                 Next
             End If
-        Catch
+        Catch ex As Exception
+            Comun.ControlErrores.Log(ex, Me)
         Finally
             AddHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
         End Try
@@ -412,7 +429,7 @@ Public Class GenerarInformePersonalizado
                 If uxDesigner.Report.Sections("PageHeader1").Controls(i).GetType().Name = "TextBox" AndAlso CType(uxDesigner.Report.Sections("PageHeader1").Controls(i), DataDynamics.ActiveReports.TextBox).Text <> uxtxtTitulo.Valor Then
                     blnEncontrado = False
                     For j As Integer = 0 To uxDesigner.Report.Sections("Detail1").Controls.Count - 1
-                        If CType(uxDesigner.Report.Sections("PageHeader1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("Detail1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
+                        If TypeOf uxDesigner.Report.Sections("Detail1").Controls(j) Is DataDynamics.ActiveReports.TextBox AndAlso CType(uxDesigner.Report.Sections("PageHeader1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("Detail1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
                             blnEncontrado = True
                             Exit For
                         End If
@@ -438,7 +455,8 @@ Public Class GenerarInformePersonalizado
                     End If
                 Next
             End If
-        Catch
+        Catch ex As Exception
+            Comun.ControlErrores.Log(ex, Me)
         Finally
             AddHandler uxDesigner.Report.Sections("PageHeader1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Cabecera
         End Try
