@@ -247,6 +247,7 @@ Public Class GestorTransferencias2Form
 
             End If
         Catch ex As Exception
+            Comun.ControlErrores.Log(ex, Me)
         End Try
 
     End Sub
@@ -301,19 +302,19 @@ Public Class GestorTransferencias2Form
                         nuevaTransferencia.BarraProgreso = New BarraProgresoTransferencia2()
 
 
-                        ' An empty Inicio or Fin is replaced with the current time as text.
-                        nuevaTransferencia.BarraProgreso.Inicio = CType(IIf(CType(row("Inicio"), String) = "", Now(), row("Inicio")), String)
-                        nuevaTransferencia.BarraProgreso.Fin = CType(IIf(CType(row("Fin"), String) = "", Now(), row("Fin")), String)
-
                         nuevaTransferencia.BarraProgreso.Destino = CType(row("Destino"), String)
                         nuevaTransferencia.BarraProgreso.Origen = CType(row("Origen"), String)
                         nuevaTransferencia.BarraProgreso.Subir = CType(row("Subir"), Boolean)
                         nuevaTransferencia.BarraProgreso.IdArchivo = CType(row("IdArchivo"), Int32)
 
-                        nuevaTransferencia.BarraProgreso.NombreArchivo = CType(IIf(CType(row("Subir"), Boolean), row("Origen"), row("Destino")), String)
                         nuevaTransferencia.BarraProgreso.TamañoArchivo = CType(row("Tamano"), String)
 
                         AñadirElemento(nuevaTransferencia)
+                        ' Set after AñadirElemento, whose ConfigurarBarraProgreso resets them. An
+                        ' empty Inicio or Fin is replaced with the current time as text.
+                        nuevaTransferencia.BarraProgreso.Inicio = CType(IIf(CType(row("Inicio"), String) = "", Now(), row("Inicio")), String)
+                        nuevaTransferencia.BarraProgreso.Fin = CType(IIf(CType(row("Fin"), String) = "", Now(), row("Fin")), String)
+                        nuevaTransferencia.BarraProgreso.NombreArchivo = CType(IIf(CType(row("Subir"), Boolean), row("Origen"), row("Destino")), String)
                         ' Final runs only after AñadirElemento, so the bar is already in the list
                         ' and the panel. Estado was written as its numeric value, and only 1 is
                         ' replayed here.
