@@ -115,7 +115,7 @@ Public Class GestorTransferenciasForm
                 End If
 
             Next
-            If FlowLayoutPanel1.Controls.Count = 0 Then
+            If myListProcesoArchivo.Count = 0 Then
                 FlowLayoutPanel1.Visible = False
             End If
             OrdenarElementos()
@@ -274,6 +274,7 @@ Public Class GestorTransferenciasForm
             bCargandoXml = False
 
         Catch ex As Exception
+            bCargandoXml = False
             Call Comun.ControlErrores.Log(ex, CType(Me, Comun.ControlUX.GalvaraForm))
         End Try
     End Sub
