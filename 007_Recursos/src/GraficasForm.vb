@@ -140,11 +140,12 @@ Public Class GraficasForm
     Private Sub uxpcbColorGrafico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxpcbColorGrafico.Click
         'Permitimos cambiar el color del grafico.
         'El metodo de pintado cambia ese color en la llamada
-        Dim ColorDiag As New ColorDialog()
+        Using ColorDiag As New ColorDialog()
 
-        If ColorDiag.ShowDialog() = DialogResult.OK Then
-            uxpcbColorGrafico.BackColor = ColorDiag.Color
-        End If
+            If ColorDiag.ShowDialog() = DialogResult.OK Then
+                uxpcbColorGrafico.BackColor = ColorDiag.Color
+            End If
+        End Using
         ' Redraws even when the dialog is cancelled, which leaves the colour unchanged.
         MostrarGrafico()
     End Sub
