@@ -363,6 +363,8 @@ Namespace ImpresionInformes2
                     'Cojo los informes que se configuraron. Si hay alguno puesto como predeterminado para ciertos uno de los registros seleccionados, prevalecerá sobre el Predeterminado.
                     Dim dataTableInformesRegistro As DataTable = CogerInformes(listDataRowActual)
                     Dim dataRowInformes() As DataRow = Nothing
+                    Dim hayInformeGenerado As Boolean = False
+                    If dataTableInformesRegistro Is Nothing Then Continue For
 
                     For Each dataRowInforme As DataRow In dataTableInformesRegistro.Rows
                         ' A report from the record's list is generated only if the user also left
@@ -374,6 +376,8 @@ Namespace ImpresionInformes2
                             'Se genera el informe
                             Dim informe As New Informe(Me, dataRowInforme, listDataRowActual)
                             Dim manejador As ManejadorInforme = Me.CogerManejadorInforme(informe)
+                            If manejador Is Nothing Then Continue For
+                            hayInformeGenerado = True
 
                             manejador.Escribir(informe)
 
@@ -399,10 +403,9 @@ Namespace ImpresionInformes2
 
                     'Si ha llegado aquí en el caso de que se quiera crear algún email, es que no se ha definido ningún informe. Creo los envíos sin ninguno adjunto
                     If listInformacionEnvio IsNot Nothing Then
-                        ' dataRowInformes holds the result for the last report examined for this
-                        ' record. It is Nothing when CogerInformes returned no reports, and then
-                        ' the record is still sent without attachments.
-                        If dataRowInformes Is Nothing OrElse dataRowInformes.Length = 0 Then
+                        ' hayInformeGenerado is True when any report was generated for this
+                        ' record. Otherwise the record is still sent without attachments.
+                        If Not hayInformeGenerado Then
                             listInformacionEnvio.AddRange(GenerarDatosEnvioSinInformes(listDataRowActual))
                         End If
                     End If
@@ -458,7 +461,9 @@ Namespace ImpresionInformes2
                 informacionEnvio.DataRowRegistro = dataRow
 
                 'Mapeo el campoID si ha sido configurado
-                informacionEnvio.IdRegistro = dataRow(CampoId)
+                If CampoId <> String.Empty Then
+                    informacionEnvio.IdRegistro = dataRow(CampoId)
+                End If
 
                 'Mapeo el campo Email si ha sido configurado
                 If ConfiguracionEnviar.CampoEmail <> String.Empty Then
@@ -595,11 +600,13 @@ Namespace ImpresionInformes2
 
             ' EnviosGenerados is read after the first Procesar(True) call. When more than 20 sends
             ' would be shown on screen, the second Procesar call needs the user's confirmation;
-            ' answering No skips it, but contacts are still created below.
+            ' answering No skips it, and no contacts are created.
             If myRemitenteEmails.EnviosGenerados > 20 AndAlso Not myRemitenteEmails.ConfiguracionEnvios.EnviarSinVisualizar Then
                 If MsgBox("Se van a mostrar en pantalla más de 20 envíos. ¿Desea continuar?",
                           MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Atención") = vbYes Then
                     myRemitenteEmails.Procesar()
+                Else
+                    Exit Sub
                 End If
             Else
                 myRemitenteEmails.Procesar()
