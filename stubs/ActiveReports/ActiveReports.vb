@@ -200,6 +200,8 @@ Namespace DataDynamics.ActiveReports
                 Next
             End If
             Document.Lineas = lineas
+            Document.Pages.Clear()
+            Document.Pages.Add(lineas)
         End Sub
 
         Private Function CogerDatos() As DataTable
@@ -255,6 +257,8 @@ Namespace DataDynamics.ActiveReports.Document
         Public Property Name As String
         Public ReadOnly Property Printer As New Printer
         Friend Property Lineas As New List(Of String)
+        ''' <summary>The pages that Run made: here one page, holding all the lines.</summary>
+        Public ReadOnly Property Pages As New List(Of List(Of String))
 
         ''' <summary>There is no printer driver here: printing does nothing.</summary>
         Public Sub Print(ByVal showPrintDialog As Boolean, ByVal showProgressDialog As Boolean)

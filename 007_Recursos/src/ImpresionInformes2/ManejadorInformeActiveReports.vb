@@ -57,7 +57,9 @@ Public Class ManejadorInformeActiveReports
             Exit Sub
         End If
 
-        ar.LoadLayout(New XmlTextReader(informe.FileInfo.FullName))
+        Using lectorLayout As New XmlTextReader(informe.FileInfo.FullName)
+            ar.LoadLayout(lectorLayout)
+        End Using
 
 
         SqlDb = ar.DataSource
@@ -126,6 +128,9 @@ Public Class ManejadorInformeActiveReports
         ar.Document.Printer.PrinterSettings.Copies = configuracionImprimir.Copias
         ar.Document.Printer.PrinterSettings.Collate = configuracionImprimir.Intercalar
 
+        If ar.Document.Pages.Count = 0 Then
+            ar.Run()
+        End If
         ar.Document.Print(False, False)
 
     End Sub
@@ -144,6 +149,9 @@ Public Class ManejadorInformeActiveReports
 
         If informe.FileInfoGuardado Is Nothing Then
             objetoEscritoEnMemoria = informe.ObjetoEscritoEnMemoria
+            If objetoEscritoEnMemoria.Document.Pages.Count = 0 Then
+                objetoEscritoEnMemoria.Run()
+            End If
             myPdfExport.Export(objetoEscritoEnMemoria.Document, rutaArchivo)
 
             informe.FileInfoGuardado = New IO.FileInfo(rutaArchivo)
@@ -185,7 +193,7 @@ Public Class ManejadorInformeActiveReports
                     WindowsAPI.PrepararAperturaConProgramaAsociado(processInicio.StartInfo)
                     processInicio.Start()
                 Case ConfiguracionGuardar.TipoAccionGuardar.AbrirDialogo
-                    Dim sfdGuardar As New SaveFileDialog
+                    Using sfdGuardar As New SaveFileDialog
 
                     sfdGuardar.Title = "Guardar archivo " & informe.FileInfo.Name
                     sfdGuardar.AddExtension = True
@@ -195,6 +203,7 @@ Public Class ManejadorInformeActiveReports
                     If sfdGuardar.ShowDialog = Windows.Forms.DialogResult.OK Then
                         My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName)
                     End If
+                    End Using
                 Case Else
                     'No hay acción definida, no se hace nada.
             End Select
