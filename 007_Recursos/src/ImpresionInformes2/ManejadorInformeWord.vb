@@ -149,7 +149,7 @@ Public Class ManejadorInformeWord
                         sfdGuardar.FileName = informe.FileInfoGuardado.Name
 
                         If sfdGuardar.ShowDialog = Windows.Forms.DialogResult.OK Then
-                            My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName)
+                            My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName, True)
                         End If
                     Case Else
                         'No hay acción definida, no se hace nada.
