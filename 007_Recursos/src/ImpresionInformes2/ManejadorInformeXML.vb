@@ -36,18 +36,21 @@ Public Class ManejadorInformeXML
 
                 For Each drFilaCampo As DataRow In dtConsulta.Rows
                     If CInt(drFilaCampo.Item("EsProcedimiento")) = 1 Then
-                        If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= ", "
                         If Datos.IsNullOrNothingOrEmpty(drFilaCampo, "NombreTabla") Then
+                            If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= ", "
                             cadenaWhere &= CStr(drFilaCampo.Item("NombreParametro")) & " = " & CStr(drFilaCampo.Item("CampoValor"))
                         Else
                             'Se comprueba que dentro del registro hay un registro con ese dato
                             If informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))) IsNot DBNull.Value Then
+                                If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= ", "
                                 cadenaWhere &= CStr(drFilaCampo.Item("NombreParametro")) & " = " & CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))))
                             End If
                         End If
                     Else
-                        If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= " AND "
-                        cadenaWhere &= CStr(drFilaCampo.Item("NombreTabla")) & "." & CStr(drFilaCampo.Item("CampoValor")) & " IN (" & CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor")))) & ")"
+                        If informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))) IsNot DBNull.Value Then
+                            If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= " AND "
+                            cadenaWhere &= CStr(drFilaCampo.Item("NombreTabla")) & "." & CStr(drFilaCampo.Item("CampoValor")) & " IN (" & CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor")))) & ")"
+                        End If
                     End If
                 Next
                 ModificarXml(CInt(drConsulta.Item("IdConsulta")), cadenaWhere, informe.FileInfo.FullName)
@@ -151,7 +154,7 @@ Public Class ManejadorInformeXML
                         sfdGuardar.FileName = informe.FileInfoGuardado.Name
 
                         If sfdGuardar.ShowDialog = Windows.Forms.DialogResult.OK Then
-                            My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName)
+                            My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName, True)
                         End If
                     Case Else
                         'No hay acción definida, no se hace nada.
