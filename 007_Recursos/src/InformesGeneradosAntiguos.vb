@@ -163,7 +163,12 @@ Public Class InformesGeneradosAntiguos
             rd.SetDataSource(Dset)
 
             Me.uxCrystalReportViewer.ParameterFieldInfo = parameterFields
+            Dim anterior As ReportDocument = TryCast(Me.uxCrystalReportViewer.ReportSource, ReportDocument)
             Me.uxCrystalReportViewer.ReportSource = rd
+            If anterior IsNot Nothing AndAlso anterior IsNot rd Then
+                anterior.Close()
+                anterior.Dispose()
+            End If
             Me.uxCrystalReportViewer.Show()
             Me.uxCrystalReportViewer.Enabled = True
             Me.uxCrystalReportViewer.ResumeLayout()
