@@ -142,6 +142,7 @@ Public Class InformesGeneradosForm
                 myModiForm.InformacionInformes = InformacionInformes
                 iContadorFormulariosModi += 1
                 If bAbrirFormulariosModificacionComoModales = True Then
+                    myModiForm.MdiParent = Nothing
                     myModiForm.ShowDialog()
                 Else
                     Me.Cursor = Cursors.AppStarting
@@ -219,6 +220,7 @@ Public Class InformesGeneradosForm
                 iContadorFormulariosModi += 1
 
                 If bAbrirFormulariosModificacionComoModales = True Then
+                    myModiForm.MdiParent = Nothing
                     myModiForm.ShowDialog()
                 Else
                     Me.Cursor = Cursors.AppStarting
