@@ -26,8 +26,10 @@ Partial Class InformesGeneradosPersonalizadosModiForm
         Dim ToolTipRow2 As Recursos.Comun.ControlUX.ToolTipRow = New Recursos.Comun.ControlUX.ToolTipRow
         Me.uxbtnGuardar = New System.Windows.Forms.Button
         Me.uxbtnSalir = New System.Windows.Forms.Button
-        Me.uxErrorProvider = New System.Windows.Forms.ErrorProvider
+        Me.components = New System.ComponentModel.Container
+        Me.uxErrorProvider = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.uxMenuGrid = New Recursos.MenuGrid
+        Me.components.Add(Me.uxMenuGrid)
         Me.uxToolStripContainer = New System.Windows.Forms.ToolStripContainer
         Me.uxchkMostrarSoloSeleccionados = New System.Windows.Forms.CheckBox
         Me.uxtxtTitulo = New Recursos.LabelText
