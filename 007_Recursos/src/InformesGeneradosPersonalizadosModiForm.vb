@@ -82,6 +82,7 @@ Public Class InformesGeneradosPersonalizadosModiForm
             uxtxtFormularioOrigen.Valor = NombreFormularioProcedencia
             ' An empty title defaults to the name of the source form.
             If Titulo = "" Then uxtxtTitulo.Valor = NombreFormularioProcedencia
+            myTextBoxTitulo.Text = uxtxtTitulo.Valor
             uxcmbAgrupadoOrigen.Valor = IdAgrupado
 
             uxDesigner.NewReport()
@@ -203,7 +204,9 @@ Public Class InformesGeneradosPersonalizadosModiForm
         Dim ms As New IO.MemoryStream()
 
         ' The layout is saved as XML into memory and sent as bytes in @Informe.
-        uxDesigner.Report.SaveLayout(New System.Xml.XmlTextWriter(ms, Nothing))
+        Dim myWriter As New System.Xml.XmlTextWriter(ms, Nothing)
+        uxDesigner.Report.SaveLayout(myWriter)
+        myWriter.Close()
 
         enlaces.ParametrosExtra.Add("@Informe", ms.ToArray)
 
@@ -513,7 +516,7 @@ Public Class InformesGeneradosPersonalizadosModiForm
             End If
 
         Catch ex As Exception
-
+            Comun.ControlErrores.Log(ex, Me)
         Finally
             AddHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
         End Try
@@ -573,7 +576,7 @@ Public Class InformesGeneradosPersonalizadosModiForm
             End If
 
         Catch ex As Exception
-
+            Comun.ControlErrores.Log(ex, Me)
         Finally
             AddHandler uxDesigner.Report.Sections("PageHeader1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Cabecera
         End Try
