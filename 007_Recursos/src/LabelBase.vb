@@ -138,10 +138,12 @@ Public Class LabelBase
             Return iMargenPanelControles
         End Get
         Set(ByVal value As Integer)
-            ' Setting the margin moves and resizes the panel at once, using the recorded panel
-            ' position.
+            ' In horizontal style, setting the margin moves and resizes the panel at once, using
+            ' the recorded panel position.
             iMargenPanelControles = value
-            CalculaPosicionPanelControles()
+            If iEstiloControl = EstiloControl.Horizontal Then
+                CalculaPosicionPanelControles()
+            End If
         End Set
     End Property
 
@@ -480,10 +482,10 @@ Public Class LabelBase
                     ' so the anchor is applied to the new bounds.
                     Dim anclajeAnterior As AnchorStyles = uxpnlControles.Anchor
                     uxpnlControles.Anchor = AnchorStyles.Left Or AnchorStyles.Top
-                    ' In vertical style the panel sits just under the caption and spans the full
-                    ' width. With the caption at Y 3 and 13 high, the panel starts at Y 16, and a
+                    ' In vertical style the panel sits just under the caption and spans the width
+                    ' from the caption's X. With the caption at Y 3 and 13 high, the panel starts at Y 16, and a
                     ' control 40 high leaves it 24 high.
-                    uxpnlControles.Size = New Size(Me.Size.Width, Me.Size.Height - (myLocationEtiqueta.Y + uxlblEtiqueta.Size.Height))
+                    uxpnlControles.Size = New Size(Me.Size.Width - myLocationEtiqueta.X, Me.Size.Height - (myLocationEtiqueta.Y + uxlblEtiqueta.Size.Height))
                     uxpnlControles.Location = New Point(myLocationEtiqueta.X, myLocationEtiqueta.Y + uxlblEtiqueta.Size.Height)
                     uxpnlControles.Anchor = anclajeAnterior
             End Select
@@ -541,9 +543,11 @@ Public Class LabelBase
 
     Protected Sub MostrarToolTip()
         Try
-            ' A new ToolTip is created on every call and shows the caption for 8000 ms.
-            ' OcultarToolTip hides only the most recent one.
-            myToolTip = New ToolTip()
+            ' A single ToolTip is created on first use and shows the caption for 8000 ms.
+            ' OcultarToolTip hides it.
+            If myToolTip Is Nothing Then
+                myToolTip = New ToolTip()
+            End If
             myToolTip.Show(uxlblEtiqueta.Text, Me, 8000)
         Catch
         End Try
