@@ -99,6 +99,7 @@ Public Class LabelBuscar
     Private bEstiloLinkModoVer As Boolean = True
     Private bLanzarClickBotonF4 As Boolean
     Private myRegistrosSeleccionadosDataTable As DataTable
+    Private myFuenteEstiloLink As Font
 
 #End Region
 #Region "Métodos públicos"
@@ -309,7 +310,7 @@ Public Class LabelBuscar
     ''' </summary>
     <Browsable(True), _
     Description("Obtiene o establece el ancho del control ListBox que mostrará las coincidencias cuando el control actúa en modo buscador, si es 0 se pondrá el ancho del control."), _
-    DefaultValue(100)> _
+    DefaultValue(0)> _
     Public Property AnchoListBox() As Integer
         Get
             Return Me.iAnchoListBox
@@ -1010,9 +1011,11 @@ Public Class LabelBuscar
         End If
         ' A click counts as a link only over the drawn width of the text, not over the empty part
         ' of the box.
-        If e.Location.X < uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width Then
-            Link(sender, e)
-        End If
+        Using g As Graphics = uxtxtFiltro.CreateGraphics
+            If e.Location.X < g.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width Then
+                Link(sender, e)
+            End If
+        End Using
     End Sub
     Private Sub uxtxtFiltro_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxtxtFiltro.DoubleClick
         If Not bEstiloLink Then
@@ -1162,7 +1165,7 @@ Public Class LabelBuscar
 
                             ' * and % are replaced by spaces because they act as wildcards inside
                             ' a RowFilter LIKE.
-                            Dim sTextoBuscar As String = Replace(Replace(uxtxtFiltro.Text, "*", " "), "%", " ")
+                            Dim sTextoBuscar As String = EscaparCorchetes(Replace(Replace(uxtxtFiltro.Text, "*", " "), "%", " "))
 
                             If Not bMetodoBusquedaNuevo Then
                                 'La forma de búsqueda normal es:
@@ -1226,10 +1229,12 @@ Public Class LabelBuscar
                         ' Text width is measured only when AnchoTexto is on and MiembroMostrar is
                         ' set. The default display column is not measured.
                         If bAnchoTexto AndAlso Not myListBox.DataSource Is Nothing AndAlso Not IsNullOrNothing(MiembroMostrar) Then
-                            For i As Integer = 0 To CType(myListBox.DataSource, System.Data.DataTable).Rows.Count - 1
-                                iAnchoTexto = Me.CreateGraphics.MeasureString(CStr(CType(myListBox.DataSource, System.Data.DataTable).Rows(i).Item(MiembroMostrar)), Me.Font).Width
-                                If AnchoTextoMasLargo < iAnchoTexto Then AnchoTextoMasLargo = iAnchoTexto
-                            Next
+                            Using g As Graphics = Me.CreateGraphics
+                                For i As Integer = 0 To CType(myListBox.DataSource, System.Data.DataTable).Rows.Count - 1
+                                    iAnchoTexto = g.MeasureString(CogeTextoSinNulos(CType(myListBox.DataSource, System.Data.DataTable).Rows(i).Item(MiembroMostrar)), Me.Font).Width
+                                    If AnchoTextoMasLargo < iAnchoTexto Then AnchoTextoMasLargo = iAnchoTexto
+                                Next
+                            End Using
                         End If
 
                         ' While the list is already open only its width is recomputed; its
@@ -1493,6 +1498,8 @@ Public Class LabelBuscar
             Cursor = Cursors.Default
         Catch ex As Exception
             ControlErrores.LogModulo(ex, Me)
+        Finally
+            Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -1581,15 +1588,18 @@ Public Class LabelBuscar
 
     Protected Sub ColorTexto()
         If bEstiloLink Then
-            ' Only positive ids are drawn as a link. A new Font is created on each call.
+            ' Only positive ids are drawn as a link. Each call disposes the Font of the call before.
+            Dim myFuenteAnterior As Font = myFuenteEstiloLink
             If Valor > 0 Then
 
-                uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Underline)
+                myFuenteEstiloLink = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Underline)
                 uxtxtFiltro.ForeColor = Color.Blue
             Else
-                uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Regular)
+                myFuenteEstiloLink = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Regular)
                 uxtxtFiltro.ForeColor = Color.Black
             End If
+            uxtxtFiltro.Font = myFuenteEstiloLink
+            If Not myFuenteAnterior Is Nothing Then myFuenteAnterior.Dispose()
         End If
     End Sub
 
@@ -1605,11 +1615,13 @@ Public Class LabelBuscar
             Exit Sub
         End If
         ' The hand cursor appears only over the text of a selected, underlined value.
-        If e.Location.X < uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width AndAlso Not Valor = 0 AndAlso uxtxtFiltro.Font.Underline = True Then
-            Cursor = Cursors.Hand
-        Else
-            Cursor = Cursors.IBeam
-        End If
+        Using g As Graphics = uxtxtFiltro.CreateGraphics
+            If e.Location.X < g.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width AndAlso Not Valor = 0 AndAlso uxtxtFiltro.Font.Underline = True Then
+                Cursor = Cursors.Hand
+            Else
+                Cursor = Cursors.IBeam
+            End If
+        End Using
 
     End Sub
     Private Sub Link(ByVal sender As Object, ByVal e As EventArgs)
@@ -1670,6 +1682,17 @@ Public Class LabelBuscar
         Catch Exc As Exception
             QuitarTildes = String.Empty
         End Try
+    End Function
+    Private Function EscaparCorchetes(ByVal cadena As String) As String
+        Dim sbResultado As New System.Text.StringBuilder
+        For Each c As Char In cadena
+            If c = "["c OrElse c = "]"c Then
+                sbResultado.Append("[").Append(c).Append("]")
+            Else
+                sbResultado.Append(c)
+            End If
+        Next
+        Return sbResultado.ToString()
     End Function
 
 #End Region

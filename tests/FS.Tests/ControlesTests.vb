@@ -137,4 +137,23 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A search box over loaded rows, typed into: a name with brackets lists its row.
+    <Fact>
+    Public Sub BuscarUnNombreConCorchetesListaSuFila()
+        Declaraciones.GLOBAL_TiempoDiseno = False
+        Using formulario As New Form, buscar As New LabelBuscar With {.Buscador = True, .Caracteres = 1}
+            Dim tabla As New DataTable
+            tabla.Columns.Add("Id", GetType(Integer))
+            tabla.Columns.Add("Nombre", GetType(String))
+            tabla.Rows.Add(1, "Curso [2024]")
+            tabla.Rows.Add(2, "Curso 2025")
+            buscar.DataTable = tabla
+            formulario.Controls.Add(buscar)
+            formulario.Show()
+            buscar.TextBox.Focus()
+            Teclear(buscar.TextBox, "[20")
+            Assert.Equal({1}, CType(Miembro(Of ListBoxI)(buscar, "myListBox").DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(f) CInt(f("Id"))))
+        End Using
+    End Sub
+
 End Class
