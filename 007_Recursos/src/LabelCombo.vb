@@ -199,9 +199,8 @@ Public Class LabelCombo
         End Get
         Set(ByVal value As Boolean)
             Me.uxcmbFiltro.UsarComboEscribe = value
-            ' This always forces DropDown, even when the value is False. Setting it back to False
-            ' leaves the style as DropDown.
-            Me.DropDownStyle = ComboBoxStyle.DropDown
+            ' Only True forces DropDown. Setting it to False leaves the current style as it is.
+            If value Then Me.DropDownStyle = ComboBoxStyle.DropDown
         End Set
     End Property
 
@@ -435,8 +434,10 @@ Public Class LabelCombo
             ' Colorear el texto.
             Me.ColorTexto()
         Catch ex As Exception
-            mySelectedValue = uxcmbFiltro.SelectedValue
-            RaiseEvent SelectedValueChanged(sender, e)
+            If Not Object.Equals(mySelectedValue, uxcmbFiltro.SelectedValue) Then
+                mySelectedValue = uxcmbFiltro.SelectedValue
+                RaiseEvent SelectedValueChanged(sender, e)
+            End If
             ' Colorear el texto.
             Me.ColorTexto()
         End Try
@@ -487,6 +488,7 @@ Public Class LabelCombo
                 RaiseEvent DatosNecesitados(Me, EventArgs.Empty)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Call Comun.ControlErrores.LogModulo(ex, Me)
         End Try
     End Sub
@@ -560,10 +562,10 @@ Public Class LabelCombo
                 ' The Integer result is used as a Boolean, so any nonzero value underlines,
                 ' negatives included. Link below only opens the form for values above zero.
                 If CType(Comun.Datos.IsNullOrNothing(Me.Valor, 0), Integer) Then
-                    uxcmbFiltro.Font = New Font(uxcmbFiltro.Font.FontFamily, uxcmbFiltro.Font.Size, FontStyle.Underline)
+                    If uxcmbFiltro.Font.Style <> FontStyle.Underline Then uxcmbFiltro.Font = New Font(uxcmbFiltro.Font.FontFamily, uxcmbFiltro.Font.Size, FontStyle.Underline)
                     uxcmbFiltro.ForeColor = Color.Blue
                 Else
-                    uxcmbFiltro.Font = New Font(uxcmbFiltro.Font.FontFamily, uxcmbFiltro.Font.Size, FontStyle.Regular)
+                    If uxcmbFiltro.Font.Style <> FontStyle.Regular Then uxcmbFiltro.Font = New Font(uxcmbFiltro.Font.FontFamily, uxcmbFiltro.Font.Size, FontStyle.Regular)
                     uxcmbFiltro.ForeColor = Color.Black
                 End If
             End If
@@ -578,8 +580,9 @@ Public Class LabelCombo
                 ' A click counts as a link only when it lands within the drawn text width and the
                 ' text fits inside the control. For text measuring 80 px, a click at x=60 opens
                 ' and one at x=100 does not.
-                If e.Location.X < uxcmbFiltro.CreateGraphics.MeasureString(uxcmbFiltro.Text, uxcmbFiltro.Font).Width Then
-                    If uxcmbFiltro.CreateGraphics.MeasureString(uxcmbFiltro.Text, uxcmbFiltro.Font).Width < uxcmbFiltro.Width Then
+                Dim anchoTexto As Single = Me.MedirAnchoTexto()
+                If e.Location.X < anchoTexto Then
+                    If anchoTexto < uxcmbFiltro.Width Then
                         ' ClickLink is raised before the detail form opens, so handlers run first.
                         RaiseEvent ClickLink(sender, e)
                         Call Link(sender, e)
@@ -590,6 +593,12 @@ Public Class LabelCombo
             'No Hacer Nada
         End Try
     End Sub
+
+    Private Function MedirAnchoTexto() As Single
+        Using g As Graphics = uxcmbFiltro.CreateGraphics()
+            Return g.MeasureString(uxcmbFiltro.Text, uxcmbFiltro.Font).Width
+        End Using
+    End Function
 
     Private Sub uxcmbFiltro_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxcmbFiltro.MouseLeave
         Try
@@ -605,12 +614,13 @@ Public Class LabelCombo
     Private Sub uxtxtFiltro_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles uxcmbFiltro.MouseMove
         Try
             If bEstiloLink Then
-                If e.Location.X < uxcmbFiltro.CreateGraphics.MeasureString(uxcmbFiltro.Text, uxcmbFiltro.Font).Width Then
+                Dim anchoTexto As Single = Me.MedirAnchoTexto()
+                If e.Location.X < anchoTexto Then
                     If CType(Comun.Datos.IsNullOrNothing(Me.Valor, 0), Integer) Then
                         ' The hand cursor needs the same conditions as a click plus the underline
                         ' set by ColorTexto. Everywhere else it falls back to IBeam.
                         If uxcmbFiltro.Font.Underline Then
-                            If uxcmbFiltro.CreateGraphics.MeasureString(uxcmbFiltro.Text, uxcmbFiltro.Font).Width < uxcmbFiltro.Width Then
+                            If anchoTexto < uxcmbFiltro.Width Then
                                 Me.Cursor = Cursors.Hand
                                 Exit Sub
                             End If
