@@ -48,9 +48,9 @@ Public Class LabelList
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> _
     Public Shadows ReadOnly Property Valor() As String
         Get
-            ' Always joins with a comma. Delimitador only affects how PonerValor splits the stored
+            ' Joins with Delimitador, the same separator PonerValor uses to split the stored
             ' text.
-            Return Comun.ControlUX.CreaListaEnteros(CType(uxlstFiltro, System.Windows.Forms.ListBox), ",", True, False)
+            Return Comun.ControlUX.CreaListaEnteros(CType(uxlstFiltro, System.Windows.Forms.ListBox), sDelimitador, True, False)
         End Get
     End Property
 
