@@ -374,11 +374,15 @@ Public Class LabelNumeric
 
     ''' <summary>
     ''' When IgnorarBorrarValor is set, clearing leaves the current value untouched. Otherwise the
-    ''' value is set to 0, which requires 0 to lie within Minimum..Maximum.
+    ''' value is set to 0, or to Minimum when 0 lies outside Minimum..Maximum.
     ''' </summary>
     Public Overrides Sub BorrarValor()
         If Not IgnorarBorrarValor Then
-            Me.NumericUpDown.Value = 0
+            If Datos.Between(0, uxnudFiltro.Minimum, uxnudFiltro.Maximum) Then
+                Me.NumericUpDown.Value = 0
+            Else
+                Me.NumericUpDown.Value = Me.uxnudFiltro.Minimum
+            End If
         End If
     End Sub
 
