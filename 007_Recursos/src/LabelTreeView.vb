@@ -168,6 +168,7 @@ Public Class LabelTreeView
             Me.myMenuActualizar.Text = "Actualizar"
             Me.myContextMenuStrip.Items.Add(Me.myMenuActualizar)
             Me.ContextMenuStrip = Me.myContextMenuStrip
+            Call ControlarVisibilidadContextMenuStrip()
         End If
     End Sub
     Private Sub myTree_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As TreeNodeMouseClickEventArgs) Handles myTree.NodeMouseDoubleClick
@@ -218,6 +219,7 @@ Public Class LabelTreeView
                 RaiseEvent DatosNecesitados(Me, EventArgs.Empty)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             LogModulo(ex, Me)
         End Try
     End Sub
@@ -312,6 +314,7 @@ Public Class LabelTreeView
                 myTree.Nodes.AddRange(CargaArbol(myDataRow.Item(MiembroValor), myTableDatos))
             Next
         Catch ex As Exception
+            LogModulo(ex, Me)
         End Try
         Return myColNodes.ToArray
     End Function
