@@ -114,7 +114,7 @@ Public Class LabelTreeViewBuscar
                     ' Once a value is chosen, Tab skips the search button; the button becomes a
                     ' tab stop again when the value returns to 0.
                     uxbtnBuscar.TabStop = False
-                    If SeleccionarCampoSiguiente Then
+                    If SeleccionarCampoSiguiente AndAlso Me.ContainsFocus Then
                         ' Queues a Tab keystroke to the active window, moving focus to the next
                         ' field.
                         SendKeys.Send("{TAB}")
@@ -188,7 +188,7 @@ Public Class LabelTreeViewBuscar
         End Set
     End Property
 
-    <Browsable(True), Description("Obtiene o establece el ancho del control ListBox que mostrará las coincidencias cuando el control actúa en modo buscador, si es 0 se pondrá el ancho del control."), DefaultValue(100)> _
+    <Browsable(True), Description("Obtiene o establece el ancho del control ListBox que mostrará las coincidencias cuando el control actúa en modo buscador, si es 0 se pondrá el ancho del control."), DefaultValue(0)> _
     Property AnchoListBox() As Integer
         Get
             Return iAnchoListBox
@@ -641,7 +641,7 @@ Public Class LabelTreeViewBuscar
         End Set
     End Property
 
-    <Browsable(True), DefaultValue(False), Description("Obtiene o establece si se permitirá escribir libremente en el control.")> _
+    <Browsable(True), DefaultValue(True), Description("Obtiene o establece si el control está habilitado.")> _
    Public Property Habilitado() As Boolean
         Get
             Return bHabilitado
@@ -749,11 +749,14 @@ Public Class LabelTreeViewBuscar
             Exit Sub
         End If
 
-        If e.Location.X < uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width Then
-            If uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width < uxtxtFiltro.Width Then
-                Link(sender, e)
+        Using g As Graphics = uxtxtFiltro.CreateGraphics()
+            Dim ancho As Single = g.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width
+            If e.Location.X < ancho Then
+                If ancho < uxtxtFiltro.Width Then
+                    Link(sender, e)
+                End If
             End If
-        End If
+        End Using
     End Sub
 
     Private Sub uxtxtFiltro_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxtxtFiltro.DoubleClick
@@ -959,12 +962,14 @@ Public Class LabelTreeViewBuscar
                 ' iAncho stays 0 unless AnchoTexto is on and MiembroMostrar is set. At 0, every
                 ' width test below treats the text as fitting.
                 If bAnchoTexto AndAlso myListBox.DataSource IsNot Nothing AndAlso Not Recursos.Comun.Datos.IsNullOrNothing(MiembroMostrar) Then
-                    For i As Integer = 0 To CType(myListBox.DataSource, DataTable).Rows.Count - 1
-                        Dim s As SizeF = Me.CreateGraphics.MeasureString(CType(myListBox.DataSource, DataTable).Rows(i).Item(MiembroMostrar), Me.Font)
-                        If iAncho < s.Width Then
-                            iAncho = s.Width
-                        End If
-                    Next
+                    Using g As Graphics = Me.CreateGraphics()
+                        For i As Integer = 0 To CType(myListBox.DataSource, DataTable).Rows.Count - 1
+                            Dim s As SizeF = g.MeasureString(CType(myListBox.DataSource, DataTable).Rows(i).Item(MiembroMostrar), Me.Font)
+                            If iAncho < s.Width Then
+                                iAncho = s.Width
+                            End If
+                        Next
+                    End Using
                 End If
 
                 If myListBox IsNot Nothing AndAlso myListBox.Visible Then
@@ -1216,6 +1221,8 @@ Public Class LabelTreeViewBuscar
 
         Catch objException As Exception
             Recursos.Comun.ControlErrores.LogModulo(objException, Me)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -1267,12 +1274,15 @@ Public Class LabelTreeViewBuscar
 
     Private Sub uxtxtFiltro_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles uxtxtFiltro.MouseMove
         If bEstiloLink Then
-            If e.Location.X < uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width AndAlso Me.Valor <> Nothing AndAlso uxtxtFiltro.Font.Underline Then
-                If uxtxtFiltro.CreateGraphics.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width < uxtxtFiltro.Width Then
-                    Me.Cursor = Cursors.Hand
-                    Exit Sub
+            Using g As Graphics = uxtxtFiltro.CreateGraphics()
+                Dim ancho As Single = g.MeasureString(uxtxtFiltro.Text, uxtxtFiltro.Font).Width
+                If e.Location.X < ancho AndAlso Me.Valor <> Nothing AndAlso uxtxtFiltro.Font.Underline Then
+                    If ancho < uxtxtFiltro.Width Then
+                        Me.Cursor = Cursors.Hand
+                        Exit Sub
+                    End If
                 End If
-            End If
+            End Using
             Me.Cursor = Cursors.IBeam
         End If
     End Sub
@@ -1345,7 +1355,10 @@ Public Class LabelTreeViewBuscar
         ' Uses the same test as above. The event is also raised when nothing is selected, because
         ' the text and id were just cleared.
         If myTree.SelectedNode Is Nothing OrElse Me.PermiteSeleccionarRama OrElse myTree.SelectedNode.Nodes.Count = 0 Then
-            RaiseEvent IdSeleccionadoCambiado(sender, e)
+            ' A call from the Valor setter passes Nothing; the setter raises the event itself.
+            If sender IsNot Nothing Then
+                RaiseEvent IdSeleccionadoCambiado(sender, e)
+            End If
             myTreeForm.Hide()
         End If
     End Sub
@@ -1404,7 +1417,7 @@ Public Class LabelTreeViewBuscar
             Dim miNodo As TreeNode
             ' Selects the children of valorPadre. A NULL parent counts as 0, so rows with a NULL
             ' or 0 parent become roots. Each row recurses into its own children, so parent links
-            ' must not form a cycle and no row may use 0 as its own value. Any error is swallowed
+            ' must not form a cycle and no row may use 0 as its own value. Any error is logged
             ' and returns the nodes built so far.
             For Each rowActual In myTableDatos.Select("ISNULL(" & MiembroValorPadreArbol & ",0)=" & valorPadre)
                 miNodo = New TreeNode(rowActual.Item(MiembroMostrarArbol).ToString)
@@ -1413,6 +1426,7 @@ Public Class LabelTreeViewBuscar
                 miNodo.Nodes.AddRange(CargaArbol(rowActual.Item(MiembroValorArbol), myTableDatos))
             Next
         Catch ex As Exception
+            Recursos.Comun.ControlErrores.LogModulo(ex, Me)
         End Try
         Return retorno.ToArray()
     End Function
