@@ -89,7 +89,9 @@ Public Class LabelVerticalImagen
             ElseIf Not value AndAlso bHotTrack Then
                 RemoveHandler uxgbx.MouseEnter, AddressOf uxgbx_MouseEnter
                 If myTimer IsNot Nothing Then
-                    RemoveHandler myTimer.Tick, AddressOf myTimer_Tick
+                    myTimer.Stop()
+                    Me.BackColor = myBackColorOriginal
+                    myTimer = Nothing
                 End If
             End If
             bHotTrack = value
