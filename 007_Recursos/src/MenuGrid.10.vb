@@ -113,6 +113,7 @@ Partial Public Class MenuGrid
             ' IdAgrupado in Tag and open that grouping.
             myMenuAgrupar.DropDownItems.Add("Nuevo agrupado", GLOBAL_ResourceManager.GetObject("Nuevo16"), AddressOf Agrupado_Click)
         Catch ex As Exception
+            Log(ex, myForm)
         End Try
     End Sub
 
@@ -284,6 +285,7 @@ Partial Public Class MenuGrid
         ElseIf myFomulario.TipoFormulario = 2 Then
             InformeGeneradoPersonalizado_Click(sender, e)
         End If
+        myFomulario.Dispose()
     End Sub
 
     Private Sub InformeGenerado_Click(sender As Object, e As EventArgs)
@@ -418,6 +420,7 @@ Partial Public Class MenuGrid
 
             myConfiguracionFiltrosModiForm.ShowDialog()
             myId = myConfiguracionFiltrosModiForm.Id
+            myConfiguracionFiltrosModiForm.Dispose()
 
             ' An Id of 0 means the dialog created no configuration, so there is nothing to save.
             If myId = 0 Then Exit Sub
