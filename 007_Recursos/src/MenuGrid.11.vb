@@ -26,6 +26,7 @@ Partial Public Class MenuGrid
             Try
                 myDataTable = Comun.Datos.Select("up_ConfiguracionFiltros_Select", "@IdConfiguracionFiltroCabecera ", IdConfiguracionFiltroCabecera)
             Catch ex As Exception
+                LogModulo(ex)
                 Exit Sub
             End Try
             If myDataTable Is Nothing Then Exit Sub
@@ -183,6 +184,7 @@ Partial Public Class MenuGrid
             ' error is logged.
             Execute("up_ConfiguracionFiltros_Delete", "@IdConfiguracionFiltroCabecera", IdConfiguracionFiltroCabecera)
         Catch ex As Exception
+            Log(ex, Me.myForm)
             Exit Sub
         End Try
 
@@ -287,12 +289,12 @@ Partial Public Class MenuGrid
             If lstFiltros.Count > 0 Then MsgBox("Configuración filtros guardada correctamente.", MsgBoxStyle.Information, "Guardar configuración filtros.")
 
             dtbDatosOrigen = Comun.Datos.Select("up_ConfiguracionFiltros_Select", "@IdConfiguracionFiltroCabecera", IdConfiguracionFiltroCabecera)
-            ' The in-memory copy for this form and user is refreshed from the database. Rows
+            ' The in-memory copy for this header, form and user is refreshed from the database. Rows
             ' already marked Deleted are skipped because their fields can no longer be read. If
             ' the global table is Nothing, there is no cached copy to refresh.
             If GLOBAL_ConfiguracionFiltros IsNot Nothing Then
                 For i As Integer = 0 To GLOBAL_ConfiguracionFiltros.Rows.Count - 1
-                    If GLOBAL_ConfiguracionFiltros.Rows(i).RowState <> DataRowState.Deleted AndAlso CStr(GLOBAL_ConfiguracionFiltros.Rows(i)("Formulario")) = myFormularioBusqueda20.Name AndAlso CInt(GLOBAL_ConfiguracionFiltros.Rows(i)("IdIdentidad")) = GLOBAL_IdIdentidad Then
+                    If GLOBAL_ConfiguracionFiltros.Rows(i).RowState <> DataRowState.Deleted AndAlso CStr(GLOBAL_ConfiguracionFiltros.Rows(i)("Formulario")) = myFormularioBusqueda20.Name AndAlso CInt(GLOBAL_ConfiguracionFiltros.Rows(i)("IdIdentidad")) = GLOBAL_IdIdentidad AndAlso CInt(GLOBAL_ConfiguracionFiltros.Rows(i)("IdConfiguracionFiltroCabecera")) = IdConfiguracionFiltroCabecera Then
                         GLOBAL_ConfiguracionFiltros.Rows(i).Delete()
                     End If
                 Next
