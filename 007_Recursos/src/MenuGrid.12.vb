@@ -375,6 +375,7 @@ Partial Public Class MenuGrid
             GLOBAL_ConfiguracionFormulario = Datos.Select("up_ConfiguracionFormularios_Select", "@IdIdentidad", GLOBAL_IdIdentidad)
 
         Catch ex As Exception
+            ControlErrores.Log(ex, myForm)
         End Try
     End Sub
 
