@@ -246,9 +246,12 @@ Partial Public Class MenuGrid
 
                 RaiseEvent ElementosOrdenacionCreados(Me, New System.EventArgs)
             Else
-                Me.Items.Remove(myMenuOrdenarAsc)
-                Me.Items.Remove(myMenuOrdenarDesc)
-                Me.Items.Remove(myMenuOrdenarConfig)
+                If Not myMenuOrdenar Is Nothing Then
+                    myMenuOrdenar.DropDownItems.Remove(myMenuOrdenarAsc)
+                    myMenuOrdenar.DropDownItems.Remove(myMenuOrdenarDesc)
+                    myMenuOrdenar.DropDownItems.Remove(myMenuOrdenarConfig)
+                    Me.myMenuApariencia.DropDownItems.Remove(myMenuOrdenar)
+                End If
 
                 bInsertadosElementosOrdenacion = False
 
@@ -314,6 +317,7 @@ Partial Public Class MenuGrid
             End If
         Catch ex As Exception
             ControlErrores.Log(ex, myForm, False)
+            bModificandoDataSource = False
 
         End Try
     End Sub
@@ -544,6 +548,8 @@ Partial Public Class MenuGrid
                     ' contains "-Porcentaje-".
                     If bMostrarOpcionAñadirPorcentaje AndAlso Not myColumnaActual.Name.Contains("-Porcentaje-") Then
                         Me.myMenuAñadirPorcentaje.Visible = True
+                    Else
+                        Me.myMenuAñadirPorcentaje.Visible = False
                     End If
 
                     Me.myMenuDecimalesIntroduccion.TextBox.Text = CStr(nDecimales)
@@ -1058,6 +1064,9 @@ Partial Public Class MenuGrid
         Me.myThreadExportarAExcel = New Comun.Threads.ThreadBasico(Me.myForm, New Comun.Threads.TareaBasica(AddressOf Me.ExportarAExcel))
         Me.myThreadExportarAExcel.Inicia()
 
+        If Not myToolTipExportarAExcel Is Nothing Then
+            myToolTipExportarAExcel.Dispose()
+        End If
         myToolTipExportarAExcel = New System.Windows.Forms.ToolTip
 
         myToolTipExportarAExcel.ToolTipIcon = ToolTipIcon.Info
