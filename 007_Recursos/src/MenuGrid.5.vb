@@ -13,7 +13,7 @@ Partial Public Class MenuGrid
 
         Try
             ' Mails need at least one listed row.
-            If myDataGridView.DataSource Is Nothing OrElse CType(myDataGridView.DataSource, DataTable).Rows.Count = 0 Then
+            If myDataGridView.DataSource Is Nothing OrElse If(TypeOf myDataGridView.DataSource Is DataView, CType(myDataGridView.DataSource, DataView).Count, CType(myDataGridView.DataSource, DataTable).Rows.Count) = 0 Then
 
                 MsgBox("Seleccione al menos un registro.", MsgBoxStyle.Information, "Generar correos")
                 Exit Sub
@@ -100,7 +100,7 @@ Partial Public Class MenuGrid
             myRow = CogeRegistroActual(myDataGridView)
 
 
-            myContenido = myRow(myColumnaActual.DataPropertyName)
+            myContenido = IsNullOrNothing(myRow(myColumnaActual.DataPropertyName), NullKey)
 
             ' In this mode rows are hidden in the grid rather than filtered, so the data source
             ' and its row count stay unchanged.
@@ -122,7 +122,7 @@ Partial Public Class MenuGrid
                 ' The NullKey marker is filtered with IS NULL, because a text comparison with '='
                 ' never matches missing values.
                 If CogeTextoSinNulos(myContenido) = NullKey Then
-                    ManejarVistaDeDatos(myColumnaActual.DataPropertyName + " IS NULL", String.Empty)
+                    ManejarVistaDeDatos("[" + myColumnaActual.DataPropertyName + "] IS NULL", String.Empty)
                 Else
                     ' Doubling single quotes keeps the value inside the quoted literal of the
                     ' filter expression, so it's becomes it''s. Brackets allow column names with

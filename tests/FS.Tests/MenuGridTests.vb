@@ -124,4 +124,25 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' "Filtrar por la selección" on an empty Importe keeps the rows whose Importe is empty.
+    <Fact>
+    Public Sub FiltrarPorLaSeleccionDeUnaCeldaVaciaDejaLasVacias()
+        Dim tabla As DataTable = Nothing
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form, menu As New MenuGrid
+                    Dim grid = CrearGrid(formulario, menu)
+                    tabla = CType(grid.DataSource, DataTable)
+                    tabla.Rows.Add("C", DBNull.Value)
+                    menu.CrearHandle()
+                    grid.CurrentCell = grid.Rows(2).Cells("Importe")
+                    grid.PulsarBotonDerecho(grid.Columns("Importe").Index, 2)
+                    menu.myMenuFiltrarSeleccion_Click(menu, EventArgs.Empty)
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+        Assert.Equal({"C"}, tabla.Rows.Cast(Of DataRow).Select(Function(f) CStr(f("Nombre"))))
+    End Sub
+
 End Class
