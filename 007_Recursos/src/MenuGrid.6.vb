@@ -41,6 +41,7 @@ Partial Public Class MenuGrid
         End If
 
         'Buscamos si existe configuración general para la identidad + Formulario + Grid
+        Try
         GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = "IdIdentidad= " & GLOBAL_IdIdentidad & " and Formulario = '" & myForm.Name & "' and NombreGrid='" & myDataGridView.Name & "' and " & myFiltro
         ' ToTable takes a snapshot of the filtered rows. Only the first matching row is applied
         ' below; any further matches are ignored.
@@ -162,11 +163,13 @@ Partial Public Class MenuGrid
 
           End If
         End If
+        Finally
         ' Both DefaultViews belong to shared global tables, so their filters are cleared here.
         ' Otherwise any other reader of those views would see only this grid's rows.
         GLOBAL_ConfiguracionGrids.DefaultView.RowFilter = ""
         GLOBAL_ConfiguracionFormulario.DefaultView.RowFilter = ""
         myDataGridView.ResumeLayout()
+        End Try
         ' Listeners are notified even when no saved configuration was found.
         RaiseEvent VistaModificada(sender, e)
       Else
