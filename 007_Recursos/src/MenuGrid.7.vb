@@ -57,7 +57,7 @@ Partial Public Class MenuGrid
                     bMenuClonado = myMenuFormulario.DropDownItems.Add(MenuElemento.Text)
                     bMenuClonado.Image = GLOBAL_ResourceManager.GetObject("PuntoAzulClaroReducido16")
                     bMenuClonado.Tag = MenuElemento.Tag
-                    For Each SubMenuElemento As ToolStripMenuItem In MenuElemento.DropDownItems
+                    For Each SubMenuElemento As ToolStripItem In MenuElemento.DropDownItems
                         ' Only entries whose Tag is a visible ToolStripButton are copied. That
                         ' button's own Tag is passed as the click handler, so it must hold an
                         ' EventHandler.
@@ -124,7 +124,7 @@ Partial Public Class MenuGrid
                 Next
             Else
                 If CogeTextoSinNulos(bMenuItem.Tag) = NullKey Then
-                    ManejarVistaDeDatos(myColumnaActual.DataPropertyName & " IS NULL", String.Empty)
+                    ManejarVistaDeDatos("[" & myColumnaActual.DataPropertyName & "] IS NULL", String.Empty)
                 Else
                     ' Doubling apostrophes keeps the value a single RowFilter literal. For
                     ' example, O'Brien becomes 'O''Brien'.
@@ -410,7 +410,7 @@ Partial Public Class MenuGrid
                 bIrOrdenColumnas = bOrdenColumna.Split(bIguala)
                 ' Entries without exactly one "=" are skipped. An empty string therefore
                 ' leaves the list empty rather than null.
-                If bIrOrdenColumnas.Length = 2 Then
+                If bIrOrdenColumnas.Length = 2 AndAlso myDataGridView.Columns.Contains(bIrOrdenColumnas(0)) Then
                     bNombreColumna = bIrOrdenColumnas(0)
                     bOrden = bIrOrdenColumnas(1)
                     myListOrdenAplicar.Add(New OrdenarConfigForm.OrdenColumnaGridInfo(myDataGridView.Columns(bNombreColumna),
@@ -514,7 +514,7 @@ Partial Public Class MenuGrid
         ' Create a new Bitmap object with the width and 
         ' the height of the Datagridview so that it can hold 
         ' all of the Datagridview pixels
-        Dim bmDataGridView As New Bitmap(myDataGridView.Width, myDataGridView.Height)
+        Using bmDataGridView As New Bitmap(myDataGridView.Width, myDataGridView.Height)
         ' Repainting the form first means the captured image reflects the grid's current
         ' state.
         myForm.Refresh()
@@ -524,6 +524,7 @@ Partial Public Class MenuGrid
         ' use PrintPage event to draw Bitmap to PrintPageEventArg's
         ' Graphics object
         e.Graphics.DrawImage(bmDataGridView, New Point(0, 0))
+        End Using
 
         ' specify the orientation of the printing 
         e.PageSettings.Landscape = True
