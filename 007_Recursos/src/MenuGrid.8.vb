@@ -44,7 +44,7 @@ Partial Public Class MenuGrid
             If IsNumeric(cell.Value) Then
                 ' String values have their dot turned into a comma before conversion, so
                 ' "12.5" is read as "12,5". Other numeric types convert directly.
-                Valor = CDbl(IIf(TypeName(cell.Value) = "String", CDbl(CStr(cell.Value).Replace(".", ",")), CDbl(cell.Value)))
+                Valor = ConvierteValorCelda(cell.Value)
                 Suma = Suma + Valor
                 numeroElementosNumericos = numeroElementosNumericos + 1
             End If
@@ -56,7 +56,7 @@ Partial Public Class MenuGrid
 
         For Each cell In myDataGridView.SelectedCells
             If IsNumeric(cell.Value) Then
-                Valor = CDbl(IIf(TypeName(cell.Value) = "String", CDbl(CStr(cell.Value).Replace(".", ",")), CDbl(cell.Value)))
+                Valor = ConvierteValorCelda(cell.Value)
                 If myDictionary.ContainsKey(Valor) Then
                     myDictionary.Item(Valor) += 1
                 Else
@@ -87,6 +87,13 @@ Partial Public Class MenuGrid
 
     End Sub
 
+    Private Function ConvierteValorCelda(ByVal valor As Object) As Double
+        If TypeName(valor) <> "String" Then Return CDbl(valor)
+        Dim texto As String = CStr(valor).Replace(".", ",")
+        If IsNumeric(texto) Then Return CDbl(texto)
+        Return CDbl(valor)
+    End Function
+
 #End Region
 
 #Region "FuncionesOpcionesGrid"
@@ -106,6 +113,7 @@ Partial Public Class MenuGrid
     ''' </summary>
     Private Function ExportarACsv(ByVal preguntarRuta As Boolean, _
                                                          ByVal abrir As Boolean) As String
+        Dim stream As StreamWriter = Nothing
         Try
             Dim sLinea As String = String.Empty
 
@@ -158,7 +166,7 @@ Partial Public Class MenuGrid
                 sRutaPath = Recursos.Comun.WindowsAPI.CogerCarpetaTemporalGalvara() & "\exportacion" & Recursos.Comun.Office.GeneraNombreArchivo() & ".csv"
             End If
             ' Overwrites any existing file and writes in the system's default ANSI code page.
-            Dim stream As New StreamWriter(sRutaPath, False, System.Text.Encoding.Default)
+            stream = New StreamWriter(sRutaPath, False, System.Text.Encoding.Default)
             stream.Flush()
 
 
@@ -221,6 +229,7 @@ CompareMethod.Binary)) + ";"
 
             Return sRutaPath
         Catch ex As Exception
+            If stream IsNot Nothing Then stream.Dispose()
             MsgBox("Se ha producido un error al intentar exportar los datos." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Exportar a CSV")
             Return String.Empty
         End Try
