@@ -43,13 +43,11 @@ Partial Public Class MenuGrid
                         myMenuPadreCampoEspecifico.Tag = .Item("IdCampoEspecificoTipoPropietario")
                         myMenuCamposEspecificos.DropDownItems.Add(myMenuPadreCampoEspecifico)
 
-                        ' A field is skipped only when the procedure is empty and both the display
-                        ' and id column names are empty too. The parent item was already added
+                        ' A field is skipped when the procedure or the display column name is
+                        ' empty. The parent item was already added
                         ' above, so a skipped field still shows up as a clickable entry.
-                        If CStr(Datos.IsNullOrNothing(.Item("ProcedimientoTablaPropietarioCampo"), String.Empty)) = String.Empty Then
-                            If CStr(Datos.IsNullOrNothing(.Item("CampoMostrarTablaPropietarioCampo"), String.Empty)) = String.Empty AndAlso CStr(Datos.IsNullOrNothing(.Item("CampoIdTablaPropietarioCampo"), String.Empty)) = String.Empty Then
-                                Continue For
-                            End If
+                        If CStr(Datos.IsNullOrNothing(.Item("ProcedimientoTablaPropietarioCampo"), String.Empty)) = String.Empty OrElse CStr(Datos.IsNullOrNothing(.Item("CampoMostrarTablaPropietarioCampo"), String.Empty)) = String.Empty Then
+                            Continue For
                         End If
 
                         ' Each field with an owner table runs its own procedure, and every
@@ -122,6 +120,7 @@ Partial Public Class MenuGrid
             Me.myForm.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If Me.myForm IsNot Nothing Then Me.myForm.Cursor = Cursors.Default
             Comun.ControlErrores.LogModulo(ex, Me)
         End Try
 
@@ -152,6 +151,7 @@ Partial Public Class MenuGrid
             Me.myForm.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If Me.myForm IsNot Nothing Then Me.myForm.Cursor = Cursors.Default
             Comun.ControlErrores.LogModulo(ex, Me)
         End Try
 
@@ -200,6 +200,7 @@ Partial Public Class MenuGrid
             Me.myForm.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If Me.myForm IsNot Nothing Then Me.myForm.Cursor = Cursors.Default
             Comun.ControlErrores.LogModulo(ex, Me)
         End Try
 
@@ -295,6 +296,7 @@ Partial Public Class MenuGrid
             Me.myForm.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If Me.myForm IsNot Nothing Then Me.myForm.Cursor = Cursors.Default
             Comun.ControlErrores.LogModulo(ex, Me)
         End Try
 
@@ -331,6 +333,7 @@ Partial Public Class MenuGrid
             Me.myForm.Cursor = Cursors.Default
 
         Catch ex As Exception
+            If Me.myForm IsNot Nothing Then Me.myForm.Cursor = Cursors.Default
             Comun.ControlErrores.LogModulo(ex, Me)
         End Try
 
@@ -381,7 +384,7 @@ Partial Public Class MenuGrid
                 IdMarcador = myFormBusqueda.InformacionPunteos.IdMarcadorActivo
                 myDataTableMarcador = Datos.Select("up_mc_MarcadorValor_Select", "@IdMarcador", IdMarcador)
 
-                If myDataTableMarcador IsNot Nothing Then
+                If myDataTableMarcador IsNot Nothing AndAlso myDataTableMarcador.Rows.Count > 0 Then
 
                     myMenuMarcador = New ToolStripMenuItem
                     ' The marker name is read from the first row of the value list.
@@ -403,7 +406,10 @@ Partial Public Class MenuGrid
                         ' Color.FromArgb(Integer) reads the stored value as 0xAARRGGBB. For
                         ' example, -65536 is 0xFFFF0000, which is opaque red, while a value with a
                         ' zero alpha byte draws an invisible swatch.
-                        myGraphics.FillRectangle(New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color")))), 0, 0, 12, 12)
+                        Using myBrush As New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color"))))
+                            myGraphics.FillRectangle(myBrush, 0, 0, 12, 12)
+                        End Using
+                        myGraphics.Dispose()
 
                         myMenuValor = New ToolStripMenuItem(myDataRowValor.Item("Nombre").ToString(), myBitmap, AddressOf AsignarPunteosMenu_Click)
                         myMenuValor.Tag = myDataRowValor.Item("IdMarcadorValor")
@@ -419,7 +425,7 @@ Partial Public Class MenuGrid
                 IdMarcador = myFormBusqueda.InformacionCriterios.IdMarcadorActivo
                 myDataTableMarcador = Datos.Select("up_mc_MarcadorValor_Select", "@IdMarcador", IdMarcador)
 
-                If myDataTableMarcador IsNot Nothing Then
+                If myDataTableMarcador IsNot Nothing AndAlso myDataTableMarcador.Rows.Count > 0 Then
 
                     myMenuMarcador = New ToolStripMenuItem
                     myMenuMarcador.Text = "Asignar criterio " + CStr(myDataTableMarcador.Rows(0).Item("Marcador"))
@@ -432,7 +438,10 @@ Partial Public Class MenuGrid
                     For Each myDataRowValor As DataRow In myDataTableMarcador.Rows
                         myBitmap = New Bitmap(12, 12)
                         myGraphics = Graphics.FromImage(myBitmap)
-                        myGraphics.FillRectangle(New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color")))), 0, 0, 12, 12)
+                        Using myBrush As New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color"))))
+                            myGraphics.FillRectangle(myBrush, 0, 0, 12, 12)
+                        End Using
+                        myGraphics.Dispose()
 
                         myMenuValor = New ToolStripMenuItem(myDataRowValor.Item("Nombre").ToString(), myBitmap, AddressOf AsignarCriteriosMenu_Click)
                         myMenuValor.Tag = myDataRowValor.Item("IdMarcadorValor")
@@ -449,7 +458,7 @@ Partial Public Class MenuGrid
 
                     myDataTableMarcador = Datos.Select("up_mc_MarcadorValor_Select", "@IdMarcador", IdMarcadorAvanzado)
 
-                    If myDataTableMarcador IsNot Nothing Then
+                    If myDataTableMarcador IsNot Nothing AndAlso myDataTableMarcador.Rows.Count > 0 Then
 
                         myMenuMarcador = New ToolStripMenuItem
                         ' Several advanced markers can each get their own parent item. This Tag is
@@ -465,7 +474,10 @@ Partial Public Class MenuGrid
                         For Each myDataRowValor As DataRow In myDataTableMarcador.Rows
                             myBitmap = New Bitmap(12, 12)
                             myGraphics = Graphics.FromImage(myBitmap)
-                            myGraphics.FillRectangle(New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color")))), 0, 0, 12, 12)
+                            Using myBrush As New SolidBrush(Color.FromArgb(CInt(myDataRowValor.Item("Color"))))
+                                myGraphics.FillRectangle(myBrush, 0, 0, 12, 12)
+                            End Using
+                            myGraphics.Dispose()
 
                             myMenuValor = New ToolStripMenuItem(myDataRowValor.Item("Nombre").ToString(), myBitmap, AddressOf AsignarPunteosAvanzadosMenu_Click)
                             myMenuValor.Tag = myDataRowValor.Item("IdMarcadorValor")
