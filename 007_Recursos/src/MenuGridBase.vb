@@ -176,7 +176,11 @@ Partial Public Class MenuGrid
 
 
             Dim mySubFormularioLlamada As New AgrupadosNuevoModiForm
-            mySubFormularioLlamada.DataTableGeneral = CType(myDataSource, DataTable)
+            If TypeOf myDataSource Is DataView Then
+                mySubFormularioLlamada.DataTableGeneral = CType(myDataSource, DataView).ToTable()
+            Else
+                mySubFormularioLlamada.DataTableGeneral = CType(myDataSource, DataTable)
+            End If
             mySubFormularioLlamada.DataGridGeneral = myDataGridView
             mySubFormularioLlamada.MdiParent = GLOBAL_FormularioPrincipalInstancia
             mySubFormularioLlamada.NombreFormularioProcedencia = myForm.Text
@@ -308,16 +312,17 @@ Partial Public Class MenuGrid
             End If
         End If
 
-        For Each myFila As DataRow In myDataTable.Rows
-            myTotal = myTotal + CDec(Comun.Datos.IsNullOrNothing(myFila, myColumnaActual.DataPropertyName, 0))
-        Next
+        If myDataTable IsNot Nothing Then
+            For Each myFila As DataRow In myDataTable.Rows
+                myTotal = myTotal + CDec(Comun.Datos.IsNullOrNothing(myFila, myColumnaActual.DataPropertyName, 0))
+            Next
+        End If
 
         For Each myFilaGrid As DataGridViewRow In myDataGridView.Rows
             ' Each grid row's share is taken against a total summed over the data source rows.
             ' With a DataView, only the rows in the view are summed. Example: total 200, cell 50
-            ' gives 25. A total of zero makes the Decimal division throw, and there is no Try
-            ' here.
-            myFilaGrid.Cells(myColumnaActual.Name & "-Porcentaje-").Value = CDec(Comun.Datos.IsNullOrNothing(myFilaGrid.Cells(myColumnaActual.Name).Value, 0)) * 100 / myTotal
+            ' gives 25. A total of zero gives 0 for every row.
+            myFilaGrid.Cells(myColumnaActual.Name & "-Porcentaje-").Value = If(myTotal = 0, 0D, CDec(Comun.Datos.IsNullOrNothing(myFilaGrid.Cells(myColumnaActual.Name).Value, 0)) * 100 / myTotal)
         Next
 
         ' Places the percentage column right after its source column on screen, whatever their
@@ -435,6 +440,11 @@ Partial Public Class MenuGrid
             ' export falls back to myMenuExportarExcelSinFormato_Click.
             Comun.ControlUX.ResumeDrawing(myDataGridView)
             myMenuExportarExcelSinFormato_Click(sender, e)
+            If myFormColumnas IsNot Nothing AndAlso myFormColumnas.ColumnasGuardadas AndAlso myFormColumnas.VisibilidadInicialColumnas IsNot Nothing Then
+                For i As Integer = 0 To myFormColumnas.VisibilidadInicialColumnas.Length - 1
+                    myDataGridView.Columns(i).Visible = myFormColumnas.VisibilidadInicialColumnas(i)
+                Next
+            End If
         End Try
 
     End Sub

@@ -50,6 +50,23 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' A column whose values add up to zero: "Añadir porcentaje" gives each row 0.
+    <Fact>
+    Public Sub AnadirPorcentajeDeUnTotalCeroDaCero()
+        Using formulario As New Form, menu As New MenuGrid
+            Dim grid = CrearGrid(formulario, menu)
+            For Each fila As DataRow In CType(grid.DataSource, DataTable).Rows
+                fila("Importe") = 0D
+            Next
+            menu.CrearHandle()
+
+            grid.PulsarBotonDerecho(grid.Columns("Importe").Index, 0)
+            menu.myMenuAñadirPorcentaje_Click(menu, EventArgs.Empty)
+
+            Assert.Equal(0D, CDec(grid.Rows(1).Cells("Importe-Porcentaje-").Value))
+        End Using
+    End Sub
+
     ' A left click on the third row's header as Mono hands it over (it selects the row and leaves the
     ' current row on the first): the row becomes current, the record the forms' actions take.
     <Fact>
