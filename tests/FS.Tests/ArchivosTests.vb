@@ -90,4 +90,52 @@ Public Class ArchivosTests
         IO.Directory.Delete(carpeta, True)
     End Sub
 
+    ''' <summary>A file passed from the database to a folder keeps its stored dates.</summary>
+    <Fact>
+    Public Sub ArchivoPasadoACarpetaConservaSusFechas()
+        Conectar()
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "modo" & New Random().Next(100000, Integer.MaxValue))
+        IO.Directory.CreateDirectory(carpeta)
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "acta.txt"), "Acta firmada")
+        IO.File.SetLastWriteTime(IO.Path.Combine(carpeta, "acta.txt"), New Date(2020, 5, 4))
+        Dim archivo As New Archivo With {.IdTipoPropietario = 15, .IdPropietario = New Random().Next(100000, Integer.MaxValue), .ModoGuardado = TipoModoGuardado.BaseDatos}
+        archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "acta.txt")
+        Dim id As Integer = New GestorArchivos2().CrearArchivo(archivo, Nothing, False)
+        Declaraciones.GLOBAL_ArchivosDireccionDestino = carpeta & "/"
+        Assert.Empty(CerrandoMensajes(Sub() Call New GestorArchivos2().CambiarModoGuardadoArchivo(id, 15, TipoModoGuardado.RutaDestino)))
+        Declaraciones.GLOBAL_ArchivosDireccionDestino = String.Empty
+        Dim fila As DataRow = Datos.SelectRegistro("up_Archivos_Select", "@IdArchivo", id)
+        Assert.Equal(CInt(TipoModoGuardado.RutaDestino), CInt(fila("ModoGuardado")))
+        Assert.Equal(New Date(2020, 5, 4), CDate(fila("FechaModificacionArchivo")))
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
+    ''' <summary>
+    ''' A stored file replaced under a new name, then replaced again under that name, keeps its last
+    ''' copy: the deletion of the first name does not run again.
+    ''' </summary>
+    <Fact>
+    Public Sub ArchivoReemplazadoDosVecesConservaLaUltimaCopia()
+        Conectar()
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "reemplazo" & New Random().Next(100000, Integer.MaxValue))
+        IO.Directory.CreateDirectory(carpeta)
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "a.txt"), "Primera")
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "b.txt"), "Segunda")
+        Dim archivo As New Archivo With {.IdTipoPropietario = 15, .IdPropietario = New Random().Next(100000, Integer.MaxValue), .ModoGuardado = TipoModoGuardado.RutaDestino, .RutaDestino = carpeta & "/"}
+        archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "a.txt")
+        Dim gestor As New GestorArchivos2
+        gestor.CrearArchivo(archivo, Nothing, False)
+        Dim finalizadas As Integer = 0
+        AddHandler gestor.TransferenciaFinalizada, Sub() finalizadas += 1
+        For vez As Integer = 1 To 2
+            archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "b.txt")
+            archivo.Documento = "b.txt"
+            gestor.ModificarArchivo(archivo)
+            EsperarHasta(Function() finalizadas = vez)
+        Next
+        Threading.Thread.Sleep(500)
+        Assert.True(IO.File.Exists(archivo.RutaDestino & "b.txt"))
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
 End Class

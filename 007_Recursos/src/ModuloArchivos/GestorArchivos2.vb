@@ -291,9 +291,9 @@ Public Class GestorArchivos2
 				.Add("@ModoTrabajo", archivo.ModoTrabajo)
 				.Add("@ModoGuardado", IIf(archivo.ModoTrabajo = TipoModoTrabajo.CopiadoArchivo, archivo.ModoGuardado, DBNull.Value))
 				.Add("@RutaDestino", IIf(archivo.RutaDestino = String.Empty, DBNull.Value, archivo.RutaDestino))
-				' The value written is the previously stored address, which already carries the id
-				' suffix. archivo.DireccionWeb only decides between that value and NULL.
-				.Add("@DireccionWeb", IIf(archivo.DireccionWeb = String.Empty, DBNull.Value, myArchivoEliminar.DireccionWeb))
+				' The value written carries the id suffix, which is appended when archivo.DireccionWeb
+				' does not already end with it. An empty address is stored as NULL.
+				.Add("@DireccionWeb", If(archivo.DireccionWeb = String.Empty, CObj(DBNull.Value), CObj(IIf(archivo.DireccionWeb.EndsWith("/" & archivo.IdArchivo & "/"), archivo.DireccionWeb, archivo.DireccionWeb & archivo.IdArchivo & "/"))))
 				.Add("@ServidorFtp", IIf(archivo.ServidorFtp = String.Empty, DBNull.Value, archivo.ServidorFtp))
 				.Add("@UsuarioFtp", IIf(archivo.UsuarioFtp = String.Empty, DBNull.Value, archivo.UsuarioFtp))
 				.Add("@ContrasenaFtp", IIf(archivo.ContrasenaFtp = String.Empty, DBNull.Value, archivo.ContrasenaFtp))
@@ -523,6 +523,7 @@ Public Class GestorArchivos2
 					Dim url As String = String.Concat(Replace(archivo.DireccionWeb, "/" & archivo.IdArchivo & "/", "/"), "BorrarArchivo.aspx?IdArchivo=", archivo.IdArchivo, "&Nombre=", archivo.Documento)
 					Dim wr As System.Net.WebRequest = System.Net.WebRequest.Create(url)
 					Dim rp As System.Net.WebResponse = wr.GetResponse()
+					rp.Close()
 				Case TipoModoGuardado.Ftp
 					' Credentials are embedded in the URL. ServidorFtp is joined directly to
 					' Documento, so it must end in "/", as CrearArchivo leaves it.
@@ -589,6 +590,8 @@ Public Class GestorArchivos2
 					Dim myRequest As System.Net.WebRequest = System.Net.WebRequest.Create(Replace(archivo.DireccionWeb, "/" & archivo.IdArchivo & "/", "/") & "BorrarCarpeta.aspx?IdArchivo=" & archivo.IdArchivo)
 					Dim response As System.Net.WebResponse = myRequest.GetResponse()
 					Dim dataStream As System.IO.Stream = response.GetResponseStream()
+					dataStream.Close()
+					response.Close()
 
 				Case TipoModoGuardado.Ftp
 					Dim url As String = String.Concat("ftp://", archivo.UsuarioFtp, ":", archivo.ContrasenaFtp, "@", CStr(IIf(archivo.ServidorFtp.EndsWith("/"), archivo.ServidorFtp, archivo.ServidorFtp & "/")), archivo.Documento)
@@ -629,10 +632,12 @@ Public Class GestorArchivos2
 			RaiseEvent TransferenciaFinalizada(Me, fte)
 
 			If bEliminarArchivoRutaDestino = True Then
+				bEliminarArchivoRutaDestino = False
 				EliminarArchivoFisico(myArchivoEliminar)
 			End If
 
 			If bEliminarCarpetaRutaDestino = True Then
+				bEliminarCarpetaRutaDestino = False
 				EliminarCarpetaArchivo(myArchivoEliminar)
 			End If
 
@@ -652,7 +657,7 @@ Public Class GestorArchivos2
 					myProcess.Start()
 				Case TipoModoTrabajo.CarpetaTrabajo
 					If IO.Directory.Exists(archivo.RutaDestino) Then
-						Shell("explorer.exe root = " & archivo.RutaDestino, AppWinStyle.NormalFocus)
+						Shell("explorer.exe """ & archivo.RutaDestino & """", AppWinStyle.NormalFocus)
 					End If
 				Case TipoModoTrabajo.CopiadoArchivo
 					' The file is downloaded asynchronously to the caller's RutaDestinoAlDescargar
@@ -803,6 +808,15 @@ Public Class GestorArchivos2
 				.VersionPrincipal = IsNullOrNothing(drArchivo("VersionPrincipal"), 0)
 				.VersionSecundaria = IsNullOrNothing(drArchivo("VersionSecundaria"), 0)
 				.IdArchivoPadre = IsNullOrNothing(drArchivo("IdArchivoPadre"), 0)
+				.Tamano = IsNullOrNothing(drArchivo("Tamano"), 0)
+				.FechaCreacionArchivo = IsNullOrNothing(drArchivo("FechaCreacionArchivo"), Today)
+				.FechaModificacionArchivo = IsNullOrNothing(drArchivo("FechaModificacionArchivo"), Today)
+				If dtArchivo.Columns.Contains("ConFechaValidez") Then
+					.ConFechaValidez = IsNullOrNothing(drArchivo("ConFechaValidez"), 0)
+				End If
+				If dtArchivo.Columns.Contains("FechaValidez") Then
+					.FechaValidez = IsNullOrNothing(drArchivo("FechaValidez"), Nothing)
+				End If
 
 
 				'Parámetros no informados, se rellenarán cuando se modifique el archivo
@@ -1020,6 +1034,8 @@ Public Class GestorArchivos2
 									DuplicarArchivo.NumeroResultado = 6
 									DuplicarArchivo.TextoResultado = "Problema al crear la ruta Destino. """ & RutaCarpetaNueva & """"
 									DuplicarArchivo.IdArchivo = 0
+									Execute("up_Archivos_Delete", "@IdArchivo", IdArchivoNuevo)
+									Exit Function
 								End If
 
 								If Not My.Computer.FileSystem.DirectoryExists(RutaCarpetaNueva) Then
