@@ -138,4 +138,19 @@ Public Class ArchivosTests
         IO.Directory.Delete(carpeta, True)
     End Sub
 
+    ''' <summary>A short file stored in a folder in the background arrives whole, last byte included.</summary>
+    <Fact>
+    Public Sub ArchivoCortoGuardadoEnCarpetaLlegaEntero()
+        Conectar()
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath(), "carpeta" & New Random().Next(100000, Integer.MaxValue))
+        IO.Directory.CreateDirectory(carpeta)
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "nota.txt"), "Nota breve")
+        Dim archivo As New Archivo With {.IdTipoPropietario = 15, .IdPropietario = New Random().Next(100000, Integer.MaxValue), .ModoGuardado = TipoModoGuardado.RutaDestino, .RutaDestino = carpeta & "/"}
+        archivo.RutaOrigenAlSubir = IO.Path.Combine(carpeta, "nota.txt")
+        Dim copia As String = IO.Path.Combine(carpeta, CStr(New GestorArchivos2().CrearArchivo(archivo, Nothing, True)), "nota.txt")
+        EsperarHasta(Function() IO.File.Exists(copia) AndAlso New IO.FileInfo(copia).Length >= 10)
+        Assert.Equal("Nota breve", IO.File.ReadAllText(copia))
+        IO.Directory.Delete(carpeta, True)
+    End Sub
+
 End Class

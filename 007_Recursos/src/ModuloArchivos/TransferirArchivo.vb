@@ -197,8 +197,7 @@ Namespace ModuloArchivos
                         Case TipoModoGuardado.RutaDestino
                             ' The asynchronous folder download checks for the .gz name when the
                             ' file is stored compressed. CopyFileWithProgress reads it from there
-                            ' and decompresses it. The synchronous check below looks only for the
-                            ' plain name.
+                            ' and decompresses it. The synchronous check below does the same.
                             If Not bSubir And (CStr(IsNullOrNothing((Archivo.RutaDestino & Me.Archivo.Documento & IIf(Me.Archivo.Comprimido, ".gz", "").ToString), String.Empty)) = String.Empty Or Not My.Computer.FileSystem.FileExists(Archivo.RutaDestino & Archivo.Documento & IIf(Me.Archivo.Comprimido, ".gz", "").ToString)) Then
                                 MsgBox("No tiene acceso a la ruta donde se encuentra el archivo.", MsgBoxStyle.Information, "Descargar archivo")
                                 Exit Sub
@@ -246,7 +245,7 @@ Namespace ModuloArchivos
                     Select Case Me.Archivo.ModoGuardado
 
                         Case TipoModoGuardado.RutaDestino
-                            If Not bSubir And (CStr(IsNullOrNothing((Archivo.RutaDestino & Me.Archivo.Documento), String.Empty)) = String.Empty Or Not My.Computer.FileSystem.FileExists(Archivo.RutaDestino & Me.Archivo.Documento)) Then
+                            If Not bSubir And (CStr(IsNullOrNothing((Archivo.RutaDestino & Me.Archivo.Documento & IIf(Me.Archivo.Comprimido, ".gz", "").ToString), String.Empty)) = String.Empty Or Not My.Computer.FileSystem.FileExists(Archivo.RutaDestino & Me.Archivo.Documento & IIf(Me.Archivo.Comprimido, ".gz", "").ToString)) Then
                                 MsgBox("No tiene acceso a la ruta donde se encuentra el archivo.", MsgBoxStyle.Information, "Descargar archivo")
                                 Exit Sub
                             End If
@@ -318,7 +317,7 @@ Namespace ModuloArchivos
                     ' Comprimido = 1 marks gzip bytes written by the upload. They are replaced in
                     ' the row by the decompressed bytes before being saved to disk. Only the first
                     ' row is read; the query filters by the id.
-                    If CInt(IsNullOrNothing(dt.Rows(0)("Comprimido"), 0)) = 1 Then
+                    If dt.Rows.Count > 0 AndAlso CInt(IsNullOrNothing(dt.Rows(0)("Comprimido"), 0)) = 1 Then
                         dt.Rows(0)("Archivo") = Descomprimir(dt.Rows(0)("Archivo"))
                     End If
                 Else
@@ -362,6 +361,8 @@ Namespace ModuloArchivos
             Catch ex As Exception
                 ControlErrores.LogModulo(ex, Me)
                 ProcesoErroneo()
+            Finally
+                If cmd IsNot Nothing AndAlso cmd.Connection IsNot Nothing Then cmd.Connection.Close()
             End Try
 
         End Sub
@@ -422,6 +423,8 @@ Namespace ModuloArchivos
         End Sub
 
         Private Sub DownLoadFileWeb()
+            Dim myfile As FileStream = Nothing
+            Dim response As WebResponse = Nothing
             Try
 
                 'lanzamos la recepcion del archivo
@@ -435,7 +438,6 @@ Namespace ModuloArchivos
                 'iniciamos el proceso
                 Dim iTotal As Integer = 0
 
-                Dim myfile As FileStream
 
                 If CInt(IsNullOrNothing(iIndiceByteReanudar, -1)) <> -1 Then
                     myfile = New FileStream(myArchivo.RutaDestinoAlDescargar, FileMode.Open, FileAccess.Write)
@@ -447,7 +449,6 @@ Namespace ModuloArchivos
                 ' direccion del archivo a descargar
                 Dim request As WebRequest = WebRequest.Create(myArchivo.DireccionWeb & myArchivo.Documento)
 
-                Dim response As WebResponse
                 response = request.GetResponse
                 Dim instream As Stream = response.GetResponseStream
 
@@ -499,7 +500,7 @@ Namespace ModuloArchivos
                 'lanzamos el bucle del progreso donde
                 'por cada pasada lanzaremos una recepcion
                 ' de lectura de datos del servidor
-                Dim iRestantes As Long = IIf(iIndiceByteReanudar <> -1, (iTotalBytes - IndiceByteReanudar) + 1, iTotalBytes)
+                Dim iRestantes As Long = IIf(iIndiceByteReanudar <> -1, (iTotalBytes - IndiceByteReanudar) + 1, iTotalBytes + 1)
                 ' This is the denominator of the percentage. CInt limits it to the Int32 range, so
                 ' a response over about 2 GB throws OverflowException and ends in the catch below.
                 Dim iDescargado As Long = CInt(IIf(iIndiceByteReanudar <> -1, (iTotalBytes - IndiceByteReanudar) + 1, iRestantes))
@@ -565,6 +566,8 @@ Namespace ModuloArchivos
                 'log de errores
             Catch ex As Exception
                 ControlErrores.LogModulo(ex, Me)
+                If myfile IsNot Nothing Then myfile.Close()
+                If response IsNot Nothing Then response.Close()
                 ProcesoErroneo()
             End Try
 
@@ -659,10 +662,12 @@ Namespace ModuloArchivos
                 myActualizador.Actualiza()
 
 
-                RaiseEvent ProcesoHilo(100)
-                RaiseEvent FinHilo(Date.Now)
-                myBarraProgresoTransferencia2.Icono = PonerIcono(myArchivo.RutaDestinoAlDescargar)
-                bTrabajando = False
+                If Not bAsincrono Then
+                    RaiseEvent ProcesoHilo(100)
+                    RaiseEvent FinHilo(Date.Now)
+                    myBarraProgresoTransferencia2.Icono = PonerIcono(myArchivo.RutaDestinoAlDescargar)
+                    bTrabajando = False
+                End If
 
                 'capturamos cualquier excepcion y la escribimos en el
                 'log de errores
@@ -742,10 +747,12 @@ Namespace ModuloArchivos
                 myActualizador.Actualiza()
 
 
-                RaiseEvent ProcesoHilo(100)
-                RaiseEvent FinHilo(Date.Now)
-                myBarraProgresoTransferencia2.Icono = PonerIcono(myArchivo.RutaDestinoAlDescargar)
-                bTrabajando = False
+                If Not bAsincrono Then
+                    RaiseEvent ProcesoHilo(100)
+                    RaiseEvent FinHilo(Date.Now)
+                    myBarraProgresoTransferencia2.Icono = PonerIcono(myArchivo.RutaOrigenAlSubir)
+                    bTrabajando = False
+                End If
 
                 'capturamos cualquier excepcion y la escribimos en el
                 'log de errores
@@ -1219,7 +1226,7 @@ Namespace ModuloArchivos
                 'lanzamos el bucle del progreso donde
                 'por cada pasada lanzaremos una lectura
                 ' de datos del archivo origen
-                Dim iRestantes As Long = IIf(iIndiceByteReanudar <> -1, iTotalBytes - iIndiceByteReanudar, iTotalBytes)
+                Dim iRestantes As Long = IIf(iIndiceByteReanudar <> -1, iTotalBytes - iIndiceByteReanudar, iTotalBytes + 1)
                 Dim iDescargado As Long = CInt(IIf(iIndiceByteReanudar <> -1, iTotalBytes - iIndiceByteReanudar, iRestantes))
                 Dim iIndice As Long = CInt(IIf(iIndiceByteReanudar <> -1, iIndiceByteReanudar, 0))
                 While iRestantes > 0
@@ -1421,6 +1428,11 @@ Namespace ModuloArchivos
         '''</summary>
         Private Sub FinalizacionProgreso(ByVal sender As Object, ByVal e As EventArgs)
             Try
+                If TypeOf e Is System.Net.UploadFileCompletedEventArgs AndAlso CType(e, System.Net.UploadFileCompletedEventArgs).Error IsNot Nothing Then
+                    ControlErrores.LogModulo(CType(e, System.Net.UploadFileCompletedEventArgs).Error, Me)
+                    ProcesoErroneo()
+                    Exit Sub
+                End If
                 RaiseEvent ProcesoHilo(100)
                 RaiseEvent FinHilo(Date.Now)
                 If bSubir Then
@@ -1810,7 +1822,12 @@ Namespace ModuloArchivos
                 ' same bytes.
                 stream = New MemoryStream(myArchivoBinario)
                 gzStream = New GZipStream(stream, CompressionMode.Decompress)
-                Dim bytes As Integer = gzStream.Read(buffer, 0, iTamBuffer)
+                Dim bytes As Integer = 0
+                Dim iLeido As Integer
+                Do
+                    iLeido = gzStream.Read(buffer, bytes, iTamBuffer - bytes)
+                    bytes += iLeido
+                Loop While iLeido > 0 AndAlso bytes < iTamBuffer
                 gzStream.Close()
                 Return buffer
             Catch ex As Exception
