@@ -578,6 +578,7 @@ Public Class MultiDataGridView
             End If
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             Call ControlErrores.Log(ex, myForm)
         End Try
     End Sub
@@ -616,6 +617,7 @@ Public Class MultiDataGridView
             End With
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             Call ControlErrores.Log(ex, myForm)
         End Try
     End Sub
@@ -922,8 +924,9 @@ Public Class MultiDataGridView
                 Case Keys.Escape
                     ' Moves focus to the form's first control. Leaving this control shrinks the
                     ' grid back.
-                    If myForm.Controls.Count <> 0 Then
-                        Call myForm.Controls.Item(0).Focus()
+                    Dim myFormEscape As Form = Me.FindForm()
+                    If Not myFormEscape Is Nothing AndAlso myFormEscape.Controls.Count <> 0 Then
+                        Call myFormEscape.Controls.Item(0).Focus()
                     End If
                 Case Keys.ControlKey
                     ' Ctrl is tracked for wheel resizing. KeyUp of any key clears the flag.
@@ -961,7 +964,7 @@ Public Class MultiDataGridView
         Try
             For Each myRow In Me.Rows
                 If myRow.Visible Then
-                    For Each myCell In Me.Rows(0).Cells
+                    For Each myCell In myRow.Cells
                         If myCell.Visible Then
                             Me.CurrentCell = myCell
                             Exit Sub
@@ -1002,6 +1005,8 @@ Public Class MultiDataGridView
     Private Sub MultiDataGridView_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Me.CellDoubleClick
         Try
             Select Case e.ColumnIndex
+                Case -1
+                    ' Row header: nothing to move.
                 Case myColumnaSubir.Index
                     ' Values are renumbered first, so the move works on a consecutive sequence.
                     Call Me.ComprobarOrdenacion()
@@ -1075,7 +1080,7 @@ Public Class MultiDataGridView
                 ' Este código supone que el error se produce por añadir filas en blanco (el VB.NET lo gestiona así, y cuando el usuario empieza a rellenar
                 ' una de estas filas, añadiendo valores en las columnas del grid, se está añadiendo la fila realmente).
                 If RowCount > 1 Then
-                    Me.Rows(e.RowIndex()).Cells(myColumnaOrdenacion.Name).Value = CInt(Me.Rows(RowCount - 1).Cells(myColumnaOrdenacion.Name).Value) + 1
+                    Me.Rows(e.RowIndex()).Cells(myColumnaOrdenacion.Name).Value = CInt(Me.Rows(RowCount - 2).Cells(myColumnaOrdenacion.Name).Value) + 1
                 ElseIf RowCount = 1 Then
                     Me.Rows(e.RowIndex()).Cells(myColumnaOrdenacion.Name).Value = iInicioOrdenacion
                 End If
