@@ -134,7 +134,7 @@ Public Class NavegadorForm
     ''' or home moves.
     ''' </summary>
     Private Sub uxWebBrowser_Navigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles uxWebBrowser.Navigated
-        Me.uxToolStripTextBoxDireccion.Text = Me.uxWebBrowser.Document.Url.AbsoluteUri
+        Me.uxToolStripTextBoxDireccion.Text = e.Url.AbsoluteUri
     End Sub
 
 #End Region
@@ -169,7 +169,7 @@ Public Class NavegadorForm
         Me.bMostrarDireccionInicial = True
         Me.sDireccionInicial = direccion
 
-        MyBase.ShowDialog()
+        Return MyBase.ShowDialog()
 
     End Function
 
