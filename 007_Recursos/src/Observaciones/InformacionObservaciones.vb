@@ -65,7 +65,7 @@ Namespace Observaciones
 
         ''' <summary>
         ''' The two columns are added only once, detected by the icon column's name. The handlers
-        ''' below are attached on every call, whether or not the columns already existed.
+        ''' below are detached and attached again on every call, so each is attached once.
         ''' </summary>
         Public Sub CargaIconoObservacion(ByVal myFormulario As Recursos.Comun.ControlUX.GalvaraFormBusqueda)
 
@@ -119,6 +119,13 @@ Namespace Observaciones
                 End If
 
             End With
+            RemoveHandler myFormulario.GridPrincipal.CellMouseClick, AddressOf MostrarObservaciones
+            RemoveHandler myFormulario.GridPrincipal.CurrentCellChanged, AddressOf CerrarObservacionesGridCurrentCellChanged
+            RemoveHandler myFormulario.GridPrincipal.Sorted, AddressOf CerrarObservacionesGridSorted
+            RemoveHandler myFormulario.GridPrincipal.Scroll, AddressOf CerrarObservacionesGridScroll
+            RemoveHandler myFormulario.GridPrincipal.CellToolTipTextNeeded, AddressOf gGridPrincipal_CellToolTipTextNeeded
+            RemoveHandler myFormulario.GridPrincipal.DataSourceChanged, AddressOf CerrarObservacionesGridSorted
+            RemoveHandler myFormulario.ResizeEnd, AddressOf CerrarObservacionesGridResizeEnd
             AddHandler myFormulario.GridPrincipal.CellMouseClick, AddressOf MostrarObservaciones
             AddHandler myFormulario.GridPrincipal.CurrentCellChanged, AddressOf CerrarObservacionesGridCurrentCellChanged
             AddHandler myFormulario.GridPrincipal.Sorted, AddressOf CerrarObservacionesGridSorted
@@ -161,6 +168,7 @@ Namespace Observaciones
             If gGridPrincipal.Columns("uxColumnIconoObservacion") IsNot Nothing AndAlso e.ColumnIndex = gGridPrincipal.Columns("uxColumnIconoObservacion").Index AndAlso e.RowIndex >= 0 Then
 
                 Dim formulario As Recursos.Comun.ControlUX.GalvaraFormBusqueda20 = TryCast(gGridPrincipal.FindForm(), Recursos.Comun.ControlUX.GalvaraFormBusqueda20)
+                If formulario Is Nothing Then Exit Sub
                 formulario.AntesUtilizarRegistros()
                 filaRegistro = Recursos.Comun.ControlUX.CogeRegistro(gGridPrincipal.Rows(e.RowIndex))
 
@@ -307,9 +315,10 @@ Namespace Observaciones
             If Not Datos.IsNullOrNothing(myPanel) Then
                 ControlUX.ResumeDrawing(myPanel)
                 myPanel.Visible = False
+                myPanel.Dispose()
             End If
-            ' The panel is only hidden and stays in its parent's Controls. Only this reference is
-            ' dropped.
+            ' The panel is hidden and disposed, which also removes it from its parent's Controls.
+            ' Then this reference is dropped.
             myPanel = Nothing
 
         End Sub
