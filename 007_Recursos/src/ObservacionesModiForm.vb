@@ -122,6 +122,8 @@ Public Class ObservacionesModiForm
                 MsgBox("Solo se pueden eliminar las observaciones generadas por el usuario actual.", MsgBoxStyle.Information, "Eliminar")
             ElseIf MsgBox("¿Confirma la eliminación de la línea seleccionada?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirmación") = MsgBoxResult.Yes Then
                 EliminarRegistro(Me.uxgrd)
+                Me.uxtxtObservacion.Valor = String.Empty
+                iFilaSeleccionada = -1
             End If
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
