@@ -309,6 +309,7 @@ Namespace ObservacionesPorRegistro
                         ' The form must exist before ConfigurarPanel, which reads its Width and
                         ' Height to size and place the panel. Because the field is WithEvents,
                         ' this assignment also hooks FinGuardado for the new instance.
+                        CerrarFormularioObservacionesPorRegistro()
                         myObservacionesPorRegistroModiForm = New ObservacionesPorRegistroModiForm()
                         ConfigurarPanel(sender, e)
 
@@ -463,11 +464,11 @@ Namespace ObservacionesPorRegistro
                     Catch ex As Exception
                     End Try
 
-                    ' The panel is only hidden, and its reference is dropped on the next line.
+                    ' The panel is hidden and disposed, which also removes it from its parent.
                     myPanel.Visible = False
+                    myPanel.Dispose()
                 End If
                 ' Clearing the shared reference makes the next ConfigurarPanel create a new Panel.
-                ' The hidden one is not removed from its parent here.
                 myPanel = Nothing
 
             Catch ex As Exception
