@@ -94,6 +94,7 @@ Public Class ObservacionesPorRegistroModiForm
 
             ' Set after Execute, so a failed save leaves the previous value and raises no event.
             TextoObservacionesModificado = uxtxtTexto.Valor
+            sTextoInicial = uxtxtTexto.Valor
             RaiseEvent FinGuardado(Me, New System.EventArgs)
         Catch ex As Exception
             ControlErrores.Log(ex, Me, True, "GuardarOtrosDatos")
@@ -112,7 +113,9 @@ Public Class ObservacionesPorRegistroModiForm
         Try
             GuardarDatos()
 
-            InformacionObservacionesPorRegistro.CerrarFormularioObservacionesPorRegistro()
+            If uxtxtTexto.Valor = sTextoInicial Then
+                InformacionObservacionesPorRegistro.CerrarFormularioObservacionesPorRegistro()
+            End If
         Catch ex As Exception
             ControlErrores.Log(ex, Me, True, "uxToolStripButtonGuardar_Click")
         End Try
