@@ -692,8 +692,8 @@ Public Class PanelAsignacion
 
     ''' <summary>
     ''' Builds both grids from the column collections and fills them with data. At design time only
-    ''' the auto-size mode, tooltips and query thread are set up. Any exception ends the method
-    ''' silently through the empty Catch.
+    ''' the auto-size mode, tooltips and query thread are set up. Any exception ends the method,
+    ''' and the Catch restores the cursor and shows the error.
     ''' </summary>
     Protected Overridable Sub Cargar()
         Try
@@ -726,8 +726,8 @@ Public Class PanelAsignacion
             myThreadConsulta.FormatearColumnas = True
 
             If GLOBAL_TiempoDiseno = False Then
-                ' An exception thrown in this check ends Cargar through the empty Catch, so
-                ' neither grid gets columns or data.
+                ' An exception thrown in this check ends Cargar through the Catch, so neither
+                ' grid gets columns or data.
                 If Not String.IsNullOrEmpty(sColumnaIntegridadReferencial) Then
                     Dim bEstaColumnaEnGrid As Boolean
                     For Each oDataGridViewColumn As DataGridViewColumn In myColumnCollectionAsignados
@@ -740,6 +740,7 @@ Public Class PanelAsignacion
                     Next
 
                     If bEstaColumnaEnGrid = True Then
+                        bEstaColumnaEnGrid = False
                         For Each oDataGridViewColumn As DataGridViewColumn In myColumnCollectionDisponibles
 
                             If oDataGridViewColumn.DataPropertyName = sColumnaIntegridadReferencial Then
@@ -836,7 +837,9 @@ Public Class PanelAsignacion
 
             Me.Cursor = Cursors.Default
 
-        Catch
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            LogModulo(ex)
         End Try
     End Sub
 
@@ -1009,7 +1012,7 @@ Public Class PanelAsignacion
 
     ''' <summary>
     ''' Saves through GestorEnlaces using the insert and delete procedures. It does nothing when
-    ''' there is no Asignados table, and errors are swallowed.
+    ''' there is no Asignados table, and errors are passed on to the caller.
     ''' </summary>
     Public Overridable Sub GuardaDatosAsignados()
 
@@ -1047,6 +1050,8 @@ Public Class PanelAsignacion
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            Throw
         End Try
     End Sub
 
@@ -1303,7 +1308,7 @@ Public Class PanelAsignacion
             If myDataTableAsignados Is Nothing Then
                 If myDataTableDisponibles IsNot Nothing Then
                     myDataTableAsignados = myDataTableDisponibles.Clone
-                    CargaGrid(myDataTableDisponibles, uxgrdDisponibles)
+                    CargaGrid(myDataTableAsignados, uxgrdAsignados)
                 Else
                     Throw New Exception("No hay datos en las tablas de disponibles ni en la de asignados.")
                 End If
@@ -1388,7 +1393,7 @@ Public Class PanelAsignacion
             If myDataTableAsignados Is Nothing Then
                 If myDataTableDisponibles IsNot Nothing Then
                     myDataTableAsignados = myDataTableDisponibles.Clone
-                    CargaGrid(myDataTableDisponibles, uxgrdDisponibles)
+                    CargaGrid(myDataTableAsignados, uxgrdAsignados)
                 Else
                     Throw New Exception("No hay datos en las tablas de disponibles ni en la de asignados.")
                 End If
@@ -1414,7 +1419,7 @@ Public Class PanelAsignacion
 
                     For Each oRowAsignados As DataRow In myDataTableAsignados.Rows
 
-                        If (oRowAsignados(sColumnaIntegridadReferencial) IsNot DBNull.Value) AndAlso (CType(oRowAsignados(sColumnaIntegridadReferencial), String) = CType(oRowDisponibles(sColumnaIntegridadReferencial), String)) Then
+                        If (oRowAsignados.RowState <> DataRowState.Deleted) AndAlso (oRowAsignados(sColumnaIntegridadReferencial) IsNot DBNull.Value) AndAlso (CType(oRowAsignados(sColumnaIntegridadReferencial), String) = CType(oRowDisponibles(sColumnaIntegridadReferencial), String)) Then
 
                             bExisteRegistroEnGridAsignados = True
                             oRowDisponibles.Delete()
@@ -1423,6 +1428,7 @@ Public Class PanelAsignacion
                                 FormatoRapidoGrid(uxgrdAsignados, myGridAsignadosAutoSizeColumnsMode, myGridAsignadosColumnSortMode, iGridAsignadosMinimunWidth)
                             End If
 
+                            Exit For
                         End If
                     Next
                 End If

@@ -156,4 +156,23 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' Assign-all on an assignment panel whose assigned list was never loaded: the rows show there.
+    <Fact>
+    Public Sub AsignarTodoSinAsignadosCargadosLosMuestra()
+        Using formulario As New Form, panel As New PanelAsignacion
+            formulario.Controls.Add(panel)
+            formulario.Show()
+            Dim tabla As New DataTable
+            tabla.Columns.Add("Nombre", GetType(String))
+            tabla.Rows.Add("Ana")
+            tabla.Rows.Add("Luis")
+            panel.GridDisponibles.DataSource = tabla
+            panel.DataTableDisponibles = tabla
+            panel.GridAsignados.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "Nombre"})
+
+            panel.AsignarTodo()
+            Assert.Equal(2, panel.GridAsignados.Rows.Cast(Of DataGridViewRow).Count(Function(fila) Not fila.IsNewRow))
+        End Using
+    End Sub
+
 End Class
