@@ -328,16 +328,18 @@ Public Class PanelDatosPersonales
     <System.ComponentModel.DefaultValue(False)> _
     Public Property OcultarNuss() As Boolean
         Get
-            ' Control.Visible reads False while any parent is hidden too, so this can report True
-            ' even when OcultarNuss was never set.
-            Return Not (uxtxtNuss.Visible)
+            ' The value is kept in its own field, because Control.Visible reads False while any
+            ' parent is hidden too.
+            Return bOcultarNuss
         End Get
         Set(ByVal value As Boolean)
+            bOcultarNuss = value
             ' The label and the text box are always shown or hidden together.
             uxtxtNuss.Visible = Not (value)
             uxlblNuss.Visible = Not (value)
         End Set
     End Property
+    Dim bOcultarNuss As Boolean = False
 #End Region
 
     ''' <summary>
@@ -356,10 +358,9 @@ Public Class PanelDatosPersonales
         ' keeps them from being attached twice, so overrides or direct calls must keep that guard
         ' in mind.
         If bCargarDatosAlIniciar Then
-            ' The string is built day/month/year and converted to Date implicitly with the current
-            ' culture, so it expects a day-first date format. The result is today at midnight,
-            ' which raises ValueChanged and sets the tooltip to "0 años".
-            uxpckFechaNacimiento.Value = Now.Day & "/" & Now.Month & "/" & Now.Year & " 00:00:00"
+            ' The value is taken from Date.Today, independent of the current culture. The result is
+            ' today at midnight, which raises ValueChanged and sets the tooltip to "0 años".
+            uxpckFechaNacimiento.Value = Date.Today
             CargaCombo(uxcmbSexo, sProcedimientoSexo, _
                         sMiembroMostrarSexo, sMiembroValorSexo, True, bAnadirElementoSinAsignarSexo, _
                         myGestorParametrosSelect.Parametros.Clonar)
@@ -496,10 +497,11 @@ Public Class PanelDatosPersonales
 #End Region
 
     Private Sub uxpckFechaNacimiento_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxpckFechaNacimiento.ValueChanged
-        ' DateDiff with DateInterval.Year counts calendar-year boundaries, not completed
-        ' birthdays. Born 31/12/2000, on 01/01/2001 it shows "1 años". A future date gives a
-        ' negative number.
-        myToolTip.SetToolTip(uxpckFechaNacimiento, DateDiff(DateInterval.Year, uxpckFechaNacimiento.Value, Date.Today) & " años")
+        ' The age counts completed birthdays. Born 31/12/2000, on 01/01/2001 it shows "0 años". A
+        ' future date gives a negative number.
+        Dim edad As Integer = Date.Today.Year - uxpckFechaNacimiento.Value.Year
+        If uxpckFechaNacimiento.Value.Date > Date.Today.AddYears(-edad) Then edad -= 1
+        myToolTip.SetToolTip(uxpckFechaNacimiento, edad & " años")
     End Sub
 
     Public Function Validar() As Boolean
@@ -510,7 +512,7 @@ Public Class PanelDatosPersonales
             uxErrorProvider.SetError(Me, String.Empty)
             ' Only 11 or 12 digits with nothing else are accepted. "12345678901" passes, while an
             ' empty string, "1234567890" (10 digits) or digits with spaces or dashes fail.
-            If Not Datos.RegExp.ValidarExpresion(uxtxtNuss.Text, "^[0-9]{11,12}$") Then
+            If Not OcultarNuss AndAlso Not Datos.RegExp.ValidarExpresion(uxtxtNuss.Text, "^[0-9]{11,12}$") Then
                 Validar = False
                 ' The error is attached to the whole panel, not to the NUSS text box.
                 uxErrorProvider.SetError(Me, "El NUSS no es correcto.")

@@ -175,4 +175,12 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' Personal data with the NUSS hidden: the user cannot fill it in, so the panel validates.
+    <Fact>
+    Public Sub DatosPersonalesSinNussValidan()
+        Using panel As New PanelDatosPersonales With {.OcultarNuss = True}
+            Assert.True(panel.Validar())
+        End Using
+    End Sub
+
 End Class
