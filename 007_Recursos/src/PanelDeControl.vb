@@ -68,7 +68,7 @@ Public Class PanelDeControl
 
         ' MsgBox returns MsgBoxResult, whose Yes (6) and No (7) match DialogResult's values, so
         ' the cast keeps the answer.
-        _dr = CType(MsgBox("¿Borrar todo el contenido de este Panel?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "Panel de Control"), DialogResult)
+        _dr = CType(MsgBox("¿Borrar todo el contenido de este Panel?", CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle), "Panel de Control"), DialogResult)
     End Sub
 
     Private Sub uxMenuCargarConfiguracion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxMenuCargarConfiguracion.Click
@@ -105,6 +105,9 @@ Public Class PanelDeControl
                 _iLogoData = New FileInfo(_oOpenFileLogo.FileName)
             End If
         Catch ex As Exception
+            Call Comun.ControlErrores.LogModulo(ex, True)
+        Finally
+            _oOpenFileLogo.Dispose()
         End Try
     End Sub
 
