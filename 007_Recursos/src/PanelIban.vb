@@ -138,10 +138,10 @@ Public Partial Class PanelIban
             PonerValor(String.Empty, uxtxtIban7)
             PonerValor(String.Empty, uxtxtIban8)
             PonerValor(String.Empty, uxtxtIban9)
-            ' Splits the value into groups of four. A tail of two or three characters yields one
-            ' group of two, and a single leftover character is dropped. A 34-character code fills
-            ' eight boxes of four and the ninth box of two, while a tail "ABC" becomes "AB".
-            regExp = New Regex(".{4}|.{2}")
+            ' Splits the value into groups of four. A tail of one to three characters yields one
+            ' shorter group. A 34-character code fills eight boxes of four and the ninth box of
+            ' two, while a tail "ABC" stays "ABC".
+            regExp = New Regex(".{1,4}")
 
             ' Trim keeps inner spaces, and they count as characters, so a value grouped like
             ' ValorFormateado would be split out of step. A Nothing value throws here, after every

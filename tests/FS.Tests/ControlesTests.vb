@@ -183,4 +183,13 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A French IBAN (27 characters) put in the IBAN boxes comes back whole.
+    <Fact>
+    Public Sub IbanDeLongitudImparSeGuardaEntero()
+        Using panel As New PanelIban
+            panel.Valor = "FR1420041010050500013M02606"
+            Assert.Equal("FR1420041010050500013M02606", panel.Valor)
+        End Using
+    End Sub
+
 End Class
