@@ -425,11 +425,13 @@ Public Class PanelInformes
             ' When the dialog closes without assigning a type, the process stops here and no
             ' report is attached.
             If myAsignado = False Then
+                CType(myArchivosAsignarTipo, Form).Dispose()
                 myArchivosAsignarTipo = Nothing
                 MsgBox("Proceso cancelado.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Asignar informes a archivos")
                 Exit Sub
             Else
                 myIdTipoArchivo = myTypeArchivosAsignarTipo.GetProperty("IdTipoArchivo").GetValue(myArchivosAsignarTipo, Nothing)
+                CType(myArchivosAsignarTipo, Form).Dispose()
             End If
 
             'Carga el formulario de impresión
