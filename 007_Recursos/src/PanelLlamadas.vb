@@ -44,10 +44,10 @@ Imports System.Windows.Forms
 
             'Si pulsamos click en el botón o se cierra el formulario colgamos.
             AddHandler uxbtnColgar.Click, AddressOf Colgar
-            ' Requires myForm, which CogerFormulario sets only when the host form is a
-            ' GalvaraForm. Any exception in Cargar is swallowed by the empty Catch, so the
+            ' Attached only when myForm is set, which CogerFormulario does only when the host form
+            ' is a GalvaraForm. Any exception in Cargar is swallowed by the empty Catch, so the
             ' remaining steps are skipped silently.
-            AddHandler myForm.FormClosed, AddressOf Colgar
+            If myForm IsNot Nothing Then AddHandler myForm.FormClosed, AddressOf Colgar
 
             If bCargarTelefonosPredefinidos Then
                 uxcmbTelefonos.Visible = True
@@ -312,9 +312,9 @@ Imports System.Windows.Forms
             End If
             ' Comprobar que el teléfono no sea vacío.
             If String.IsNullOrEmpty(sTelefono) Then
-                ' A null cell becomes an empty string and ends here. This exception leaves the
-                ' click handler uncaught.
-                Throw New Exception("No se ha introducido un teléfono válido.")
+                ' A null cell becomes an empty string and ends here.
+                MsgBox("No se ha introducido un teléfono válido.", MsgBoxStyle.Information, "Información")
+                Exit Sub
             End If
         Else
             ' Si no hay número en el campo teléfono.
@@ -334,7 +334,11 @@ Imports System.Windows.Forms
         ElseIf uxoptCentralita.Checked Then
             LlamarPorCentralita(sTelefono)
         Else
-            LlamarPorDialer(sTelefono)
+            Try
+                LlamarPorDialer(sTelefono)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Realizar llamada")
+            End Try
         End If
     End Sub
 
@@ -344,7 +348,7 @@ Imports System.Windows.Forms
         Try
             intReturn = Comun.WindowsAPI.RealizarLlamada(telefono, "Marcando", telefono, String.Empty)
         Catch ex As Exception
-            Throw New Exception("Se produjo un error al llamar al programa de marcación telefónica.")
+            Throw New Exception("Se produjo un error al llamar al programa de marcación telefónica. " & ex.Message, ex)
         End Try
 
         ' RealizarLlamada returns 0 on success. Negative values are mapped to the TAPI errors
@@ -430,6 +434,8 @@ Imports System.Windows.Forms
             Else
                 MsgBox("Para realizar la llamada el equipo debe tener asignada una extensión. Consulte con su administrador. ", MsgBoxStyle.Information, "Realizar llamada")
             End If
+        Else
+            MsgBox("Para realizar la llamada el equipo debe tener asignada una extensión. Consulte con su administrador. ", MsgBoxStyle.Information, "Realizar llamada")
         End If
 
     End Sub
@@ -502,6 +508,7 @@ Imports System.Windows.Forms
                 myCtiLink.INI_FinalizarSesionCLink(iSvcHdl)
                 myCtiLink.INI_FinalizarDriverCLink(iDrvHdl)
                 myCtiLink.Dispose()
+                myCtiLink = Nothing
             End If
         Catch
 
