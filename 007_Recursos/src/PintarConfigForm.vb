@@ -21,12 +21,6 @@ Public Class PintarConfigForm
 
             Comun.ControlUX.CargaIconos(Me)
 
-            ' With no selected cell the colour buttons keep their default colours.
-            If Me.myDataGridView.SelectedCells.Count > 0 Then
-                uxButtonColorFondo.BackColor = Me.myDataGridView.SelectedCells.Item(0).Style.BackColor
-                uxButtonColorLetra.BackColor = Me.myDataGridView.SelectedCells.Item(0).Style.ForeColor
-            End If
-
 
             Me.ResumeLayout()
             Me.Cursor = Cursors.Default
@@ -35,6 +29,15 @@ Public Class PintarConfigForm
             Comun.ControlErrores.Log(ex, Me)
         End Try
 
+    End Sub
+
+    Private Sub PintarConfigForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' Set once shown, as the form's styles give every button their colour then. With no
+        ' selected cell the colour buttons keep the styles' colour.
+        If Me.myDataGridView.SelectedCells.Count > 0 Then
+            uxButtonColorFondo.BackColor = Me.myDataGridView.SelectedCells.Item(0).InheritedStyle.BackColor
+            uxButtonColorLetra.BackColor = Me.myDataGridView.SelectedCells.Item(0).InheritedStyle.ForeColor
+        End If
     End Sub
 
     Private Sub uxButtonColorFondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles uxButtonColorFondo.Click

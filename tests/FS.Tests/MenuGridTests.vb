@@ -162,4 +162,24 @@ Public Class MenuGridTests
         Assert.Equal({"C"}, tabla.Rows.Cast(Of DataRow).Select(Function(f) CStr(f("Nombre"))))
     End Sub
 
+    ' Pintar las celdas seleccionadas with only the background picked: the text keeps the
+    ' cell's own colour.
+    <Fact>
+    Public Sub PintarSoloElFondoDejaElColorDelTexto()
+        Using formulario As New Form, menu As New MenuGrid, pintar As New PintarConfigForm
+            Dim grid = CrearGrid(formulario, menu)
+            Dim celda = grid.Rows(1).Cells(0)
+            Dim letra As Color = celda.InheritedStyle.ForeColor
+            grid.CurrentCell = celda
+            pintar.DataGridView = grid
+            pintar.Show()
+            Application.DoEvents()
+            Miembro(Of Button)(pintar, "uxButtonColorFondo").BackColor = Color.Yellow
+            Miembro(Of Button)(pintar, "uxButtonPintar").PerformClick()
+
+            Assert.Equal(Color.Yellow, celda.Style.BackColor)
+            Assert.Equal(letra.ToArgb(), celda.Style.ForeColor.ToArgb())
+        End Using
+    End Sub
+
 End Class
