@@ -116,6 +116,11 @@ Public Class PlantillaBuscaModiForm
         End If
 
         regional = CogeRegistroActual(uxcmbTiposDocumentos)
+        If regional Is Nothing Then
+            Cursor = Cursors.Default
+            MsgBox("No hay registros.", MsgBoxStyle.Exclamation, "Guardar")
+            Exit Sub
+        End If
         With regional
             .Item("NombrePrueba") = uxtxtNombre.Text
         End With
