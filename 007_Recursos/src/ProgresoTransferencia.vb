@@ -227,6 +227,8 @@ Public Class ProgresoTransferencia
 
         Catch ex As Exception
             Call ControlErrores.LogModulo(ex)
+        Finally
+            oProceso.Dispose()
         End Try
 
     End Sub
@@ -303,7 +305,7 @@ Public Class ProgresoTransferencia
             Me.uxbtnCancelar.Enabled = True
             Me.uxbtnParar.Enabled = True
 
-            Me.uxlblNombre.Text = sNombreArchivo
+            Me.uxlblNombre.Text = Mid(sNombreArchivo, InStrRev(sNombreArchivo, "\") + 1)
 
         Catch ex As Exception
             Call ControlErrores.LogModulo(ex, Me)
