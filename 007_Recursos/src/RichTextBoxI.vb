@@ -209,7 +209,7 @@ Public Class RichTextBoxI
     ''' <summary>
     ''' Walks the text one character at a time and opens a new styled span only when colour, family,
     ''' size, underline, bold or italic differs from the previous character; the text is added to
-    ''' the markup as it stands.
+    ''' the markup with its special characters encoded.
     ''' </summary>
     Private Function ConvertirRtfAHtml() As String
 
@@ -221,8 +221,8 @@ Public Class RichTextBoxI
 
 
         Dim lapso As Integer
-        Dim seleccionInicial As Long = 0
-        Dim seleccionLongitud As Long = Me.RichTextBox.TextLength
+        Dim seleccionInicial As Long = Me.RichTextBox.SelectionStart
+        Dim seleccionLongitud As Long = Me.RichTextBox.SelectionLength
 
         Dim fontUnderline As Boolean
         Dim fontBold As Boolean
@@ -254,7 +254,7 @@ Public Class RichTextBoxI
         'Nos posicionamos en el primer caracter, e iteramos hasta el final de línea (es la forma que 
         'tenemos para recorrer las selecciones de fuente), o la longitud del texto, aplicando estilos 
         'al último elemento a medida que concatenamos caracteres:
-        htmlString &= Me.RichTextBox.Text.Substring(0, 1) 'aplicamos estilo al primer caracter:
+        htmlString &= CodificarHtml(Me.RichTextBox.Text.Substring(0, 1)) 'aplicamos estilo al primer caracter:
 
         ' The counter is 1-based for Mid and the selection starts at lapso - 1, so lapso = 2 reads
         ' the second character at index 1.
@@ -290,7 +290,7 @@ Public Class RichTextBoxI
 ' Reached both after a new span was opened and when the formatting matched.
 humilde_gestor:
             'En cualquier caso, el carácter pertenece al formato de fuente actual:
-            htmlString &= Mid(Me.RichTextBox.Text, lapso, 1)
+            htmlString &= CodificarHtml(Mid(Me.RichTextBox.Text, lapso, 1))
             ' The current character's formatting becomes the reference for the next comparison.
             fontColor = System.Drawing.ColorTranslator.ToHtml(Me.RichTextBox.SelectionColor)
             fontUnderline = Me.RichTextBox.SelectionFont.Underline()
@@ -303,9 +303,13 @@ humilde_gestor:
         Next
 
         htmlString &= "</span>"
-        ' This leaves the whole text selected, from 0 to TextLength.
+        ' This restores the selection the user had before the conversion.
         Me.RichTextBox.Select(seleccionInicial, seleccionLongitud)
         Return htmlString
+    End Function
+
+    Private Function CodificarHtml(ByVal texto As String) As String
+        Return texto.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;")
     End Function
 
     <ComponentModel.Browsable(False)> _

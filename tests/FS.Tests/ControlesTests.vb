@@ -192,4 +192,19 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A mail sent as HTML from its RTF message: the placeholders take the row's values and the
+    ' message's own text keeps its < and &.
+    <Fact>
+    Public Sub MensajeHtmlDelCorreoLlevaLosCamposYSuTexto()
+        Dim tabla As New DataTable
+        For Each columna In {"Nombre", "EmailPara", "EmailCC", "EmailCCO"}
+            tabla.Columns.Add(columna)
+        Next
+        Dim remitente As New EnviosEmail.RemitenteEmailsOutlook With {.DataTableElementosOrigen = tabla}
+        remitente.ConfiguracionEnvios.Mensaje = "{\rtf1\ansi Hola <#Nombre#>: 1 < 2 & 3}"
+        Dim archivo As New EnviosEmail.ArchivoGenerado With {.DataRowElementoOrigen = tabla.Rows.Add("Ana", "ana@x.es")}
+        Dim correo As EnviosEmail.Email = GetType(EnviosEmail.RemitenteEmails).GetMethod("CrearEmailBasicoDesdeArchivoGenerado", Privado).Invoke(remitente, {archivo})
+        Assert.Contains(">Hola Ana: 1 &lt; 2 &amp; 3</span>", correo.Mensaje)
+    End Sub
+
 End Class

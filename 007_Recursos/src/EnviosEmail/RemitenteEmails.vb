@@ -350,7 +350,8 @@ salir:
 
         myRichTextBoxI = New RichTextBoxI
         myRichTextBoxI.Valor = texto
-        Return myRichTextBoxI.ValorHtml
+        ' The conversion encodes < and >; the placeholders get theirs back for ParchearTexto.
+        Return myRichTextBoxI.ValorHtml.Replace("&lt;#", "<#").Replace("#&gt;", "#>")
     End Function
 
     ''' <summary>
