@@ -549,7 +549,10 @@ Public Class TextBoxI
     End Sub
     Private Sub Desbloquear()
         If bContextMenuStripCambiado Then
+            Dim myMenuPropio As ContextMenuStrip = Me.ContextMenuStrip
             Me.ContextMenuStrip = Nothing
+            bContextMenuStripCambiado = False
+            If TypeOf myMenuPropio Is Comun.Eventos.ContextMenuStripCancelaEscritura Then myMenuPropio.Dispose()
         End If
         RemoveHandler Me.KeyDown, AddressOf Comun.Eventos.CancelaEscrituraKeyDown
     End Sub
