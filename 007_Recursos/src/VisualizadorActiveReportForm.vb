@@ -47,7 +47,9 @@ Public Class VisualizadorActiveReportForm
                         Exit Sub
                     End If
 
-                    ActiveReport.LoadLayout(New XmlTextReader(Me.Ruta) With {.XmlResolver = Nothing})
+                    Using xrLayout As New XmlTextReader(Me.Ruta) With {.XmlResolver = Nothing}
+                        ActiveReport.LoadLayout(xrLayout)
+                    End Using
                     ' The layout must carry an SQL data source. Any other kind fails here and is
                     ' only logged.
                     Dim db As DataDynamics.ActiveReports.DataSources.SqlDBDataSource = ActiveReport.DataSource
@@ -105,7 +107,7 @@ Public Class VisualizadorActiveReportForm
             For numCol As Integer = 0 To source.Columns.Count - 1
                 Dim iRowId As Integer
                 Dim iColId As Integer
-                If source.Columns(numCol).Visible AndAlso (source.Columns(numCol).ValueType IsNot DBNull.Value) AndAlso source.Columns(numCol).DataPropertyName <> "" Then
+                If source.Columns(numCol).Visible AndAlso (source.Columns(numCol).ValueType IsNot Nothing) AndAlso source.Columns(numCol).DataPropertyName <> "" Then
                     If GuardadoNuevoMetodo Then
                         myDataTable.Columns.Add(source.Columns(numCol).DataPropertyName, source.Columns(numCol).ValueType)
                     Else
