@@ -407,7 +407,7 @@ Public Class VisualizadorForm
                             ' parent in both directions, otherwise it is stretched. With a parent
                             ' of 1008x730, an 800x600 image stays as is and a 1200x600 one is
                             ' stretched.
-                            If myParentControl.Height > myImage.Height AndAlso myParentControl.Width > myImage.Width Then
+                            If If(myParentControl, CType(Me, Control)).Height > myImage.Height AndAlso If(myParentControl, CType(Me, Control)).Width > myImage.Width Then
                                 myPictureBox.BackgroundImageLayout = ImageLayout.None
                             Else
                                 myPictureBox.BackgroundImageLayout = ImageLayout.Stretch
@@ -424,7 +424,7 @@ Public Class VisualizadorForm
                             myWebBrowser.Dock = DockStyle.Fill
                             myWebBrowser.Navigate(sRuta)
                         End If
-                    Case "xls", "ppt", "docx", "xlsx", "pptx"
+                    Case "xls", "ppt", "xlsx", "pptx"
                         Me.bArchivoAcoplado = False
 
                         ' When printing, the default program is started even if CargarProceso is
