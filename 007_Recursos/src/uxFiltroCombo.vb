@@ -39,7 +39,8 @@ Public Class uxFiltroCombo
     End Property
     ''' <summary>
     ''' Unchecked, it returns Nothing when myDevuelvenulo is set. Otherwise it returns -1 in SiNo
-    ''' mode, which is outside the Sí/No values 1 and 0, and 0 in any other mode.
+    ''' mode, which is outside the Sí/No values 1 and 0, or when Devolovernegativo is set, and 0
+    ''' in any other mode.
     ''' </summary>
     Public ReadOnly Property Valor() As Integer?
         Get
@@ -52,7 +53,7 @@ Public Class uxFiltroCombo
                 If myDevuelvenulo Then
                     Return Nothing
                 Else
-                    If bSiNo Then
+                    If bSiNo OrElse MyDevolovernegativo Then
                         Return -1
                     Else
                         Return 0
