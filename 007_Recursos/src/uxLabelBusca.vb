@@ -160,10 +160,10 @@ Public Class uxLabelBusca
 
     End Sub
     ''' <summary>
-    ''' Enter always hides the list; it picks an item only when one is highlighted.
+    ''' Enter, while the list is shown, hides it and picks the highlighted item, if any.
     ''' </summary>
     Private Sub lbtexto_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lbtexto.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = Chr(13) And ListBox1.Visible Then
             ListBox1_Click(Nothing, Nothing)
         End If
     End Sub
@@ -195,8 +195,10 @@ Public Class uxLabelBusca
                         Dim Frm As Form
                         Frm = CType(oFrm, Form)
                         bEncontrado = 1
-                        iPosIz = iPosIz + Me.Parent.Left
-                        iPosTop = iPosTop + Me.Parent.Top
+                        If Not Me.Parent Is oFrm Then
+                            iPosIz = iPosIz + Me.Parent.Left
+                            iPosTop = iPosTop + Me.Parent.Top
+                        End If
 
                     Catch ex As Exception
                         bEncontrado = 0
@@ -209,7 +211,7 @@ Public Class uxLabelBusca
                 ' control's 21-pixel height and lie over neighbouring controls.
                 oFrm.Controls.Add(ListBox1)
                 ' These add the parent's Left/Top to this control's, so they match form
-                ' coordinates only when the parent is a container placed directly on the form.
+                ' coordinates only when the parent is the form or a container placed directly on it.
                 ' Parent at (10, 50), this control at (5, 20), lbtexto.Left 60 and Height 21 give
                 ' Left 75, Top 91.
                 ListBox1.Left = iPosIz + Me.Left + lbtexto.Left
