@@ -50,8 +50,7 @@ Public Class uxLabelCombo
         End Set
     End Property
     ''' <summary>
-    ''' This only attaches Comun.Eventos.ComboEscribe to KeyPress. Setting True later leaves an
-    ''' attached handler in place, and each False attaches one more.
+    ''' False attaches Comun.Eventos.ComboEscribe to KeyPress once; True removes it again.
     ''' </summary>
     Public Property PermitirEscritura() As Boolean
         Get
@@ -59,6 +58,7 @@ Public Class uxLabelCombo
         End Get
         Set(ByVal value As Boolean)
             bPermitirEscritura = value
+            RemoveHandler Me.ComboBox.KeyPress, AddressOf Comun.Eventos.ComboEscribe
             If bPermitirEscritura = False Then
                 AddHandler Me.ComboBox.KeyPress, AddressOf Comun.Eventos.ComboEscribe
             End If
