@@ -159,9 +159,9 @@ Public Class RichTextBoxI
     Private Sub uxcmbTamañoFuente_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles uxcmbTamañoFuente.KeyPress
         Try
             'KeyPress de los ComboBox Editables: Impide la pulsación de teclas no numéricas:
-            If Not IsNumeric(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) Then
-                ' Control characters pass through so Backspace still works; the decimal separator
-                ' is blocked, so only whole sizes can be typed.
+            If Not IsNumeric(e.KeyChar) AndAlso Not Char.IsControl(e.KeyChar) AndAlso e.KeyChar.ToString <> Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator Then
+                ' Control characters pass through so Backspace still works, and the decimal
+                ' separator so fractional sizes can be typed.
                 e.KeyChar = ""
             End If
         Catch ex As Exception
