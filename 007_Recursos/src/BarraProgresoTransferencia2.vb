@@ -235,6 +235,8 @@ Public Class BarraProgresoTransferencia2
             End If
         Catch ex As Exception
             LogModulo(ex)
+        Finally
+            myProcess.Dispose()
         End Try
 
     End Sub
@@ -257,6 +259,7 @@ Public Class BarraProgresoTransferencia2
 
             WindowsAPI.PrepararAperturaConProgramaAsociado(myProcess.StartInfo)
             myProcess.Start()
+            myProcess.Dispose()
         Catch ex As Exception
             LogModulo(ex, Me)
         End Try
@@ -336,9 +339,7 @@ Public Class BarraProgresoTransferencia2
             uxbtnCancelar.Enabled = True
             uxbtnParar.Enabled = True
 
-            ' Replaces the label with the full stored name, including any path that the
-            ' NombreArchivo setter trimmed.
-            uxlblNombre.Text = sNombreArchivo
+            uxlblNombre.Text = Mid(sNombreArchivo, InStrRev(sNombreArchivo, "\") + 1)
 
         Catch ex As Exception
             LogModulo(ex, Me)

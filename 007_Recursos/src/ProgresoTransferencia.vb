@@ -250,6 +250,7 @@ Public Class ProgresoTransferencia
             oProceso.EnableRaisingEvents = True
             WindowsAPI.PrepararAperturaConProgramaAsociado(oProceso.StartInfo)
             oProceso.Start()
+            oProceso.Dispose()
 
         Catch ex As Exception
             Call ControlErrores.LogModulo(ex, Me)
