@@ -484,7 +484,7 @@ Public Class GestorArchivos
             Dim myBuffer(iBytesLeidos - 1) As Byte
             'Si no hay un puntero de reanudacion, enviamos los bits que nos faltan para completar el archivo. 
             Dim lBytesLeer As Long
-            lBytesLeer = CLng(IIf(iIndiceByteReanudar <> -1, lFilelen - iIndiceByteReanudar + 1, lFilelen))
+            lBytesLeer = CLng(IIf(iIndiceByteReanudar <> -1, lFilelen - iIndiceByteReanudar + 1, lFilelen + 1))
 
             ' This is the denominator for the percentage. On resume it covers only the remaining
             ' bytes, while the read index starts at the resume offset.
@@ -510,8 +510,7 @@ Public Class GestorArchivos
                 lIndiceLectura += iBytesSubidos
                 lBytesLeer -= iBytesSubidos
                 ' The last read takes a whole chunk even when fewer bytes were expected, so the
-                ' ratio can pass 100. For a 1000-byte file the target is 999 and the last read
-                ' brings the total to 1000, about 100.1%, so it is not reported.
+                ' ratio can pass 100; such a ratio is not reported.
                 If ((lIndiceLectura) / lTamañogrande) * 100 <= 100 Then
                     'Disparar evento de tarea realizada
                     RaiseEvent ProcesoHilo(CInt(((lIndiceLectura) / lTamañogrande) * 100))
@@ -707,7 +706,7 @@ Public Class GestorArchivos
             Dim myBuffer(iBytesLeidos - 1) As Byte
             'Si no hay un puntero de reanudacion, enviamos los bits que nos faltan para completar el archivo. 
             Dim lBytesLeer As Long
-            lBytesLeer = CLng(IIf(iIndiceByteReanudar <> -1, lFilelen - iIndiceByteReanudar, lFilelen))
+            lBytesLeer = CLng(IIf(iIndiceByteReanudar <> -1, lFilelen - iIndiceByteReanudar, lFilelen + 1))
 
             Dim lTamañogrande As Long = (CInt(IIf(iIndiceByteReanudar <> -1, lFilelen - iIndiceByteReanudar, lBytesLeer)))
             Dim lIndiceLectura As Long = (CInt(IIf(iIndiceByteReanudar <> -1, iIndiceByteReanudar, 0)))
@@ -784,6 +783,11 @@ Public Class GestorArchivos
     'Cuando el servidor Web o FTP notifica el final.
     Private Sub FinalizacionProgreso(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
+            If TypeOf e Is System.Net.UploadFileCompletedEventArgs AndAlso CType(e, System.Net.UploadFileCompletedEventArgs).Error IsNot Nothing Then
+                ControlErrores.LogModulo(CType(e, System.Net.UploadFileCompletedEventArgs).Error, Me)
+                ProcesoErroneo()
+                Exit Sub
+            End If
             'Disparar evento de final
             RaiseEvent FinHilo(Date.Now)
             myBarraProgreso.Icono = PonerIcono(sOrigen)
