@@ -417,6 +417,8 @@ Namespace ModuloArchivos
                 'log de errores
             Catch ex As Exception
                 ControlErrores.LogModulo(ex, Me)
+            Finally
+                If cmd.Connection IsNot Nothing Then cmd.Connection.Close()
             End Try
 
 
