@@ -472,7 +472,9 @@ Public Class GenerarInformePersonalizado
             gestor = New Comun.Datos.GestorParametros
             ' Convertimos el informe a un array de bytes
             Dim stream2 As New System.IO.MemoryStream
-            uxDesigner.Report.SaveLayout(New System.Xml.XmlTextWriter(stream2, Nothing))
+            Dim writer As New System.Xml.XmlTextWriter(stream2, Nothing)
+            uxDesigner.Report.SaveLayout(writer)
+            writer.Close()
             ' Llamamos al procedimiento de grabación
             gestor.Add("@IdInformeGenerado", 0, System.Data.ParameterDirection.Output)
             gestor.Add("@Nombre", strNombre)

@@ -195,6 +195,7 @@ Friend Class InformesGeneradosModiForm
         Dim stream As New System.IO.MemoryStream
         Dim writer As New System.Xml.XmlTextWriter(stream, Nothing)
         Me.uxDesigner.Report.SaveLayout(writer)
+        writer.Close()
         'Estamos guardando el layout con todos los campos que tenemos.
         enlaces.ParametrosExtra.Add("@Informe", stream.ToArray)
         'Añadido 02/10/2012
