@@ -473,10 +473,10 @@ Public Class InformesGeneradosPersonalizadosModiForm
             RemoveHandler uxDesigner.Report.Sections("Detail1").Controls.Changed, AddressOf uxDesigner_ControlRemoved_Detalles
 
             For i As Integer = 0 To uxDesigner.Report.Sections("Detail1").Controls.Count - 1
-                bEncontradoEnCabecera = False
+                bEncontradoEnCabecera = Not TypeOf uxDesigner.Report.Sections("Detail1").Controls(i) Is DataDynamics.ActiveReports.TextBox
 
                 For j = 0 To uxDesigner.Report.Sections("PageHeader1").Controls.Count - 1
-                    If uxDesigner.Report.Sections("PageHeader1").Controls(j).GetType.Name = "TextBox" Then
+                    If Not bEncontradoEnCabecera AndAlso uxDesigner.Report.Sections("PageHeader1").Controls(j).GetType.Name = "TextBox" Then
                         If CType(uxDesigner.Report.Sections("PageHeader1").Controls(j), DataDynamics.ActiveReports.TextBox).Text <> uxtxtTitulo.Valor Then
                             If CType(uxDesigner.Report.Sections("Detail1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("PageHeader1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
                                 bEncontradoEnCabecera = True
@@ -540,7 +540,7 @@ Public Class InformesGeneradosPersonalizadosModiForm
                         bEncontradoEnDetalle = False
 
                         For j = 0 To uxDesigner.Report.Sections("Detail1").Controls.Count - 1
-                            If CType(uxDesigner.Report.Sections("PageHeader1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("Detail1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
+                            If TypeOf uxDesigner.Report.Sections("Detail1").Controls(j) Is DataDynamics.ActiveReports.TextBox AndAlso CType(uxDesigner.Report.Sections("PageHeader1").Controls(i), DataDynamics.ActiveReports.TextBox).Text = CType(uxDesigner.Report.Sections("Detail1").Controls(j), DataDynamics.ActiveReports.TextBox).Text Then
                                 bEncontradoEnDetalle = True
                                 Exit For
                             End If
