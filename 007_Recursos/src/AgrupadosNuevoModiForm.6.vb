@@ -186,7 +186,7 @@ Partial Public Class AgrupadosNuevoModiForm
 
             ' Encoding.Default is the system ANSI code page, so accented headers such as "Días"
             ' are written in that code page. False overwrites an existing file.
-            Dim archivo As New System.IO.StreamWriter(Nombre, False, System.Text.Encoding.Default)
+            Using archivo As New System.IO.StreamWriter(Nombre, False, System.Text.Encoding.Default)
 
             archivo.Flush()
 
@@ -225,6 +225,7 @@ Partial Public Class AgrupadosNuevoModiForm
             Next
             archivo.Close()
             archivo.Dispose()
+            End Using
 
             ' Abrimos el archivo con la aplicación asociada
             Dim proceso As New System.Diagnostics.Process

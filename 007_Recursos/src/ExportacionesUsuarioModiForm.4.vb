@@ -343,7 +343,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             End If
 
             ' Encoding.Default is the system ANSI code page, written without a byte order mark.
-            Dim archivo As New System.IO.StreamWriter(sRuta, False, System.Text.Encoding.Default)
+            Using archivo As New System.IO.StreamWriter(sRuta, False, System.Text.Encoding.Default)
 
             archivo.Flush()
             Dim iCont As Integer
@@ -374,6 +374,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             Next
             archivo.Close()
             archivo.Dispose()
+            End Using
             If abrir = True Then
                 Dim p As New System.Diagnostics.Process
                 p.StartInfo.FileName = sRuta
@@ -447,7 +448,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 sRuta = CogerCarpetaTemporalGalvara() & "\" & "exportacion" & GeneraNombreArchivo() & ".txt"
             End If
 
-            Dim archivo As New System.IO.StreamWriter(sRuta, False, System.Text.Encoding.Default)
+            Using archivo As New System.IO.StreamWriter(sRuta, False, System.Text.Encoding.Default)
 
             archivo.Flush()
             Dim x As Integer
@@ -474,6 +475,7 @@ Partial Public Class ExportacionesUsuarioModiForm
             Next
             archivo.Close()
             archivo.Dispose()
+            End Using
             If abrir = True Then
                 Dim p As New System.Diagnostics.Process
                 p.StartInfo.FileName = sRuta
