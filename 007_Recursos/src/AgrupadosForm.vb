@@ -55,8 +55,8 @@ Public Class AgrupadosForm
         frm.NombreFormularioProcedencia = Me.NombreFormularioProcedencia
         frm.IconoFormularioProcedencia = Me.IconoFormularioProcedencia
 
-        ' The detail editor opens as an MDI child of the main application form.
-        frm.MdiParent = GLOBAL_FormularioPrincipalInstancia
+        ' The detail editor opens as an MDI child of the main application form, unless it opens modally.
+        If Not bAbrirFormulariosModificacionComoModales Then frm.MdiParent = GLOBAL_FormularioPrincipalInstancia
 
         Return frm
     End Function
