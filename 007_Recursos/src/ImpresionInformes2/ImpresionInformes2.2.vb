@@ -541,6 +541,7 @@ Namespace ImpresionInformes2
             If Not String.IsNullOrEmpty(GLOBAL_OdbcTemporalAplicacion) Then
                 If Not CrearODBCUsuario(GLOBAL_OdbcTemporalAplicacion, GLOBAL_Conexion.CogerServidor(), GLOBAL_Conexion.BaseDatos) Then
                     MsgBox("No se pudo crear la ODBC.", MsgBoxStyle.Exclamation, "Error")
+                    objReport.Dispose()
                     Exit Sub
                 End If
             End If
@@ -646,7 +647,7 @@ Namespace ImpresionInformes2
                     MsgBox("No se ha suministrado el IdTipoPropietario.", MsgBoxStyle.Exclamation, "Guardar")
                     Exit Sub
                 End If
-                Call informe.AsignarEnModuloArchivos(myObjetoImpresion.ConfiguracionModuloArchivos.IdTipoPropietario, myObjetoImpresion.ConfiguracionModuloArchivos.IdArchivoTipo, CInt(informe.DataRow(myObjetoImpresion.CampoId)), String.Empty, informe.FileInfoGuardado.FullName)
+                Call informe.AsignarEnModuloArchivos(myObjetoImpresion.ConfiguracionModuloArchivos.IdTipoPropietario, myObjetoImpresion.ConfiguracionModuloArchivos.IdArchivoTipo, CInt(informe.ListaRegistros(0)(myObjetoImpresion.CampoId)), String.Empty, informe.FileInfoGuardado.FullName)
             Else
                 If configuracion.AccionGuardar = ConfiguracionGuardar.TipoAccionGuardar.AbrirDirectamente Then
                     Dim proceso As New Process()
@@ -666,7 +667,7 @@ Namespace ImpresionInformes2
                     ' in place.
                     fDialog.FileName = informe.FileInfoGuardado.Name
                     If fDialog.ShowDialog = DialogResult.OK Then
-                        My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, fDialog.FileName)
+                        My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, fDialog.FileName, True)
                     End If
                 End If
             End If
