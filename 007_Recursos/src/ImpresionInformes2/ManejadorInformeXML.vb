@@ -134,7 +134,7 @@ Public Class ManejadorInformeXML
                 Else
                     informe.AsignarEnModuloArchivos(Me.myObjetoImpresion.ConfiguracionModuloArchivos.IdTipoPropietario,
                                                     Me.myObjetoImpresion.ConfiguracionModuloArchivos.IdArchivoTipo,
-                                                    informe.DataRow.Item(Me.myObjetoImpresion.CampoId),
+                                                    informe.ListaRegistros(0).Item(Me.myObjetoImpresion.CampoId),
                                                     String.Empty, informe.FileInfoGuardado.FullName)
                 End If
             Else
