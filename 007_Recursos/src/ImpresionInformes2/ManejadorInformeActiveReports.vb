@@ -201,7 +201,7 @@ Public Class ManejadorInformeActiveReports
                     sfdGuardar.FileName = informe.FileInfoGuardado.Name
 
                     If sfdGuardar.ShowDialog = Windows.Forms.DialogResult.OK Then
-                        My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName)
+                        My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName, True)
                     End If
                     End Using
                 Case Else
