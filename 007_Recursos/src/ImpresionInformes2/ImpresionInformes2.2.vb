@@ -669,6 +669,7 @@ Namespace ImpresionInformes2
                     If fDialog.ShowDialog = DialogResult.OK Then
                         My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, fDialog.FileName, True)
                     End If
+                    fDialog.Dispose()
                 End If
             End If
         End Sub

@@ -151,6 +151,7 @@ Public Class ManejadorInformeWord
                         If sfdGuardar.ShowDialog = Windows.Forms.DialogResult.OK Then
                             My.Computer.FileSystem.CopyFile(informe.FileInfoGuardado.FullName, sfdGuardar.FileName, True)
                         End If
+                        sfdGuardar.Dispose()
                     Case Else
                         'No hay acción definida, no se hace nada.
                 End Select
