@@ -726,7 +726,7 @@ Public Class FiltroBuscar
                         If bIgnorarAcentos = False Then sCadFiltroNoAcentos = IIf(String.IsNullOrEmpty(sMiembroFiltrar), IIf(String.IsNullOrEmpty(sMiembroMostrar), myDataTable.Columns(1).ColumnName, sMiembroMostrar), sMiembroFiltrar) & " LIKE '%" Else sCadFiltroNoAcentos = "ColumnaFiltrarIgnorarAcentos LIKE '%"
                         ' "%" is turned into a space, so it acts as a word separator instead of a
                         ' wildcard.
-                        sTexto = sTexto.Replace("%", " ")
+                        sTexto = EscaparLike(sTexto.Replace("%", " "))
                         Dim aArray As String() = Split(sTexto, " ")
                         For Each palabra As String In aArray
                             palabra = IIf(bIgnorarAcentos = True, QuitarTildes(palabra.Trim), palabra.Trim)
