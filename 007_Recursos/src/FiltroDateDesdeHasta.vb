@@ -112,17 +112,17 @@ Public Class FiltroDateDesdeHasta
                     ' GestorParametros is returned. Both names are only added together, so the
                     ' result always holds either zero or two entries.
                     If uxpckFiltroDesde.Checked AndAlso uxpckFiltroHasta.Checked Then
-                        ' CStr on a Date follows the current culture's short date format, while
-                        ' the fixed limits are literal strings. Both kinds of value can reach the
-                        ' same parameter, so whatever reads them must accept both forms.
-                        _Parametros.Add(sNombreParametroDesde, CStr(uxpckFiltroDesde.Value))
-                        _Parametros.Add(sNombreParametroHasta, CStr(uxpckFiltroHasta.Value))
+                        ' The picked dates are sent as Date values, while the fixed limits are
+                        ' literal strings. Both kinds of value can reach the same parameter, so
+                        ' whatever reads them must accept both forms.
+                        _Parametros.Add(sNombreParametroDesde, uxpckFiltroDesde.Value)
+                        _Parametros.Add(sNombreParametroHasta, uxpckFiltroHasta.Value)
                     ElseIf uxpckFiltroDesde.Checked AndAlso uxpckFiltroHasta.Checked = False Then
-                        _Parametros.Add(sNombreParametroDesde, CStr(uxpckFiltroDesde.Value))
+                        _Parametros.Add(sNombreParametroDesde, uxpckFiltroDesde.Value)
                         _Parametros.Add(sNombreParametroHasta, ValorMaximoFecha)
                     ElseIf uxpckFiltroDesde.Checked = False AndAlso uxpckFiltroHasta.Checked Then
                         _Parametros.Add(sNombreParametroDesde, ValorMinimoFecha)
-                        _Parametros.Add(sNombreParametroHasta, CStr(uxpckFiltroHasta.Value))
+                        _Parametros.Add(sNombreParametroHasta, uxpckFiltroHasta.Value)
                     End If
                 End If
             End If

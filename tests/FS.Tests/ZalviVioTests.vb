@@ -32,6 +32,7 @@ Public Class ZalviVioTests
                 Dim valores = CType(parametros, Dictionary(Of String, SqlParameter))
                 Assert.Equal(CStr(#1/1/2026#), CStr(valores("@FechaDesde").Value))
                 Assert.Equal(CStr(#1/31/2026#), CStr(valores("@FechaHasta").Value))
+                Assert.Equal(CObj(#1/31/2026#), valores("@FechaHasta").Value)
                 If tipoUsuario = 3 Then
                     Assert.Equal(42, CInt(valores("@IdSolicitante").Value))
                 Else
