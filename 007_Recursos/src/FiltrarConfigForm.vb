@@ -373,8 +373,8 @@ Public Class FiltrarConfigForm
     ''' </summary>
     Private Sub PintaBotonesColor()
         If Not myCeldaActual Is Nothing Then
-            uxButtonColorFondo.BackColor = myCeldaActual.Style.BackColor
-            uxButtonColorLetra.BackColor = myCeldaActual.Style.ForeColor
+            uxButtonColorFondo.BackColor = myCeldaActual.InheritedStyle.BackColor
+            uxButtonColorLetra.BackColor = myCeldaActual.InheritedStyle.ForeColor
         End If
     End Sub
 
