@@ -106,7 +106,7 @@ Public Class FiltrarConfigForm
     Private Sub FiltrarConfigForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown, Me.Activated
         ' This runs on Activated as well as Shown, so colours picked earlier are put back on the
         ' buttons each time the form regains focus. A Color that equals Nothing is Color.Empty,
-        ' meaning none has been picked.
+        ' meaning none has been picked or taken from the current cell.
         If myColorFondo <> Nothing Then uxButtonColorFondo.BackColor = myColorFondo
         If myColorLetra <> Nothing Then uxButtonColorLetra.BackColor = myColorLetra
     End Sub
@@ -368,13 +368,13 @@ Public Class FiltrarConfigForm
     End Sub
 
     ''' <summary>
-    ''' The buttons start with the current cell's colours. Without a current cell they keep their
-    ''' designer defaults.
+    ''' The buttons start with the current cell's colours, put on them when the form is shown.
+    ''' Without a current cell they keep the colour the form's styles give them.
     ''' </summary>
     Private Sub PintaBotonesColor()
         If Not myCeldaActual Is Nothing Then
-            uxButtonColorFondo.BackColor = myCeldaActual.InheritedStyle.BackColor
-            uxButtonColorLetra.BackColor = myCeldaActual.InheritedStyle.ForeColor
+            myColorFondo = myCeldaActual.InheritedStyle.BackColor
+            myColorLetra = myCeldaActual.InheritedStyle.ForeColor
         End If
     End Sub
 
