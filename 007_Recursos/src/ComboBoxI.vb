@@ -216,8 +216,8 @@ Public Class ComboBoxI
         End Get
         Set(ByVal value As Boolean)
             bUsarComboEscribe = value
-            ' Any assignment, True or False, sets the style to DropDown.
-            DropDownStyle = ComboBoxStyle.DropDown
+            ' Only True sets the style to DropDown; False leaves the style as it is.
+            If value Then DropDownStyle = ComboBoxStyle.DropDown
         End Set
     End Property
 

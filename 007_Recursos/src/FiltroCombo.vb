@@ -143,10 +143,8 @@ Public Class FiltroCombo
         End Get
         Set(ByVal Value As Boolean)
             Me.uxcmbFiltro.UsarComboEscribe = Value
-            ' Setting this property to either True or False forces the DropDown style. A
-            ' DropDownStyle applied earlier is overwritten, so the order in which the two are
-            ' assigned matters.
-            Me.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
+            ' Only True forces the DropDown style; False leaves a DropDownStyle applied earlier.
+            If Value Then Me.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDown
         End Set
     End Property
 
