@@ -907,8 +907,8 @@ Public Class LabelTreeViewBuscar
 
 
                     ' "*" and "%" are wildcards in DataView.RowFilter LIKE. Replacing them with
-                    ' spaces makes the user's text match literally.
-                    Dim cadena As String = Replace(Replace(uxtxtFiltro.Text, "*", " "), "%", " ")
+                    ' spaces, and bracketing "[" and "]", makes the user's text match literally.
+                    Dim cadena As String = System.Text.RegularExpressions.Regex.Replace(Replace(Replace(uxtxtFiltro.Text, "*", " "), "%", " "), "[\[\]]", "[$0]")
 
                     ' The typed text is placed inside a quoted literal. Here single quotes are
                     ' removed; in the word method they become spaces and so split words.
@@ -964,7 +964,7 @@ Public Class LabelTreeViewBuscar
                 If bAnchoTexto AndAlso myListBox.DataSource IsNot Nothing AndAlso Not Recursos.Comun.Datos.IsNullOrNothing(MiembroMostrar) Then
                     Using g As Graphics = Me.CreateGraphics()
                         For i As Integer = 0 To CType(myListBox.DataSource, DataTable).Rows.Count - 1
-                            Dim s As SizeF = g.MeasureString(CType(myListBox.DataSource, DataTable).Rows(i).Item(MiembroMostrar), Me.Font)
+                            Dim s As SizeF = g.MeasureString(Recursos.Comun.Datos.CogeTextoSinNulos(CType(myListBox.DataSource, DataTable).Rows(i).Item(MiembroMostrar)), Me.Font)
                             If iAncho < s.Width Then
                                 iAncho = s.Width
                             End If
@@ -1259,10 +1259,10 @@ Public Class LabelTreeViewBuscar
         If bEstiloLink Then
             ' Only a positive id is drawn as a link.
             If Valor > 0 Then
-                uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Underline)
+                If uxtxtFiltro.Font.Style <> FontStyle.Underline Then uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Underline)
                 uxtxtFiltro.ForeColor = Color.Blue
             Else
-                uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Regular)
+                If uxtxtFiltro.Font.Style <> FontStyle.Regular Then uxtxtFiltro.Font = New Font(uxtxtFiltro.Font.FontFamily, uxtxtFiltro.Font.Size, FontStyle.Regular)
                 uxtxtFiltro.ForeColor = Color.Black
             End If
         End If
