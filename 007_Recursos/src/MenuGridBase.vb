@@ -506,7 +506,11 @@ Partial Public Class MenuGrid
             End If
 
             Dim myFormularioExportaciones As New ExportacionesUsuarioModiForm
-            myFormularioExportaciones.DataTableGeneral = CType(myDataSource, DataTable)
+            If TypeOf myDataSource Is DataView Then
+                myFormularioExportaciones.DataTableGeneral = CType(myDataSource, DataView).ToTable()
+            Else
+                myFormularioExportaciones.DataTableGeneral = CType(myDataSource, DataTable)
+            End If
             myFormularioExportaciones.DataGridGeneral = myDataGridView
             myFormularioExportaciones.MdiParent = GLOBAL_FormularioPrincipalInstancia
             myFormularioExportaciones.NombreFormularioProcedencia = myForm.Text
