@@ -296,9 +296,8 @@ Partial Public Class ExportacionesUsuarioModiForm
                         ' space is the field. "Suma Importe" gives "Importe". With no space, InStr
                         ' returns 0 and the whole header is used.
                         If CType(uxlstValores.Items(i), EltoListView).NombreCampo = Mid(uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText, (InStr(uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText, " ")) + 1, uxgrdResultados.Columns(iResultadoSeleccionado).HeaderText.Length) Then
-                            ' The field is already in the list, so only the row is removed. Exit
-                            ' Sub skips the re-add below.
-                            myTableValores.Rows.RemoveAt(iIndiceValorSeleccionado)
+                            ' The field is already in the list, so only the row is removed, by
+                            ' the cascade. Exit Sub skips the re-add below.
                             ActualizarFuncionesCascada(iIndiceValorSeleccionado, True)
                             RecalculaResultados()
                             Exit Sub

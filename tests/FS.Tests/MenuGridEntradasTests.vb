@@ -229,4 +229,30 @@ Public Class MenuGridEntradasTests
         Assert.Equal({"Ana -8 -3 -8", "Bruno -2 -2 -10"}, filas)
     End Sub
 
+    ' Eliminar columna on the sum of a field that stays in the values list: only that column goes.
+    <Fact>
+    Public Sub EliminarLaSumaDejaElMaximoDelMismoCampo()
+        Conectar()
+        Dim tabla As New DataTable
+        tabla.Columns.Add("Importe", GetType(Double))
+        tabla.Rows.Add(5.0)
+        Using formulario As New Form, grid As New DataGridView
+            formulario.Controls.Add(grid)
+            formulario.Show()
+            grid.DataSource = tabla
+            Using exportacion As New ExportacionesUsuarioModiForm With {.DataTableGeneral = tabla, .DataGridGeneral = grid}
+                exportacion.Show()
+                Application.DoEvents()
+                Dim valores = CType(GetType(ExportacionesUsuarioModiForm).GetField("myTableValores", Privado).GetValue(exportacion), DataTable)
+                valores.Rows.Add("Suma", "Importe", Nothing, "Importe")
+                valores.Rows.Add("Máximo", "Importe", Nothing, "Importe")
+                Invocar(exportacion, "RecalculaResultados")
+                GetType(ExportacionesUsuarioModiForm).GetField("iResultadoSeleccionado", Privado).SetValue(exportacion, 0)
+                GetType(ExportacionesUsuarioModiForm).GetField("iIndiceValorSeleccionado", Privado).SetValue(exportacion, 0)
+                Invocar(exportacion, "uxToolStripMenuItemEliminar_Click", exportacion, EventArgs.Empty)
+                Assert.Equal({"Máximo"}, valores.Rows.Cast(Of DataRow).Select(Function(f) CStr(f("Funcion"))))
+            End Using
+        End Using
+    End Sub
+
 End Class
