@@ -176,11 +176,7 @@ Partial Public Class MenuGrid
 
 
             Dim mySubFormularioLlamada As New AgrupadosNuevoModiForm
-            If TypeOf myDataSource Is DataView Then
-                mySubFormularioLlamada.DataTableGeneral = CType(myDataSource, DataView).ToTable()
-            Else
-                mySubFormularioLlamada.DataTableGeneral = CType(myDataSource, DataTable)
-            End If
+            mySubFormularioLlamada.DataTableGeneral = TablaDelOrigen()
             mySubFormularioLlamada.DataGridGeneral = myDataGridView
             mySubFormularioLlamada.MdiParent = GLOBAL_FormularioPrincipalInstancia
             mySubFormularioLlamada.NombreFormularioProcedencia = myForm.Text
@@ -497,6 +493,12 @@ Partial Public Class MenuGrid
 
     End Sub
 
+    ' The grid's rows as a table, whether the grid is bound to a DataTable or to a DataView.
+    Private Function TablaDelOrigen() As DataTable
+        If TypeOf myDataSource Is DataView Then Return CType(myDataSource, DataView).ToTable()
+        Return CType(myDataSource, DataTable)
+    End Function
+
     Public Overridable Sub myMenuExportacionesUsuario_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
@@ -506,11 +508,7 @@ Partial Public Class MenuGrid
             End If
 
             Dim myFormularioExportaciones As New ExportacionesUsuarioModiForm
-            If TypeOf myDataSource Is DataView Then
-                myFormularioExportaciones.DataTableGeneral = CType(myDataSource, DataView).ToTable()
-            Else
-                myFormularioExportaciones.DataTableGeneral = CType(myDataSource, DataTable)
-            End If
+            myFormularioExportaciones.DataTableGeneral = TablaDelOrigen()
             myFormularioExportaciones.DataGridGeneral = myDataGridView
             myFormularioExportaciones.MdiParent = GLOBAL_FormularioPrincipalInstancia
             myFormularioExportaciones.NombreFormularioProcedencia = myForm.Text
