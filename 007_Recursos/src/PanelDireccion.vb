@@ -3,7 +3,7 @@ Namespace Comun
     ''' <summary>
     ''' Bloque de dirección (país, provincia, población, código postal, dirección y coordenadas).
     ''' ControlUX.MostrarDireccionMapaWeb busca la dirección en el mapa y devuelve las coordenadas
-    ''' a sus cajas de latitud y longitud; ControlUX.16 traduce sus etiquetas.
+    ''' a sus cajas de latitud y longitud; ControlUX.TraduccionControles.vb traduce sus etiquetas.
     ''' </summary>
     Public Class PanelDireccion
         Inherits System.Windows.Forms.UserControl
