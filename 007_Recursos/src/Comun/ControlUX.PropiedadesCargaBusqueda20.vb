@@ -410,7 +410,7 @@ Namespace Comun
                     Me.Posicion = Me.Location
 
 
-                    'Carga la configuración nueva (sistema actualizado: configuración dinámica) ### ID 51465 ###
+                    'Carga la configuración nueva (sistema actualizado: configuración dinámica)
                     If GLOBAL_IdAplicacion = 2 AndAlso Not IsNullOrNothing(GLOBAL_ConfiguracionGrids) Then
                         ' A positive IdApariencia selects one grid configuration by id. Zero
                         ' selects the row marked as default (predeterminada=1) for this form's
@@ -469,7 +469,7 @@ Namespace Comun
 
                         End If
 
-                        'Carga la configuración antigua (sistema antiguo: configuración estática) ### ID 51465 ###   
+                        'Carga la configuración antigua (sistema antiguo: configuración estática)
                     Else
                         ' The older configuration is matched on the form name only. It has no grid
                         ' configuration id, no IdControlFondo check and no OcultarFiltros key.
