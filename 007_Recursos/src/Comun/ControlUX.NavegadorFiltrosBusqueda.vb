@@ -679,7 +679,7 @@ Namespace Comun
                     End If
                     myTimerAtenuacionFiltros = New Timer
 
-                    myTimerAtenuacionFiltros.Interval = 5
+                    myTimerAtenuacionFiltros.Interval = iIntervaloTimerAtenuacionFiltros
 
                     myControlFiltros = controlFiltros
                     myControl = control
@@ -709,7 +709,7 @@ Namespace Comun
                         ' is 10 px or less, the last step absorbs the exact gap and puts the grid
                         ' at the filters' location. A gap of 95 takes 9 ticks, then a final step
                         ' of 5.
-                        If myControl.Location.Y - myControlFiltros.Location.Y <= 10 Then
+                        If myControl.Location.Y - myControlFiltros.Location.Y <= iIntervaloDesplazamientoPixels Then
                             myTimerAtenuacionFiltros.Enabled = False
                             myControlFiltros.Visible = False
                             If myControl2 IsNot Nothing Then
@@ -721,12 +721,12 @@ Namespace Comun
 
                             bRealizandoAtenuacionFiltros = False
                         Else
-                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y - 10)
-                            myControl.Height += 10
+                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y - iIntervaloDesplazamientoPixels)
+                            myControl.Height += iIntervaloDesplazamientoPixels
 
                             If myControl2 IsNot Nothing Then
-                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y - 10)
-                                myControl2.Height += 10
+                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y - iIntervaloDesplazamientoPixels)
+                                myControl2.Height += iIntervaloDesplazamientoPixels
                             End If
                         End If
 
@@ -734,24 +734,24 @@ Namespace Comun
                         ' The grid moves down 10 px per tick until the gap reaches the group box
                         ' height recorded in Shown. It stops on the first multiple of 10 at or
                         ' above that height, e.g. a height of 95 leaves a gap of 100.
-                        If myControl.Location.Y - myControlFiltros.Location.Y + 10 >= mySizeInicialControlFiltros.Height Then
+                        If myControl.Location.Y - myControlFiltros.Location.Y + iIntervaloDesplazamientoPixels >= mySizeInicialControlFiltros.Height Then
                             myTimerAtenuacionFiltros.Enabled = False
-                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y + 10)
-                            myControl.Height -= 10
+                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y + iIntervaloDesplazamientoPixels)
+                            myControl.Height -= iIntervaloDesplazamientoPixels
 
                             If myControl2 IsNot Nothing Then
-                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y + 10)
-                                myControl2.Height -= 10
+                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y + iIntervaloDesplazamientoPixels)
+                                myControl2.Height -= iIntervaloDesplazamientoPixels
                             End If
 
                             bRealizandoAtenuacionFiltros = False
                         Else
-                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y + 10)
-                            myControl.Height -= 10
+                            myControl.Location = New Point(myControl.Location.X, myControl.Location.Y + iIntervaloDesplazamientoPixels)
+                            myControl.Height -= iIntervaloDesplazamientoPixels
 
                             If myControl2 IsNot Nothing Then
-                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y + 10)
-                                myControl2.Height -= 10
+                                myControl2.Location = New Point(myControl2.Location.X, myControl2.Location.Y + iIntervaloDesplazamientoPixels)
+                                myControl2.Height -= iIntervaloDesplazamientoPixels
                             End If
 
                         End If
