@@ -600,8 +600,7 @@ Namespace Comun
                                     Datos.Execute(ProcDelete, NombreId, row(NombreIdRegistro))
                                 Catch exED As Exception
                                     If GLOBAL_VentanaControlErroresPersonalizada Then
-                                        Dim frmPadre As Form = Me
-                                        Log(exED, frmPadre, True, "No se ha podido borrar el registro.")
+                                        Log(exED, Me, True, "No se ha podido borrar el registro.")
 
                                     Else
                                         MsgBox("No se ha podido borrar el registro. " & exED.Message, MsgBoxStyle.Information, "Eliminar registro")
