@@ -314,35 +314,35 @@ Namespace Comun
                 Private Sub CargaToolTipTextTeclasRapidas()
                     If Not GLOBAL_TiempoDiseno Then
                         Dim ControlActivo As New Object
-                        Dim PanelPadre As New Windows.Forms.ToolStrip
-                        Dim ToolStripPadre As New Windows.Forms.ToolStripButton
+                        Dim BarraBotones As New Windows.Forms.ToolStrip
+                        Dim BotonBarra As New Windows.Forms.ToolStripButton
                         Dim i As Integer = 0
                         For i = ToolStripContainer.TopToolStripPanel.Controls.Count - 1 To 0 Step -1
                             ControlActivo = ToolStripContainer.TopToolStripPanel.Controls(i)
-                            PanelPadre = TryCast(ControlActivo, Windows.Forms.ToolStrip)
-                            If Not PanelPadre Is Nothing Then
+                            BarraBotones = TryCast(ControlActivo, Windows.Forms.ToolStrip)
+                            If Not BarraBotones Is Nothing Then
                                 'Tenemos barra de botones
-                                For Each ElementoBarra As Object In PanelPadre.Items
+                                For Each ElementoBarra As Object In BarraBotones.Items
                                     'Recorremos los botones
                                     If TypeName(ElementoBarra) = "ToolStripButton" Then
                                         'Acciones sobre el botón
-                                        ToolStripPadre = CType(ElementoBarra, ToolStripButton)
+                                        BotonBarra = CType(ElementoBarra, ToolStripButton)
                                         ' After the first pass the text carries the suffix and no
                                         ' longer matches exactly. The reports match uses InStr, so
                                         ' calling this twice would append a second suffix to that
                                         ' button.
-                                        If Trim(ToolStripPadre.ToolTipText) = "Nuevo" OrElse Trim(ToolStripPadre.ToolTipText) = "Novo" Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + N)"
-                                        ElseIf Trim(ToolStripPadre.ToolTipText) = "Modificar" Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + M)"
-                                        ElseIf Trim(ToolStripPadre.ToolTipText) = "Ver" Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + W)"
-                                        ElseIf Trim(ToolStripPadre.ToolTipText) = "Eliminar" Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + D)"
-                                        ElseIf InStr(ToolStripPadre.ToolTipText, ControlUX.TextoToolTipBotonInformes) <> 0 Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + I)"
-                                        ElseIf Trim(ToolStripPadre.ToolTipText) = "Buscar" Then
-                                            ToolStripPadre.ToolTipText = ToolStripPadre.ToolTipText & " (Ctrl + B)"
+                                        If Trim(BotonBarra.ToolTipText) = "Nuevo" OrElse Trim(BotonBarra.ToolTipText) = "Novo" Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + N)"
+                                        ElseIf Trim(BotonBarra.ToolTipText) = "Modificar" Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + M)"
+                                        ElseIf Trim(BotonBarra.ToolTipText) = "Ver" Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + W)"
+                                        ElseIf Trim(BotonBarra.ToolTipText) = "Eliminar" Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + D)"
+                                        ElseIf InStr(BotonBarra.ToolTipText, ControlUX.TextoToolTipBotonInformes) <> 0 Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + I)"
+                                        ElseIf Trim(BotonBarra.ToolTipText) = "Buscar" Then
+                                            BotonBarra.ToolTipText = BotonBarra.ToolTipText & " (Ctrl + B)"
                                         End If
                                     End If
                                 Next
