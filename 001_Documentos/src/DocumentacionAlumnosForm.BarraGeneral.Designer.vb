@@ -5,7 +5,7 @@ Partial Public Class DocumentacionAlumnosForm
     'Se puede modificar usando el Diseñador de Windows Forms.  
     'No lo modifique con el editor de código.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeComponentBarraGeneral()
         '
         'uxToolStripArchivosDocumentacion
         '

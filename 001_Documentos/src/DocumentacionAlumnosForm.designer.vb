@@ -884,10 +884,10 @@ Partial Class DocumentacionAlumnosForm
         '
         Me.uxColumnEstadoFinalTeoria.DataPropertyName = "EstadoFinalTeoria"
         Me.uxColumnEstadoFinalTeoria.HeaderText = "Estado final teoría"
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeComponentGrids()
+        InitializeComponentFiltros()
+        InitializeComponentBarras()
+        InitializeComponentBarraGeneral()
     End Sub
 
 End Class
