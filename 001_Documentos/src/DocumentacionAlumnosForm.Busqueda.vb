@@ -54,11 +54,11 @@ Partial Public Class DocumentacionAlumnosForm
 
                 'ACCIONES, MODALIDADES Y PLANES
                 If Me.uxFiltroPA.CheckBoxAcciones.Checked And (Me.uxFiltroPA.IdsAccionesSeleccionadas <> String.Empty) Then
-                    PThreadConsulta.Add("@CadenaIdsAcciones", CStr(Me.uxFiltroPA.IdsAccionesSeleccionadas))
+                    PThreadConsulta.Add("@CadenaIdsAcciones", Me.uxFiltroPA.IdsAccionesSeleccionadas)
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con acciones")
                 Else
                     If Me.uxFiltroPA.CheckBoxModalidades.Checked And (Me.uxFiltroPA.IdsModalidadesSeleccionadas <> String.Empty) Then
-                        PThreadConsulta.Add("@CadenaIdsModalidades", CStr(Me.uxFiltroPA.IdsModalidadesSeleccionadas))
+                        PThreadConsulta.Add("@CadenaIdsModalidades", Me.uxFiltroPA.IdsModalidadesSeleccionadas)
                         CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con las modalidades seleccionadas")
                     End If
                     If Me.uxFiltroPA.CheckBoxCodigoAccion.Checked And (Me.uxFiltroPA.TextBoxCodigoAccion.Text <> String.Empty) Then
@@ -72,15 +72,15 @@ Partial Public Class DocumentacionAlumnosForm
                     ' The same rule applies one level down: selected plans replace the plan type,
                     ' year, plan code and plan name filters.
                     If Me.uxFiltroPA.CheckBoxPlanes.Checked And (Me.uxFiltroPA.IdsPlanesSeleccionados <> String.Empty) Then
-                        PThreadConsulta.Add("@CadenaIdsPlanes", CStr(Me.uxFiltroPA.IdsPlanesSeleccionados))
+                        PThreadConsulta.Add("@CadenaIdsPlanes", Me.uxFiltroPA.IdsPlanesSeleccionados)
                         CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con planes")
                     Else
                         If Me.uxFiltroPA.CheckBoxTiposPlan.Checked And (Me.uxFiltroPA.IdsTiposPlanSeleccionados <> String.Empty) Then
-                            PThreadConsulta.Add("@CadenaIdsTipoPlanes", CStr(Me.uxFiltroPA.IdsTiposPlanSeleccionados))
+                            PThreadConsulta.Add("@CadenaIdsTipoPlanes", Me.uxFiltroPA.IdsTiposPlanSeleccionados)
                             CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con tipo de plan")
                         End If
                         If Me.uxFiltroPA.CheckBoxAnos.Checked And (Me.uxFiltroPA.IdsAnosSeleccionados <> String.Empty) Then
-                            PThreadConsulta.Add("@CadenaIdsAños", CStr(Me.uxFiltroPA.IdsAnosSeleccionados))
+                            PThreadConsulta.Add("@CadenaIdsAños", Me.uxFiltroPA.IdsAnosSeleccionados)
                             CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con años")
                         End If
                         If Me.uxFiltroPA.CheckBoxCodigoPlan.Checked And (Me.uxFiltroPA.TextBoxCodigoPlan.Text <> String.Empty) Then
@@ -102,7 +102,7 @@ Partial Public Class DocumentacionAlumnosForm
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, Me.uxFiltroCursos.CheckBoxCodigo, Me.uxFiltroCursos.TextBoxCodigo)
                 End If
                 If Me.uxFiltroCursos.CheckBoxEstado.Checked Then
-                    PThreadConsulta.Add("@CadenaIdsEstadosCurso", CStr(CreaListaEnteros(Me.uxFiltroCursos.ListBoxEstado, ",", True, True)))
+                    PThreadConsulta.Add("@CadenaIdsEstadosCurso", CreaListaEnteros(Me.uxFiltroCursos.ListBoxEstado, ",", True, True))
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con estado")
                 End If
                 If Me.uxFiltroCursos.CheckBoxCentro.Checked Then
@@ -193,16 +193,16 @@ Partial Public Class DocumentacionAlumnosForm
 
                 'Estado Final
                 If uxchkEstadoFinal.Checked Then
-                    PThreadConsulta.Add("@CadenaIdsEstadoFinal", CStr(CreaListaEnteros(uxlstIEstadoFinal, ",", True, False)))
+                    PThreadConsulta.Add("@CadenaIdsEstadoFinal", CreaListaEnteros(uxlstIEstadoFinal, ",", True, False))
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Estado Final")
                 End If
                 'Estado Final Telrivel
                 If uxchkEstadofinalTelrivel.Checked Then
-                    PThreadConsulta.Add("@CadenaIdsEstadoFinalTelrivel", CStr(CreaListaEnteros(uxlstIEstadoFinalTelrivel, ",", True, False)))
+                    PThreadConsulta.Add("@CadenaIdsEstadoFinalTelrivel", CreaListaEnteros(uxlstIEstadoFinalTelrivel, ",", True, False))
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Estado Final Telrivel")
                 End If
                 If uxchkDocumentacion.Checked Then
-                    PThreadConsulta.Add("@CadenaIdsDocumentacion", CStr(CreaListaEnteros(uxlstDocumentacion, ",", True, False)))
+                    PThreadConsulta.Add("@CadenaIdsDocumentacion", CreaListaEnteros(uxlstDocumentacion, ",", True, False))
                     PThreadConsulta.Add("@DocumentacionRecibida", uxcmbDocumentacion.SelectedValue)
                     CreaCadenaFiltro(Me.uxToolStripStatusLabelFiltro.Text, "Con documentación")
                 End If
