@@ -464,17 +464,17 @@ Partial Public Class DocumentacionAlumnosForm
                     ' If the name matches no button, iRecibido stays at 0, so the selected cells
                     ' are marked as No Recibido.
                     Case uxToolStripButtonAlumnosTodaSeleccionadaRecibida.Name
-                        iRecibido = 3
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.Pendiente
                     Case uxToolStripButtonAlumnosTodaSeleccionadaOk.Name
-                        iRecibido = 1
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.Verificable
                     Case uxToolStripButtonAlumnosTodaSeleccionadaNoRequerida.Name
-                        iRecibido = 2
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.NoSeRequiere
                     Case uxToolStripButtonAlumnosTodaSeleccionadaKoReclamada.Name
-                        iRecibido = 4
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.Incompleto
                     Case uxToolStripButtonAlumnosTodaSeleccionadaKoPendienteReclamar.Name
-                        iRecibido = 5
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.NoVerificable
                     Case uxToolStripButtonAlumnosTodaSeleccionadaNoRecibida.Name
-                        iRecibido = 0
+                        iRecibido = Tipos.EstadosCertificacionDocumentacion.SinEstado
                 End Select
 
                 ' Comprobamos que existe el estado en la tabla
@@ -551,7 +551,7 @@ Partial Public Class DocumentacionAlumnosForm
 
             ' For every state except 3 (Recibido), the files of this document registration are
             ' passed on after the record is saved.
-            If Recibido <> 3 Then BrataFen.ComunFG.Datos.PasarARutaDestinoArchivosDocumentacionRegistro(IdDocumentacion, IdAlumnoCurso, 2)
+            If Recibido <> Tipos.EstadosCertificacionDocumentacion.Pendiente Then BrataFen.ComunFG.Datos.PasarARutaDestinoArchivosDocumentacionRegistro(IdDocumentacion, IdAlumnoCurso, 2)
 
             Me.Cursor = Cursors.Default
 
