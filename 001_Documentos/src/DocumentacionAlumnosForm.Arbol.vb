@@ -247,7 +247,7 @@ Partial Public Class DocumentacionAlumnosForm
             AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
             ' Enrolment files are owned by IdAlumnoCurso with owner type 15. The top panel's owner
             ' type comes from the tree type lookup instead.
-            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 15
+            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosArchivos.AlumnosCurso
             myFormArchivos_Centro.PropiedadesDatos.IdPropietario = IsNullOrNothing(myRegistro("IdAlumnoCurso"), 0)
             myFormArchivos_Centro.PropiedadesDatos.NombrePropietario = myNodo.Nombre
             myFormArchivos_Centro.PostInicializacion()
