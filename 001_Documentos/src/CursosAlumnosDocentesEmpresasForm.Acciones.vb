@@ -137,8 +137,8 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     Private Sub BloqueoAlumno(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim myDataRow As DataRow
-        Dim Pasos As String = String.Empty
-        Dim Pasos2 As Integer
+        Dim Accion As String = String.Empty
+        Dim Bloqueado As Integer
         Try
 
             myDataRow = ControlUX.CogeRegistroActual(uxgrdAlumnos)
@@ -149,20 +149,20 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                 ' BloqueadoAlumno is a 0/1 flag. "0" (unlocked) leads to locking with 1, and "1"
                 ' leads to unlocking with 0.
                 If myDataRow("BloqueadoAlumno") IsNot DBNull.Value AndAlso CStr(myDataRow("BloqueadoAlumno")) = "0" Then
-                    Pasos = "bloquear"
-                    Pasos2 = 1
+                    Accion = "bloquear"
+                    Bloqueado = 1
                 ElseIf myDataRow("BloqueadoAlumno") IsNot DBNull.Value AndAlso CStr(myDataRow("BloqueadoAlumno")) = "1" Then
-                    Pasos = "desbloquear"
-                    Pasos2 = 0
+                    Accion = "desbloquear"
+                    Bloqueado = 0
                 End If
 
-                If Pasos <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
-                    Execute("up_fx_Alumnos_Update_BloquearDesbloquear", "@IdAlumno", myDataRow("IdAlumno"), "@Bloqueado", Pasos2)
+                If Accion <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Accion & " al alumno seleccionado?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
+                    Execute("up_fx_Alumnos_Update_BloquearDesbloquear", "@IdAlumno", myDataRow("IdAlumno"), "@Bloqueado", Bloqueado)
                     ' The row is updated in place instead of reloading, so the grid shows the
                     ' change at once. BloqueadoAlumno keeps the 0/1 value and sBloqueadoAlumno the
                     ' "Sí"/"No" text shown to the user.
-                    myDataRow("BloqueadoAlumno") = Pasos2
-                    myDataRow("sBloqueadoAlumno") = IIf(Pasos2 = 1, "Sí", "No")
+                    myDataRow("BloqueadoAlumno") = Bloqueado
+                    myDataRow("sBloqueadoAlumno") = IIf(Bloqueado = 1, "Sí", "No")
                 End If
             End If
 
@@ -175,8 +175,8 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     Private Sub BloqueoAlumnoCurso(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         Dim myDataRow As DataRow
-        Dim Pasos As String = String.Empty
-        Dim Pasos2 As Integer
+        Dim Accion As String = String.Empty
+        Dim Bloqueado As Integer
         Try
 
             myDataRow = ControlUX.CogeRegistroActual(uxgrdAlumnos)
@@ -187,17 +187,17 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                 ' This flag is the lock of the student within this course (IdAlumnoCurso),
                 ' separate from the student-wide lock handled in BloqueoAlumno.
                 If myDataRow("BloqueadoAlumnoCurso") IsNot DBNull.Value AndAlso CStr(myDataRow("BloqueadoAlumnoCurso")) = "0" Then
-                    Pasos = "bloquear"
-                    Pasos2 = 1
+                    Accion = "bloquear"
+                    Bloqueado = 1
                 ElseIf myDataRow("BloqueadoAlumnoCurso") IsNot DBNull.Value AndAlso CStr(myDataRow("BloqueadoAlumnoCurso")) = "1" Then
-                    Pasos = "desbloquear"
-                    Pasos2 = 0
+                    Accion = "desbloquear"
+                    Bloqueado = 0
                 End If
 
-                If Pasos <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Pasos & " al alumno seleccionado en el curso?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
-                    Execute("up_fx_AlumnoCursoBloqueo_Update", "@IdAlumnoCurso", myDataRow("IdAlumnoCurso"), "@Bloqueado", Pasos2)
-                    myDataRow("BloqueadoAlumnoCurso") = Pasos2
-                    myDataRow("sBloqueadoAlumnoCurso") = IIf(Pasos2 = 1, "Sí", "No")
+                If Accion <> String.Empty AndAlso MsgBox("¿Confirma que desea " & Accion & " al alumno seleccionado en el curso?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirmación") = MsgBoxResult.Yes Then
+                    Execute("up_fx_AlumnoCursoBloqueo_Update", "@IdAlumnoCurso", myDataRow("IdAlumnoCurso"), "@Bloqueado", Bloqueado)
+                    myDataRow("BloqueadoAlumnoCurso") = Bloqueado
+                    myDataRow("sBloqueadoAlumnoCurso") = IIf(Bloqueado = 1, "Sí", "No")
                 End If
             End If
 
