@@ -102,7 +102,7 @@ Partial Public Class DocumentacionAlumnosForm
     ''' </summary>
     Private Sub CargaDocumentacionEmpresaCursoValor(ByVal idEmpresa As Int32, ByVal idCurso As Int32)
         Try
-            Dim drAlumnoCurso As DataRow = CogeRegistroActual(uxgrdEmpresas)
+            Dim drEmpresa As DataRow = CogeRegistroActual(uxgrdEmpresas)
 
             Dim myDataTableRegDoc As DataTable = Datos.Select("up_fx_DocumentacionEmpresa_Select", "@IdEmpresa", idEmpresa, "@IdCurso", idCurso)
 
@@ -114,7 +114,7 @@ Partial Public Class DocumentacionAlumnosForm
                             ' Company cells receive the short text (RecibidoTexto), not a state
                             ' id. PintaGridEmpresas maps this text back to a state through
                             ' NombreCorto.
-                            drAlumnoCurso(col.ColumnName) = myDataTableRegDoc.DefaultView.Item(0)("RecibidoTexto")
+                            drEmpresa(col.ColumnName) = myDataTableRegDoc.DefaultView.Item(0)("RecibidoTexto")
                         End If
                     End If
                 End If
@@ -173,25 +173,25 @@ Partial Public Class DocumentacionAlumnosForm
         Dim dr As DataRow = CompruebaValorRegistro(myDataTable, NombreIdRegistro, iId)
         If dr Is Nothing Then
             Me.Cursor = Cursors.WaitCursor
-            Dim drTemp As DataTable = Datos.Select(ProcSelect, NombreId, CStr(iId))
-            FormateaDataTable(drTemp, uxgrdAlumnos)
+            Dim dtTemp As DataTable = Datos.Select(ProcSelect, NombreId, CStr(iId))
+            FormateaDataTable(dtTemp, uxgrdAlumnos)
             If myDataTable.Rows.Count = 0 Then
-                myDataTable = drTemp
+                myDataTable = dtTemp
                 uxgrdAlumnos.DataSource = Nothing
                 CargaGrid(myDataTable, uxgrdAlumnos, True, MetodoFormato.Nuevo)
             Else
                 ' ImportRow copies into the existing table, so myDataTable keeps its own schema
                 ' and binding.
-                myDataTable.ImportRow(drTemp.Rows(0))
+                myDataTable.ImportRow(dtTemp.Rows(0))
             End If
 
             ActualizaContador()
             Me.Cursor = Cursors.Default
         Else
             Me.Cursor = Cursors.WaitCursor
-            Dim drTemp As DataTable = Datos.Select(ProcSelect, NombreId, CStr(dr(NombreIdRegistro)))
-            FormateaDataTable(drTemp, uxgrdAlumnos)
-            dr.ItemArray = drTemp.Rows(0).ItemArray
+            Dim dtTemp As DataTable = Datos.Select(ProcSelect, NombreId, CStr(dr(NombreIdRegistro)))
+            FormateaDataTable(dtTemp, uxgrdAlumnos)
+            dr.ItemArray = dtTemp.Rows(0).ItemArray
             Me.Cursor = Cursors.Default
         End If
     End Sub
