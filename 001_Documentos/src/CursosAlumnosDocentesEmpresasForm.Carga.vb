@@ -66,7 +66,7 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
     ''' closed, so the four grids are repainted with any changes. In other open modes nothing is
     ''' repainted here.
     ''' </summary>
-    Private Sub DocumentacionPresencialControlDetalleForm_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
+    Private Sub CursosAlumnosDocentesEmpresasForm_Activated(sender As Object, e As System.EventArgs) Handles Me.Activated
         Try
             If iModoApertura = ModoAperturaFormulario.ConDatos Then
                 PintaGridAlumnos()
