@@ -79,11 +79,11 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             Else
                 ' The shipments form is not kept in a field, so this screen receives no events
                 ' from it and does not save first.
-                Dim myDocumentacionEnvioCursoPresencialorm As DocumentacionEnvioCursoPresencialForm
-                myDocumentacionEnvioCursoPresencialorm = New DocumentacionEnvioCursoPresencialForm
-                myDocumentacionEnvioCursoPresencialorm.IdCurso = CInt(myDataRow("IdCurso"))
-                myDocumentacionEnvioCursoPresencialorm.MdiParent = GLOBAL_FormularioPrincipalInstancia
-                myDocumentacionEnvioCursoPresencialorm.Show()
+                Dim myDocumentacionEnvioCursoPresencialForm As DocumentacionEnvioCursoPresencialForm
+                myDocumentacionEnvioCursoPresencialForm = New DocumentacionEnvioCursoPresencialForm
+                myDocumentacionEnvioCursoPresencialForm.IdCurso = CInt(myDataRow("IdCurso"))
+                myDocumentacionEnvioCursoPresencialForm.MdiParent = GLOBAL_FormularioPrincipalInstancia
+                myDocumentacionEnvioCursoPresencialForm.Show()
 
             End If
 
