@@ -84,7 +84,7 @@ Partial Public Class DocumentacionAlumnosForm
             ' Item 3 of uxlstDatosMostrar switches on the pivot documentation columns. Items 0, 1,
             ' 2 and 4 control column groups in OcultaColumnasGridAlumnos.
             If (uxlstDatosMostrar.SelectedItems.Contains(uxlstDatosMostrar.Items.Item(3))) Then
-                CargaDocumentacionEmpreasCurso_Pivot()
+                CargaDocumentacionEmpresasCurso_Pivot()
             End If
 
             PintaGridEmpresas()
@@ -124,10 +124,10 @@ Partial Public Class DocumentacionAlumnosForm
         End Try
     End Sub
 
-    Private Sub CargaDocumentacionEmpreasCurso_Pivot()
+    Private Sub CargaDocumentacionEmpresasCurso_Pivot()
         Try
             If uxgrdEmpresas.InvokeRequired Then
-                uxgrdEmpresas.Invoke(New TareaBasica(AddressOf CargaDocumentacionEmpreasCurso_Pivot))
+                uxgrdEmpresas.Invoke(New TareaBasica(AddressOf CargaDocumentacionEmpresasCurso_Pivot))
                 Exit Sub
             End If
 
