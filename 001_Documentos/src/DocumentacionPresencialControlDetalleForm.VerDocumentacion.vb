@@ -79,7 +79,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             'Mostramos formulario
             Dim formArb As New Archivos2ModoArbolForm
-            CType(formArb, Archivos2Form).PropiedadesDatos = docuAlumno
+            formArb.PropiedadesDatos = docuAlumno
             formArb.MdiParent = GLOBAL_FormularioPrincipalInstancia
             ' The tree form fills itself from this stored procedure name.
             formArb.ProcSelectArbolConsulta = "up_ArbolConsulta_AlumnosCursoPreinscripciones"
