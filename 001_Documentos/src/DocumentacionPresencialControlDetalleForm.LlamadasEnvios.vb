@@ -426,7 +426,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 If Not RegistroDocumentacion Is Nothing Then
                     Dim Propiedades As New Recursos.ModuloArchivos.PropiedadesDatosModi
-                    Propiedades.IdTipoPropietario = 26
+                    Propiedades.IdTipoPropietario = BrataFen.ComunFG.Datos.TiposPropietariosArchivos.RegistrosDocumentacion
                     ' The files hang off the documentation record (IdDocumentacionRegistro), not
                     ' off the student, course, teacher or company row.
                     Propiedades.IdPropietario = RegistroDocumentacion.Item("IdDocumentacionRegistro")

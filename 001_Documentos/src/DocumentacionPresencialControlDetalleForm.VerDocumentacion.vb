@@ -46,7 +46,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             With docuCurso
                 ' Every owner entry on this screen sets
                 ' IdCampoEspecificoTipoPropietarioArchivosTipos to 2.
-                .IdTipoPropietario = 11 'Documentación : Alumnos : Curso
+                .IdTipoPropietario = TiposPropietariosArchivos.Cursos 'Documentación : Alumnos : Curso
                 .CadenaIdsPropietario = uxgrdCurso.Rows(rowIndex).Cells(uxColumnIdCurso.Name).Value
                 .CadenaNombresPropietario = uxgrdCurso.Rows(rowIndex).Cells(uxColumnDenominacion.Name).Value
                 .IdCampoEspecificoTipoPropietarioArchivosTipos = 2
@@ -69,7 +69,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
         Try
             Dim docuAlumno As New PropiedadesDatosBusqueda
             With docuAlumno
-                .IdTipoPropietario = 15 'Documentación : Alumnos : Inscripcion
+                .IdTipoPropietario = TiposPropietariosArchivos.AlumnosCurso 'Documentación : Alumnos : Inscripcion
                 .CadenaIdsPropietario = uxgrdAlumnos.Rows(rowIndex).Cells(uxColumnIdAlumnoCurso.Name).Value
                 ' The course name is always read from row 0 of the course grid. If that grid is
                 ' empty, this throws and the error is only logged.
@@ -96,7 +96,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             'Mostramos el docente/curso
             Dim docuDocCur As New PropiedadesDatosBusqueda
             With docuDocCur
-                .IdTipoPropietario = 16 'Documentación : Alumnos : Docente : Curso
+                .IdTipoPropietario = TiposPropietariosArchivos.DocentesCurso 'Documentación : Alumnos : Docente : Curso
                 .CadenaIdsPropietario = uxgrdDocentes.Rows(rowIndex).Cells(uxColumnIdDocenteCurso.Name).Value
                 .CadenaNombresPropietario = uxgrdDocentes.Rows(rowIndex).Cells(uxColumnNombreDocente.Name).Value & " Curso: " & uxgrdCurso.Rows(0).Cells(uxColumnDenominacion.Name).Value
                 .IdCampoEspecificoTipoPropietarioArchivosTipos = 2
@@ -108,7 +108,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             'Mostramos el docente
             Dim docuDoc As New PropiedadesDatosBusqueda
             With docuDoc
-                .IdTipoPropietario = 13 'Documentación : Alumnos : Docente
+                .IdTipoPropietario = TiposPropietariosArchivos.Docentes 'Documentación : Alumnos : Docente
                 .CadenaIdsPropietario = uxgrdDocentes.Rows(rowIndex).Cells(uxColumnIdDocente.Name).Value
                 .CadenaNombresPropietario = uxgrdDocentes.Rows(rowIndex).Cells(uxColumnNombreDocente.Name).Value
                 .IdCampoEspecificoTipoPropietarioArchivosTipos = 2
@@ -153,7 +153,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             Dim docuEmprCur As New PropiedadesDatosBusqueda
             With docuEmprCur
-                .IdTipoPropietario = 18 'Documentación : Alumnos : Empresa : Curso
+                .IdTipoPropietario = TiposPropietariosArchivos.EmpresasCurso 'Documentación : Alumnos : Empresa : Curso
                 ' The owner id here is the company-course link id, not the company id.
                 .CadenaIdsPropietario = idEmpresaCurso
                 .CadenaNombresPropietario = uxgrdEmpresas.Rows(rowIndex).Cells(uxColumnNombreEmpresa.Name).Value & " Curso: " & uxgrdCurso.Rows(0).Cells(uxColumnDenominacion.Name).Value
@@ -164,7 +164,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
             Dim docuEmp As New PropiedadesDatosBusqueda
             With docuEmp
-                .IdTipoPropietario = 17 'Documentación : Alumnos : Empresa
+                .IdTipoPropietario = TiposPropietariosArchivos.Empresas 'Documentación : Alumnos : Empresa
                 .CadenaIdsPropietario = uxgrdEmpresas.Rows(rowIndex).Cells(uxColumnIdEmpresa.Name).Value
                 .CadenaNombresPropietario = uxgrdEmpresas.Rows(rowIndex).Cells(uxColumnNombreEmpresa.Name).Value
                 .IdCampoEspecificoTipoPropietarioArchivosTipos = 2

@@ -373,7 +373,7 @@ Partial Public Class DocumentacionPresencialControlForm
 
             ' A fixed owner type is used for course-link files, separate from the owner type
             ' looked up for the upper form.
-            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 15
+            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = TiposPropietariosArchivos.AlumnosCurso
             myFormArchivos_Centro.PropiedadesDatos.IdPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdAlumnoCurso"), 0)
             myFormArchivos_Centro.PropiedadesDatos.NombrePropietario = myNodo.Nombre
 
@@ -429,7 +429,7 @@ Partial Public Class DocumentacionPresencialControlForm
         If Not myDr Is Nothing Then
             AcoplarFormularioAControl((myPanel_Centro), (myFormArchivos_Centro))
 
-            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = 16
+            myFormArchivos_Centro.PropiedadesDatos.IdTipoPropietario = TiposPropietariosArchivos.DocentesCurso
             myFormArchivos_Centro.PropiedadesDatos.IdPropietario = Comun.Datos.IsNullOrNothing(myDr.Item("IdDocenteCurso"), 0)
             myFormArchivos_Centro.PropiedadesDatos.NombrePropietario = myNodo.Nombre
 
