@@ -296,11 +296,11 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 ' le añadimos el color de alumno certificado al NIF si se ha certificado y tiene resultado positivo
 
-                If CInt(IsNullOrNothing(myDataGridViewRow.Cells(uxColumnIdTipoEstadoCertificacionCurso.Name).Value, 0)) = 131 Then
+                If CInt(IsNullOrNothing(myDataGridViewRow.Cells(uxColumnIdTipoEstadoCertificacionCurso.Name).Value, 0)) = Tipos.EstadosCertificacionCurso.CursoCertificado Then
                     ' These four cells are converted without a null default, and Or evaluates all
                     ' of them even when the first already matches. The NIF takes the back colour
                     ' of the uxlblAlumnoCertificado label so the grid and the legend stay alike.
-                    If CInt(myDataGridViewRow.Cells(uxColumnAluFinalizado.Index).Value) = 2 Or CInt(myDataGridViewRow.Cells(uxColumnAluFinalizado.Index).Value) = 3 Or CInt(myDataGridViewRow.Cells(uxColumnEstadoFinalTelrivel.Index).Value) = 2 Or CInt(myDataGridViewRow.Cells(uxColumnEstadoFinalTelrivel.Index).Value) = 3 Then
+                    If CInt(myDataGridViewRow.Cells(uxColumnAluFinalizado.Index).Value) = Tipos.EstadosFinales.CertificadoOficial Or CInt(myDataGridViewRow.Cells(uxColumnAluFinalizado.Index).Value) = Tipos.EstadosFinales.PararAcreditar Or CInt(myDataGridViewRow.Cells(uxColumnEstadoFinalTelrivel.Index).Value) = Tipos.EstadosFinales.CertificadoOficial Or CInt(myDataGridViewRow.Cells(uxColumnEstadoFinalTelrivel.Index).Value) = Tipos.EstadosFinales.PararAcreditar Then
                         myDataGridViewRow.Cells(uxColumnNifAlumno.Index).Style.BackColor = uxlblAlumnoCertificado.BackColor
                     End If
                 End If
