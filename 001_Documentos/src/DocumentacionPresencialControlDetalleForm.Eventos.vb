@@ -381,9 +381,9 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
     Try
       ' Header clicks report -1 for the column or row. Only columns whose Tag holds a non-zero
-      ' number are documentation columns, and that Tag is the IdDocumentacion stored below. Users
-      ' of type 3 cannot edit.
-      If Not e.ColumnIndex = -1 AndAlso Not e.RowIndex = -1 AndAlso IsNumeric(dataGridView.Columns(e.ColumnIndex).Tag) AndAlso CInt(dataGridView.Columns(e.ColumnIndex).Tag) <> 0 AndAlso Not GLOBAL_IdTipoUsuario = 3 Then
+      ' number are documentation columns, and that Tag is the IdDocumentacion stored below. Solicitante
+      ' users cannot edit.
+      If Not e.ColumnIndex = -1 AndAlso Not e.RowIndex = -1 AndAlso IsNumeric(dataGridView.Columns(e.ColumnIndex).Tag) AndAlso CInt(dataGridView.Columns(e.ColumnIndex).Tag) <> 0 AndAlso Not GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.Solicitante Then
         ' Empty cells cannot be edited.
         If Not IsNullOrNothingOrEmpty(dataGridView.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
           bEditandoDocumentacion = True
