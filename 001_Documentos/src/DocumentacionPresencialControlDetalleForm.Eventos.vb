@@ -495,12 +495,12 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
       ' A null cell maps to -1, which matches no case. So do values outside 0 to 5. In both cases
       ' the cell keeps its current colour.
       Select Case CInt(IsNullOrNothing(celda.Value, -1))
-        Case 3 ' Actualizado
+        Case Tipos.EstadosCertificacionDocumentacion.Pendiente ' Actualizado
           celda.Style.BackColor = Color.Moccasin
-        Case 1, 2 ' Recibido ok ó Entregado
+        Case Tipos.EstadosCertificacionDocumentacion.Verificable, Tipos.EstadosCertificacionDocumentacion.NoSeRequiere ' Recibido ok ó Entregado
           celda.Style.BackColor = Color.LightGreen
 
-        Case 0, 4, 5 'Varios, A recabar ó Sin Recibir
+        Case Tipos.EstadosCertificacionDocumentacion.SinEstado, Tipos.EstadosCertificacionDocumentacion.Incompleto, Tipos.EstadosCertificacionDocumentacion.NoVerificable 'Varios, A recabar ó Sin Recibir
           celda.Style.BackColor = Color.LightSalmon
 
       End Select

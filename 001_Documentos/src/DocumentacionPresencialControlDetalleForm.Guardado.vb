@@ -86,7 +86,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
                 ' As in the student documentation form, every state except 3 (Recibido) passes the
                 ' record's files on to their destination.
-                If iRecibido <> 3 AndAlso iTipoPropietario <> 0 Then BrataFen.ComunFG.Datos.PasarARutaDestinoArchivosDocumentacionRegistro(celda.IdDocumentacion, celda.IdRegistro, iTipoPropietario)
+                If iRecibido <> Tipos.EstadosCertificacionDocumentacion.Pendiente AndAlso iTipoPropietario <> 0 Then BrataFen.ComunFG.Datos.PasarARutaDestinoArchivosDocumentacionRegistro(celda.IdDocumentacion, celda.IdRegistro, iTipoPropietario)
             Next
             myListaCeldasModificadas.Clear()
 
@@ -157,17 +157,17 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
             ' 5 --> Recibido KO + Llamada Pendiente
             Select Case ButtonClicked.Name
                 Case uxToolStripButtonAlumnosTodaSeleccionadaRecibida.Name
-                    iRecibido = 3
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.Pendiente
                 Case uxToolStripButtonAlumnosTodaSeleccionadaOk.Name
-                    iRecibido = 1
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.Verificable
                 Case uxToolStripButtonAlumnosTodaSeleccionadaNoRequerida.Name
-                    iRecibido = 2
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.NoSeRequiere
                 Case uxToolStripButtonAlumnosTodaSeleccionadaKoReclamada.Name
-                    iRecibido = 4
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.Incompleto
                 Case uxToolStripButtonAlumnosTodaSeleccionadaKoPendienteReclamar.Name
-                    iRecibido = 5
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.NoVerificable
                 Case uxToolStripButtonAlumnosTodaSeleccionadaNoRecibida.Name
-                    iRecibido = 0
+                    iRecibido = Tipos.EstadosCertificacionDocumentacion.SinEstado
             End Select
 
             ' Comprobamos que existe el estado en la tabla
