@@ -206,19 +206,19 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 #Region "Alumnos Curso Eliminar"
 
     Private Sub AlumnosCursoEliminar(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim ulTareas As List(Of DataRow)
+        Dim alumnosSeleccionados As List(Of DataRow)
         Dim DataRowAlumnoCurso As DataRow
 
         Try
 
             ' A Nothing or empty list both lead to the "no student selected" message.
-            ulTareas = CogeListaRegistrosSeleccionados(uxgrdAlumnos)
-            If Not ulTareas Is Nothing AndAlso ulTareas.Count > 0 Then
+            alumnosSeleccionados = CogeListaRegistrosSeleccionados(uxgrdAlumnos)
+            If Not alumnosSeleccionados Is Nothing AndAlso alumnosSeleccionados.Count > 0 Then
 
                 If MsgBox("¿Desea eliminar del curso a los alumnos seleccionados?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Atención") = MsgBoxResult.Yes Then
                     Me.Cursor = Cursors.WaitCursor
 
-                    For Each DataRowAlumnoCurso In ulTareas
+                    For Each DataRowAlumnoCurso In alumnosSeleccionados
                         ' The id is read before Delete, because reading a field of a row in the
                         ' Deleted state throws.
                         Datos.Execute("up_fx_AlumnosCurso_Delete", _
@@ -385,19 +385,19 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 
     Private Sub DocumentacionDocente(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim iIdDocenteCurso As Integer
-        Dim DataRowCurso As DataRow
+        Dim DataRowDocente As DataRow
 
         Try
             Cursor = Cursors.WaitCursor
 
-            DataRowCurso = CogeRegistroActual(uxgrdDocentes)
+            DataRowDocente = CogeRegistroActual(uxgrdDocentes)
 
-            If DataRowCurso Is Nothing Then
+            If DataRowDocente Is Nothing Then
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information, "Modificación")
             Else
 
                 ' The value passed on as IdDocente is the row's IdDocenteCurso.
-                iIdDocenteCurso = CType(DataRowCurso("IdDocenteCurso"), Integer)
+                iIdDocenteCurso = CType(DataRowDocente("IdDocenteCurso"), Integer)
                 If bCambiosRealizados AndAlso PreguntaGuardar("") Then
                     GuardarDatos()
                 End If
@@ -503,17 +503,17 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
 #Region "Documentacion Alumno"
     Private Sub DocumentacionAlumno(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim iIdAlumnoCurso As Integer
-        Dim DataRowCurso As DataRow
+        Dim DataRowAlumnoCurso As DataRow
         Try
 
             Cursor = Cursors.WaitCursor
 
-            DataRowCurso = CogeRegistroActual(uxgrdAlumnos)
+            DataRowAlumnoCurso = CogeRegistroActual(uxgrdAlumnos)
 
-            If DataRowCurso Is Nothing Then
+            If DataRowAlumnoCurso Is Nothing Then
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information, "Modificación")
             Else
-                iIdAlumnoCurso = CInt(DataRowCurso("IdAlumnoCurso"))
+                iIdAlumnoCurso = CInt(DataRowAlumnoCurso("IdAlumnoCurso"))
 
                 If bCambiosRealizados AndAlso PreguntaGuardar("") Then
                     GuardarDatos()

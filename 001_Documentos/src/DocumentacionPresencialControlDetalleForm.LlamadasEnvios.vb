@@ -175,14 +175,14 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                 'si se han creado pasar a Extjs: guardarlo en el action pendientes
                 If Not row Is Nothing Then
                     If CInt(row.Item(0)) > 0 Then
-                        Dim myProcessEmail As New Process
-                        myProcessEmail.EnableRaisingEvents = True
-                        myProcessEmail.StartInfo.FileName = "iexplore.exe"
-                        myProcessEmail.StartInfo.Arguments = CStr(rowConfig.Item("RutaWebEnvios")) & "?codenvio=" & CStr(row.Item(0))
-                        AddHandler myProcessEmail.Exited, AddressOf myProcessSMS_Exited
-                        myProcessEmail.SynchronizingObject = Me
+                        Dim myProcessSMS As New Process
+                        myProcessSMS.EnableRaisingEvents = True
+                        myProcessSMS.StartInfo.FileName = "iexplore.exe"
+                        myProcessSMS.StartInfo.Arguments = CStr(rowConfig.Item("RutaWebEnvios")) & "?codenvio=" & CStr(row.Item(0))
+                        AddHandler myProcessSMS.Exited, AddressOf myProcessSMS_Exited
+                        myProcessSMS.SynchronizingObject = Me
 
-                        myProcessEmail.Start()
+                        myProcessSMS.Start()
                     Else
                         MsgBox("No se ha podido realizar el envío.")
                     End If
