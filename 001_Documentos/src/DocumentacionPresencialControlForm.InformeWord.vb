@@ -18,7 +18,7 @@ Partial Public Class DocumentacionPresencialControlForm
 #Region "Métodos Privados"
     Private Sub WordDocumentacionPendiente(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim objwordControlFiltros As New Recursos.Comun.Office.GestorWord
+        Dim objWordDocumentacionPendiente As New Recursos.Comun.Office.GestorWord
 
 Try
 
@@ -40,32 +40,32 @@ Try
 
                 ' Each course fills its own copy of the template, with none of the texts and
                 ' tables of the courses before it.
-                objwordControlFiltros = New Recursos.Comun.Office.GestorWord
+                objWordDocumentacionPendiente = New Recursos.Comun.Office.GestorWord
                 ' The row's position in the selection, as text, suffixes every table name so each
                 ' course fills its own set of tables.
                 Dim prefijo As String = lstRows.IndexOf(rTmp)
-                objwordControlFiltros.RutaWord = GLOBAL_Ruta & "\Telrivel Captación\Documentos\InformeDocumentacionPendiente.doc"
+                objWordDocumentacionPendiente.RutaWord = GLOBAL_Ruta & "\Telrivel Captación\Documentos\InformeDocumentacionPendiente.doc"
 
             'Curso
-                objwordControlFiltros.TextosSustituir.Add(rTmp("denominacion"), "xDenominacionAccionx")
-                objwordControlFiltros.TextosSustituir.Add(rTmp("NombreSolicitante"), "xNombreSolicitantex")
-            objwordControlFiltros.TextosSustituir.Add(rTmp("AñoPlanAccionCurso"), "xAñoPlanAccionCursox")
-                objwordControlFiltros.TextosSustituir.Add(rTmp("LugarImparticion"), "xLugarImparticionx")
+                objWordDocumentacionPendiente.TextosSustituir.Add(rTmp("denominacion"), "xDenominacionAccionx")
+                objWordDocumentacionPendiente.TextosSustituir.Add(rTmp("NombreSolicitante"), "xNombreSolicitantex")
+            objWordDocumentacionPendiente.TextosSustituir.Add(rTmp("AñoPlanAccionCurso"), "xAñoPlanAccionCursox")
+                objWordDocumentacionPendiente.TextosSustituir.Add(rTmp("LugarImparticion"), "xLugarImparticionx")
 
                 'Observaciones
                 Dim dtObservaciones As DataTable = Datos.Select("up_fx_documentoscursocontrol", "@@IdCurso", rTmp("IdCurso"), "@@IdTipo", 1)
                 ' The pattern matches every column name containing neither "nombre" nor
                 ' "sRecibido".
                 EliminaColumnasDataTable(dtObservaciones, "^((?!nombre|sRecibido).)*$")
-                objwordControlFiltros.Tablas.Add("DocumentacionCurso" & prefijo, 2, TablaWord.ModoLlenadoColumnas.XColumnas, dtObservaciones)
+                objWordDocumentacionPendiente.Tablas.Add("DocumentacionCurso" & prefijo, 2, TablaWord.ModoLlenadoColumnas.XColumnas, dtObservaciones)
 
                 'NumeroEncuentas
                 encuestas = Datos.Select("up_fx_DocumentacionCurso_Select_Corto", "@IdCurso", rTmp("IdCurso"))
                 ' Without survey rows, neither the count nor the Observaciones table is added.
                 If Not encuestas Is Nothing AndAlso encuestas.Rows.Count > 0 Then
-                    objwordControlFiltros.TextosSustituir.Add(IsNull(encuestas.Rows(0), "NumeroEncuestas", ""), "xNumeroEncuestasx")
-                    objwordControlFiltros.Tablas.Add("Observaciones" & prefijo, 6, encuestas)
-                    objwordControlFiltros.Tablas("Observaciones" & prefijo).RelacionIndiceColumna.Add(1, "Observaciones")
+                    objWordDocumentacionPendiente.TextosSustituir.Add(IsNull(encuestas.Rows(0), "NumeroEncuestas", ""), "xNumeroEncuestasx")
+                    objWordDocumentacionPendiente.Tablas.Add("Observaciones" & prefijo, 6, encuestas)
+                    objWordDocumentacionPendiente.Tablas("Observaciones" & prefijo).RelacionIndiceColumna.Add(1, "Observaciones")
                 End If
 
                 'Alumnos
@@ -73,14 +73,14 @@ Try
                 ' The copy is taken before any columns are stripped, so the Alumnos table keeps
                 ' every column while the copy is cut down for the grid.
                 datosAlumnosNombre = datosAlumnos.Copy
-                objwordControlFiltros.Tablas.Add("Alumnos" & prefijo, 5, datosAlumnos, 2)
-                objwordControlFiltros.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(1, "NombreAlumno")
-            objwordControlFiltros.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(2, "TelefonoAlumno")
+                objWordDocumentacionPendiente.Tablas.Add("Alumnos" & prefijo, 5, datosAlumnos, 2)
+                objWordDocumentacionPendiente.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(1, "NombreAlumno")
+            objWordDocumentacionPendiente.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(2, "TelefonoAlumno")
 
-            objwordControlFiltros.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(3, "CentroTrabajo")
+            objWordDocumentacionPendiente.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(3, "CentroTrabajo")
 
-            objwordControlFiltros.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(4, "TelefonoCentroTrabajo")
-            objwordControlFiltros.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(5, "ProvinciaCentroTrabajo")
+            objWordDocumentacionPendiente.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(4, "TelefonoCentroTrabajo")
+            objWordDocumentacionPendiente.Tablas("Alumnos" & prefijo).RelacionIndiceColumna.Add(5, "ProvinciaCentroTrabajo")
 
             'Registros
             If GLOBAL_IdTipoUsuario = -4 Or GLOBAL_IdTipoUsuario = -5 Or GLOBAL_IdTipoUsuario = -6 Then
@@ -101,10 +101,10 @@ Try
             ' IdAlumnoCurso was needed only as the join key, so it is dropped once the join is
             ' done.
             EliminaColumnasDataTable(datosAlumnosNombre, "IdAlumnoCurso", RegExp.TipoComparacion.Exacta)
-            objwordControlFiltros.Tablas.Add("DocumentacionRegistro" & prefijo, 3, TablaWord.ModoLlenadoColumnas.XColumnas, datosAlumnosNombre)
+            objWordDocumentacionPendiente.Tablas.Add("DocumentacionRegistro" & prefijo, 3, TablaWord.ModoLlenadoColumnas.XColumnas, datosAlumnosNombre)
 
                 ' This is called once for each course, inside the loop.
-                objwordControlFiltros.MuestraWord()
+                objWordDocumentacionPendiente.MuestraWord()
 
         Next
 
