@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Namespace PlataformaSelf
     
     ' The delegates of the generated proxy that the other files of this folder lack; the same
-    ' declarations stand in 003_RecursosFE/src/PlataformaSelf/Reference.2.vb.
+    ' declarations stand in 003_RecursosFE/src/PlataformaSelf/Reference.Delegados.vb.
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.18408")>  _
     Public Delegate Sub SOAPValidateUserCompletedEventHandler(ByVal sender As Object, ByVal e As SOAPValidateUserCompletedEventArgs)
     
