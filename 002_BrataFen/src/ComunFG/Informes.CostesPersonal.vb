@@ -51,9 +51,9 @@ Partial Public Class Informes
                         If IsNumeric(workSheet.cells(j, ColsPersonal.MES).value) Then
                             Dim fila As DataRow = Nothing
                             For Each dr As DataRow In datosForm.Rows
-                                If workSheet.cells(j, ColsPersonal.NIF).value.Equals(dr.Item(5)) Then
-                                    If CInt(workSheet.cells(j, ColsPersonal.ANO).value) = CInt(dr.Item(6)) Then
-                                        If CInt(workSheet.cells(j, ColsPersonal.MES).value) = CInt(dr.Item(7)) Then
+                                If workSheet.cells(j, ColsPersonal.NIF).value.Equals(dr.Item(ColsPersonal.NIF)) Then
+                                    If CInt(workSheet.cells(j, ColsPersonal.ANO).value) = CInt(dr.Item(ColsPersonal.ANO)) Then
+                                        If CInt(workSheet.cells(j, ColsPersonal.MES).value) = CInt(dr.Item(ColsPersonal.MES)) Then
                                             fila = dr
                                         End If
                                     End If
@@ -115,10 +115,10 @@ Partial Public Class Informes
             For Each dr As DataRow In datosForm.Rows
                 ' Only rows for the import's own year and month are saved; other periods in the
                 ' sheet are ignored.
-                If CInt(dr(6)) = CInt(drDatosImportacion.Item("Año")) Then
-                    If CInt(dr(7)) = CInt(drDatosImportacion.Item("Mes")) Then
+                If CInt(dr(ColsPersonal.ANO)) = CInt(drDatosImportacion.Item("Año")) Then
+                    If CInt(dr(ColsPersonal.MES)) = CInt(drDatosImportacion.Item("Mes")) Then
                         p.Clear()
-                        p.Add("@Nif", dr(5))
+                        p.Add("@Nif", dr(ColsPersonal.NIF))
                         p.Add("@IdSociedad", drDatosImportacion.Item("IdSociedad"))
                         dr2 = SelectRegistro("up_fx_Personal_Select", p)
                         ' A NIF not found in this company is skipped without notice.
@@ -127,8 +127,8 @@ Partial Public Class Informes
 
                             p.Clear()
                             p.Add("@IdPersonal", IdPersonal)
-                            p.Add("@Año", dr(6))
-                            p.Add("@Mes", dr(7))
+                            p.Add("@Año", dr(ColsPersonal.ANO))
+                            p.Add("@Mes", dr(ColsPersonal.MES))
                             drSalario = SelectRegistro("up_fx_PersonalSalarios_Select", p)
 
                             p.Clear()
@@ -145,7 +145,7 @@ Partial Public Class Informes
 
                             ' Last day of the month, built as day/month/year text for CDate. For
                             ' example, month 2 of a leap year gives day 29.
-                            p.Add("@Fecha", CDate(DateTime.DaysInMonth(dr(6), dr(7)) & "/" & dr(7) & "/" & dr(6)))
+                            p.Add("@Fecha", CDate(DateTime.DaysInMonth(dr(ColsPersonal.ANO), dr(ColsPersonal.MES)) & "/" & dr(ColsPersonal.MES) & "/" & dr(ColsPersonal.ANO)))
 
                             If drSalario Is Nothing Then
                                 p.Add("@IdPersonalSalario", 0, ParameterDirection.Output)
