@@ -245,7 +245,7 @@ Partial Public Class Datos
             acciones = Recursos.Comun.Datos.Select("up_fx_AccionesFormativas_Select_Corto", "@IdPlan", idPlan)
 
             ' A null TipoPlan counts as 0 and takes the second template.
-            If CInt(Recursos.Comun.Datos.IsNullOrNothing(plan("TipoPlan"), 0)) = 12 Then
+            If CInt(Recursos.Comun.Datos.IsNullOrNothing(plan("TipoPlan"), 0)) = TiposPlanes.AFCAP Then
                 aplicacionExcel = Recursos.Comun.Office.CreaExcel(Recursos.Declaraciones.GLOBAL_Ruta & "\Telrivel Captación\Documentos\alumnos\original\Planitlla_AlumnosAFCAP.xls", False)
             Else
                 aplicacionExcel = Recursos.Comun.Office.CreaExcel(Recursos.Declaraciones.GLOBAL_Ruta & "\Telrivel Captación\Documentos\alumnos\original\Planitlla_AlumnosFORCEM.xls", False)
@@ -259,9 +259,9 @@ Partial Public Class Datos
 
             ' Only sheet rows 3 to 400 get the drop-down. Student rows beyond 400 have none.
             For fila = 3 To 400
-                ' The action column belongs to the template chosen above: AW in the type 12
+                ' The action column belongs to the template chosen above: AW in the AFCAP
                 ' workbook, AV in the other. Both checks must change together.
-                If CInt(Recursos.Comun.Datos.IsNullOrNothing(plan("TipoPlan"), 0)) = 12 Then
+                If CInt(Recursos.Comun.Datos.IsNullOrNothing(plan("TipoPlan"), 0)) = TiposPlanes.AFCAP Then
                     hoja.Range("AW" & CStr(fila) & ":AW" & CStr(fila)).Select()
                 Else
                     hoja.Range("AV" & CStr(fila) & ":AV" & CStr(fila)).Select()
