@@ -440,9 +440,9 @@ Namespace ComunFG
 
                             ' And does not short-circuit, so all five fields are converted and
                             ' none may be DBNull. The access end date is sent only when
-                            ' disconnection is active, AcademiaFete is 0 and TipoPlan is not 2, 3
-                            ' or 7.
-                            If CInt(datosMatriculacion.Item("ActivarDesconexion")) = 1 And CInt(datosMatriculacion.Item("AcademiaFete")) = 0 And CInt(datosMatriculacion.Item("TipoPlan")) <> 2 And CInt(datosMatriculacion.Item("TipoPlan")) <> 3 And CInt(datosMatriculacion.Item("TipoPlan")) <> 7 Then
+                            ' disconnection is active, AcademiaFete is 0 and TipoPlan is not
+                            ' Demanda, FormacionPrivada or PCS.
+                            If CInt(datosMatriculacion.Item("ActivarDesconexion")) = 1 And CInt(datosMatriculacion.Item("AcademiaFete")) = 0 And CInt(datosMatriculacion.Item("TipoPlan")) <> TiposPlanes.Demanda And CInt(datosMatriculacion.Item("TipoPlan")) <> TiposPlanes.FormacionPrivada And CInt(datosMatriculacion.Item("TipoPlan")) <> TiposPlanes.PCS Then
                                 parametros.Add("@FechaFinAccesoCursoPlataforma", FinCursoFormatos)
                             End If
                             Recursos.Comun.Datos.Execute("up_fx_AlumnosCurso_Update_AltaPlataforma", parametros)
