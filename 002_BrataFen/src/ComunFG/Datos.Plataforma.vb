@@ -74,9 +74,9 @@ Partial Public Class Datos
             ' exception it raises leaves this function with no summary.
             If Datos.GenerarSecuenciaCursosGruposPlataforma(fila("IdCurso")) Then
                 cantidadRegistros += 1
-                ' Only students with AltaPlataforma = 1 are enrolled. The others are just listed
+                ' Only students in state GestionMasPlataforma are enrolled. The others are just listed
                 ' for the alert message.
-                If CInt(fila("AltaPlataforma")) <> 1 Then
+                If CInt(fila("AltaPlataforma")) <> EstadosPlataforma.GestionMasPlataforma Then
                     ' A student can appear in several rows, and this keeps each name once in the
                     ' alert list.
                     If Not (vbNewLine & usuariosNoPlataforma).Contains(vbNewLine & CType(fila("NombreApellidosAlumno"), String).Trim & vbNewLine) Then
