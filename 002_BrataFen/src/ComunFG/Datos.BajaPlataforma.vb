@@ -473,7 +473,7 @@ Partial Public Class Datos
         parametros.Add("@CadenaIdsCurso", CStr(idCurso))
         ' Only normal enrolments in state GestionMasPlataforma are requested. The loop still
         ' checks the state of each row it gets back.
-        parametros.Add("@MatriculacionNormal", 1)
+        parametros.Add("@MatriculacionNormal", CInt(ModoCalculoFechaFinPlataforma.MatriculacionNormal))
         parametros.Add("@AltaPlataforma", EstadosPlataforma.GestionMasPlataforma)
         dtAlumnosMatricula = Recursos.Comun.Datos.Select("up_fx_AlumnosCurso_Select_DatosMatriculacionPlataforma", parametros)
 

@@ -44,7 +44,7 @@ Partial Public Class Datos
 
         criterios = New GestorParametros
         criterios.Add("@CadenaIdsCurso", CStr(idCurso))
-        criterios.Add("@MatriculacionNormal", 1)
+        criterios.Add("@MatriculacionNormal", CInt(ModoCalculoFechaFinPlataforma.MatriculacionNormal))
         criterios.Add("@AltaPlataforma", EstadosPlataforma.GestionMasPlataforma)
         tabla = [Select]("up_fx_AlumnosCurso_Select_DatosMatriculacionPlataforma", criterios)
 
