@@ -394,8 +394,7 @@ Namespace ComunFG
 			registro = Comun.Datos.SelectRegistro("up_fx_TelrivelGestion_valores_Select", param)
 			' A DBNull Valor becomes an empty string through ToString. Only @Nombre is sent to the
 			' procedure.
-			Dim devuelve As String = registro("Valor").ToString
-			Return devuelve
+			Return registro("Valor").ToString
 		End Function
 
         ''' <summary>
@@ -449,9 +448,7 @@ Namespace ComunFG
             Return CargaComunidades(Nothing, Nothing)
         End Function
         Overloads Shared Function CogeDirectorioDocumentos() As DataTable
-            Dim tabla As DataTable
-            tabla = Comun.Datos.Select("up_fx_ftp_documentos_select")
-            Return tabla
+            Return Comun.Datos.Select("up_fx_ftp_documentos_select")
         End Function
 		Private Overloads Shared Function CargaTipos(ByRef comboBox As ComboBox, ByRef listBox As ListBox, ByVal tipo As TipoDefinicion) As DataTable
 			Dim tabla As DataTable
