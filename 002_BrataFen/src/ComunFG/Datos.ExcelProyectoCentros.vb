@@ -19,7 +19,7 @@ Partial Public Class Datos
 
 
         Dim DTCentros As DataTable
-        Dim IdCentro As Integer
+        Dim FilaCabecera As Integer
         Dim Fila As Integer
         ' Declared as Object so every Excel call is late-bound through COM. That needs Option
         ' Strict Off and no compile-time Excel reference.
@@ -52,7 +52,7 @@ Partial Public Class Datos
             Fila = 3
 
             'obtenemos el número de fila en la cúal estermos
-            IdCentro = Fila
+            FilaCabecera = Fila
             ' The header row is row 3, which leaves row 2 blank under the title.
             Hoja.cells(Fila, 1).value = "Cod."
             Hoja.cells(Fila, 2).value = "Certificado"
@@ -178,7 +178,7 @@ Partial Public Class Datos
             '***CABECERA DEL DESCRIPTOR***
 
 
-            IdCentro = Fila
+            FilaCabecera = Fila
             Hoja.cells(Fila, 4).value = "Censo"
             Hoja.cells(Fila, 5).value = "Nº censo"
             Hoja.cells(Fila, 6).value = "Provincia"
@@ -253,7 +253,7 @@ Partial Public Class Datos
 
             '***CABECERA DEL DESCRIPTOR***
 
-            IdCentro = Fila
+            FilaCabecera = Fila
             Hoja.cells(Fila, 4).value = "CIF"
             Hoja.cells(Fila, 5).value = "Razón Social"
             Hoja.cells(Fila, 6).value = "Euros"
