@@ -202,7 +202,7 @@ Namespace ComunFG
             Dim contadorMatriculacionPlataforma As Integer = 0
             Dim grupos() As String
             Dim contadorBucleGrupo As Integer
-            Dim idAlumnoCursoAux As Integer
+            Dim idAlumno As Integer
             Dim datosAlumno As DataRow
             Dim alumnoCreado As Boolean = False
             Dim sLogin As String = String.Empty
@@ -213,7 +213,7 @@ Namespace ComunFG
             Dim SDBFinFormatos As String = String.Empty
             Dim FinCursoFormatos As String = String.Empty
             Dim dtAlumPlat As DataTable
-            Dim Objeto As New PlataformaSelf.SelfUsersMgmt
+            Dim servicio As New PlataformaSelf.SelfUsersMgmt
             Dim intervaloCaracteresInicioVisibles As String = String.Empty
             Dim intervaloCaracteresFinVisibles As String = String.Empty
             Dim gruposVisiblesCurso As String = String.Empty
@@ -254,9 +254,9 @@ Namespace ComunFG
             End If
 
             ' An ASMX proxy keeps no cookies unless it has a CookieContainer. The session opened
-            ' by SOAPValidateUser is carried in that cookie, so every later SOAP call on Objeto
+            ' by SOAPValidateUser is carried in that cookie, so every later SOAP call on servicio
             ' depends on this being set before the login.
-            Objeto.CookieContainer = New CookieContainer
+            servicio.CookieContainer = New CookieContainer
 
             ' With no rows, nothing is requested from the platform and no session is opened.
             If dtMatriculaciones.Rows.Count > 0 Then
@@ -265,7 +265,7 @@ Namespace ComunFG
                 If dtDatosPlataforma.Rows.Count > 0 Then
                     ' Only -1 counts as validated; any other value aborts before any row is
                     ' processed. With no configuration row, no login is attempted.
-                    If Objeto.SOAPValidateUser(CStr(dtDatosPlataforma.Rows(0).Item("UsuarioPlataforma")), CStr(dtDatosPlataforma.Rows(0).Item("PasswordPlataforma"))) = -1 Then
+                    If servicio.SOAPValidateUser(CStr(dtDatosPlataforma.Rows(0).Item("UsuarioPlataforma")), CStr(dtDatosPlataforma.Rows(0).Item("PasswordPlataforma"))) = -1 Then
                         cerrarSesion = True
                     Else
                         Throw New Exception("No se ha validado el acceso a la plataforma. El nombre de usuario o la contraseña son incorrectos.")
@@ -311,9 +311,9 @@ Namespace ComunFG
                         End If
                     Else
                         'Componemos los datos a utilizar.
-                        idAlumnoCursoAux = CInt(datosMatriculacion("IdAlumno"))
+                        idAlumno = CInt(datosMatriculacion("IdAlumno"))
                         ' The ByVal parameter is reused per row for the update below; the caller's
-                        ' value is unaffected. idAlumnoCursoAux holds the row's IdAlumno, used for
+                        ' value is unaffected. idAlumno holds the row's IdAlumno, used for
                         ' the Alumnos updates.
                         idAlumnoCurso = CInt(datosMatriculacion("IdAlumnoCurso"))
                         sLogin = CStr(datosMatriculacion("UsuarioWeb"))
@@ -351,7 +351,7 @@ Namespace ComunFG
                                     ' The reset is written both to the database and to the
                                     ' in-memory row, so the check below sees 0 and creates a new
                                     ' account instead of joining the missing one.
-                                    Recursos.Comun.Datos.Execute("up_fx_Alumnos_Update_IdVirtualia", "@IdAlumno", idAlumnoCursoAux, "@IdVirtualiaAlu", 0)
+                                    Recursos.Comun.Datos.Execute("up_fx_Alumnos_Update_IdVirtualia", "@IdAlumno", idAlumno, "@IdVirtualiaAlu", 0)
                                     datosMatriculacion.Item("IdVirtualiaAlumno") = 0
                                     alumnoCreado = True
                                 Else
@@ -371,7 +371,7 @@ Namespace ComunFG
 
                                 Try
                                     'Damos de alta al alumno en la plataforma
-                                    entidadAlumno = Objeto.SOAPAddStudent2(sLogin, sPass, sNombre, sApellidos, EmailAlumnoPlataforma, SDBFinFormatos, intervaloCaracteresInicioVisibles, intervaloCaracteresFinVisibles, String.Empty)
+                                    entidadAlumno = servicio.SOAPAddStudent2(sLogin, sPass, sNombre, sApellidos, EmailAlumnoPlataforma, SDBFinFormatos, intervaloCaracteresInicioVisibles, intervaloCaracteresFinVisibles, String.Empty)
                                 Catch ex As Exception
                                     ' Inside a Catch the Err object reflects the caught exception.
                                     ' Only this number is listed as a duplicate email; any other
@@ -396,7 +396,7 @@ Namespace ComunFG
                                 ' A zero id is not stored, so IdVirtualiaAlumno stays empty and
                                 ' the next run tries to create the account again.
                                 If entidadAlumno <> 0 Then
-                                    Recursos.Comun.Datos.Execute("up_fx_Alumnos_Update_IdVirtualia", "@IdAlumno", idAlumnoCursoAux, "@IdVirtualiaAlu", entidadAlumno)
+                                    Recursos.Comun.Datos.Execute("up_fx_Alumnos_Update_IdVirtualia", "@IdAlumno", idAlumno, "@IdVirtualiaAlu", entidadAlumno)
                                 Else
                                     If InStr(vbCrLf & error_en_crear_usuario_en_plataforma, vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = 0 Then
                                         error_en_crear_usuario_en_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
@@ -411,7 +411,7 @@ Namespace ComunFG
                                 ' receives the same intervals through SOAPAddStudent2.
                                 Try
                                     'Realizamos la matriculación en el curso
-                                    Objeto.SOAPJoinUserToCoursesById2(entidadAlumno, intervaloCaracteresInicioVisibles, intervaloCaracteresFinVisibles, "")
+                                    servicio.SOAPJoinUserToCoursesById2(entidadAlumno, intervaloCaracteresInicioVisibles, intervaloCaracteresFinVisibles, "")
                                 Catch ex As Exception
                                     If Err.Number <> 0 Then
                                         If (vbCrLf & error_en_matriculacion_en_curso_en_plataforma).Contains(vbCrLf & CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf) = False Then
@@ -463,7 +463,7 @@ Namespace ComunFG
                                     If grupos(contadorBucleGrupo).Trim <> String.Empty AndAlso CInt(grupos(contadorBucleGrupo)) > 0 Then
                                         Try
                                             'Matriculamos al alumno en el grupo
-                                            Objeto.SOAPAddUsersToGroup(CInt(grupos(contadorBucleGrupo)), CStr(entidadAlumno))
+                                            servicio.SOAPAddUsersToGroup(CInt(grupos(contadorBucleGrupo)), CStr(entidadAlumno))
                                             ' Counts group joins, not students: one student joined
                                             ' to three groups adds 3.
                                             contadorGruposAltaEnPlan += 1
@@ -477,7 +477,7 @@ Namespace ComunFG
                             End If
 
                             'Cambiamos el usuario y la contraseña del alumno plataforma para que sea igual al de la web.
-                            If calculoFechaFinPlataforma = ModoCalculoFechaFinPlataforma.MatriculacionNormal AndAlso CambiarCredencialesAccesoAlumnoPlataforma(idAlumnoCursoAux, idAlumnoCurso) = False Then
+                            If calculoFechaFinPlataforma = ModoCalculoFechaFinPlataforma.MatriculacionNormal AndAlso CambiarCredencialesAccesoAlumnoPlataforma(idAlumno, idAlumnoCurso) = False Then
                                 ' Runs only in normal enrolment; AndAlso keeps the credential
                                 ' change from running in extension mode.
                                 error_en_modificacion_correo_electronico_alumno_en_plataforma &= CStr(datosMatriculacion("NombreApellidosAlumno")).Trim & vbCrLf
@@ -530,10 +530,10 @@ Namespace ComunFG
 
             Finally
             If cerrarSesion = True Then
-                Objeto.SOAPLogOutUser()
+                servicio.SOAPLogOutUser()
             End If
             ' The logout and this Dispose also run when an exception leaves the loop.
-            Objeto.Dispose()
+            servicio.Dispose()
             End Try
 
             ' True only when every row counted as processed was also updated. A row the user
