@@ -19,12 +19,12 @@ Partial Public Class Datos
 
         Dim SelfUsers As New SelfUsersMgmt
         Dim desconectar As Boolean
-        Dim tabla, tablaCursos As DataTable
+        Dim tabla, tablaConexion As DataTable
         Dim fila As DataRow
         Dim filaResultado As DataRow
         Dim criterios As GestorParametros
         Dim idVirtualiaAlumno As Integer
-        Dim idGrupo As Integer
+        Dim indiceGrupo As Integer
         Dim altasRealizadas As Integer, altasPlataforma As Integer, altasGrupoPlataforma As Integer
         Dim cantidadRegistros As Integer
         Dim cantidadRegistrosTratados As Integer
@@ -57,9 +57,9 @@ Partial Public Class Datos
         Try
         SelfUsers.CookieContainer = New CookieContainer()
         If tabla.Rows.Count > 0 Then
-            tablaCursos = [Select]("up_fx_Config_Select_ConexionPlataforma")
-            If tablaCursos.Rows.Count > 0 Then
-                If SelfUsers.SOAPValidateUser(tablaCursos.Rows(0)("UsuarioPlataforma"), tablaCursos.Rows(0)("PasswordPlataforma")) = True Then
+            tablaConexion = [Select]("up_fx_Config_Select_ConexionPlataforma")
+            If tablaConexion.Rows.Count > 0 Then
+                If SelfUsers.SOAPValidateUser(tablaConexion.Rows(0)("UsuarioPlataforma"), tablaConexion.Rows(0)("PasswordPlataforma")) = True Then
                     ' This records a successful login, so a logout is sent only after one.
                     desconectar = True
                 Else
@@ -108,10 +108,10 @@ Partial Public Class Datos
                     arrayGruposMatriculacion = Split(gruposMatriculacion, "|")
                     ' Each non-empty piece must convert to Integer, and empty pieces or pieces of zero or less are skipped.
                     ' For example, "12|0|15" joins groups 12 and 15.
-                    For idGrupo = 0 To UBound(arrayGruposMatriculacion)
-                        If arrayGruposMatriculacion(idGrupo) <> String.Empty AndAlso CType(arrayGruposMatriculacion(idGrupo), Integer) > 0 Then
+                    For indiceGrupo = 0 To UBound(arrayGruposMatriculacion)
+                        If arrayGruposMatriculacion(indiceGrupo) <> String.Empty AndAlso CType(arrayGruposMatriculacion(indiceGrupo), Integer) > 0 Then
                             Try
-                                SelfUsers.SOAPAddUsersToGroup(arrayGruposMatriculacion(idGrupo), idVirtualiaAlumno)
+                                SelfUsers.SOAPAddUsersToGroup(arrayGruposMatriculacion(indiceGrupo), idVirtualiaAlumno)
                                 ' This counts group joins, not students, so one student added to
                                 ' two groups adds 2.
                                 altasGrupoPlataforma += 1
