@@ -174,7 +174,7 @@ Partial Public Class Datos
 
         Dim itemAlumnoMatricula As DataRow
         Dim idAlumnoDesmatricular As Integer
-        Dim idEditorAlumno As Integer
+        Dim idAlumnoCursoDesmatricular As Integer
         Dim nAlumnosProcesados As Integer = 0
         Dim nAlumnosExitos As Integer = 0
         Dim nAlumnosFallo As Integer
@@ -239,7 +239,7 @@ Partial Public Class Datos
         For Each itemAlumnoMatricula In dtAlumnosMatricula.Rows
             nAlumnosProcesados += 1
             idAlumnoDesmatricular = CInt(itemAlumnoMatricula.Item("IdAlumno"))
-            idEditorAlumno = CInt(itemAlumnoMatricula.Item("IdAlumnoCurso"))
+            idAlumnoCursoDesmatricular = CInt(itemAlumnoMatricula.Item("IdAlumnoCurso"))
             ' The course list is passed to the platform exactly as stored. Only blank is treated
             ' specially.
             cadenaCursos = CStr(itemAlumnoMatricula.Item("CadenaCursos"))
@@ -264,7 +264,7 @@ Partial Public Class Datos
                         ' The local state becomes BajaPlataforma only after the platform call
                         ' returns. If the call throws, the row keeps OrdenDeBaja and can be
                         ' selected again on a later run.
-                        Recursos.Comun.Datos.Execute("up_fx_CambiaEstadoDinamizacion", "@IdAlumnoCurso", idEditorAlumno, _
+                        Recursos.Comun.Datos.Execute("up_fx_CambiaEstadoDinamizacion", "@IdAlumnoCurso", idAlumnoCursoDesmatricular, _
                                       "@Estado", EstadosPlataforma.BajaPlataforma)
                         nAlumnosExitos += 1
                     Catch ex As Exception
@@ -454,7 +454,7 @@ Partial Public Class Datos
         Dim dtAlumnosMatricula As DataTable
         Dim itemAlumnoMatricula As DataRow
         Dim idAlumnoDesmatricular As Integer
-        Dim idEditorAlumno As Integer
+        Dim idAlumnoCursoDesmatricular As Integer
         Dim nAlumnosProcesados As Integer = 0
         Dim nAlumnosExitos As Integer = 0
         Dim nAlumnosFallo As Integer
@@ -495,7 +495,7 @@ Partial Public Class Datos
         For Each itemAlumnoMatricula In dtAlumnosMatricula.Rows
             nAlumnosProcesados += 1
             idAlumnoDesmatricular = CInt(itemAlumnoMatricula.Item("IdAlumno"))
-            idEditorAlumno = CInt(itemAlumnoMatricula.Item("IdAlumnoCurso"))
+            idAlumnoCursoDesmatricular = CInt(itemAlumnoMatricula.Item("IdAlumnoCurso"))
             idAlumnoVirtualia = CInt(itemAlumnoMatricula.Item("IdVirtualiaAlumno"))
 
             ' #. Se comprueba primero si el alumno tiene el estado de Gestión más plataforma.
