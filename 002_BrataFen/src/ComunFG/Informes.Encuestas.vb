@@ -22,7 +22,7 @@ Namespace ComunFG
             Dim lsheet_respuestas As Object = Nothing
             Dim lrow As DataRow
             Dim colInicial As Integer = 2
-            Dim filaInicial As Integer = 2
+            Dim primeraColumna As Integer = 2
             Dim fila As Integer = 7
             Dim filaRespuesta As Integer = 8
 
@@ -61,7 +61,7 @@ Namespace ComunFG
                 Dim fila_tmp As Integer
                 Dim lrowpregunta, lrowrespuesta As DataRow
 
-                Dim col_tmp As Integer
+                Dim fila_validacion As Integer
                 For Each lrowpregunta In dtPreguntas.Rows
                     lsheet_datos.Cells(fila, colInicial).value = lrowpregunta("Pregunta")
                     ' Each question id sits in the same column as its header, so every answer
@@ -79,12 +79,12 @@ Namespace ComunFG
                         ' Rows 8 to 100 of the visible sheet get the list, one cell at a time. The
                         ' answer range is the same on every pass; a question with no answers
                         ' gets no list, so the question id cell is never offered.
-                        For col_tmp = filaRespuesta To If(fila_tmp > filaRespuesta, 100, filaRespuesta - 1)
+                        For fila_validacion = filaRespuesta To If(fila_tmp > filaRespuesta, 100, filaRespuesta - 1)
                             ' Address returns an absolute reference such as $B$8:$B$12, so the
                             ' list source stays fixed whichever cell holds the rule.
                             Address = CType(objApp.Range(lsheet_respuestas.Cells(filaRespuesta, colInicial),
                                                          lsheet_respuestas.Cells(fila_tmp - 1, colInicial)).Address, String)
-                            lsheet_datos.Range(lsheet_datos.cells(col_tmp, colInicial), lsheet_datos.cells(col_tmp, colInicial)).Select()
+                            lsheet_datos.Range(lsheet_datos.cells(fila_validacion, colInicial), lsheet_datos.cells(fila_validacion, colInicial)).Select()
                             objApp.Selection.Validation.Delete()
                             ' The list formula names the sheet "Datos", so the second sheet of the
                             ' workbook must carry that name. Type 3 is a list, AlertStyle 1 is
@@ -112,9 +112,9 @@ Namespace ComunFG
                     End If
                 Next
 
-                ' filaInicial serves here as the first column (2). The header spans up to the last
+                ' primeraColumna is the first column (2). The header spans up to the last
                 ' column written, colInicial - 1.
-                lsheet_datos.Range(lsheet_datos.cells(fila, filaInicial), lsheet_datos.cells(fila, colInicial - 1)).Select()
+                lsheet_datos.Range(lsheet_datos.cells(fila, primeraColumna), lsheet_datos.cells(fila, colInicial - 1)).Select()
 
                 With objApp.Selection
                     .Font.Bold = True
@@ -137,7 +137,7 @@ Namespace ComunFG
                 End With
 
                 ' The loop runs to colInicial, one column past the last header.
-                For col = filaInicial To colInicial
+                For col = primeraColumna To colInicial
                     lsheet_datos.Columns(col).ColumnWidth = 15
                 Next
                 lsheet_respuestas.Visible = False
