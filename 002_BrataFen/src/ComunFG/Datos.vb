@@ -400,7 +400,6 @@ Partial Public Class Datos
 #Region "Documentación"
 
     Private Shared Function CargaDocumentacion(ByVal idCurso As Long, ByVal idTipo As Long, ByVal cadenaIdsCursos As String) As DataTable
-        Dim cargaTabla As New DataTable
         Dim gestParams As New DatosComun.GestorParametros
 
         ' A Nothing string leaves @CadenaIdsCursos out entirely. An empty string is still sent.
@@ -410,8 +409,7 @@ Partial Public Class Datos
         If idCurso <> 0 Then gestParams.Add("@IdCurso", idCurso)
         gestParams.Add("@IdDocumentacionNecesariaCursoTipo", idTipo)
 
-        cargaTabla = DatosComun.Select("up_fx_Documentacion_Select_PorCurso", gestParams)
-        Return cargaTabla
+        Return DatosComun.Select("up_fx_Documentacion_Select_PorCurso", gestParams)
     End Function
 
     Public Shared Function CargaDocumentacion(ByVal idCurso As Long, ByVal idTipo As Long) As DataTable
