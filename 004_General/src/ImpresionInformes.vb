@@ -983,7 +983,6 @@ Partial Public Class ImpresionInformes
     Private Function DescargarArchivoAdjunto(ByVal dataRowArchivo As DataRow) As Boolean
         Dim sDireccionDestino As String
         Dim sDireccionOrigen As String
-        Dim resultado As Boolean
 
         Try
             ' Rows with ModoTrabajo = 3 or an empty Documento are never downloaded, and the
@@ -1007,8 +1006,7 @@ Partial Public Class ImpresionInformes
                 Case ModuloArchivos.TipoModoGuardado.BaseDatos   'Base de Datos
                     sDireccionOrigen = CStr(dataRowArchivo("Documento"))
             End Select
-            resultado = BajarArchivoAdjunto(CInt(dataRowArchivo("IdArchivo")), sDireccionDestino, sDireccionOrigen, DirectCast(dataRowArchivo("ModoGuardado"), ModuloArchivos.TipoModoGuardado), CStr(IsNullOrNothing(dataRowArchivo("Documento"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ServidorFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("UsuarioFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ContrasenaFtp"), String.Empty)))
-            Return resultado
+            Return BajarArchivoAdjunto(CInt(dataRowArchivo("IdArchivo")), sDireccionDestino, sDireccionOrigen, DirectCast(dataRowArchivo("ModoGuardado"), ModuloArchivos.TipoModoGuardado), CStr(IsNullOrNothing(dataRowArchivo("Documento"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ServidorFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("UsuarioFtp"), String.Empty)), CStr(IsNullOrNothing(dataRowArchivo("ContrasenaFtp"), String.Empty)))
         Catch ex As Exception
             ControlErrores.LogModulo(ex, Me)
             Return False
