@@ -985,9 +985,9 @@ Partial Public Class ImpresionInformes
         Dim sDireccionOrigen As String
 
         Try
-            ' Rows with ModoTrabajo = 3 or an empty Documento are never downloaded, and the
-            ' function returns False for them.
-            If CInt(dataRowArchivo("ModoTrabajo")) = 3 OrElse CStr(IsNullOrNothing(dataRowArchivo("Documento"), String.Empty)) = String.Empty Then
+            ' Rows with ModoTrabajo CarpetaTrabajo or an empty Documento are never downloaded, and
+            ' the function returns False for them.
+            If CInt(dataRowArchivo("ModoTrabajo")) = ModuloArchivos.TipoModoTrabajo.CarpetaTrabajo OrElse CStr(IsNullOrNothing(dataRowArchivo("Documento"), String.Empty)) = String.Empty Then
                 Return False
             End If
             ' Attachments go to the Adjuntos folder under the application temp folder, keeping
