@@ -188,12 +188,12 @@ Namespace Comun
         Public Shared Sub MostrarNavegadorEnContenedorHerramientas(ByVal direccion As String)
             ' FormularioAsignado must be a NavegadorForm, or the cast throws. Navigating before
             ' activating means the tab appears already on the new address.
-            CType(CType(GLOBAL_EtiquetaNavegador.FormularioAsignado, NavegadorForm), NavegadorForm).Navegar(direccion)
+            CType(GLOBAL_EtiquetaNavegador.FormularioAsignado, NavegadorForm).Navegar(direccion)
             GLOBAL_ContenedorHerramientas.EtiquetaActiva = GLOBAL_EtiquetaNavegador
         End Sub
 
         Public Shared Sub MostrarAyudaEnContenedorHerramientas(ByVal direccion As String)
-            CType(CType(GLOBAL_EtiquetaAyuda.FormularioAsignado, NavegadorForm), NavegadorForm).Navegar(direccion)
+            CType(GLOBAL_EtiquetaAyuda.FormularioAsignado, NavegadorForm).Navegar(direccion)
             GLOBAL_ContenedorHerramientas.EtiquetaActiva = GLOBAL_EtiquetaAyuda
         End Sub
 

@@ -626,9 +626,9 @@ Partial Public Class ControlUX
             If celdaInicial = celdaFinal Then
                 Select Case tipoColor
                     Case TipoColor.ColorFondo
-                        fila.Cells.Item(CInt(celdaInicial)).Style.BackColor = color
+                        fila.Cells.Item(celdaInicial).Style.BackColor = color
                     Case TipoColor.ColorLetra
-                        fila.Cells.Item(CInt(celdaInicial)).Style.ForeColor = color
+                        fila.Cells.Item(celdaInicial).Style.ForeColor = color
                 End Select
                 If estilo <> -1 Then
                     ' The cell font is built from the row font or the grid font, not from the
@@ -638,17 +638,17 @@ Partial Public Class ControlUX
                     Else
                         f = New Font(fila.DataGridView.DefaultCellStyle.Font, estilo)
                     End If
-                    fila.Cells.Item(CInt(celdaInicial)).Style.Font = f
+                    fila.Cells.Item(celdaInicial).Style.Font = f
                 End If
             Else
                 ' The range is inclusive at both ends. If celdaInicial is greater than celdaFinal,
                 ' no cell is painted.
-                For i = CInt(celdaInicial) To CInt(celdaFinal)
+                For i = celdaInicial To celdaFinal
                     Select Case tipoColor
                         Case TipoColor.ColorFondo
-                            fila.Cells.Item(CInt(i)).Style.BackColor = color
+                            fila.Cells.Item(i).Style.BackColor = color
                         Case TipoColor.ColorLetra
-                            fila.Cells.Item(CInt(i)).Style.ForeColor = color
+                            fila.Cells.Item(i).Style.ForeColor = color
                     End Select
                     If estilo <> -1 Then
                         If Not fila.DefaultCellStyle.Font Is Nothing Then
@@ -656,7 +656,7 @@ Partial Public Class ControlUX
                         Else
                             f = New Font(fila.DataGridView.DefaultCellStyle.Font, estilo)
                         End If
-                        fila.Cells.Item(CInt(i)).Style.Font = f
+                        fila.Cells.Item(i).Style.Font = f
                     End If
                 Next
             End If

@@ -743,7 +743,7 @@ Namespace Comun
             If listBox IsNot Nothing Then
                 miListBox = listBox
             Else
-                miListBox = CType(listBoxI, ListBox)
+                miListBox = listBoxI
             End If
             ' ---------------------------------------------------------------------------------------
             miListBox.BeginUpdate()

@@ -271,7 +271,7 @@ Partial Public Class ControlUX
         ' A ToolStrip's Name is used as the command. A bar named "Separador" or "Bloqueo" would
         ' act as that command instead of toggling.
         If toolstripSeleccionado IsNot Nothing Then
-            tag = CType(toolstripSeleccionado, ToolStrip).Name
+            tag = toolstripSeleccionado.Name
         Else
             tag = CType(e.ClickedItem.Tag, String)
         End If
@@ -291,14 +291,14 @@ Partial Public Class ControlUX
                 End If
                 ' Every control in the top panel must be a ToolStrip, as each one is cast on
                 ' iteration. Only bars in the top panel are locked or unlocked.
-                For Each toolstripold In CType(contenedor.TopToolStripPanel.Controls, IEnumerable)
+                For Each toolstripold In contenedor.TopToolStripPanel.Controls
                     toolstripold.GripStyle = grip
                 Next
             Case Else
                 ' Counts the visible bars in the top panel so the last visible one can never be
                 ' hidden. With three visible, a click hides the chosen one; with one visible,
                 ' clicking it keeps it shown and checked.
-                For Each toolstripold In CType(contenedor.TopToolStripPanel.Controls, IEnumerable)
+                For Each toolstripold In contenedor.TopToolStripPanel.Controls
                     If toolstripold.Visible Then
                         cont = cont + 1
                     End If
@@ -320,8 +320,8 @@ Partial Public Class ControlUX
         Dim bmp As Image
         ' Every top-level item must be a ToolStripMenuItem. Top-level items get no icon
         ' themselves; icons start at their drop-down items.
-        For Each itemMenu As ToolStripMenuItem In CType(menu.Items, IEnumerable)
-            For Each item As ToolStripItem In CType(itemMenu.DropDownItems, IEnumerable)
+        For Each itemMenu As ToolStripMenuItem In menu.Items
+            For Each item As ToolStripItem In itemMenu.DropDownItems
                 ' A failure on one item skips it and its subtree, while its siblings are still
                 ' processed.
                 Try
@@ -347,7 +347,7 @@ Partial Public Class ControlUX
     ''' </summary>
     Private Shared Sub CargaIconosMenuHijo(ByRef menu As ToolStripMenuItem)
         Dim bmp As Image
-        For Each item As ToolStripItem In CType(menu.DropDownItems, IEnumerable)
+        For Each item As ToolStripItem In menu.DropDownItems
             ' A failure on one item skips it and its subtree, while its siblings are still
             ' processed.
             Try
