@@ -24,7 +24,7 @@ Partial Public Class ControlUX
                                                     ByVal dataTableModificaciones As DataTable, _
                                                     ByVal añadirPorEncima As Boolean)
         Dim dtActual As DataTable = CType(grid.DataSource, DataTable)
-        Dim encontrado As Boolean
+        Dim noEncontrado As Boolean
         If dataTableModificaciones Is Nothing Then
             'Obtener el datatable con los datos actuales
             Dim gestorParametros As New GestorParametros
@@ -72,7 +72,7 @@ Partial Public Class ControlUX
                     For Each row As DataRow In dataTableModificaciones.Rows
                         ' The flag is True while no matching row has been found, so True here
                         ' means the row is still to be added.
-                        encontrado = True
+                        noEncontrado = True
                         For Each filaActual In dtActual.Rows
                             ' Reading values from a Deleted row throws, so deleted rows are never
                             ' compared or reused.
@@ -87,13 +87,13 @@ Partial Public Class ControlUX
                                     ' Assigning ItemArray replaces every column value, so both
                                     ' tables need the same column layout.
                                     filaActual.ItemArray = row.ItemArray
-                                    encontrado = False
+                                    noEncontrado = False
                                     Exit For
                                 End If
                             End If
                         Next
                         'Si no lo ha encontrado añadirlo al grid
-                        If encontrado Then
+                        If noEncontrado Then
                             Dim filaNueva As DataRow = dtActual.NewRow
                             filaNueva.ItemArray = row.ItemArray
                             If añadirPorEncima Then

@@ -8,23 +8,23 @@ Partial Public Class ControlUX
     Private Shared Sub AgregaBarraModuloCamposEspecificos(ByRef formulario As GalvaraFormBusqueda)
         If formulario.ToolStripContainer Is Nothing Then Exit Sub
         Dim barra As ToolStripPanel
-        Dim barraCamposEspecificos As ToolStripButton
+        Dim botonCamposEspecificos As ToolStripButton
 
         barra = formulario.ToolStripContainer.TopToolStripPanel
 
-        barraCamposEspecificos = New ToolStripButton
+        botonCamposEspecificos = New ToolStripButton
         ' Text holds a resource name rather than a caption, since the display style shows only the
         ' image. The large style strips "16" from this text to find the 32-pixel image.
-        barraCamposEspecificos.Text = "MarcarPortapapeles16"
-        barraCamposEspecificos.ToolTipText = "Ver campos especificos"
-        barraCamposEspecificos.TextImageRelation = TextImageRelation.ImageAboveText
-        barraCamposEspecificos.AutoSize = False
-        barraCamposEspecificos.AutoToolTip = False
-        barraCamposEspecificos.DisplayStyle = ToolStripItemDisplayStyle.Image
-        barraCamposEspecificos.Tag = New EventHandler(AddressOf formulario.myBotonVerCamposEspecificos_Click)
-        barraCamposEspecificos.Size = New Size(24, 24)
-        barraCamposEspecificos.Name = "uxToolStripButtonPanelCamposEspecificos"
-        formulario.BotonVerCamposEspecificos = barraCamposEspecificos
+        botonCamposEspecificos.Text = "MarcarPortapapeles16"
+        botonCamposEspecificos.ToolTipText = "Ver campos especificos"
+        botonCamposEspecificos.TextImageRelation = TextImageRelation.ImageAboveText
+        botonCamposEspecificos.AutoSize = False
+        botonCamposEspecificos.AutoToolTip = False
+        botonCamposEspecificos.DisplayStyle = ToolStripItemDisplayStyle.Image
+        botonCamposEspecificos.Tag = New EventHandler(AddressOf formulario.myBotonVerCamposEspecificos_Click)
+        botonCamposEspecificos.Size = New Size(24, 24)
+        botonCamposEspecificos.Name = "uxToolStripButtonPanelCamposEspecificos"
+        formulario.BotonVerCamposEspecificos = botonCamposEspecificos
     End Sub
 
     ''' <summary>
@@ -138,7 +138,7 @@ Partial Public Class ControlUX
         Dim botonFormulario As ToolStripMenuItem
         Dim splitboton As ToolStripSplitButton
         Dim botonSplitFormulario As ToolStripMenuItem
-        Dim barraVacia As Boolean
+        Dim barraDesbloqueada As Boolean
 
         formulario.MenuStrip = menuFormulario
         formulario.MenuContextualBarra = menuBarras
@@ -157,7 +157,7 @@ Partial Public Class ControlUX
 
                 ' The flag is set as soon as any bar shows its grip. The lock entry is checked
                 ' only when no bar shows one.
-                If barraDestino.GripStyle = ToolStripGripStyle.Visible Then barraVacia = True
+                If barraDestino.GripStyle = ToolStripGripStyle.Visible Then barraDesbloqueada = True
                 barraMenuContextual = menuBarras.Items.Add(barraDestino.Text)
                 ' The Tag links each entry back to its bar. The lock and separator entries use
                 ' string Tags instead.
@@ -222,7 +222,7 @@ Partial Public Class ControlUX
         menuBarras.Items.Add("Bloquear barra de herramientas")
         menuBarras.Items(menuBarras.Items.Count - 1).Tag = "Bloqueo"
 
-        If barraVacia = False Then
+        If barraDesbloqueada = False Then
             menuBarras.Items(menuBarras.Items.Count - 1).Image = My.Resources.CheckSi
         Else
             menuBarras.Items(menuBarras.Items.Count - 1).Image = Nothing

@@ -548,24 +548,24 @@ Partial Public Class ControlUX
 
         For i = 0 To listBox.SelectedIndices.Count - 1
 
-            ' Here listaPosiciones collects the InfoRegistro values that are returned, and
-            ' coleccionRegistros holds the indexes to reselect. The walk is the same as in
+            ' coleccionRegistros collects the InfoRegistro values that are returned, and
+            ' listaPosiciones holds the indexes to reselect. The walk is the same as in
             ' CogeListaRegistrosSeleccionados.
-            listaPosiciones.Add(New InfoRegistro(CType(listBox.SelectedValue, Integer), listBox.Text))
+            coleccionRegistros.Add(New InfoRegistro(CType(listBox.SelectedValue, Integer), listBox.Text))
             itemSeleccionado = listBox.SelectedIndices(0)
             listBox.SetSelected(itemSeleccionado, False)
-            coleccionRegistros.Add(itemSeleccionado)
+            listaPosiciones.Add(itemSeleccionado)
 
         Next
 
-        For i = 0 To coleccionRegistros.Count - 1
-            itemSeleccionado = CInt(coleccionRegistros(i))
+        For i = 0 To listaPosiciones.Count - 1
+            itemSeleccionado = CInt(listaPosiciones(i))
             listBox.SetSelected(itemSeleccionado, True)
         Next
 
         listBox.EndUpdate()
 
-        Return listaPosiciones
+        Return coleccionRegistros
 
     End Function
 

@@ -345,8 +345,8 @@ Partial Public Class ControlUX
                                                     ByVal valorMinimo As String, _
                                                     ByVal valorMaximo As String) As ResultadoValidacionGrid
         Dim errores As Boolean
-        Dim numeroDesdeAnterior, numeroHastaActual, numeroDesdeActual As Double
-        Dim fechaDesdeAnterior, fechaDesdeActual, fechaHastaActual As Date
+        Dim numeroDesdeSiguiente, numeroHastaActual, numeroDesdeActual As Double
+        Dim fechaDesdeSiguiente, fechaDesdeActual, fechaHastaActual As Date
         Dim filaActual, filaSiguiente As DataGridViewRow
 
         ' Both columns must be in one grid because the sort and the row indexes apply to a single
@@ -469,7 +469,7 @@ Partial Public Class ControlUX
                                 If IsNumeric(filaSiguiente.Cells(columnaDesde.Index).Value) Then
                                     ' Holds the next row's start value, which the gap check
                                     ' further down compares with this row's end.
-                                    numeroDesdeAnterior = CDbl(filaSiguiente.Cells(columnaDesde.Index).Value)
+                                    numeroDesdeSiguiente = CDbl(filaSiguiente.Cells(columnaDesde.Index).Value)
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = String.Empty
                                 Else
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = mensajeError
@@ -490,7 +490,7 @@ Partial Public Class ControlUX
                                 ' be strictly greater than this row's end. So 1-5 followed by 6-9
                                 ' passes, but 1-5 followed by 5-9 fails. A failure here sets the
                                 ' result but writes no cell text.
-                                If numeroHastaActual < numeroDesdeAnterior Then
+                                If numeroHastaActual < numeroDesdeSiguiente Then
                                     filaActual.Cells(columnaHasta.Index).ErrorText = String.Empty
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = String.Empty
                                 Else
@@ -516,7 +516,7 @@ Partial Public Class ControlUX
 
                             If filaSiguiente IsNot Nothing Then
                                 If IsDate(filaSiguiente.Cells(columnaDesde.Index).Value) Then
-                                    fechaDesdeAnterior = CDate(filaSiguiente.Cells(columnaDesde.Index).Value)
+                                    fechaDesdeSiguiente = CDate(filaSiguiente.Cells(columnaDesde.Index).Value)
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = String.Empty
                                 Else
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = mensajeError
@@ -536,7 +536,7 @@ Partial Public Class ControlUX
                                 ' The next range must start at least one whole day after this one
                                 ' ends. An end on day 10 with the next start on day 11 passes; a
                                 ' next start on day 10 fails.
-                                If DateDiff(DateInterval.Day, fechaHastaActual, fechaDesdeAnterior) > 0 Then
+                                If DateDiff(DateInterval.Day, fechaHastaActual, fechaDesdeSiguiente) > 0 Then
                                     filaActual.Cells(columnaHasta.Index).ErrorText = String.Empty
                                     filaSiguiente.Cells(columnaDesde.Index).ErrorText = String.Empty
                                 Else
