@@ -168,7 +168,7 @@ Partial Public Class ControlUX
   End Class
 #End Region
 
-#Region "ContornoCerrable"
+#Region "ContornoRedimensionable"
   ''' -----------------------------------------------------------------------------
   ''' <summary>
   ''' Implementa una clase de contorno rectangular iterable por los bordes 
