@@ -149,7 +149,6 @@ Namespace Comun
                     Me.myToolStripLabelMantenerDatosAviso.Size = New Drawing.Size(111, 20)
                     Me.myToolStripOpciones.Items.Add(Me.myToolStripLabelMantenerDatosAviso)
 
-                    'Control de calidad G41022-1363 G41022-1340
                     Me.myToolStripButtonMantenerFormulario.Checked = Not Me.bCerrarFormularioAlGuardar
                     ' Setting Checked only raises CheckedChanged when the value actually changes.
                     ' Checked starts as False, so when bCerrarFormularioAlGuardar is True no event
@@ -165,7 +164,6 @@ Namespace Comun
                         Me.myToolStripLabelMantenerDatosAviso.Visible = False
                     End If
 
-                    'Control de calidad G41022-1147
                     If Not Me.myToolStripButtonModuloArchivos Is Nothing Then
                         ' The files button exists only when bArchivosSiempreVisible is False, so
                         ' this check needs the null test. With no file information, or the files

@@ -26,10 +26,10 @@ Namespace Comun
                 Dim dtpControl As DateTimePicker
                 Dim dg As DataGridView
 
-                'Trello: Imagen modificada a pelo
+                'Imagen modificada a pelo
                 Dim picControl As PictureBox
 
-                'Trello: Soporte  para check y radiobutton
+                'Soporte  para check y radiobutton
                 Dim check As CheckBox
                 Dim radio As RadioButton
 
@@ -199,7 +199,7 @@ Namespace Comun
                         'Nos saldremos de la función directamente, ya que estamos deshabilitando el seguimiento de cambios en los Grid
                         Exit Sub
                     End If
-                    'Trello: Imagen modificada a pelo
+                    'Imagen modificada a pelo
                 ElseIf picControl IsNot Nothing Then
                     'Para pictureBox
                     Dim ms As New System.IO.MemoryStream
@@ -211,7 +211,7 @@ Namespace Comun
                         picControl.Image.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
                         sNuevoEstado = Convert.ToBase64String(ms.GetBuffer)
                     End If
-                    'Trello: Soportar de manera genérica para la toma de datos en empleados y tareas checkbox y radiobutton (trello)
+                    'Soportar de manera genérica para la toma de datos en empleados y tareas checkbox y radiobutton
                 ElseIf check IsNot Nothing Then
                     ' CheckState is used instead of Checked, so moving to or from Indeterminate is
                     ' also detected.
@@ -367,7 +367,7 @@ Namespace Comun
                         If CerrarFormularioConTeclaEsc Then
                             CerrarFormulario()
                         End If
-                        'Trello: pasar el boton para mantener datos a F12
+                        'pasar el boton para mantener datos a F12
                     ElseIf e.KeyCode = Keys.F12 Then
                         ' F12 toggles the keep-data-for-next-record flag on the active control if
                         ' it implements IControlMantenerDatos. Otherwise the generic visual

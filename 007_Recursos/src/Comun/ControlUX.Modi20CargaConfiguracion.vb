@@ -486,7 +486,7 @@ Partial Public Class ControlUX
 
 				' This is called directly so that the options that depend on this button follow
 				' the state just restored, even when no CheckedChanged event fired.
-				myToolStripButtonMantenerDatosMarcarTodo_CheckedChanged(Me, EventArgs.Empty) '304; para controlar opciones de guardar y seguir y/o guardar y nuevo
+				myToolStripButtonMantenerDatosMarcarTodo_CheckedChanged(Me, EventArgs.Empty) 'para controlar opciones de guardar y seguir y/o guardar y nuevo
 			Catch myException As System.Exception
 			End Try
 		End Sub

@@ -20,7 +20,7 @@ Namespace Comun
                     ' both 0.
                     If TipoApertura = TipoAperturaFormularioModificacion.Insercion AndAlso Id = 0 AndAlso iIdGuardadoAnteriormente = 0 Then
 
-                        '2362. Puesto a FALSE por defecto porque sólo lo activan en los 2 formularios de POAs.
+                        'Puesto a FALSE por defecto porque sólo lo activan en los 2 formularios de POAs.
                         If NecesarioGuardarManualmente Then
                             MsgBox("Es necesario guardar el registro para asociarle archivos. ", MsgBoxStyle.Information, "Módulo de archivos")
                             Exit Sub
@@ -319,7 +319,7 @@ Namespace Comun
                     myPanelArchivosAsignados.ProcSelectArbolConsulta = myInformacionArchivos.ProcSelectArbolConsulta
                     myPanelArchivosAsignados.ModoVer = ModoVer
                     Controls.Add(myPanelArchivosAsignados)
-                    'ControlS 1864. Mostrar miniaturas en los campos multipágina
+                    'Mostrar miniaturas en los campos multipágina
                     myPanelArchivosAsignados.Show()
                     myPanelArchivosAsignados.Visible = False
 
@@ -413,7 +413,7 @@ Namespace Comun
                     GuardarDatosInterno()
                 End If
                 ' Se permite guardar la configuración independientemente.
-                ' ControlS-246 Comprobamos si la opción de ocultar está desactivada porque si no siempre queda visible
+                ' Comprobamos si la opción de ocultar está desactivada porque si no siempre queda visible
                 If bUsarNuevaBarra OrElse (Not bUsarNuevaBarra AndAlso Not bOcultarOpcionesGuardado) Then
                     GuardarConfiguracionInterno()
                 End If
@@ -421,7 +421,7 @@ Namespace Comun
 
             Public Overrides Sub CerrarFormulario()
                 MyBase.CerrarFormulario()
-                ' ControlS-246 Comprobamos si la opción de ocultar está desactivada porque si no siempre queda visible
+                ' Comprobamos si la opción de ocultar está desactivada porque si no siempre queda visible
                 If bUsarNuevaBarra OrElse (Not bUsarNuevaBarra AndAlso Not bOcultarOpcionesGuardado) Then
                     GuardarConfiguracionInterno()
                 End If
@@ -530,7 +530,6 @@ Namespace Comun
                             BuscaErrores(Me)
 
                             frmErrores = New ControlErroresVisualizadorForm
-                            ' 1231.
                             frmErrores.MensajeAdicional = "Por favor, compruebe los datos introducidos." & Chr(13) & Chr(10) & "Existen datos incorrectos o sin rellenar."
                             ' Every error line ends in CRLF, so only the final one is cut. "-
                             ' a\r\n- b\r\n" becomes "- a\r\n- b".
@@ -631,7 +630,7 @@ Namespace Comun
                                     .ProcedimientoInsert = ProcInsert
                                     .ProcedimientoUpdate = ProcUpdate
 
-                                    ' 1413. Para controlar bien errores por auditorias.
+                                    ' Para controlar bien errores por auditorias.
                                     .RellenarPrimerRegistro = True
 
                                     ' Añadimos la gestion para las estructuras de arboles
@@ -715,7 +714,7 @@ Namespace Comun
                         sDescripcionInicial = Text
                     End If
 
-                    'ControlS-301 este proceso que viene de atrás se metió en una función para poderlo llamar desde otro sitio
+                    'este proceso que viene de atrás se metió en una función para poderlo llamar desde otro sitio
                     Text = sDescripcionInicial
                     CambiarDescripcion()
 
@@ -734,7 +733,7 @@ Namespace Comun
 
                     ActualizarSeñalizadoEstadoModificacion()
 
-                    Cursor = Cursors.Default '1819
+                    Cursor = Cursors.Default
 
                 Catch ex As Exception
                     ControlErrores.Log(ex, Me)
