@@ -31,7 +31,7 @@ Namespace Comun
                         ' AutoSize is off so the strip keeps the 22-pixel height set below.
                         ' Docking to the bottom then governs its position and width.
                         .AutoSize = False
-                        .Anchor = CType(AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles)
+                        .Anchor = AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                         .Size = New Size(Me.Size.Width, 22)
                         .Dock = DockStyle.Bottom
 

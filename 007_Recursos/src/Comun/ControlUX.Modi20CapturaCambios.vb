@@ -274,7 +274,7 @@ Namespace Comun
                 If myLabelComboIdSociedadBloqueo IsNot Nothing Then
                     ' SelectedIndex -1 means nothing is chosen. Valor is converted with CInt only
                     ' when a selection exists.
-                    If CType(myLabelComboIdSociedadBloqueo.ComboBox, ComboBox).SelectedIndex <> -1 Then
+                    If myLabelComboIdSociedadBloqueo.ComboBox.SelectedIndex <> -1 Then
                         iIdSociedadBloqueoInicial = CInt(myLabelComboIdSociedadBloqueo.Valor)
                     Else
                         iIdSociedadBloqueoInicial = Nothing
