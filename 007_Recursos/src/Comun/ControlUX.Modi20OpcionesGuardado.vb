@@ -272,9 +272,9 @@ Namespace Comun
                     End If
                     Parametros.Add("@IdUsuario", GLOBAL_IdUsuario)
                     Parametros.Add("@IdTipoUsuario", GLOBAL_IdTipoUsuario)
-                    ' This first check always sends action code 2, whatever the opening mode. The
+                    ' This first check always sends action Modificar, whatever the opening mode. The
                     ' second check below derives its code from the opening mode instead.
-                    Parametros.Add("@TipoAccion", 2)
+                    Parametros.Add("@TipoAccion", CInt(TipoAccionEstandarFormulario.Modificar))
 
                     If Not bSociedadNoCubierta Then
                         Dim Tb As DataTable = Datos.Select("up_BloqueosRegistros_Comprobar", Parametros)
