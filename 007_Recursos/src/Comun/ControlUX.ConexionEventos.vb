@@ -104,7 +104,7 @@ Partial Public Class ControlUX
         Private Sub myButtonAnadir_Click(sender As Object, e As EventArgs) Handles myButtonAnadir.Click
 
             Dim iId As Integer
-            Dim powder As String
+            Dim sServidor As String
             Dim myDataRow As DataRow
 
             If myTextBoxServidor.Text = String.Empty Then
@@ -128,11 +128,11 @@ Partial Public Class ControlUX
             Next
 
             If myTextBoxPuerto.Text = String.Empty Then
-                powder = myTextBoxServidor.Text
+                sServidor = myTextBoxServidor.Text
             Else
                 ' The port is added after a comma, the SqlClient server,port form, e.g. "srv" and
                 ' "1433" give "srv,1433". With no port only the server name is stored.
-                powder = myTextBoxServidor.Text & "," & myTextBoxPuerto.Text
+                sServidor = myTextBoxServidor.Text & "," & myTextBoxPuerto.Text
             End If
 
             myDataRow = myDataSet.Tables("Conexion").NewRow
@@ -140,7 +140,7 @@ Partial Public Class ControlUX
             With myDataRow
 
                 .Item("Id") = iId
-                .Item("Valor") = powder
+                .Item("Valor") = sServidor
             End With
 
             myDataSet.Tables("Conexion").Rows.Add(myDataRow)

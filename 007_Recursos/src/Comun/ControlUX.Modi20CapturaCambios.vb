@@ -52,20 +52,20 @@ Namespace Comun
                 radio = TryCast(sender, RadioButton)
                 '
                 If dtOrigen IsNot Nothing Then
-                    For Each ctlActoToch As EstadoControl In myListEstadoControl
-                        If dtOrigen Is ctlActoToch.DataTable Then
-                            ctlEstadoControlActual = ctlActoToch
-                            sEstadoAnterior = ctlActoToch.Valor
-                            dg = CType(ctlActoToch.Control, DataGridView)
+                    For Each myEstadoControl As EstadoControl In myListEstadoControl
+                        If dtOrigen Is myEstadoControl.DataTable Then
+                            ctlEstadoControlActual = myEstadoControl
+                            sEstadoAnterior = myEstadoControl.Valor
+                            dg = CType(myEstadoControl.Control, DataGridView)
                             Exit For
                         End If
                     Next
                     'Para los controles no datatable
                 Else
-                    For Each ctlActoToch As EstadoControl In myListEstadoControl
-                        If sender Is ctlActoToch.Control Then
-                            ctlEstadoControlActual = ctlActoToch
-                            sEstadoAnterior = ctlActoToch.Valor
+                    For Each myEstadoControl As EstadoControl In myListEstadoControl
+                        If sender Is myEstadoControl.Control Then
+                            ctlEstadoControlActual = myEstadoControl
+                            sEstadoAnterior = myEstadoControl.Valor
                             Exit For
                         End If
                     Next
@@ -232,8 +232,8 @@ Namespace Comun
                     ' reverted, the title keeps its asterisk.
                     ctlEstadoControlActual.Modificado = False
                     bModificacionDetectada = False
-                    For Each ctlAToch As EstadoControl In myListEstadoControl
-                        If ctlAToch.Modificado Then
+                    For Each myEstadoControl As EstadoControl In myListEstadoControl
+                        If myEstadoControl.Modificado Then
                             bModificacionDetectada = True
                             Exit For
                         End If

@@ -456,7 +456,7 @@ Namespace Comun
             ''' open the notice, and it is never reset, so later changes are ignored until the
             ''' application exits.
             ''' </summary>
-            Private Sub uxFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles myFileSystemWatcher.Changed
+            Private Sub myFileSystemWatcher_Changed(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles myFileSystemWatcher.Changed
 
                 If Not bIntentoActualizacionDetectado Then
                     bIntentoActualizacionDetectado = True
