@@ -48,7 +48,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 End If
             Next
         Catch ex As Exception
-            Log(ex, CType(Me, ControlUX.GalvaraFormModi))
+            Log(ex, Me)
         End Try
     End Sub
 
@@ -169,7 +169,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 uxContextMenuStripFunciones.Show(Me, New Point(MousePosition.X - Me.Location.X, MousePosition.Y - Me.Location.Y - uxContextMenuStripFunciones.Height - Altura))
             End If
         Catch ex As Exception
-            Log(ex, CType(Me, ControlUX.GalvaraFormModi))
+            Log(ex, Me)
         End Try
     End Sub
 
@@ -273,7 +273,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                         DrNueva = DatatableCopyBase.NewRow()
                         ' Copies the values of the bound DataRow behind the grid row rather than
                         ' the displayed cell text.
-                        DrNueva.ItemArray = CType(CType(DataGridGeneral.Rows(i).DataBoundItem(), DataRowView).Row, System.Data.DataRow).ItemArray
+                        DrNueva.ItemArray = CType(DataGridGeneral.Rows(i).DataBoundItem(), DataRowView).Row.ItemArray
                         DatatableCopyBase.Rows.Add(DrNueva)
                     End If
                 Next
@@ -410,7 +410,7 @@ Partial Public Class ExportacionesUsuarioModiForm
                 End Select
             Next
         Catch ex As Exception
-            Log(ex, CType(Me, ControlUX.GalvaraFormModi))
+            Log(ex, Me)
         End Try
     End Sub
 
