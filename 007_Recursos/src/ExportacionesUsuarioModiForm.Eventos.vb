@@ -177,12 +177,12 @@ Partial Public Class ExportacionesUsuarioModiForm
             frmFormula.DataGrid = uxgrdResultados
             iResultado = frmFormula.ShowDialog()
 
-            ' The dialog result is compared as a number: 2 is Cancel and 1 is OK. Any other result
-            ' does nothing.
-            If iResultado = 2 Then
+            ' The dialog result is kept as a number. Any result other than Cancel and OK does
+            ' nothing.
+            If iResultado = DialogResult.Cancel Then
                 'Si se le da a cancelar
                 Exit Sub
-            ElseIf iResultado = 1 Then
+            ElseIf iResultado = DialogResult.OK Then
                 'Añadimos la formula al DataGrid y a la tabla Valores
 
                 'Comprobamos si la funcion ya existe
