@@ -1076,7 +1076,7 @@ Partial Public Class MenuGrid
         myToolTipExportarAExcel.UseFading = True
         myToolTipExportarAExcel.ToolTipTitle = "Se está generando el archivo"
 
-        myToolTipExportarAExcel.Show("Por favor espere mientras se genera el archivo ...", Me.myForm, New Point(Me.myDataGridView.Location.X + 20, Me.myDataGridView.Location.Y + MaxKeys), Me.DuracionToolTipExportarAExcel)
+        myToolTipExportarAExcel.Show("Por favor espere mientras se genera el archivo ...", Me.myForm, New Point(Me.myDataGridView.Location.X + 20, Me.myDataGridView.Location.Y + 100), Me.DuracionToolTipExportarAExcel)
 
     End Sub
 
