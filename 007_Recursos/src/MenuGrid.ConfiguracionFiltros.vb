@@ -356,11 +356,11 @@ Partial Public Class MenuGrid
 
             For Each row As DataRow In GLOBAL_GeneradorEnvios.DefaultView.ToTable.Rows
                 Select Case CType(row("IdTipo"), Integer)
-                    Case TipoEnvio.Busqueda
+                    Case TipoEnvio.Insercion
                         myMenu = New ToolStripMenuItem(row("Nombre").ToString, GLOBAL_ResourceManager.GetObject("Nuevo16"), AddressOf Envio_Click)
-                    Case TipoEnvio.Envios
+                    Case TipoEnvio.Modificacion
                         myMenu = New ToolStripMenuItem(row("Nombre").ToString, GLOBAL_ResourceManager.GetObject("Modificar16"), AddressOf Envio_Click)
-                    Case TipoEnvio.Pendiente
+                    Case TipoEnvio.Eliminacion
                         myMenu = New ToolStripMenuItem(row("Nombre").ToString, GLOBAL_ResourceManager.GetObject("CheckNo16"), AddressOf Envio_Click)
                     Case Else
                         myMenu = New ToolStripMenuItem(row("Nombre").ToString, GLOBAL_ResourceManager.GetObject("Nuevo16"), AddressOf Envio_Click)

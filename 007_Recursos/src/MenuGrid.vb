@@ -92,9 +92,9 @@ Partial Public Class MenuGrid
     ''' 0 on insertion, 1 on modification, 2 on deletion.
     ''' </summary>
     Private Enum TipoEnvio
-        Busqueda = 0
-        Envios = 1
-        Pendiente = 2
+        Insercion = 0
+        Modificacion = 1
+        Eliminacion = 2
     End Enum
 
     'NO PUEDE FUNCIONAR COMO UN SIMPLE ATRIBUTO EN DESIGN XK NECESITA SER MENU DE CONTEXTO DIRECTAMENTE
