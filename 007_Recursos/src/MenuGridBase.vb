@@ -175,16 +175,16 @@ Partial Public Class MenuGrid
             End If
 
 
-            Dim mySubFormularioLlamada As New AgrupadosNuevoModiForm
-            mySubFormularioLlamada.DataTableGeneral = TablaDelOrigen()
-            mySubFormularioLlamada.DataGridGeneral = myDataGridView
-            mySubFormularioLlamada.MdiParent = GLOBAL_FormularioPrincipalInstancia
-            mySubFormularioLlamada.NombreFormularioProcedencia = myForm.Text
-            If TypeOf myForm Is GalvaraFormBusqueda20 Then mySubFormularioLlamada.ModoWebService = (CType(myForm, GalvaraFormBusqueda20).TipoAccesoDatos = TipoAccesoDatosFormulario.Personalizado)
+            Dim myFormularioAgrupados As New AgrupadosNuevoModiForm
+            myFormularioAgrupados.DataTableGeneral = TablaDelOrigen()
+            myFormularioAgrupados.DataGridGeneral = myDataGridView
+            myFormularioAgrupados.MdiParent = GLOBAL_FormularioPrincipalInstancia
+            myFormularioAgrupados.NombreFormularioProcedencia = myForm.Text
+            If TypeOf myForm Is GalvaraFormBusqueda20 Then myFormularioAgrupados.ModoWebService = (CType(myForm, GalvaraFormBusqueda20).TipoAccesoDatos = TipoAccesoDatosFormulario.Personalizado)
             ' The grouping form stays subscribed to DataSourceChanged, so its results are
             ' recalculated whenever the grid is rebound.
-            AddHandler myDataGridView.DataSourceChanged, AddressOf mySubFormularioLlamada.RecalculaResultadosNuevos
-            mySubFormularioLlamada.Show()
+            AddHandler myDataGridView.DataSourceChanged, AddressOf myFormularioAgrupados.RecalculaResultadosNuevos
+            myFormularioAgrupados.Show()
 
         Catch ex As Exception
             Comun.ControlErrores.Log(ex, myForm, False)
@@ -202,11 +202,11 @@ Partial Public Class MenuGrid
                 Return
             End If
 
-            Dim myFormularioAgrupados As New InformesGeneradosModiForm
-            myFormularioAgrupados.myDataGrid = myDataGridView
-            myFormularioAgrupados.MdiParent = GLOBAL_FormularioPrincipalInstancia
-            If TypeOf myForm Is GalvaraFormBusqueda20 Then myFormularioAgrupados.ModoWebService = (CType(myForm, GalvaraFormBusqueda20).TipoAccesoDatos = TipoAccesoDatosFormulario.Personalizado)
-            myFormularioAgrupados.Show()
+            Dim myFormularioInformes As New InformesGeneradosModiForm
+            myFormularioInformes.myDataGrid = myDataGridView
+            myFormularioInformes.MdiParent = GLOBAL_FormularioPrincipalInstancia
+            If TypeOf myForm Is GalvaraFormBusqueda20 Then myFormularioInformes.ModoWebService = (CType(myForm, GalvaraFormBusqueda20).TipoAccesoDatos = TipoAccesoDatosFormulario.Personalizado)
+            myFormularioInformes.Show()
 
         Catch ex As Exception
             Comun.ControlErrores.Log(ex, myForm, False)
