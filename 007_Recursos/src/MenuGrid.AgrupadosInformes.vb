@@ -277,15 +277,15 @@ Partial Public Class MenuGrid
     ''' such as closing the selector, does nothing.
     ''' </summary>
     Private Sub NuevoInforme(sender As Object, e As EventArgs)
-        Dim myFomulario As New SelectorInformes
-        myFomulario.ShowDialog()
+        Dim mySelectorInformes As New SelectorInformes
+        mySelectorInformes.ShowDialog()
 
-        If myFomulario.TipoFormulario = 1 Then
+        If mySelectorInformes.TipoFormulario = 1 Then
             NuevoInformeGenerado_Click(sender, e)
-        ElseIf myFomulario.TipoFormulario = 2 Then
+        ElseIf mySelectorInformes.TipoFormulario = 2 Then
             InformeGeneradoPersonalizado_Click(sender, e)
         End If
-        myFomulario.Dispose()
+        mySelectorInformes.Dispose()
     End Sub
 
     Private Sub InformeGenerado_Click(sender As Object, e As EventArgs)

@@ -206,9 +206,9 @@ Partial Public Class MenuGrid
         Dim frm = New ExportacionesUsuarioForm
         ' A form of this custom type supplies its initial description as the source name; any
         ' other form supplies its caption.
-        Dim myFormiMod As Comun.ControlUX.GalvaraFormModi20 = TryCast(myForm, Comun.ControlUX.GalvaraFormModi20)
-        If Not myFormiMod Is Nothing Then
-            frm.NombreFormularioProcedencia = myFormiMod.DescripcionInicial
+        Dim myFormModi As Comun.ControlUX.GalvaraFormModi20 = TryCast(myForm, Comun.ControlUX.GalvaraFormModi20)
+        If Not myFormModi Is Nothing Then
+            frm.NombreFormularioProcedencia = myFormModi.DescripcionInicial
         Else
             frm.NombreFormularioProcedencia = myForm.Text
         End If
@@ -224,7 +224,7 @@ Partial Public Class MenuGrid
     ''' Returns True only when every field stored for the given export exists as a column in the
     ''' current data.
     ''' </summary>
-    Private Function VerificarExistenciaColumnasExportacion(ByVal idExportacionExportacion As Integer) As Boolean
+    Private Function VerificarExistenciaColumnasExportacion(ByVal idExportacionUsuario As Integer) As Boolean
         Try
 
             Dim Verificar As Boolean = True
@@ -241,7 +241,7 @@ Partial Public Class MenuGrid
                     Tabla = Vista.ToTable()
                 End If
             End If
-            Dim dt As DataTable = Recursos.Comun.Datos.Select("up_ExportacionesUsuario_Campos_Select", "@IdExportacionUsuario", idExportacionExportacion)
+            Dim dt As DataTable = Recursos.Comun.Datos.Select("up_ExportacionesUsuario_Campos_Select", "@IdExportacionUsuario", idExportacionUsuario)
             For Each dr As DataRow In dt.Rows
                 ' Any saved field with no column of that name marks the check as failed. The loop
                 ' keeps going, so every row is read even after a miss.
