@@ -460,16 +460,16 @@ Partial Public Class MenuGrid
         Dim bListaMultilineaColumnas As String() = cadena.Split(bSeparador)
         Dim bIrMultilineaColumnas As String()
         Dim bNombreColumna As String
-        Dim bMensionalidad As String
+        Dim bModoMultilinea As String
         For Each bMultilineaColumna As String In bListaMultilineaColumnas
             Try
                 bIrMultilineaColumnas = bMultilineaColumna.Split(bIguala)
                 bNombreColumna = bIrMultilineaColumnas(0)
-                bMensionalidad = bIrMultilineaColumnas(1)
+                bModoMultilinea = bIrMultilineaColumnas(1)
 
                 If myDataGridView.Columns.Contains(bNombreColumna) Then
                     ' Only 1 (True) enables wrapping. NotSet and False both end up as False.
-                    If CInt(bMensionalidad) = 1 Then
+                    If CInt(bModoMultilinea) = 1 Then
                         bHayMlinea = True
                         If myDataGridView.Columns(bNombreColumna).Visible Then
                             ' Right-aligned columns stay right-aligned and all others become
