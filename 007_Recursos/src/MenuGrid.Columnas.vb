@@ -468,8 +468,8 @@ Partial Public Class MenuGrid
                 bModoMultilinea = bIrMultilineaColumnas(1)
 
                 If myDataGridView.Columns.Contains(bNombreColumna) Then
-                    ' Only 1 (True) enables wrapping. NotSet and False both end up as False.
-                    If CInt(bModoMultilinea) = 1 Then
+                    ' Only True (stored as 1) enables wrapping. NotSet and False both end up as False.
+                    If CInt(bModoMultilinea) = DataGridViewTriState.True Then
                         bHayMlinea = True
                         If myDataGridView.Columns(bNombreColumna).Visible Then
                             ' Right-aligned columns stay right-aligned and all others become
