@@ -44,7 +44,7 @@ Partial Public Class AgrupadosNuevoModiForm
 
     End Sub
 
-    Private Sub AgrupadosModiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub AgrupadosNuevoModiForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Detaches the handler so the shared grid no longer calls back into this form once it is
         ' closed.
         RemoveHandler DataGridGeneral.DataSourceChanged, AddressOf RecalculaResultadosNuevos
@@ -173,18 +173,18 @@ Partial Public Class AgrupadosNuevoModiForm
                 uxToolStripMenuItemDias.Visible = True
                 uxToolStripMenuItemMeses.Visible = True
                 uxToolStripMenuItemAños.Visible = True
-                Dim Sentido As String
+                Dim sFecha As String
                 For Each Fila As DataRow In myTableCampos.Rows
                     ' A date grouping is stored as its text followed by "(". The part before "("
                     ' identifies the field, and each period already in use is hidden so it cannot
                     ' be added twice.
                     If InStr(Fila.Item("Campo").ToString, "(") > 0 AndAlso Mid(Fila.Item("Campo").ToString, 1, InStr(Fila.Item("Campo").ToString, "(") - 1) = sTexto Then
-                        Sentido = Fila.Item("Fecha").ToString
-                        If Sentido = "Días" Then
+                        sFecha = Fila.Item("Fecha").ToString
+                        If sFecha = "Días" Then
                             uxToolStripMenuItemDias.Visible = False
-                        ElseIf Sentido = "Meses" Then
+                        ElseIf sFecha = "Meses" Then
                             uxToolStripMenuItemMeses.Visible = False
-                        ElseIf Sentido = "Años" Then
+                        ElseIf sFecha = "Años" Then
                             uxToolStripMenuItemAños.Visible = False
                         End If
                     End If
@@ -246,19 +246,19 @@ Partial Public Class AgrupadosNuevoModiForm
             uxToolStripMenuItemMaximo.Visible = True
             uxToolStripMenuItemMinimo.Visible = True
             uxToolStripMenuItemMedia.Visible = True
-            Dim Sentido As String
+            Dim sFuncion As String
             ' The functions already applied to this field are hidden, so each function is used at
             ' most once per field.
             For Each Fila As DataRow In myTableValores.Rows
                 If Fila.Item("CampoValor").ToString = sTexto Then
-                    Sentido = Fila.Item("Funcion").ToString
-                    If Sentido = "Suma" Then
+                    sFuncion = Fila.Item("Funcion").ToString
+                    If sFuncion = "Suma" Then
                         uxToolStripMenuItemSuma.Visible = False
-                    ElseIf Sentido = "Máximo" Then
+                    ElseIf sFuncion = "Máximo" Then
                         uxToolStripMenuItemMaximo.Visible = False
-                    ElseIf Sentido = "Mínimo" Then
+                    ElseIf sFuncion = "Mínimo" Then
                         uxToolStripMenuItemMinimo.Visible = False
-                    ElseIf Sentido = "Media" Then
+                    ElseIf sFuncion = "Media" Then
                         uxToolStripMenuItemMedia.Visible = False
                     End If
                 End If

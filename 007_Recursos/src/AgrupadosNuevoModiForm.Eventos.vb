@@ -57,7 +57,7 @@ Partial Public Class AgrupadosNuevoModiForm
     Private Sub CargarMenuInformesGenerados()
         Try
             Dim myTable As New DataTable
-            Dim mijoin As Boolean = True
+            Dim bOk As Boolean = True
 
             ' Cleared first so repeated calls do not duplicate the entries.
             uxToolStripMenuItemGenerarInforme.DropDownItems.Clear()
@@ -67,10 +67,10 @@ Partial Public Class AgrupadosNuevoModiForm
                 ' new-report entries.
                 myTable = Comun.Datos.Select("up_InformesGenerados_Select", "@IdAgrupado", Id)
             Catch ex As Exception
-                mijoin = False
+                bOk = False
             End Try
 
-            If mijoin Then
+            If bOk Then
                 Dim FilaInformeGenerado As DataRow
                 Dim myToolItem As ToolStripMenuItem
 
@@ -110,15 +110,15 @@ Partial Public Class AgrupadosNuevoModiForm
         Dim Id As Integer
         Id = CInt(CType(sender, ToolStripMenuItem).Tag)
 
-        Dim myTable As DataRow
-        myTable = Comun.Datos.SelectRegistro("up_InformesGenerados_Select", "@IdInformeGenerado", Id)
+        Dim myRow As DataRow
+        myRow = Comun.Datos.SelectRegistro("up_InformesGenerados_Select", "@IdInformeGenerado", Id)
 
         'carga en el reporte el filtro escogido en el formulario
         Dim VisualizadorActiveReportAgrupadoForm = New VisualizadorActiveReportForm
         VisualizadorActiveReportAgrupadoForm.myDataGrid = uxgrdResultados
         ' The stored report layout comes as a byte array that the viewer loads and fills from the
         ' results grid.
-        VisualizadorActiveReportAgrupadoForm.myReportGenerado = CType(myTable("Informe"), Byte())
+        VisualizadorActiveReportAgrupadoForm.myReportGenerado = CType(myRow("Informe"), Byte())
         VisualizadorActiveReportAgrupadoForm.MdiParent = GLOBAL_FormularioPrincipalInstancia
         VisualizadorActiveReportAgrupadoForm.Show()
     End Sub
@@ -212,12 +212,12 @@ Partial Public Class AgrupadosNuevoModiForm
                 Case DialogResult.Cancel
                 Case DialogResult.OK
                     myTable = uxgrdResultados.DataSource
-                    Dim NombreMinimo As String = "MiFormula " & myFormAgrupadosFormula.NombreCol
+                    Dim sNombreFormula As String = "MiFormula " & myFormAgrupadosFormula.NombreCol
                     For j As Integer = 0 To myTable.Columns.Count - 1
                         ' Rejects a name equal to an existing column or to the "MiFormula "
                         ' prefixed form of it.
                         If myFormAgrupadosFormula.NombreCol.Equals(myTable.Columns(j).ColumnName) OrElse _
-                            NombreMinimo.Equals(myTable.Columns(j).ColumnName) Then
+                            sNombreFormula.Equals(myTable.Columns(j).ColumnName) Then
                             lExiste = True
                         End If
                     Next

@@ -33,15 +33,15 @@ Partial Public Class AgrupadosNuevoModiForm
                 ' any one of its cells is selected.
                 myTableGrid = DataTableGeneral.Clone
                 For intSinSeleccionado As Integer = 0 To DataGridGeneral.Rows.Count - 1
-                    Dim sNohayselecionados As Boolean = False
+                    Dim bFilaSeleccionada As Boolean = False
                     For Each celda As DataGridViewCell In DataGridGeneral.Rows(intSinSeleccionado).Cells
                         If celda.Selected Then
-                            sNohayselecionados = True
+                            bFilaSeleccionada = True
                             intContador += 1
                             Exit For
                         End If
                     Next
-                    If sNohayselecionados Then
+                    If bFilaSeleccionada Then
                         Dim firstRow As DataRow = myTableGrid.NewRow()
                         ' Copies the values of the bound source row into the cloned schema.
                         firstRow.ItemArray = CType(DataGridGeneral.Rows(intSinSeleccionado).DataBoundItem, DataRowView).Row.ItemArray
