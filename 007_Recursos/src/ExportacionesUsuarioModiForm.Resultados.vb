@@ -183,26 +183,26 @@ Partial Public Class ExportacionesUsuarioModiForm
             ' The submenu is cleared before refilling so items don't accumulate across
             ' recalculations.
             uxToolStripMenuItemPorcentajeSobre.DropDownItems.Clear()
-            Dim CadenaAñadirColumna As ToolStripMenuItem
+            Dim MenuAñadirColumna As ToolStripMenuItem
             For y As Integer = 0 To myTableValores.Rows.Count - 1
                 Try
                     If Not myTableValores.Rows(y)("Funcion").ToString = "MiFormula" Then
-                        CadenaAñadirColumna = New ToolStripMenuItem
+                        MenuAñadirColumna = New ToolStripMenuItem
                         ' Tag holds the index of the value row that the percentage menu item
                         ' refers to.
-                        CadenaAñadirColumna.Tag = y
+                        MenuAñadirColumna.Tag = y
                         If myTableValores.Rows(y)("Funcion").ToString = "% de" Then
                             myDataTableMostrar.Columns.Add(myTableValores.Rows(y)("CampoValor").ToString, Type.GetType("System.String"))
-                            CadenaAñadirColumna.Text = myTableValores.Rows(y)("CampoValor").ToString
+                            MenuAñadirColumna.Text = myTableValores.Rows(y)("CampoValor").ToString
                         Else
                             ' The preview column name is "Funcion CampoValor", for example "Suma
                             ' Importe". A duplicate name makes Add throw, and the inner Catch
                             ' skips that value.
                             myDataTableMostrar.Columns.Add(myTableValores.Rows(y)("Funcion").ToString + " " + myTableValores.Rows(y)("CampoValor").ToString, Type.GetType("System.String"))
-                            CadenaAñadirColumna.Text = myTableValores.Rows(y)("CampoValor").ToString
+                            MenuAñadirColumna.Text = myTableValores.Rows(y)("CampoValor").ToString
                         End If
-                        AddHandler CadenaAñadirColumna.Click, (AddressOf uxToolStripMenuPorcentajeColumna_Click)
-                        uxToolStripMenuItemPorcentajeSobre.DropDownItems.Add(CadenaAñadirColumna)
+                        AddHandler MenuAñadirColumna.Click, (AddressOf uxToolStripMenuPorcentajeColumna_Click)
+                        uxToolStripMenuItemPorcentajeSobre.DropDownItems.Add(MenuAñadirColumna)
                     Else
                         myDataTableMostrar.Columns.Add(myTableValores.Rows(y)("CampoValor").ToString, Type.GetType("System.String"))
                     End If
@@ -245,7 +245,7 @@ Partial Public Class ExportacionesUsuarioModiForm
         Dim Contador As Integer
         Dim ContadorAgrupador As Integer
         Dim AltoAgrupador As Integer
-        Dim CadenaAñadirColumna As ToolStripMenuItem
+        Dim MenuAñadirColumna As ToolStripMenuItem
         Dim Dr As DataRow
         Dim OrdenarCadena As String = String.Empty
         Dim ComprobarSoloSeleccionados As Boolean
@@ -303,19 +303,19 @@ Partial Public Class ExportacionesUsuarioModiForm
             For y As Integer = 0 To myTableValores.Rows.Count - 1
                 Try
                     If Not myTableValores.Rows(y)("Funcion").ToString = "MiFormula" Then
-                        CadenaAñadirColumna = New ToolStripMenuItem
-                        CadenaAñadirColumna.Tag = y
+                        MenuAñadirColumna = New ToolStripMenuItem
+                        MenuAñadirColumna.Tag = y
                         If myTableValores.Rows(y)("Funcion").ToString = "% de" Then
                             ' Export value columns are Double. "% de" and formula columns are
                             ' named by NombrePropio, and the others by "Funcion CampoValor".
                             myDataTableExportar.Columns.Add(myTableValores.Rows(y)("NombrePropio").ToString, Type.GetType("System.Double"))
-                            CadenaAñadirColumna.Text = myTableValores.Rows(y)("NombrePropio").ToString
+                            MenuAñadirColumna.Text = myTableValores.Rows(y)("NombrePropio").ToString
                         Else
                             myDataTableExportar.Columns.Add(myTableValores.Rows(y)("Funcion").ToString + " " + myTableValores.Rows(y)("CampoValor").ToString, Type.GetType("System.Double"))
-                            CadenaAñadirColumna.Text = myTableValores.Rows(y)("Funcion").ToString + " " + myTableValores.Rows(y)("CampoValor").ToString
+                            MenuAñadirColumna.Text = myTableValores.Rows(y)("Funcion").ToString + " " + myTableValores.Rows(y)("CampoValor").ToString
                         End If
-                        AddHandler CadenaAñadirColumna.Click, (AddressOf uxToolStripMenuPorcentajeColumna_Click)
-                        uxToolStripMenuItemPorcentajeSobre.DropDownItems.Add(CadenaAñadirColumna)
+                        AddHandler MenuAñadirColumna.Click, (AddressOf uxToolStripMenuPorcentajeColumna_Click)
+                        uxToolStripMenuItemPorcentajeSobre.DropDownItems.Add(MenuAñadirColumna)
                     Else
                         myDataTableExportar.Columns.Add(myTableValores.Rows(y)("NombrePropio").ToString, Type.GetType("System.Double"))
                     End If
