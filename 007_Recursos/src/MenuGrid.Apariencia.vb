@@ -381,7 +381,7 @@ Partial Public Class MenuGrid
 
 #End Region
 
-#Region "APARIENCIA"
+#Region "EXPORTACIONES USUARIO"
 
     Private Sub CargarMenuExportacionesUsuario(Optional ByVal Completo As Boolean = True)
         Try
