@@ -288,7 +288,7 @@ Partial Public Class AgrupadosNuevoModiForm
                 Else
                     For indiceCampo = 0 To myTableValores.Rows.Count - 1
                         ' This checks the selected value row, any row whose IndiceColumna points
-                        ' at it, and (at 263) the row it derives from. If a "%" or "Acumulado"
+                        ' at it, and the row it derives from. If a "%" or "Acumulado"
                         ' column already exists in that family, that option is disabled, so each
                         ' source gets at most one of each.
                         If indiceCampo = iIndiceValorSeleccionado OrElse (Not IsDBNull(myTableValores.Rows(indiceCampo).Item("IndiceColumna")) AndAlso CInt(myTableValores.Rows(indiceCampo).Item("IndiceColumna")) = iIndiceValorSeleccionado) Then
