@@ -351,13 +351,11 @@ Namespace Comun
                             Next
 
                             ' Se quitan los manejadores por si acaso       
-                            ' 22205: BUGS #34293 y #34101 22.01.10
-                            ' 22422: BUG #35044: Quitar el evento sorted ralentiza la ordenacion 28.01.10
+                            ' Quitar el evento sorted ralentiza la ordenacion
                             RemoveHandler uxGridBusqueda.Sorted, AddressOf grid_Changed
                             RemoveHandler uxGridBusqueda.ColumnAdded, AddressOf grid_Changed
                             RemoveHandler uxGridBusqueda.ColumnRemoved, AddressOf grid_Changed
 
-                            ' 22205: BUGS #34293 y #34101 22.01.10
                             uxGridBusqueda.DataSource = Nothing
 
                             ' Se unen las tablas y se meten los datos
@@ -384,8 +382,7 @@ Namespace Comun
                             ' the handler is attached once.
                             AddHandler uxGridBusqueda.CellEndEdit, AddressOf grid_CellEndEdit
 
-                            ' 22205: BUGS #34293 y #34101 22.01.10
-                            ' 22422: BUG #35044: Quitar el evento sorted ralentiza la ordenacion 28.01.10
+                            ' Quitar el evento sorted ralentiza la ordenacion
                             AddHandler uxGridBusqueda.Sorted, AddressOf grid_Changed
                             AddHandler uxGridBusqueda.ColumnAdded, AddressOf grid_Changed
                             AddHandler uxGridBusqueda.ColumnRemoved, AddressOf grid_Changed
