@@ -143,10 +143,10 @@ Namespace Comun
                     ' ends it.
                     If Not dt Is Nothing Then
                         If dt.Rows.Count > 0 Then
-                            ' 5, 4 and 3 are Finalizado, Cancelado and Erroneo, the final states.
-                            If CInt(dt.Rows(0).Item("IdTipoEstado")) = 5 _
-                                    OrElse CInt(dt.Rows(0).Item("IdTipoEstado")) = 4 _
-                                    OrElse CInt(dt.Rows(0).Item("IdTipoEstado")) = 3 Then
+                            ' Finalizado, Cancelado and Erroneo are the final states.
+                            If CInt(dt.Rows(0).Item("IdTipoEstado")) = TipoEstado.Finalizado _
+                                    OrElse CInt(dt.Rows(0).Item("IdTipoEstado")) = TipoEstado.Cancelado _
+                                    OrElse CInt(dt.Rows(0).Item("IdTipoEstado")) = TipoEstado.Erroneo Then
 
                                 bFin = True
                             End If
