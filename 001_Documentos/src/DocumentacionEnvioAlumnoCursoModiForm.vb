@@ -145,9 +145,9 @@ Public Class DocumentacionEnvioAlumnoCursoModiForm
                     .Item("FechaVerificacion") = DBNull.Value
                 End If
 
-                ' IdPersonal is only written for user type 1 with a non-zero id; otherwise the row
-                ' keeps what it had.
-                If GLOBAL_IdTipoUsuario = 1 And GLOBAL_IdUsuario <> 0 Then
+                ' IdPersonal is only written for user type Personal with a non-zero id; otherwise the
+                ' row keeps what it had.
+                If GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.Personal And GLOBAL_IdUsuario <> 0 Then
                     .Item("IdPersonal") = GLOBAL_IdUsuario
                 End If
 

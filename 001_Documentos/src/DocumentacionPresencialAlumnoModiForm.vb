@@ -295,12 +295,12 @@ Public Class DocumentacionPresencialAlumnoModiForm
             Dim sMensaje As String = String.Empty
             Dim bDatosActualizados As Boolean = False
 
-            ' In the all-students mode, users whose type is not 4, 5 or 6 get the extra warning
-            ' before saving.
+            ' In the all-students mode, users whose type is not one of the three FETE types get
+            ' the extra warning before saving.
             If Me.iIdAlumnoCurso = 0 And
-                    Not (Recursos.Declaraciones.GLOBAL_IdTipoUsuario = 4 Or
-                    Recursos.Declaraciones.GLOBAL_IdTipoUsuario = 5 Or
-                    Recursos.Declaraciones.GLOBAL_IdTipoUsuario = 6) Then
+                    Not (Recursos.Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.CentralFETE Or
+                    Recursos.Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.DelegacionAutFETE Or
+                    Recursos.Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.DelegacionProvFETE) Then
                 sMensaje = "Los datos acerca de la entrega de diplomas no se guardarán para los alumnos de convocatoria 2006 en adelante captados por academias (excepto RENRALOR). " & vbNewLine & _
                             "¿Confirma que desea guardar los datos?"
             Else

@@ -234,11 +234,11 @@ Partial Public Class Datos
         command.CommandType = CommandType.StoredProcedure
         command.CommandText = "up_fx_Academias_Select_Corto"
 
-        ' @AcademiaFete = 1 is added only for user type 4. For every other user type the parameter
+        ' @AcademiaFete = 1 is added only for user type CentralFETE. For every other user type the parameter
         ' is not sent, and the procedure runs with whatever default it declares. The same rule is
         ' repeated in all three CargaAcademias overloads, so a change here must be made in each of
         ' them.
-        If GLOBAL_IdTipoUsuario = 4 Then
+        If GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.CentralFETE Then
             command.Parameters.Add(New SqlClient.SqlParameter("@AcademiaFete", 1))
         End If
 
@@ -266,7 +266,7 @@ Partial Public Class Datos
         command.CommandType = CommandType.StoredProcedure
         command.CommandText = "up_fx_Academias_Select_Corto"
 
-        If GLOBAL_IdTipoUsuario = 4 Then
+        If GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.CentralFETE Then
             command.Parameters.Add(New SqlClient.SqlParameter("@AcademiaFete", 1))
         End If
 
@@ -297,7 +297,7 @@ Partial Public Class Datos
         command.CommandType = CommandType.StoredProcedure
         command.CommandText = "up_fx_Academias_Select_Corto"
 
-        If GLOBAL_IdTipoUsuario = 4 Then
+        If GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.CentralFETE Then
             command.Parameters.Add(New SqlClient.SqlParameter("@AcademiaFete", 1))
         End If
 

@@ -34,7 +34,7 @@ Namespace Global.GeneralFG
             Try
 
                 ' The same academies as ComunFG.Datos.CargaAcademias loads into the combos.
-                If Recursos.Declaraciones.GLOBAL_IdTipoUsuario = 4 Then
+                If Recursos.Declaraciones.GLOBAL_IdTipoUsuario = BrataFen.Declaraciones.GLOBAL_TipoUsuario.CentralFETE Then
                     parametros.Add("@AcademiaFete", 1)
                 End If
 
