@@ -42,7 +42,6 @@ Public Class CachedCrystalReportDinamico6
     ''' Always returns Nothing. The request is never read, so no per-request key is built here.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -42,7 +42,6 @@ Public Class CachedCrystalReportDinamico8
     ''' Always returns Nothing. The request is not used, so every request gets the same result.
     ''' </summary>
     Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.[Shared].RequestContext) As String Implements CrystalDecisions.ReportSource.ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 End Class

@@ -216,8 +216,7 @@ Public Class CachedCrystalReportDinamico1
     ''' Returns Nothing, so no custom cache key is supplied for any request.
     ''' </summary>
     Public Overridable Overloads Function GetCustomizedCacheKey(ByVal request As RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
-        Dim key As String = Nothing
-        Return key
+        Return Nothing
     End Function
 
 End Class

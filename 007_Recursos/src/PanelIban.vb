@@ -123,8 +123,7 @@ Public Partial Class PanelIban
         Get
             ' Empty boxes add nothing, so a gap in a middle box shifts the later characters left
             ' in the result.
-            Dim codigoIban As String = uxtxtIban1.Text.Trim() & uxtxtIban2.Text.Trim() & uxtxtIban3.Text.Trim() & uxtxtIban4.Text.Trim() & uxtxtIban5.Text.Trim() & uxtxtIban6.Text.Trim() & uxtxtIban7.Text.Trim() & uxtxtIban8.Text.Trim() & uxtxtIban9.Text.Trim()
-            Return codigoIban
+            Return uxtxtIban1.Text.Trim() & uxtxtIban2.Text.Trim() & uxtxtIban3.Text.Trim() & uxtxtIban4.Text.Trim() & uxtxtIban5.Text.Trim() & uxtxtIban6.Text.Trim() & uxtxtIban7.Text.Trim() & uxtxtIban8.Text.Trim() & uxtxtIban9.Text.Trim()
         End Get
         Set(value As String)
             Dim regExp As Regex

@@ -402,8 +402,7 @@ Public Class GestorArchivos2
 	End Sub
 
 	Public Function ObtenerArchivos(ByVal myGestorParametros As Comun.Datos.GestorParametros) As DataTable
-		Dim Dt As DataTable = [Select]("up_Archivos_Select", myGestorParametros)
-		Return Dt
+		Return [Select]("up_Archivos_Select", myGestorParametros)
 	End Function
 
 	Public Sub DescargarArchivo(ByVal idArchivo As Integer, ByVal rutaDestinoDescargar As String, ByVal barraProgreso As BarraProgresoTransferencia2, Optional ByVal asincrono As Boolean = True, Optional ByVal abrirArchivoFinalizar As Boolean = False)

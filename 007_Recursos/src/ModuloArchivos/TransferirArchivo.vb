@@ -1383,8 +1383,7 @@ Namespace ModuloArchivos
                 If InStr(Path, ".") = 0 Then Exit Function
                 ' The extension is everything from the last dot on. Example: "C:\v1.2\file" gives
                 ' ".2\file", because the folder name holds the last dot.
-                Dim sRes As String = Right(Path, Len(Path) - (InStrRev(Path, ".") - 1))
-                Return sRes
+                Return Right(Path, Len(Path) - (InStrRev(Path, ".") - 1))
             Catch ex As Exception
                 ControlErrores.LogModulo(ex, Nothing, True, String.Empty)
                 Return String.Empty
