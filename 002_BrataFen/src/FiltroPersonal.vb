@@ -374,7 +374,7 @@ Public Class FiltroPersonal
                 ' Only when Activo is ticked is @Obsoleto = 0 sent. When unticked, no @Obsoleto
                 ' parameter goes to up_fx_Personal_Select.
                 If uxchkActivo.Checked Then
-                    uxfltPersonal.ParametrosSelect.Parametros.Add("@Obsoleto", CInt(0))
+                    uxfltPersonal.ParametrosSelect.Parametros.Add("@Obsoleto", 0)
                 End If
 
                 ' Cargamos los datos.

@@ -50,7 +50,7 @@ Public Class GestorTransferenciasForm
         End If
 
 
-        Call Comun.ControlUX.CargaIconos(CType(Me, Control))
+        Call Comun.ControlUX.CargaIconos(Me)
 
         LeerTransferenciasXml()
     End Sub

@@ -1491,7 +1491,7 @@ Public Class LabelBuscar
             ' Without a connection or procedure name this throws. The exception is logged and
             ' myDataTable keeps its previous value.
             If Not GLOBAL_Conexion Is Nothing AndAlso Not String.IsNullOrEmpty(sProcSelect) Then
-                myDataTable = Comun.Datos.Select(CStr(sProcSelect), gParametros)
+                myDataTable = Comun.Datos.Select(sProcSelect, gParametros)
             Else
                 Throw New Exception("La propiedad ProcSelect debe contener un nombre de procedimiento válido.")
             End If
@@ -1651,7 +1651,7 @@ Public Class LabelBuscar
 
 
                         End If
-                        Formulario.Id = CInt(Me.Valor)
+                        Formulario.Id = Me.Valor
                         Formulario.Show()
                     End If
                 End If

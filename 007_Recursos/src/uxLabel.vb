@@ -56,7 +56,7 @@ Public Class uxLabel
                 Dim mipoint As Point
                 ' Anchored Left|Top while being moved, so resizing this control below does not
                 ' stretch it.
-                CType(mycontrolenlazado, Control).Anchor = (AnchorStyles.Left Or AnchorStyles.Top)
+                mycontrolenlazado.Anchor = (AnchorStyles.Left Or AnchorStyles.Top)
                 If miorientazion <> value Then
                     If value = uxLabel.Oporientacion.Vertical Then
                         mipoint.X = label1.Location.X
@@ -71,19 +71,19 @@ Public Class uxLabel
                         mipoint.Y = 0
 
                     End If
-                    CType(mycontrolenlazado, Control).Location = mipoint
-                    Dim miheigth As Integer = CType(mycontrolenlazado, Control).Height
+                    mycontrolenlazado.Location = mipoint
+                    Dim miheigth As Integer = mycontrolenlazado.Height
                     ' Fills the rest of the width. Example: Width 184 at X 70 gives 114.
-                    CType(mycontrolenlazado, Control).Width = Me.Width - CType(mycontrolenlazado, Control).Location.X
+                    mycontrolenlazado.Width = Me.Width - mycontrolenlazado.Location.X
                     ' Grows or shrinks this control so it ends at the bottom of the linked
                     ' control.
-                    Me.Height = CType(mycontrolenlazado, Control).Location.Y + CType(mycontrolenlazado, Control).Height
-                    CType(mycontrolenlazado, Control).Height = miheigth
+                    Me.Height = mycontrolenlazado.Location.Y + mycontrolenlazado.Height
+                    mycontrolenlazado.Height = miheigth
                 End If
                 miorientazion = value
                 ' Anchored on all sides again, so it follows later resizes of this control. This
                 ' also applies when the orientation did not change.
-                CType(mycontrolenlazado, Control).Anchor = (AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top)
+                mycontrolenlazado.Anchor = (AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top)
             End If
         End Set
     End Property
@@ -101,7 +101,7 @@ Public Class uxLabel
                 Me.SuspendLayout()
 
                 If Not IsNothing(mycontrolenlazado) Then
-                    Dim m As Control = CType(mycontrolenlazado, Control)
+                    Dim m As Control = mycontrolenlazado
                     ' Keeps the right edge fixed: Width is computed from the old Left.
                     m.Width = m.Width - value + m.Left
                     m.Left = value
@@ -118,7 +118,7 @@ Public Class uxLabel
         Get
             ' Returns "" with no linked control. The setter then does nothing.
             If Not IsNothing(mycontrolenlazado) Then
-                Dim m As Control = CType(mycontrolenlazado, Control)
+                Dim m As Control = mycontrolenlazado
                 Return m.Text
             Else
                 Return ""
@@ -127,7 +127,7 @@ Public Class uxLabel
         End Get
         Set(ByVal value As String)
             If Not IsNothing(mycontrolenlazado) Then
-                Dim m As Control = CType(mycontrolenlazado, Control)
+                Dim m As Control = mycontrolenlazado
                 m.Text = value
             End If
         End Set

@@ -359,7 +359,7 @@ Namespace ObservacionesPorRegistro
                 ' give 160, so the panel ends at 410.
                 Dim distanciaHorizontalIzda As Integer = puntoCelda.X + myDataGridViewModuloObservacionesPorRegistro.Location.X - myObservacionesPorRegistroModiForm.Width
                 Dim distanciaVerticalInferior As Integer = myDataGridViewModuloObservacionesPorRegistro.Height - puntoCelda.Y - altoCelda
-                Dim distanciaVerticalSuperior As Integer = puntoCelda.Y - CType(myDataGridViewModuloObservacionesPorRegistro, System.Windows.Forms.DataGridView).ColumnHeadersHeight
+                Dim distanciaVerticalSuperior As Integer = puntoCelda.Y - myDataGridViewModuloObservacionesPorRegistro.ColumnHeadersHeight
                 Dim distanciaHorizontalDerecha As Integer = myDataGridViewModuloObservacionesPorRegistro.Width - puntoCelda.X - anchoCelda
                 Dim distanciaVertical As Integer
                 Dim bEstoyPintandoParaArriba As Boolean = False
