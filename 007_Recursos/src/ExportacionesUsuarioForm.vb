@@ -73,19 +73,19 @@ Public Class ExportacionesUsuarioForm
     ''' Return frmTipoTarea</example>
     Public Overrides Function CogeFormularioAccion(ByVal tipoAccion As Recursos.Comun.ControlUX.TipoAccionEstandarFormulario) As Comun.ControlUX.GalvaraFormModi20
         ' Creación del formulario
-        Dim fico As New ExportacionesUsuarioModiForm
+        Dim myForm As New ExportacionesUsuarioModiForm
         ' Asignación de los datos del Alta que realiza la carga
-        fico.DataTableGeneral = DataTableGeneral
+        myForm.DataTableGeneral = DataTableGeneral
         ' The edit form gets the same table and grid properties as this form, so it works on the
         ' caller's data.
-        fico.DataGridGeneral = DataGridGeneral
+        myForm.DataGridGeneral = DataGridGeneral
         ' Esta parte del código servirá para pasar los datos necesarios desde la Alta a la Modificación
-        fico.NombreFormularioProcedencia = Me.NombreFormularioProcedencia
+        myForm.NombreFormularioProcedencia = Me.NombreFormularioProcedencia
         ' The source screen's name and icon go along so the edit form keeps the caller's context.
-        fico.IconoFormularioProcedencia = Me.IconoFormularioProcedencia
+        myForm.IconoFormularioProcedencia = Me.IconoFormularioProcedencia
 
         ' Must return the form, as the summary requires.
-        Return fico
+        Return myForm
     End Function
 
 #End Region

@@ -276,7 +276,7 @@ Public Class RichTextBoxI
                                 If (Me.RichTextBox.SelectionFont.Italic() = fontItalic) Then
                                     ' Formatting unchanged: skip opening a new span and only
                                     ' append the character.
-                                    GoTo humilde_gestor
+                                    GoTo AñadirCaracter
                                 End If
                             End If
                         End If
@@ -288,7 +288,7 @@ Public Class RichTextBoxI
             htmlString &= "</span><span style=""font-family:" & Me.RichTextBox.SelectionFont.FontFamily.Name & "; font-size:" & Me.RichTextBox.SelectionFont.Size & "pt; color:" & System.Drawing.ColorTranslator.ToHtml(Me.RichTextBox.SelectionColor) & "; text-decoration:" & IIf(Me.RichTextBox.SelectionFont.Underline(), "underline", "none") & "; font-weight:" & IIf(Me.RichTextBox.SelectionFont.Bold(), "bold", "normal") & "; font-style:" & IIf(Me.RichTextBox.SelectionFont.Italic(), "italic", "normal") & ";"">"
 
 ' Reached both after a new span was opened and when the formatting matched.
-humilde_gestor:
+AñadirCaracter:
             'En cualquier caso, el carácter pertenece al formato de fuente actual:
             htmlString &= CodificarHtml(Mid(Me.RichTextBox.Text, lapso, 1))
             ' The current character's formatting becomes the reference for the next comparison.

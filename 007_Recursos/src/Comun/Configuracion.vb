@@ -43,17 +43,17 @@ Public Class Configuracion
                 End If
 
             Else
-                Dim sOjos As String
+                Dim sCarpetaEscritura As String
 
                 Try
                     ' GetParent returns Nothing for a root folder, which makes FullName throw, so
                     ' the message falls back to the folder itself.
-                    sOjos = Directory.GetParent(GLOBAL_Ruta).FullName
+                    sCarpetaEscritura = Directory.GetParent(GLOBAL_Ruta).FullName
                 Catch
-                    sOjos = GLOBAL_Ruta
+                    sCarpetaEscritura = GLOBAL_Ruta
                 End Try
 
-                MsgBox("Este programa no tiene permisos suficientes para modificar la configuración. Por favor arranque el programa con permisos de escritura en: " & sOjos, vbInformation, "Atención")
+                MsgBox("Este programa no tiene permisos suficientes para modificar la configuración. Por favor arranque el programa con permisos de escritura en: " & sCarpetaEscritura, vbInformation, "Atención")
             End If
 
         End Try
