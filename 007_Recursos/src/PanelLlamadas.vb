@@ -278,7 +278,7 @@ Imports System.Windows.Forms
     ''' </summary>
     Private Sub CogerFormulario()
         If myForm Is Nothing Then
-            Dim frm As Form = CType(Me.FindForm(), Form)
+            Dim frm As Form = Me.FindForm()
             If frm IsNot Nothing Then myForm = TryCast(frm, Comun.ControlUX.GalvaraForm)
         End If
     End Sub
