@@ -176,9 +176,9 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
             ' The e-learning button is removed for every user, before any user type check.
             EliminaBotonBarra(uxToolStripGeneral, uxToolStripButtonDocumentacionElearning)
 
-            ' User types 4, 5 and 6 lose both inspection buttons and every company action. Or
+            ' The FETE user types (central and delegations) lose both inspection buttons and every company action. Or
             ' evaluates all three comparisons.
-            If Declaraciones.GLOBAL_IdTipoUsuario = 4 Or Declaraciones.GLOBAL_IdTipoUsuario = 5 Or Declaraciones.GLOBAL_IdTipoUsuario = 6 Then
+            If Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.CentralFETE Or Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.DelegacionAutFETE Or Declaraciones.GLOBAL_IdTipoUsuario = GLOBAL_TipoUsuario.DelegacionProvFETE Then
                 EliminaBotonBarra(uxToolStripInspecciones, uxToolStripButtonInspeccionInem)
                 EliminaBotonBarra(uxToolStripInspecciones, UXToolStripButtonInspeccionTelrivel)
                 EliminaBotonBarra(uxToolStripEmpresas, uxToolStripButtonEmpresasPlan)
