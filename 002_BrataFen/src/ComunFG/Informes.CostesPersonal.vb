@@ -36,6 +36,13 @@ Partial Public Class Informes
             ' The sheet must use exactly 28 columns, or nothing is imported.
             If workSheet.UsedRange.Columns.Count <> 28 Then
                 MsgBox("Formato de importación no válido, faltan columnas de datos.", MsgBoxStyle.Exclamation)
+                workBook.close(False, Nothing, False)
+                excel.Quit()
+                If System.Runtime.InteropServices.Marshal.IsComObject(workSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheet)
+                If System.Runtime.InteropServices.Marshal.IsComObject(workSheets) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workSheets)
+                If System.Runtime.InteropServices.Marshal.IsComObject(workBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workBook)
+                If System.Runtime.InteropServices.Marshal.IsComObject(workBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workBooks)
+                If System.Runtime.InteropServices.Marshal.IsComObject(excel) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(excel)
                 Return
             End If
 
