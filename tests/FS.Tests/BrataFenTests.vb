@@ -1,3 +1,4 @@
+Imports ClosedXML.Excel
 Imports Xunit
 Imports BrataFen.ComunFG
 
@@ -84,6 +85,45 @@ Public Class BrataFenTests
             Assert.Single(mensajes)
             Assert.Contains("- Curso: 2026 - P1 - A1 - C1 - Alumno: Luis Gil Sanz", mensajes(0))
             Assert.Contains("- Curso: 2026 - P1 - A1 - C1 - Alumno: Ana Pérez ", mensajes(0))
+        Finally
+            IO.File.Delete(archivo)
+        End Try
+    End Sub
+
+    ' A staff cost sheet of 28 columns imported for its company and month: other deductions are
+    ' column 20 plus column 21, also when column 21 is empty.
+    <Fact>
+    Public Sub ImportarCostesPersonalSumaOtrosDescuentosConLaColumna21Vacia()
+        Conectar()
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim sociedad As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim ana As Integer = Insertar("INSERT INTO Personal (Nombre, Nif, IdSociedad) VALUES ('Ana', @p0, @p1)", "A" & marca, sociedad)
+        Dim importacion As Integer = Insertar("INSERT INTO ImportacionCostePersonal (IdSociedad, `Año`, Mes, Descripcion) VALUES (@p0, 2026, 3, 'Marzo')", sociedad)
+        Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "costes" & marca & ".xlsx")
+        ' NIF, columns 20, 21 and 22 (gross salary); columns 1 and 28 fill the sheet's 28 columns.
+        Dim filas = {({"A" & marca, "30", "", "1000"})}
+        Using xl As New XLWorkbook()
+            Dim hoja = xl.AddWorksheet("Hoja1")
+            For f As Integer = 1 To filas.Length
+                hoja.Cell(f, 1).Value = "x"
+                hoja.Cell(f, 5).Value = filas(f - 1)(0)
+                hoja.Cell(f, 6).Value = 2026
+                hoja.Cell(f, 7).Value = 3
+                For c As Integer = 20 To 22
+                    If filas(f - 1)(c - 19) <> "" Then hoja.Cell(f, c).Value = CDbl(filas(f - 1)(c - 19))
+                Next
+                hoja.Cell(f, 28).Value = 0
+            Next
+            xl.SaveAs(archivo)
+        End Using
+        Try
+            Dim gestor As New Recursos.Comun.Impresiones.GestorDocumentos With {.Ruta = archivo, .Id = importacion}
+
+            Dim mensajes = CerrandoMensajes(Sub() Informes.ImportarCostesPersonal(gestor))
+
+            Assert.Empty(mensajes)
+            Assert.Equal(30D, Convert.ToDecimal(Sql("SELECT OtrosDescuentos FROM PersonalSalarios WHERE IdPersonal = @p0", ana)))
+            Assert.Equal(1, Convert.ToInt32(Sql("SELECT Importado FROM ImportacionCostePersonal WHERE Id = @p0", importacion)))
         Finally
             IO.File.Delete(archivo)
         End Try

@@ -144,8 +144,9 @@ Partial Public Class Informes
                             If IsNumeric(dr(26)) Then p.Add("@Segsocempresa", CDec(dr(26)))
                             If IsNumeric(dr(27)) Then p.Add("@Segsoctrabajador", CDec(dr(27)))
                             If IsNumeric(dr(25)) Then p.Add("@Irpf", CDec(dr(25)))
-                            ' Other deductions are column 20 plus column 21, e.g. 30 + 15 = 45.
-                            If IsNumeric(dr(20)) Then p.Add("@Otrosdescuentos", CDec(dr(20)) + CDec(dr(21)))
+                            ' Other deductions are column 20 plus column 21, e.g. 30 + 15 = 45; an empty
+                            ' column 21 counts as 0.
+                            If IsNumeric(dr(20)) Then p.Add("@Otrosdescuentos", CDec(dr(20)) + If(IsNumeric(dr(21)), CDec(dr(21)), 0))
                             If IsNumeric(dr(23)) Then p.Add("@Liquidopercibir", CDec(dr(23)))
                             p.Add("@Prestaciones", 0)
                             If IsNumeric(dr(24)) Then p.Add("@Bonificacionss", CDec(dr(24)))
