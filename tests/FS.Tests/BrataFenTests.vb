@@ -91,17 +91,18 @@ Public Class BrataFenTests
     End Sub
 
     ' A staff cost sheet of 28 columns imported for its company and month: other deductions are
-    ' column 20 plus column 21, also when column 21 is empty.
+    ' column 20 plus column 21, also when column 21 is empty, and an employee's repeated rows add up.
     <Fact>
     Public Sub ImportarCostesPersonalSumaOtrosDescuentosConLaColumna21Vacia()
         Conectar()
         Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim sociedad As Integer = New Random().Next(100000, Integer.MaxValue)
         Dim ana As Integer = Insertar("INSERT INTO Personal (Nombre, Nif, IdSociedad) VALUES ('Ana', @p0, @p1)", "A" & marca, sociedad)
+        Dim luis As Integer = Insertar("INSERT INTO Personal (Nombre, Nif, IdSociedad) VALUES ('Luis', @p0, @p1)", "L" & marca, sociedad)
         Dim importacion As Integer = Insertar("INSERT INTO ImportacionCostePersonal (IdSociedad, `Año`, Mes, Descripcion) VALUES (@p0, 2026, 3, 'Marzo')", sociedad)
         Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "costes" & marca & ".xlsx")
         ' NIF, columns 20, 21 and 22 (gross salary); columns 1 and 28 fill the sheet's 28 columns.
-        Dim filas = {({"A" & marca, "30", "", "1000"})}
+        Dim filas = {({"A" & marca, "30", "", "1000"}), ({"L" & marca, "30", "15", "1000"}), ({"L" & marca, "10", "", "250"})}
         Using xl As New XLWorkbook()
             Dim hoja = xl.AddWorksheet("Hoja1")
             For f As Integer = 1 To filas.Length
@@ -122,7 +123,9 @@ Public Class BrataFenTests
             Dim mensajes = CerrandoMensajes(Sub() Informes.ImportarCostesPersonal(gestor))
 
             Assert.Empty(mensajes)
-            Assert.Equal(30D, Convert.ToDecimal(Sql("SELECT OtrosDescuentos FROM PersonalSalarios WHERE IdPersonal = @p0", ana)))
+            Dim descuentos = Function(persona As Integer) Convert.ToDecimal(Sql("SELECT OtrosDescuentos FROM PersonalSalarios WHERE IdPersonal = @p0", persona))
+            Assert.Equal({30D, 55D}, {descuentos(ana), descuentos(luis)})
+            Assert.Equal(1250D, Convert.ToDecimal(Sql("SELECT SalarioBruto FROM PersonalSalarios WHERE IdPersonal = @p0", luis)))
             Assert.Equal(1, Convert.ToInt32(Sql("SELECT Importado FROM ImportacionCostePersonal WHERE Id = @p0", importacion)))
         Finally
             IO.File.Delete(archivo)

@@ -76,10 +76,10 @@ Partial Public Class Informes
                                 ' keep the last row's value.
                                 If i >= 19 Then
                                     ' On the first row for a key the cell is DBNull, so the value
-                                    ' is assigned instead of added.
+                                    ' is assigned instead of added; an empty cell keeps the sum so far.
                                     If fila(i) IsNot DBNull.Value AndAlso IsNumeric(workSheet.cells(j, i).value) Then
                                         fila(i) += CDec(workSheet.cells(j, i).value)
-                                    Else
+                                    ElseIf workSheet.cells(j, i).value IsNot Nothing Then
                                         fila(i) = workSheet.cells(j, i).value
                                     End If
                                 Else
