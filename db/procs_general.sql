@@ -385,12 +385,19 @@ END//
 -- Runs a report's query and returns, in this order, its rows (Consulta), the texts to replace
 -- (Sustituciones), the Word tables (TablasWord) and the images (Imagenes). @CadenaWhere is the
 -- filter the caller built: a WHERE condition for a query, or "Parametro = valor, ..." for a
--- procedure, whose values are passed in that order.
-CREATE OR REPLACE PROCEDURE up_in_Consultas_EjecucionConsulta(IN p_IdConsulta INT, IN p_CadenaWhere TEXT)
+-- procedure, whose values are passed in that order. Each ? in it stands for the next value of
+-- @Valores (a JSON array of the records' values), which the query reads as a value, never as SQL.
+CREATE OR REPLACE PROCEDURE up_in_Consultas_EjecucionConsulta(IN p_IdConsulta INT, IN p_CadenaWhere TEXT, IN p_Valores TEXT)
 BEGIN
   DECLARE v_Consulta TEXT;
   DECLARE v_EsProcedimiento INT;
+  DECLARE v_Indice INT DEFAULT 0;
   SELECT Consulta, EsProcedimiento INTO v_Consulta, v_EsProcedimiento FROM Consultas WHERE IdConsulta = p_IdConsulta;
+  SET @ValoresConsulta = p_Valores;
+  WHILE LOCATE('?', p_CadenaWhere) > 0 DO
+    SET p_CadenaWhere = INSERT(p_CadenaWhere, LOCATE('?', p_CadenaWhere), 1, CONCAT('JSON_VALUE(@ValoresConsulta, ''$[', v_Indice, ']'')'));
+    SET v_Indice = v_Indice + 1;
+  END WHILE;
   IF v_EsProcedimiento = 1 THEN
     SET @sqlConsulta = CONCAT('CALL ', v_Consulta, '(',
                               COALESCE(REGEXP_REPLACE(p_CadenaWhere, '@?[A-Za-z0-9_]+[[:space:]]*=[[:space:]]*', ''), ''), ')');

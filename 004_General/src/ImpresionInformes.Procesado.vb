@@ -217,14 +217,16 @@ Partial Public Class ImpresionInformes
                 myGestorWord = New GestorWord
                 myGestorWord.RutaWord = sRuta
                 For Each drConsulta As DataRow In Datos.Select("up_in_Consultas_Select", "@IdInforme", drInforme("IdInforme")).Rows
-                    ModificarWord(CInt(drConsulta("IdConsulta")), CogerFiltroConsulta(CInt(drConsulta("IdConsulta")), registros), sRuta)
+                    Dim myValores As New List(Of String)
+                    ModificarWord(CInt(drConsulta("IdConsulta")), CogerFiltroConsulta(CInt(drConsulta("IdConsulta")), registros, myValores), sRuta, myValores)
                 Next
                 myGestorWord.GuardarWord()
             Case ".xml"
                 ' ModificarXml appends, so the copy starts empty.
                 File.WriteAllText(sRuta, String.Empty)
                 For Each drConsulta As DataRow In Datos.Select("up_in_Consultas_Select", "@IdInforme", drInforme("IdInforme")).Rows
-                    ModificarXml(CInt(drConsulta("IdConsulta")), CogerFiltroConsulta(CInt(drConsulta("IdConsulta")), registros), sRuta)
+                    Dim myValores As New List(Of String)
+                    ModificarXml(CInt(drConsulta("IdConsulta")), CogerFiltroConsulta(CInt(drConsulta("IdConsulta")), registros, myValores), sRuta, myValores)
                 Next
             Case Else
                 CogerFiltroYParametros(CInt(drInforme("IdInforme")), registros, filtro, parametros)
@@ -265,9 +267,10 @@ Partial Public Class ImpresionInformes
     ''' <summary>
     ''' Filter of a Word or XML query for the records, from up_in_TiposDato_Select_Consulta:
     ''' procedure parameters as "@Param = value" joined by commas, table fields as
-    ''' "Tabla.Campo IN (values)" joined by AND.
+    ''' "Tabla.Campo IN (values)" joined by AND. A record's value stands as ? and goes, in that
+    ''' order, to valores.
     ''' </summary>
-    Private Function CogerFiltroConsulta(ByVal idConsulta As Integer, ByVal registros As List(Of DataRow)) As String
+    Private Function CogerFiltroConsulta(ByVal idConsulta As Integer, ByVal registros As List(Of DataRow), ByVal valores As List(Of String)) As String
         Dim sFiltro As String = String.Empty
         Dim myDataTableCampos As DataTable = Datos.Select("up_in_TiposDato_Select_Consulta", "@IdConsulta", idConsulta)
         If myDataTableCampos Is Nothing OrElse registros.Count = 0 Then Return String.Empty
@@ -280,13 +283,17 @@ Partial Public Class ImpresionInformes
                     sFiltro &= CStr(drCampo("NombreParametro")) & " = " & sCampoValor
                 ElseIf registros(0)(sCampoValor) IsNot DBNull.Value Then
                     If sFiltro <> String.Empty Then sFiltro &= ", "
-                    sFiltro &= CStr(drCampo("NombreParametro")) & " = " & CStr(registros(0)(sCampoValor))
+                    sFiltro &= CStr(drCampo("NombreParametro")) & " = ?"
+                    valores.Add(CStr(registros(0)(sCampoValor)))
                 End If
             Else
-                Dim sValores As String = CogerValores(registros, sCampoValor)
-                If sValores <> String.Empty Then
+                Dim iValores As Integer = valores.Count
+                For Each drRegistro As DataRow In registros
+                    If Not IsNullOrNothing(drRegistro(sCampoValor)) Then valores.Add(CStr(drRegistro(sCampoValor)))
+                Next
+                If valores.Count > iValores Then
                     If sFiltro <> String.Empty Then sFiltro &= " AND "
-                    sFiltro &= CStr(drCampo("NombreTabla")) & "." & sCampoValor & " IN (" & sValores & ")"
+                    sFiltro &= CStr(drCampo("NombreTabla")) & "." & sCampoValor & " IN (" & String.Join(",", Enumerable.Repeat("?", valores.Count - iValores)) & ")"
                 End If
             End If
         Next

@@ -746,7 +746,7 @@ Partial Public Class ImpresionInformes
 
         ArchivoBBDD.CrearArchivo(ArchivoModulo, Nothing, True)
     End Sub
-    Private Sub ModificarWord(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String)
+    Private Sub ModificarWord(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String, ByVal valores As List(Of String))
         Dim gestor As New GestorParametros
         ' This local hides the class field of the same name, so the DataSet property is not
         ' changed by this method.
@@ -754,6 +754,7 @@ Partial Public Class ImpresionInformes
         Try
             gestor.Add("@IdConsulta", idConsulta)
             If Not String.IsNullOrEmpty(cadenaFiltro) Then gestor.Add("@CadenaWhere", cadenaFiltro)
+            If Not String.IsNullOrEmpty(cadenaFiltro) Then gestor.Add("@Valores", CogeValoresJson(valores))
             myDataSet = SelectDataSet("up_in_Consultas_EjecucionConsulta", gestor)
 
             ' The procedure must return at least four tables in this fixed order. Fewer tables
@@ -891,12 +892,13 @@ Partial Public Class ImpresionInformes
             ControlErrores.LogModulo(ex, Me)
         End Try
     End Sub
-    Private Sub ModificarXml(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String)
+    Private Sub ModificarXml(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String, ByVal valores As List(Of String))
         Dim gestor As New GestorParametros
         Dim myDataSet As New DataSet
         Try
             gestor.Add("@IdConsulta", idConsulta)
             If Not String.IsNullOrEmpty(cadenaFiltro) Then gestor.Add("@CadenaWhere", cadenaFiltro)
+            If Not String.IsNullOrEmpty(cadenaFiltro) Then gestor.Add("@Valores", CogeValoresJson(valores))
             myDataSet = SelectDataSet("up_in_Consultas_EjecucionConsulta", gestor)
 
             myDataSet.Tables(0).TableName = "Consulta"

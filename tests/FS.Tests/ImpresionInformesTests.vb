@@ -36,4 +36,37 @@ Public Class ImpresionInformesTests
         Assert.Equal(1, New GestorArchivos2().ObtenerArchivos(parametros).Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' An XML report whose query is filtered by the record's name: a name with an apostrophe
+    ''' gives that student's row, whether the framework's handler or General's printing writes it.
+    ''' </summary>
+    <Fact>
+    Public Sub InformeXmlSeFiltraPorUnNombreConApostrofo()
+        Conectar()
+        Dim n As Integer = New Random().Next(100000, Integer.MaxValue)
+        Dim nombre As String = "O'Brien " & n
+        Sql("INSERT INTO Alumnos (Nombre) VALUES (@p0)", nombre)
+        Dim informe As Integer = Insertar("INSERT INTO Informes (IdOrigenImpresion, Nombre, Informe) VALUES (@p0, @p1, @p2)",
+                                          n, "Alumno" & n & ".xml", Text.Encoding.ASCII.GetBytes("<informe/>"))
+        Dim consulta As Integer = Insertar("INSERT INTO Consultas (IdInforme, Consulta) VALUES (@p0, @p1)",
+                                           informe, "SELECT CONCAT('<alumno>', Nombre, '</alumno>') AS Xml FROM Alumnos")
+        Sql("INSERT INTO ConsultasTiposDato (IdConsulta, IdTipoDato) VALUES (@p0, @p1)",
+            consulta, Insertar("INSERT INTO TiposDato (NombreTabla, CampoValor) VALUES ('Alumnos', 'Nombre')"))
+        Dim registros As New DataTable
+        registros.Columns.Add("Nombre")
+        Dim lista As New List(Of DataRow) From {registros.Rows.Add(nombre)}
+        Dim filaInforme As DataRow = Datos.SelectRegistro("up_in_Informes_Select", "@IdInforme", informe)
+        Dim impresion As New ImpresionInformes2.ImpresionInformes2
+        Dim generado As New ImpresionInformes2.Informe(impresion, filaInforme, lista)
+        Dim rutaGeneral As String = Nothing
+
+        Assert.Empty(CerrandoMensajes(Sub()
+                                          Call New ImpresionInformes2.ManejadorInformeXML(impresion).Escribir(generado)
+                                          rutaGeneral = CStr(Invocar(New General.ImpresionInformes, "GenerarInforme", filaInforme, lista, "", New Dictionary(Of String, String)))
+                                      End Sub))
+
+        Assert.Equal("<informe/><alumno>" & nombre & "</alumno>", IO.File.ReadAllText(generado.FileInfoGuardado.FullName))
+        Assert.Equal("<alumno>" & nombre & "</alumno>", IO.File.ReadAllText(rutaGeneral))
+    End Sub
+
 End Class

@@ -280,6 +280,18 @@ Public Module Datos
     End Function
 
     ''' <summary>
+    ''' Valores como array JSON de textos, p. ej. ["3","O'Brien"]: los que un procedimiento lee como
+    ''' valores, nunca como SQL (@Valores de up_in_Consultas_EjecucionConsulta).
+    ''' </summary>
+    Public Function CogeValoresJson(ByVal valores As List(Of String)) As String
+        Using flujo As New IO.MemoryStream
+            Dim serializador As New Runtime.Serialization.Json.DataContractJsonSerializer(GetType(List(Of String)))
+            serializador.WriteObject(flujo, valores)
+            Return Text.Encoding.UTF8.GetString(flujo.ToArray())
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Quita de la tabla las filas cuyo campo cumple la comparación con valores: IgualA, uno de
     ''' los valores separados por comas; Distinto, ninguno de ellos; Exacta, la cadena entera.
     ''' </summary>

@@ -26,6 +26,7 @@ Public Class ManejadorInformeXML
     Protected Overrides Sub EscribirInterno(ByRef informe As Informe)
         Dim tablaInforme As DataTable
         Dim cadenaWhere As String
+        Dim valores As List(Of String)
         Dim dtConsulta As DataTable
         tablaInforme = Datos.Select("up_in_Consultas_Select", "@IdInforme", informe.DataRow("IdInforme"))
         For Each drConsulta As DataRow In tablaInforme.Rows
@@ -33,6 +34,7 @@ Public Class ManejadorInformeXML
             dtConsulta = Datos.Select("up_in_TiposDato_Select_Consulta", "@IdConsulta", drConsulta.Item("IdConsulta"))
             If dtConsulta IsNot Nothing AndAlso dtConsulta.Rows.Count > 0 Then
                 cadenaWhere = String.Empty
+                valores = New List(Of String)
 
                 For Each drFilaCampo As DataRow In dtConsulta.Rows
                     If CInt(drFilaCampo.Item("EsProcedimiento")) = 1 Then
@@ -43,17 +45,19 @@ Public Class ManejadorInformeXML
                             'Se comprueba que dentro del registro hay un registro con ese dato
                             If informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))) IsNot DBNull.Value Then
                                 If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= ", "
-                                cadenaWhere &= CStr(drFilaCampo.Item("NombreParametro")) & " = " & CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))))
+                                cadenaWhere &= CStr(drFilaCampo.Item("NombreParametro")) & " = ?"
+                                valores.Add(CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor")))))
                             End If
                         End If
                     Else
                         If informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor"))) IsNot DBNull.Value Then
                             If Not String.IsNullOrEmpty(cadenaWhere) Then cadenaWhere &= " AND "
-                            cadenaWhere &= CStr(drFilaCampo.Item("NombreTabla")) & "." & CStr(drFilaCampo.Item("CampoValor")) & " IN (" & CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor")))) & ")"
+                            cadenaWhere &= CStr(drFilaCampo.Item("NombreTabla")) & "." & CStr(drFilaCampo.Item("CampoValor")) & " IN (?)"
+                            valores.Add(CStr(informe.ListaRegistros(0)(CStr(drFilaCampo.Item("CampoValor")))))
                         End If
                     End If
                 Next
-                ModificarXml(CInt(drConsulta.Item("IdConsulta")), cadenaWhere, informe.FileInfo.FullName)
+                ModificarXml(CInt(drConsulta.Item("IdConsulta")), cadenaWhere, informe.FileInfo.FullName, valores)
 
             Else
                 ModificarXml(CInt(drConsulta.Item("IdConsulta")), String.Empty, informe.FileInfo.FullName)
@@ -170,7 +174,7 @@ Public Class ManejadorInformeXML
 
 
 #Region "ModificarXml"
-    Private Sub ModificarXml(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String)
+    Private Sub ModificarXml(ByVal idConsulta As Integer, ByVal cadenaFiltro As String, ByVal ruta As String, Optional ByVal valores As List(Of String) = Nothing)
         'Me quedo con la consutla, y la ejecuto con la up_in_Consultas_EjecucionConsulta
         'Que devuelve los parámetros tmb. y creo un Datataset con campo y valor
         Dim ds As DataSet
@@ -179,6 +183,7 @@ Public Class ManejadorInformeXML
             parametros.Add("@IdConsulta", idConsulta)
             If Not String.IsNullOrEmpty(cadenaFiltro) Then
                 parametros.Add("@CadenaWhere", cadenaFiltro)
+                parametros.Add("@Valores", Datos.CogeValoresJson(valores))
             End If
 
             ds = Datos.SelectDataSet("up_in_Consultas_EjecucionConsulta", parametros)
