@@ -326,7 +326,7 @@ Public Class PanelInformes
 
 
             myTypeImpresionInformes.GetProperty("FormularioBusqueda").SetValue(myImpresionInformes, Me.FormularioBusqueda, Nothing)
-            myTypeImpresionInformes.GetProperty("DataGridView").SetValue(myImpresionInformes, Me.FormularioBusqueda.GridPrincipal, Nothing)
+            myTypeImpresionInformes.GetProperty("DataGridView").SetValue(myImpresionInformes, If(Me.FormularioBusqueda Is Nothing, Nothing, Me.FormularioBusqueda.GridPrincipal), Nothing)
 
             'Recupera los informes a enviar 
             myTypeImpresionInformes.InvokeMember("Inicializar", Reflection.BindingFlags.InvokeMethod, Nothing, myImpresionInformes, Nothing)

@@ -69,4 +69,37 @@ Public Class ImpresionInformesTests
         Assert.Equal("<alumno>" & nombre & "</alumno>", IO.File.ReadAllText(rutaGeneral))
     End Sub
 
+    ''' <summary>
+    ''' "Guardar y enviar por email" of a record's form that was opened without a search form:
+    ''' the report panel has no search form, and the default report goes by Outlook.
+    ''' </summary>
+    <Fact>
+    Public Sub PanelSinBusquedaEnviaElInformePorOutlook()
+        Conectar()
+        Declaraciones.GLOBAL_UsuarioNombre = "demo"
+        Dim curso As Integer = New Random().Next(100000, Integer.MaxValue)
+        Sql("INSERT INTO Informes (IdOrigenImpresion, Nombre, Descripcion, Predeterminado, Informe) VALUES (@p0, @p1, 'Ficha', 1, @p2)",
+            curso, "Ficha" & curso & ".pdf", Text.Encoding.ASCII.GetBytes("%PDF-1.4"))
+        Dim registros As New DataTable
+        registros.Columns.Add("IdCurso", GetType(Integer))
+        registros.Rows.Add(curso)
+        Dim antes As DateTime = DateTime.Now.AddSeconds(-1)
+
+        Using panel As New PanelInformes With {.IdRegistro = curso, .NombreIdRegistro = "IdCurso", .DataTableElementosOrigen = registros,
+                                               .myInformacionInformes = New Impresiones.InformacionInformes With {.IdOrigenImpresion = curso}},
+              reloj As New Timer With {.Interval = 300}
+            AddHandler reloj.Tick, Sub()
+                                       For Each correos As Form In Application.OpenForms.OfType(Of General.GenerarCorreosForm).ToList()
+                                           Miembro(Of Button)(correos, "uxbtnEnviar").PerformClick()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            Assert.Empty(CerrandoMensajes(Sub() panel.EnviarPorCorreo(Nothing, Nothing)))
+        End Using
+
+        Assert.Contains(IO.Directory.GetFiles(StandIn.Outlook.Application.CarpetaMostrados, "*", IO.SearchOption.AllDirectories).
+                            Where(Function(f) IO.File.GetLastWriteTime(f) >= antes),
+                        Function(f) IO.File.ReadAllText(f).Contains("Ficha" & curso))
+    End Sub
+
 End Class
