@@ -15,7 +15,7 @@ Namespace EnviosEmail
         Inherits RemitenteEmails
 
 #Region " Declaraciones "
-        Private iIdTipoAvisoPorEvento As Integer = 53 'El aviso se crea a partir de un tipo de aviso genérico
+        Private iIdTipoAvisoPorEvento As Integer = 62 'Tipo mensaje "Envío Automático Condicional por Eventos"
         Private iIdTipoPropietarioRegistrosAviso As Integer
         Private sCampoDestinatariosAvisos As String
 
@@ -97,7 +97,7 @@ Namespace EnviosEmail
                 'Crear un aviso de un tipo
                 'Tipo mensaje "Envío Automático Condicional por Eventos"
                 'tablas_norelacionadas no seleccionadas
-                typeEnvioAvisosPorEvento.GetProperty("CadenaIdsTipoAvisoPorEvento").SetValue(myEnvioAvisosPorEvento, "62", Nothing)
+                typeEnvioAvisosPorEvento.GetProperty("CadenaIdsTipoAvisoPorEvento").SetValue(myEnvioAvisosPorEvento, CStr(iIdTipoAvisoPorEvento), Nothing)
 
                 ' The start day and hour are passed only when enabled. Otherwise these properties
                 ' keep whatever value the new instance has.
