@@ -311,4 +311,17 @@ Public Class BusquedaTests
         End Using
     End Sub
 
+    ''' <summary>A basic thread runs a task that takes its parameter by reference and hands back what it wrote.</summary>
+    <Fact>
+    Public Sub UnHiloBasicoEjecutaLaTareaDeParametroPorReferencia()
+        Using formulario As New Form
+            Dim hilo As New Threads.ThreadBasico(formulario, New Threads.TareaBasicaParametroReferencia(Sub(ByRef valor As Object) valor = CInt(valor) + 1), 41)
+            Dim terminada As Boolean
+            AddHandler hilo.FinTarea, Sub() terminada = True
+            hilo.Ejecuta()
+            EsperarHasta(Function() terminada)
+            Assert.Equal(42, CInt(hilo.Parametro))
+        End Using
+    End Sub
+
 End Class

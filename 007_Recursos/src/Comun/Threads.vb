@@ -933,9 +933,11 @@ Public Class Threads
                 ' DynamicInvoke runs late-bound and wraps any exception from the delegate in
                 ' TargetInvocationException. The worker then delivers it through the completed
                 ' event's Error. For the two Sub delegates, DynamicInvoke returns Nothing, so
-                ' Resultado stays Nothing.
+                ' Resultado stays Nothing. The by-reference delegate is called directly, so what it
+                ' writes back to its parameter is read through Parametro.
                 If myDelegateBasico IsNot Nothing Then myResultado = myDelegateBasico.DynamicInvoke()
                 If myDelegateBasicoParametros IsNot Nothing Then myResultado = myDelegateBasicoParametros.DynamicInvoke(myParametro)
+                If myDelegateBasicoParametrosReferencia IsNot Nothing Then myDelegateBasicoParametrosReferencia(myParametro)
                 If myDelegateBasicoRetorno IsNot Nothing Then myResultado = myDelegateBasicoRetorno.DynamicInvoke()
 
                 If myDelegateBasicoParametroRetorno IsNot Nothing Then myResultado = myDelegateBasicoParametroRetorno.DynamicInvoke(myParametro)
