@@ -311,6 +311,31 @@ Public Class BusquedaTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A query thread that returns a DataSet shows on its status label, and keeps as its last count,
+    ''' the rows of its main table.
+    ''' </summary>
+    <Fact>
+    Public Sub UnaConsultaDeDataSetCuentaLasFilasDeSuTablaPrincipal()
+        Conectar()
+        Using formulario As New Form, barra As New StatusStrip
+            Dim etiqueta As New ToolStripStatusLabel
+            barra.Items.Add(etiqueta)
+            Dim hilo As New Threads.ThreadConsulta(formulario, "up_ArbolConsulta_DocumentacionConsulta_Partes", New DataSet, 0)
+            hilo.GestorParametros = New Datos.GestorParametros
+            hilo.GestorParametros.Add("@IdCurso", 0)
+            hilo.ToolStripStatusLabel = etiqueta
+            Dim terminada As Boolean
+            AddHandler hilo.FinBusqueda, Sub() terminada = True
+            hilo.Ejecuta()
+            EsperarHasta(Function() terminada)
+            Dim tipos As Integer = Convert.ToInt32(Sql("SELECT COUNT(*) FROM ArbolConsultaTipos"))
+            Assert.True(tipos > 0)
+            Assert.Equal(tipos, hilo.RegistrosUltimaEjecucion)
+            Assert.StartsWith("Registros: " & tipos & " ", etiqueta.Text)
+        End Using
+    End Sub
+
     ''' <summary>A basic thread runs a task that takes its parameter by reference and hands back what it wrote.</summary>
     <Fact>
     Public Sub UnHiloBasicoEjecutaLaTareaDeParametroPorReferencia()

@@ -583,7 +583,7 @@ Public Class Threads
                     ' previous value when no status label is set.
                     iRegistrosUltimaEjecucion = 0
                 Else
-                    If myDataTable IsNot Nothing Then
+                    If (iTipoResultado = TipoResultadoConsulta.DataTable AndAlso myDataTable IsNot Nothing) OrElse (iTipoResultado = TipoResultadoConsulta.DataSet AndAlso myDataSet IsNot Nothing AndAlso myDataSet.Tables.Count > iTablaPrincipalDataSet) Then
                         Select Case iTipoResultado
                             Case TipoResultadoConsulta.DataTable
                                 If myToolStripStatusLabel.Owner.InvokeRequired Then
