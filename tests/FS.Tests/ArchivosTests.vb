@@ -1,3 +1,4 @@
+Imports System.Data.SqlClient
 Imports Xunit
 Imports Recursos
 Imports Recursos.Comun
@@ -151,6 +152,28 @@ Public Class ArchivosTests
         EsperarHasta(Function() IO.File.Exists(copia) AndAlso New IO.FileInfo(copia).Length >= 10)
         Assert.Equal("Nota breve", IO.File.ReadAllText(copia))
         IO.Directory.Delete(carpeta, True)
+    End Sub
+
+    ''' <summary>
+    ''' A server task whose row is gone ends as Erroneo and tells its caller, instead of being waited
+    ''' on for ever.
+    ''' </summary>
+    <Fact>
+    Public Sub TareaDelServidorBorradaTerminaComoErronea()
+        Conectar()
+        Dim herramientas As New HerramientasServidor
+        Dim terminada As Boolean
+        AddHandler herramientas.TareaFinalizada, Sub() terminada = True
+        herramientas.RealizarPeticion(HerramientasServidor.TipoProceso.IntercambioArchivoServidorCliente, "<Tarea>acta.txt</Tarea>")
+        Dim conexion = CType(GetType(HerramientasServidor).GetField("myConexion", Privado).GetValue(herramientas), Conexion.ConexionSQL)
+        Using cn As SqlConnection = conexion.CogeConexion(), borrar As New SqlCommand("DELETE FROM Tareas WHERE IdTarea = @p0", cn)
+            borrar.Parameters.AddWithValue("@p0", GetType(HerramientasServidor).GetField("iIdTarea", Privado).GetValue(herramientas))
+            cn.Open()
+            borrar.ExecuteNonQuery()
+        End Using
+        EsperarHasta(Function() terminada)
+        Assert.True(terminada)
+        Assert.Equal(HerramientasServidor.TipoEstado.Erroneo, herramientas.EstadoTarea)
     End Sub
 
 End Class

@@ -139,8 +139,8 @@ Namespace Comun
                     Thread.Sleep(2000)
                     dt = Datos.Select(myConexion, sProcSelectTareaIntercambio, "@IdTarea", iIdTarea)
 
-                    ' A null table or an empty result keeps the loop running, and nothing else
-                    ' ends it.
+                    ' A null table keeps the loop running. An empty result means the task's row is
+                    ' gone, so it can reach no final state: the wait ends as Erroneo.
                     If Not dt Is Nothing Then
                         If dt.Rows.Count > 0 Then
                             ' Finalizado, Cancelado and Erroneo are the final states.
@@ -155,12 +155,15 @@ Namespace Comun
                             ' Overwritten on each poll, and a null column becomes an empty string.
                             sXMLTareaIntercambio = CStr(IsNullOrNothing(dt.Rows(0).Item("TareaIntercambio"), String.Empty))
 
+                        Else
+                            iTipoEstado = TipoEstado.Erroneo
+                            bFin = True
                         End If
                     End If
 
                 End While
 
-                ' Once the task is in a final state, EstadoTarea is set here.
+                ' Once the task is in a final state, or its row is gone, EstadoTarea is set here.
                 Me.iTipoEstado = CType(iTipoEstado, TipoEstado)
 
                 RaiseEvent TareaFinalizada(Me, EventArgs.Empty)
