@@ -494,7 +494,14 @@ Public Class GestorArchivos
             Dim iBytesSubidos As Integer
             While lBytesLeer > 0
                 If iIndiceByteReanudar <> -1 Then
-                    myStreamOrigen.Seek(iIndiceByteReanudar, System.IO.SeekOrigin.Begin)
+                    ' A response stream cannot seek: the bytes before the resume index are read and
+                    ' dropped, and the file, opened at its start, is written on from there.
+                    myFicheroDestino.Seek(iIndiceByteReanudar, System.IO.SeekOrigin.Begin)
+                    While iIndiceByteReanudar > 0
+                        Dim iSaltados As Integer = myStreamOrigen.Read(myBuffer, 0, Math.Min(iIndiceByteReanudar, iBytesLeidos))
+                        If iSaltados = 0 Then Exit While
+                        iIndiceByteReanudar -= iSaltados
+                    End While
                     ' The seek must happen only once, on the first pass. Clearing the index makes
                     ' every later pass read sequentially.
                     iIndiceByteReanudar = -1

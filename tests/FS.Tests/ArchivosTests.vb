@@ -176,4 +176,32 @@ Public Class ArchivosTests
         Assert.Equal(HerramientasServidor.TipoEstado.Erroneo, herramientas.EstadoTarea)
     End Sub
 
+    ''' <summary>
+    ''' A paused web download resumes where it stopped: the file ends whole, its first bytes kept.
+    ''' </summary>
+    <Fact>
+    Public Sub DescargaWebReanudadaTerminaElArchivoEntero()
+        Conectar()
+        Dim contenido As Byte() = Enumerable.Range(0, 1000).Select(Function(i) CByte(i Mod 251)).ToArray()
+        Dim puerto As Integer = New Random().Next(20000, 30000)
+        Using servidor As New Net.HttpListener
+            servidor.Prefixes.Add("http://127.0.0.1:" & puerto & "/")
+            servidor.Start()
+            servidor.BeginGetContext(Sub(r)
+                                         Dim contexto = servidor.EndGetContext(r)
+                                         contexto.Response.ContentLength64 = contenido.Length
+                                         contexto.Response.OutputStream.Write(contenido, 0, contenido.Length)
+                                         contexto.Response.Close()
+                                     End Sub, Nothing)
+            Dim destino As String = IO.Path.Combine(IO.Path.GetTempPath(), "reanudada" & puerto & ".bin")
+            ' The pause left the first 400 bytes in the file and 399, the index of the last, as its mark.
+            IO.File.WriteAllBytes(destino, contenido.Take(400).ToArray())
+            Dim transferencia As New TransferirArchivo With {.BarraProgreso = New BarraProgresoTransferencia2, .IndiceByteReanudar = 399}
+            transferencia.Archivo = New Archivo With {.ModoGuardado = TipoModoGuardado.ServidorWeb, .DireccionWeb = "http://127.0.0.1:" & puerto & "/", .Documento = "datos.bin", .RutaDestinoAlDescargar = destino}
+            Assert.Empty(CerrandoMensajes(Sub() Invocar(transferencia, "DownLoadFileWeb")))
+            Assert.Equal(contenido, IO.File.ReadAllBytes(destino))
+            IO.File.Delete(destino)
+        End Using
+    End Sub
+
 End Class

@@ -510,7 +510,14 @@ Namespace ModuloArchivos
                 While iRestantes > 0
                     ' recibimos el nuevo grupo de datos recogidos del servidor
                     If iIndiceByteReanudar <> -1 Then
-                        instream.Seek(iIndiceByteReanudar, SeekOrigin.Begin)
+                        ' A response stream cannot seek: the bytes before the resume index are read
+                        ' and dropped, and the file, opened at its start, is written on from there.
+                        myfile.Seek(iIndiceByteReanudar, SeekOrigin.Begin)
+                        While iIndiceByteReanudar > 0
+                            Dim iSaltados As Integer = instream.Read(chunk, 0, Math.Min(iIndiceByteReanudar, iCantidadDesca))
+                            If iSaltados = 0 Then Exit While
+                            iIndiceByteReanudar -= iSaltados
+                        End While
                         iIndiceByteReanudar = -1
                     End If
                     ' iniciamos la lectura de los datos en el archivo a disco
