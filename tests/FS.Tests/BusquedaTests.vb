@@ -9,7 +9,8 @@ Imports ZalviVio
 ''' record and keeps its id among the open ones until the edit form closes, the filter summary
 ''' of the status bar describes only the last search, Nuevo on the time entries of a task opens
 ''' a new entry of that task, and a Punteos mark chosen in the sorted grid goes to its row's
-''' record; the academy picker hands the chosen academy to the Centro field; the
+''' record; a row paints its observations icon without a count; the academy picker hands the
+''' chosen academy to the Centro field; the
 ''' open-windows bar brings up the window behind. Each test adds the rows it needs (db/trabajos.sql).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
@@ -235,6 +236,43 @@ Public Class BusquedaTests
             End Sub)
         Assert.Empty(mensajes)
         Assert.Equal(CStr(tarea), Convert.ToString(Sql("SELECT IdPropietario FROM Marcas WHERE IdMarcadorValor = @p0", valor)))
+    End Sub
+
+    ''' <summary>
+    ''' With the observations module on, a row whose observation count is null opens its notes
+    ''' and gets the icon of none.
+    ''' </summary>
+    <Fact>
+    Public Sub CadaFilaPintaSusIconosAunqueLeFalteUnDatoOpcional()
+        Conectar()
+        NuevaTarea("Pintado " & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Dim pintadas As New List(Of Boolean)
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New TareasForm, lienzo As New Bitmap(200, 50), grafico As Graphics = Graphics.FromImage(lienzo)
+                    formulario.InformacionObservaciones.ModuloObservacionesActivo = True
+                    formulario.InformacionObservaciones.IconosLLamativos = True
+                    formulario.Show()
+                    formulario.Busqueda()
+                    Esperar(formulario)
+                    Dim grid = Miembro(Of DataGridView)(formulario, "uxgrd")
+                    Dim icono As Integer = grid.Columns("uxColumnIconoObservacion").Index
+                    grid.Rows(0).Cells("uxColumnNumeroObservaciones").Value = DBNull.Value
+                    Invocar(formulario.InformacionObservaciones, "MostrarObservaciones", grid, New DataGridViewCellMouseEventArgs(icono, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)))
+                    formulario.InformacionObservaciones.CerrarFormularioObservaciones()
+                    ' Hidden, so that only the paints below run.
+                    formulario.Hide()
+                    For Each columna As Integer In {icono}
+                        Dim pintado As New DataGridViewCellPaintingEventArgs(grid, grafico, New Rectangle(0, 0, 200, 50), New Rectangle(0, 0, 40, 20), 0, columna,
+                            DataGridViewElementStates.Visible, Nothing, Nothing, String.Empty, grid.DefaultCellStyle, New DataGridViewAdvancedBorderStyle, DataGridViewPaintParts.All)
+                        Invocar(formulario, "myDataGridView_CellPainting", grid, pintado)
+                        pintadas.Add(pintado.Handled)
+                    Next
+                    Assert.Equal(Color.White, grid.Rows(0).Cells("uxColumnIconoObservacion").Style.BackColor)
+                End Using
+            End Sub)
+        Assert.Empty(mensajes)
+        Assert.Equal({True}, pintadas.ToArray())
     End Sub
 
     ''' <summary>

@@ -639,7 +639,7 @@ Partial Public Class ControlUX
                             ' Zero observations shows the Folio16 icon, and any other count shows
                             ' Convocatoria16. With IconosLLamativos on, the cell background is
                             ' also set to white or light salmon.
-                            If CInt(Datos.IsNullOrNothing(CInt(Me.myDataGridView.Rows(e.RowIndex).Cells("uxColumnNumeroObservaciones").Value), 0)) = 0 Then
+                            If CInt(Datos.IsNullOrNothing(Me.myDataGridView.Rows(e.RowIndex).Cells("uxColumnNumeroObservaciones").Value, 0)) = 0 Then
                                 e.Graphics.DrawImage(folio, rec)
                                 If InformacionObservaciones.IconosLLamativos Then
                                     Me.myDataGridView.Rows(e.RowIndex).Cells("uxColumnIconoObservacion").Style.BackColor = Color.White

@@ -280,7 +280,7 @@ Namespace Observaciones
                     ' the cell coordinates.
                     gGridPrincipal.Parent.Controls.Add(myPanel)
 
-                    If CInt(DirectCast(sender, DataGridView).Rows(e.RowIndex).Cells("uxColumnNumeroObservaciones").Value) = 0 Then
+                    If CInt(Datos.IsNullOrNothing(DirectCast(sender, DataGridView).Rows(e.RowIndex).Cells("uxColumnNumeroObservaciones").Value, 0)) = 0 Then
                         myObservacionesForm.NuevaObservacion = True
                     End If
 
