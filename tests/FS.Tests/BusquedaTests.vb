@@ -9,8 +9,8 @@ Imports ZalviVio
 ''' record and keeps its id among the open ones until the edit form closes, the filter summary
 ''' of the status bar describes only the last search, Nuevo on the time entries of a task opens
 ''' a new entry of that task, and a Punteos mark chosen in the sorted grid goes to its row's
-''' record; a row paints its observations icon without a count; the academy picker hands the
-''' chosen academy to the Centro field; the
+''' record; a row paints its padlock and observations icon without a company field or a count;
+''' the academy picker hands the chosen academy to the Centro field; the
 ''' open-windows bar brings up the window behind. Each test adds the rows it needs (db/trabajos.sql).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
@@ -239,8 +239,9 @@ Public Class BusquedaTests
     End Sub
 
     ''' <summary>
-    ''' With the observations module on, a row whose observation count is null opens its notes
-    ''' and gets the icon of none.
+    ''' With lock checking on and no company field, the row header gets its padlock; with the
+    ''' observations module on, a row whose observation count is null opens its notes and gets the
+    ''' icon of none.
     ''' </summary>
     <Fact>
     Public Sub CadaFilaPintaSusIconosAunqueLeFalteUnDatoOpcional()
@@ -262,7 +263,9 @@ Public Class BusquedaTests
                     formulario.InformacionObservaciones.CerrarFormularioObservaciones()
                     ' Hidden, so that only the paints below run.
                     formulario.Hide()
-                    For Each columna As Integer In {icono}
+                    formulario.ComprobarBloqueoRegistros = True
+                    formulario.CampoFechaBloqueo = "Fecha"
+                    For Each columna As Integer In {-1, icono}
                         Dim pintado As New DataGridViewCellPaintingEventArgs(grid, grafico, New Rectangle(0, 0, 200, 50), New Rectangle(0, 0, 40, 20), 0, columna,
                             DataGridViewElementStates.Visible, Nothing, Nothing, String.Empty, grid.DefaultCellStyle, New DataGridViewAdvancedBorderStyle, DataGridViewPaintParts.All)
                         Invocar(formulario, "myDataGridView_CellPainting", grid, pintado)
@@ -272,7 +275,7 @@ Public Class BusquedaTests
                 End Using
             End Sub)
         Assert.Empty(mensajes)
-        Assert.Equal({True}, pintadas.ToArray())
+        Assert.Equal({True, True}, pintadas.ToArray())
     End Sub
 
     ''' <summary>

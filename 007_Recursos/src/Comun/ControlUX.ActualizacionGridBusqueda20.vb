@@ -598,9 +598,9 @@ Partial Public Class ControlUX
                         e.Paint(rec, DataGridViewPaintParts.All And Not (DataGridViewPaintParts.ContentForeground))
                         Dim myDataRow As DataRow = CogeRegistro(Me.myDataGridView.Rows(e.RowIndex))
                         If Not myDataRow Is Nothing Then
-                            ' A null company id is read as 0, so such rows look up the lock date
-                            ' stored under key 0 in myFechasBloqueoDictionary.
-                            Dim valorIdSociedad As Integer = Datos.IsNullOrNothing(myDataRow.Item(Me.sCampoIdSociedadBloqueo), 0)
+                            ' A null company id, or no company field, is read as 0, so such rows
+                            ' look up the lock date stored under key 0 in myFechasBloqueoDictionary.
+                            Dim valorIdSociedad As Integer = If(Me.sCampoIdSociedadBloqueo <> String.Empty, Datos.IsNullOrNothing(myDataRow.Item(Me.sCampoIdSociedadBloqueo), 0), 0)
                             ' The lock test is DateDiff(Day, record date, lock date) >= 0, so the
                             ' padlock is closed when the company's lock date falls on or after the
                             ' record's day. For example, a record on 10 March with lock date 31

@@ -172,15 +172,16 @@ Namespace Comun
                 ''' indexer overwrites, so no duplicate-key error occurs.
                 ''' </summary>
                 Public Sub CargarFechasBloqueo()
-                    Dim iIdSociedadAnterior As Integer = 0
+                    Dim iIdSociedadAnterior As Integer = -1
                     Dim dFechaFinBloqueoSociedad As Date = Date.MinValue
                     Try
                         If Not myDataTable Is Nothing Then
                             For Each drTemp As DataRow In myDataTable.Rows
-                                ' A null id compares as 0, and the starting id is 0, so leading
-                                ' rows with id 0 or null add no entry.
-                                If iIdSociedadAnterior <> CType(IsNullOrNothing(drTemp(sCampoIdSociedadBloqueo), 0), Integer) Then
-                                    iIdSociedadAnterior = CType(IsNullOrNothing(drTemp(sCampoIdSociedadBloqueo), 0), Integer)
+                                ' A null id, or no company field, compares as 0, and the starting
+                                ' id is -1, so the first row always adds its entry.
+                                Dim iIdSociedad As Integer = If(sCampoIdSociedadBloqueo <> String.Empty, CType(IsNullOrNothing(drTemp(sCampoIdSociedadBloqueo), 0), Integer), 0)
+                                If iIdSociedadAnterior <> iIdSociedad Then
+                                    iIdSociedadAnterior = iIdSociedad
                                     'llamamos a una función que nos devuelva la FechaFinBloqueo de la sociedad con Id=iIdSociedadAnterior y se la asignamos a dFechaFinBloqueoSociedad
                                     Dim myParametros As New GestorParametros
                                     myParametros.Add("@IdSociedad", iIdSociedadAnterior)
