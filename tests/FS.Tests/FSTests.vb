@@ -5,8 +5,8 @@ Imports Recursos.Comun
 
 ''' <summary>
 ''' The program's start through its own classes: the login window's configuration and connection
-''' steps, and the main window's master user and forms by name. The forms need a display
-''' (xvfb-run).
+''' steps, and the main window's master user, forms by name and start without the optional
+''' status labels. The forms need a display (xvfb-run).
 ''' </summary>
 <Collection("GLOBAL_Conexion")>
 Public Class FSTests
@@ -55,6 +55,37 @@ Public Class FSTests
                 Assert.Equal(caso.Item2, principal.ComprobarUsuarioMaestro())
             Next
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The main window without the optional server label, under OnixPro: the session information
+    ''' still reaches the user label. The globals its Load sets are put back.
+    ''' </summary>
+    <Fact>
+    Public Sub LaVentanaPrincipalSinEtiquetasOpcionalesCargaSesionYMenus()
+        Conectar()
+        Dim globales() As Object = {GLOBAL_FormularioPrincipalInstancia, GLOBAL_BarraVentanasAbiertas, GLOBAL_MenuStrip, GLOBAL_MostrarContenedorHerramientas}
+        GLOBAL_UsuarioNombre = "demo"
+        GLOBAL_OnixPro = True
+        GLOBAL_MostrarContenedorHerramientas = False
+        Dim mensajes As List(Of String)
+        Try
+            mensajes = CerrandoMensajes(
+                Sub()
+                    Using principal As New Global.FS.PrincipalForm With {.StatusLabelServidor = Nothing, .CerrarObligatorio = True}
+                        principal.Show()
+                        Application.DoEvents()
+                        Assert.Equal("Conectado como:  demo", principal.StatusLabelUsuario.Text)
+                    End Using
+                End Sub)
+        Finally
+            GLOBAL_OnixPro = False
+            GLOBAL_FormularioPrincipalInstancia = CType(globales(0), Form)
+            GLOBAL_BarraVentanasAbiertas = CType(globales(1), BarraVentanasAbiertas)
+            GLOBAL_MenuStrip = CType(globales(2), MenuStrip)
+            GLOBAL_MostrarContenedorHerramientas = CBool(globales(3))
+        End Try
+        Assert.Empty(mensajes)
     End Sub
 
     <Fact>

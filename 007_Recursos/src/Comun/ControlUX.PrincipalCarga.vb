@@ -267,7 +267,7 @@ Partial Public Class ControlUX
                 Try
                     ' With GLOBAL_OnixPro the server label is hidden. It is still configured
                     ' below, but it stays hidden.
-                    If GLOBAL_OnixPro = True Then
+                    If GLOBAL_OnixPro = True AndAlso myStatusLabelServidor IsNot Nothing Then
                         myStatusLabelServidor.Visible = False
                     End If
 
