@@ -58,8 +58,9 @@ Public Class FSTests
     End Sub
 
     ''' <summary>
-    ''' The main window without the optional server label, under OnixPro: the session information
-    ''' still reaches the user label. The globals its Load sets are put back.
+    ''' The main window without the optional server and notices labels, under OnixPro and with
+    ''' optional updates: the session information still reaches the user label and the menus get
+    ''' their handlers. The globals its Load sets are put back.
     ''' </summary>
     <Fact>
     Public Sub LaVentanaPrincipalSinEtiquetasOpcionalesCargaSesionYMenus()
@@ -67,19 +68,24 @@ Public Class FSTests
         Dim globales() As Object = {GLOBAL_FormularioPrincipalInstancia, GLOBAL_BarraVentanasAbiertas, GLOBAL_MenuStrip, GLOBAL_MostrarContenedorHerramientas}
         GLOBAL_UsuarioNombre = "demo"
         GLOBAL_OnixPro = True
+        GLOBAL_ExistenActualizacionesOpcionales = True
         GLOBAL_MostrarContenedorHerramientas = False
         Dim mensajes As List(Of String)
         Try
             mensajes = CerrandoMensajes(
                 Sub()
-                    Using principal As New Global.FS.PrincipalForm With {.StatusLabelServidor = Nothing, .CerrarObligatorio = True}
+                    Using principal As New Global.FS.PrincipalForm With {.StatusLabelServidor = Nothing, .StatusLabelAvisos = Nothing, .CerrarObligatorio = True}
                         principal.Show()
                         Application.DoEvents()
                         Assert.Equal("Conectado como:  demo", principal.StatusLabelUsuario.Text)
+                        Dim submenu = Miembro(Of ToolStripMenuItem)(principal, "uxMenuComercialesAcademias1")
+                        submenu.PerformClick()
+                        Assert.Same(submenu, GLOBAL_UltimoElementoMenuAccionado)
                     End Using
                 End Sub)
         Finally
             GLOBAL_OnixPro = False
+            GLOBAL_ExistenActualizacionesOpcionales = False
             GLOBAL_FormularioPrincipalInstancia = CType(globales(0), Form)
             GLOBAL_BarraVentanasAbiertas = CType(globales(1), BarraVentanasAbiertas)
             GLOBAL_MenuStrip = CType(globales(2), MenuStrip)

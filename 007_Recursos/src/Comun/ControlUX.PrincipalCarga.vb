@@ -387,11 +387,11 @@ Partial Public Class ControlUX
 
                     ' Optional updates take precedence. The failed-check notice appears only when
                     ' there are no optional updates to report.
-                    If Declaraciones.GLOBAL_ExistenActualizacionesOpcionales = True Then
+                    If myStatusLabelAvisos IsNot Nothing AndAlso Declaraciones.GLOBAL_ExistenActualizacionesOpcionales = True Then
                         myStatusLabelAvisos.Image = CType(Declaraciones.GLOBAL_ResourceManager.GetObject("AtencionVerde16"), System.Drawing.Image)
                         myStatusLabelAvisos.Text = ControlUX.CogerRecurso("TextoAvisoActualizacionesOpcionales", "Existen actualizaciones opcionales para el programa", Assembly.GetExecutingAssembly(), "Recursos.RecursosGalvara")
 
-                    ElseIf Declaraciones.GLOBAL_ComprobacionActualizacionesFallida = True Then
+                    ElseIf myStatusLabelAvisos IsNot Nothing AndAlso Declaraciones.GLOBAL_ComprobacionActualizacionesFallida = True Then
                         myStatusLabelAvisos.Image = CType(Declaraciones.GLOBAL_ResourceManager.GetObject("Atencion16"), System.Drawing.Image)
                         myStatusLabelAvisos.Text = ControlUX.CogerRecurso("TextoAvisoActualizacionesNoComprobadas", "No se han podido comprobar las actualizaciones del programa", Assembly.GetExecutingAssembly(), "Recursos.RecursosGalvara")
                     End If
