@@ -985,19 +985,20 @@ CREATE OR REPLACE PROCEDURE up_fx_DocumentosGestion_Insert(
   IN p_Presencial INT, IN p_Distancia INT, IN p_MixtaDistancia INT, IN p_MixtaTeleformacion INT, IN p_Teleformacion INT,
   IN p_SinModalidad INT, IN p_Planes VARCHAR(300), IN p_idDocumentogestionAmbito INT, IN p_IdTipoDatoMuestra INT,
   IN p_Ruta VARCHAR(500), IN p_IdExtension INT, IN p_Fecha DATETIME, IN p_Version VARCHAR(50), IN p_IdDocumentacion INT,
-  IN p_IdDocumentacionTipo INT, IN p_ConCodigoQR INT, IN p_DocumentoSubidoFtpPortales INT,
+  IN p_IdDocumentacionSegunda INT, IN p_IdDocumentacionTipo INT, IN p_ConCodigoQR INT, IN p_DocumentoSubidoFtpPortales INT,
   IN p_GeneraDocumentacion INT, IN p_Control INT)
 BEGIN
   INSERT INTO DocumentosGestion (NombreDocumento, IdTipoDocumento, Observaciones, ValorPresencial, ValorDistancia,
                                  ValorMixtaDistancia, ValorMixtaTeleformacion, ValorTeleformacion, ValorSinModalidad,
                                  TiposPlanesValor, IdDocumentoGestionAmbito, IdTipoDato, TipoDatosMuestra, Ruta, IdExtension,
-                                 FechaDocumento, VersionDocumento, IdDocumentacionNecesariaCurso, IdDocumentacionTipo,
+                                 FechaDocumento, VersionDocumento, IdDocumentacionNecesariaCurso,
+                                 IdDocumentacionNecesariaCursoSegunda, IdDocumentacionTipo,
                                  ConCodigoQR, DocumentoSubidoFtpPortales, GeneraDocumentacion)
   VALUES (p_Nombre, p_IdTipoDocumento, p_Observaciones, COALESCE(p_Presencial, 0), COALESCE(p_Distancia, 0),
           COALESCE(p_MixtaDistancia, 0), COALESCE(p_MixtaTeleformacion, 0), COALESCE(p_Teleformacion, 0),
           COALESCE(p_SinModalidad, 0), p_Planes, p_idDocumentogestionAmbito, p_IdTipoDatoMuestra, p_IdTipoDatoMuestra,
           p_Ruta, p_IdExtension, p_Fecha, p_Version, IF(p_GeneraDocumentacion = 1, p_IdDocumentacion, NULL),
-          p_IdDocumentacionTipo, COALESCE(p_ConCodigoQR, 0), COALESCE(p_DocumentoSubidoFtpPortales, 0),
+          p_IdDocumentacionSegunda, p_IdDocumentacionTipo, COALESCE(p_ConCodigoQR, 0), COALESCE(p_DocumentoSubidoFtpPortales, 0),
           COALESCE(p_GeneraDocumentacion, 0));
   SET p_Iddocumento = LAST_INSERT_ID();
 END//
@@ -1007,7 +1008,7 @@ CREATE OR REPLACE PROCEDURE up_fx_DocumentosGestion_Update(
   IN p_Presencial INT, IN p_Distancia INT, IN p_MixtaDistancia INT, IN p_MixtaTeleformacion INT, IN p_Teleformacion INT,
   IN p_SinModalidad INT, IN p_Planes VARCHAR(300), IN p_idDocumentogestionAmbito INT, IN p_IdTipoDatoMuestra INT,
   IN p_Ruta VARCHAR(500), IN p_IdExtension INT, IN p_Fecha DATETIME, IN p_Version VARCHAR(50), IN p_IdDocumentacion INT,
-  IN p_IdDocumentacionTipo INT, IN p_ConCodigoQR INT, IN p_DocumentoSubidoFtpPortales INT,
+  IN p_IdDocumentacionSegunda INT, IN p_IdDocumentacionTipo INT, IN p_ConCodigoQR INT, IN p_DocumentoSubidoFtpPortales INT,
   IN p_GeneraDocumentacion INT, IN p_Control INT)
 BEGIN
   UPDATE DocumentosGestion
@@ -1019,6 +1020,7 @@ BEGIN
       IdTipoDato = p_IdTipoDatoMuestra, TipoDatosMuestra = p_IdTipoDatoMuestra, Ruta = p_Ruta,
       IdExtension = p_IdExtension, FechaDocumento = p_Fecha, VersionDocumento = p_Version,
       IdDocumentacionNecesariaCurso = IF(p_GeneraDocumentacion = 1, p_IdDocumentacion, NULL),
+      IdDocumentacionNecesariaCursoSegunda = p_IdDocumentacionSegunda,
       IdDocumentacionTipo = p_IdDocumentacionTipo, ConCodigoQR = COALESCE(p_ConCodigoQR, 0),
       DocumentoSubidoFtpPortales = COALESCE(p_DocumentoSubidoFtpPortales, 0),
       GeneraDocumentacion = COALESCE(p_GeneraDocumentacion, 0)

@@ -264,6 +264,7 @@ Public Class DocumentosGestionModiForm
                 .Add("fechadocumento", "@Fecha")
                 .Add("versiondocumento", "@Version")
                 .Add("iddocumentacionnecesariacurso", "@IdDocumentacion")
+                .Add("IdDocumentacionNecesariaCursoSegunda", "@IdDocumentacionSegunda")
                 .Add("iddocumentaciontipo", "@IdDocumentacionTipo")
                 .Add("ConCodigoQR", "@ConCodigoQR")
                 .Add("DocumentoSubidoFtpPortales", "@DocumentoSubidoFtpPortales")

@@ -105,4 +105,37 @@ Public Class DocumentosTests
         Assert.Equal(DBNull.Value, Sql("SELECT FechaDocumento FROM DocumentosGestion WHERE IdDocumentoGestion = @p0", documento))
     End Sub
 
+    ''' <summary>
+    ''' A managed document saved with another item picked as its second documentation stores that
+    ''' item.
+    ''' </summary>
+    <Fact>
+    Public Sub LaSegundaDocumentacionElegidaSeGuarda()
+        Conectar()
+        Declaraciones.GLOBAL_UsuarioNombre = "demo"
+        Dim marca As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim tipo As Integer = Insertar("INSERT INTO TiposDocumentos (Nombre, TipoDocumento) VALUES ('Contratos', 'Contratos')")
+        Dim ambito As Integer = Insertar("INSERT INTO DocumentosAmbito (NombreAmbito) VALUES ('Interno')")
+        ' Documentation of a course of its own, so that no other course asks for it.
+        Dim curso As Integer = Insertar("INSERT INTO Cursos (IdAccion, CodCurso, EstadoCur) VALUES (0, @p0, 4)", marca)
+        Dim documentacion = Function(nombre As String) Insertar("INSERT INTO DocumentacionNecesariaCurso (Nombre, IdDocumentacionNecesariaCursoTipo, IdCurso) VALUES (@p0, 1, @p1)", nombre & " " & marca, curso)
+        Dim dni As Integer = documentacion("DNI")
+        Dim ficha As Integer = documentacion("Ficha")
+        Dim titulo As Integer = documentacion("Título")
+        Dim documento As Integer = Insertar("INSERT INTO DocumentosGestion (NombreDocumento, IdTipoDocumento, IdDocumentoGestionAmbito, Observaciones, Ruta, VersionDocumento, TiposPlanesValor, DocumentoSubidoFtpPortales, GeneraDocumentacion, IdDocumentacionNecesariaCurso, IdDocumentacionNecesariaCursoSegunda) VALUES (@p0, @p1, @p2, '', '', '1', '', 1, 1, @p3, @p4)",
+                                            "Contrato " & marca, tipo, ambito, dni, ficha)
+
+        Using formulario As New DocumentosGestionModiForm With {.Id = documento}
+            formulario.Show()
+            ' Mono's SelectedValue finds no item by the text of its id, as the form's load gives it
+            ' (Windows converts it), so the record's choices are picked again here.
+            For Each eleccion In {Tuple.Create("uxcmbTipoDocumento", tipo), Tuple.Create("uxcmbAmbito", ambito), Tuple.Create("uxcmbDocumentacion", dni)}
+                Miembro(Of ComboBox)(formulario, eleccion.Item1).SelectedValue = eleccion.Item2
+            Next
+            Miembro(Of ComboBox)(formulario, "uxcmbSegundaDocumentacion").SelectedValue = titulo
+            Assert.Empty(CerrandoMensajes(Sub() Invocar(formulario, "uxButtonGuardar_Click", Nothing, EventArgs.Empty)))
+        End Using
+        Assert.Equal(titulo, CInt(Sql("SELECT IdDocumentacionNecesariaCursoSegunda FROM DocumentosGestion WHERE IdDocumentoGestion = @p0", documento)))
+    End Sub
+
 End Class
