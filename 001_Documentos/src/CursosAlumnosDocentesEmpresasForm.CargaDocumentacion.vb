@@ -420,14 +420,15 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
 
 #Region "Funcionalidad Inspecciones"
     ''' <summary>
-    ''' Appends one line per official inspection to the shared label. It writes to the same label as
-    ''' CargaDatosInspeccionTelrivel, so the call order decides what remains.
+    ''' Empties the shared label and writes one line per official inspection to it.
+    ''' CargaDatosInspeccionTelrivel appends to the same label, so it must run after this.
     ''' </summary>
     Private Sub CargaDatosInspeccionInem()
         Dim dtTabla As New DataTable
         Dim drRow As DataRow
         Try
             dtTabla = Datos.Select("up_fx_InspeccionesInem_Select_Corto", "@IdCUrso", CLng(IdCurso))
+            uxlblInspeccionInem.Text = String.Empty
             If dtTabla.Rows.Count > 0 Then
                 For Each drRow In dtTabla.Rows
                     With drRow
@@ -436,10 +437,6 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                         uxlblInspeccionInem.Text = uxlblInspeccionInem.Text & CStr(IIf(uxlblInspeccionInem.Text.Length > 0, Microsoft.VisualBasic.ControlChars.Cr, String.Empty)) & "Inspección INEM: " & Format(.Item("Fecha"), "dd/MM/yyyy") & ". Alumnos en Aula: " & CStr(.Item("AlumnosAula")) & ". Alumnos Parte: " & CStr(.Item("AlumnosParte"))
                     End With
                 Next
-            Else
-                ' With no inspections the label is cleared, which also drops any lines written
-                ' before.
-                uxlblInspeccionInem.Text = String.Empty
             End If
         Catch oExcepcion As Exception
             Log(oExcepcion, Me)
@@ -462,10 +459,6 @@ Partial Public Class CursosAlumnosDocentesEmpresasForm
                         uxlblInspeccionInem.Text = uxlblInspeccionInem.Text & CStr(IIf(uxlblInspeccionInem.Text.Length > 0, Microsoft.VisualBasic.ControlChars.Cr, String.Empty)) & "Inspección de Telrivel: " & Format(.Item("Fecha"), "dd/MM/yyyy") & ". Observaciones: " & CStr(.Item("Observaciones")) & ". INP. por " & CStr(.Item("NombrePer"))
                     End With
                 Next
-            Else
-                ' With no company inspections the label is cleared, which also removes
-                ' official-inspection lines written earlier.
-                uxlblInspeccionInem.Text = String.Empty
             End If
         Catch oExcepcion As Exception
             Log(oExcepcion, Me)

@@ -184,6 +184,7 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
         Try
             '' Obtiene los datos de la inspección del curso
             dTable = Datos.Select("up_fx_InspeccionesInem_Select_Corto", "@IdCUrso", CLng(IdCurso))
+            uxlblInspeccionInem.Text = String.Empty
             If dTable.Rows.Count > 0 Then
                 '' Carga los datos de las inspecciones del curso
                 For Each dRow In dTable.Rows
@@ -197,8 +198,6 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                                                    ". Alumnos Parte: " & .Item("AlumnosParte")
                     End With
                 Next
-            Else
-                uxlblInspeccionInem.Text = String.Empty
             End If
         Catch ex As Exception
             ControlErrores.Log(ex, Me)
@@ -223,8 +222,6 @@ Partial Public Class DocumentacionPresencialControlDetalleForm
                                                    ". INP. por " & .Item("NombrePer")
                     End With
                 Next
-            Else
-                uxlblInspeccionInem.Text = String.Empty
             End If
         Catch ex As Exception
             ControlErrores.Log(ex, Me)

@@ -285,6 +285,34 @@ Public Class DocumentacionControlTests
     End Sub
 
     ''' <summary>
+    ''' A course with an INEM inspection and none of the company's shows the INEM inspection, in the
+    ''' documentation detail and in the documentation of the course; switching the latter to another
+    ''' course shows that course's inspections alone.
+    ''' </summary>
+    <Fact>
+    Public Sub LaInspeccionInemSeVeAunqueElCursoNoTengaInspeccionesPropias()
+        Conectar()
+        Dim inem As String = "Inspección INEM: 05/03/2025. Alumnos en Aula: 12. Alumnos Parte: 11"
+        Dim curso As Integer = NuevoCurso("CI1")
+        Sql("INSERT INTO InspeccionesInem (IdCurso, Fecha, AlumnosAula, AlumnosParte) VALUES (@p0, '2025-03-05', 12, 11)", curso)
+        Dim otro As Integer = NuevoCurso("CI2")
+        Sql("INSERT INTO InspeccionesInem (IdCurso, Fecha, AlumnosAula, AlumnosParte) VALUES (@p0, '2025-04-07', 9, 8)", otro)
+
+        Using detalle As New DocumentacionPresencialControlDetalleForm With {.IdCurso = curso}
+            detalle.Show()
+            Assert.Equal(inem, Miembro(Of Label)(detalle, "uxlblInspeccionInem").Text)
+        End Using
+        Using formulario As New CursosAlumnosDocentesEmpresasForm With {.IdCurso = curso}
+            CerrandoMensajes(Sub() formulario.Show())
+            Dim etiqueta = Miembro(Of Label)(formulario, "uxlblInspeccionInem")
+            Assert.Equal(inem, etiqueta.Text)
+            formulario.IdCurso = otro
+            CerrandoMensajes(Sub() Invocar(formulario, "Busqueda"))
+            Assert.Equal("Inspección INEM: 07/04/2025. Alumnos en Aula: 9. Alumnos Parte: 8", etiqueta.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' When the teachers' assignment closes on a course that had none, the documentation detail
     ''' shows the teachers just assigned.
     ''' </summary>
