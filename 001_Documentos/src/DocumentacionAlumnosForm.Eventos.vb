@@ -435,7 +435,7 @@ Partial Public Class DocumentacionAlumnosForm
 
         Try
 
-            frm.Contrasena = "G5s20i9n"
+            frm.Contrasena = My.Settings.ContrasenaMarcadoSeleccionAlumnos
             frm.ShowDialog()
 
             If frm.ContrasenaCorrecta Then
