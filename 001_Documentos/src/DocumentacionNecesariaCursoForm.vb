@@ -325,7 +325,7 @@ Public Class DocumentacionNecesariaCursoForm
                 MsgBox("Seleccione un registro.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Modificación")
             Else
                 Dim contrasenaForm As New ContrasenaForm
-                contrasenaForm.Contrasena = "1509CoP"
+                contrasenaForm.Contrasena = My.Settings.ContrasenaModificacionDocumentacionNecesaria
                 contrasenaForm.ShowDialog()
 
                 ' The password is asked before the AsignadaAPlanOAccion check. A locked entry

@@ -5,9 +5,9 @@ Option Explicit On
 Namespace My
 
     ''' <summary>
-    ''' The password that guards the bulk marking of the documentation. Under the program it is read
-    ''' from the applicationSettings section Documentos.My.MySettings of FS.exe.config; without it,
-    ''' it takes its default.
+    ''' The passwords that guard the documentation jobs. Under the program they are read from the
+    ''' applicationSettings section Documentos.My.MySettings of FS.exe.config; without it, each
+    ''' takes its default.
     ''' </summary>
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
      Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "11.0.0.0"),  _
@@ -30,6 +30,16 @@ Namespace My
         Public ReadOnly Property ContrasenaMarcadoSeleccionAlumnos() As String
             Get
                 Return CType(Me("ContrasenaMarcadoSeleccionAlumnos"),String)
+            End Get
+        End Property
+
+        ''' <summary>Password of Modificar of the necessary documentation (DocumentacionNecesariaCursoForm).</summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("1509CoP")>  _
+        Public ReadOnly Property ContrasenaModificacionDocumentacionNecesaria() As String
+            Get
+                Return CType(Me("ContrasenaModificacionDocumentacionNecesaria"),String)
             End Get
         End Property
     End Class
