@@ -435,11 +435,11 @@ Partial Public Class MenuGrid
         Dim myId As Integer
 
         myId = CInt(CType(sender, ToolStripMenuItem).Tag)
-        ' The setup is applied to the basic filter box, and to the advanced panel only when that
-        ' panel exists and holds controls.
-        CargarConfiguracionFiltros(myFormularioBusqueda20.GroupBoxFiltros, myId)
+        ' The setup is applied to the basic filter box, and to the advanced panel of a 2.0 search
+        ' form only when that panel exists and holds controls.
+        CargarConfiguracionFiltros(myFormularioBusqueda.GroupBoxFiltros, myId)
 
-        If myFormularioBusqueda20.myPanelBusquedaAvanzada IsNot Nothing AndAlso myFormularioBusqueda20.myPanelBusquedaAvanzada.Controls.Count > 0 Then
+        If myFormularioBusqueda20 IsNot Nothing AndAlso myFormularioBusqueda20.myPanelBusquedaAvanzada IsNot Nothing AndAlso myFormularioBusqueda20.myPanelBusquedaAvanzada.Controls.Count > 0 Then
             CargarConfiguracionFiltros(myFormularioBusqueda20.myPanelBusquedaAvanzada, myId)
         End If
 

@@ -19,8 +19,8 @@ Partial Public Class MenuGrid
     Private Sub CargarConfiguracionFiltros(ByVal groupBox As Windows.Forms.Control, ByVal IdConfiguracionFiltroCabecera As Integer)
         Try
             ' An Integer used as a condition is True for any non-zero value, so IdFiltro is only
-            ' assigned for a real header id.
-            If IdConfiguracionFiltroCabecera Then myFormularioBusqueda20.IdFiltro = IdConfiguracionFiltroCabecera
+            ' assigned for a real header id, on a 2.0 search form.
+            If IdConfiguracionFiltroCabecera AndAlso myFormularioBusqueda20 IsNot Nothing Then myFormularioBusqueda20.IdFiltro = IdConfiguracionFiltroCabecera
 
             Dim myDataTable As DataTable
             Try
@@ -137,7 +137,8 @@ Partial Public Class MenuGrid
             Catch ex As Exception
                 Exit Sub
             End Try
-            If row IsNot Nothing Then
+            ' The display options are those of a 2.0 search form.
+            If row IsNot Nothing AndAlso myFormularioBusqueda20 IsNot Nothing Then
                 ' Null columns count as 0 (off). VisualizarFiltro and BuscarAlInicio act only on
                 ' exactly 1.
                 Dim VisualizarFiltro As Integer = IsNullOrNothing(row("VisualizarFiltro"), 0)

@@ -188,6 +188,35 @@ Public Class MenuGridEntradasTests
         Assert.Equal({"01/2026 Ana -3", "01/2026 Bruno -2"}, filas)
     End Sub
 
+    ' Configuraciones de filtros on a basic search window: a saved configuration, chosen, checks
+    ' its filter with the saved value, with no error box.
+    <Fact>
+    Public Sub ConfiguracionDeFiltrosElegidaEnUnaBusquedaBasicaLaAplica()
+        Conectar()
+        Dim nombre As String = "Filtros" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim cabecera As Integer = Insertar("INSERT INTO ConfiguracionFiltrosCabecera (Nombre, IdIdentidad, FormularioNombre) VALUES ('Revisiones', 1, @p0)", nombre)
+        Sql("INSERT INTO ConfiguracionFiltros (IdConfiguracionFiltroCabecera, NombreFiltro, ValorTexto) VALUES (@p0, 'uxFiltroDescripcion', 'Revisar')", cabecera)
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New ControlUX.GalvaraFormBusqueda With {.Name = nombre}, filtros As New GroupBox, menu As New MenuGrid
+                    Dim filtro As New FiltroText With {.Name = "uxFiltroDescripcion"}
+                    filtros.Controls.Add(filtro)
+                    formulario.Controls.Add(filtros)
+                    formulario.GroupBoxFiltros = filtros
+                    Dim grid = CrearGrid(formulario, menu)
+                    grid.PulsarBotonDerecho(0)
+                    Dim filtrar = menu.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Filtrar")
+                    Dim configuraciones = filtrar.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Configuraciones de filtros")
+                    configuraciones.DropDownItems.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Revisiones").PerformClick()
+                    Assert.True(filtro.Checked)
+                    Assert.Equal("Revisar", filtro.Valor)
+                End Using
+            End Sub)
+
+        Assert.Empty(mensajes)
+    End Sub
+
     ' Exportaciones de usuario grouped by a client, with the sum, the largest amount and the
     ' running total of the sum: one row per client, the largest of negative amounts, and the
     ' running total of the column it was asked for.
