@@ -68,9 +68,9 @@ Partial Public Class MenuGrid
         For Each miKey As Double In myDictionary.Keys
             SumaInterna = SumaInterna + (miKey * myDictionary(miKey))
         Next
-        ' Sums each value times its occurrences, divided by the number of distinct values: 2,
-        ' 2, 4 give (2·2 + 4·1) / 2 = 4, while Media gives 8/3.
-        MediaPonderada = SumaInterna / myDictionary.Count
+        ' Sums each value times its occurrences, divided by the sum of the occurrences: 2, 2, 4
+        ' give (2·2 + 4·1) / 3 = 8/3.
+        MediaPonderada = SumaInterna / myDictionary.Values.Sum()
 
 
         myMenuNumeroElementos.Text = "Nº elementos: " & Format$(numeroElementos, "N0")

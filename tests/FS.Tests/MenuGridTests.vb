@@ -67,6 +67,29 @@ Public Class MenuGridTests
         End Using
     End Sub
 
+    ' Celdas seleccionadas over 2, 2 and 4: the weighted mean weighs each value by how often it
+    ' comes, (2·2 + 4·1) / 3.
+    <Fact>
+    Public Sub MediaPonderadaPesaCadaValorPorSusVeces()
+        Using formulario As New Form, menu As New MenuGrid
+            Dim grid = CrearGrid(formulario, menu)
+            Dim tabla = CType(grid.DataSource, DataTable)
+            tabla.Rows(0)("Importe") = 2D
+            tabla.Rows(1)("Importe") = 2D
+            tabla.Rows.Add("C", 4D)
+            menu.CrearHandle()
+            grid.ClearSelection()
+            For fila As Integer = 0 To 2
+                grid.Rows(fila).Cells("Importe").Selected = True
+            Next
+
+            Invocar(menu, "CalculaValoresCeldasSeleccionadas")
+
+            Dim celdas = menu.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Text = "Celdas seleccionadas")
+            Assert.Equal(8 / 3, CDbl(celdas.DropDownItems(4).Tag), 6)
+        End Using
+    End Sub
+
     ' A left click on the third row's header as Mono hands it over (it selects the row and leaves the
     ' current row on the first): the row becomes current, the record the forms' actions take.
     <Fact>
