@@ -25,6 +25,7 @@ Public Class FiltroList
     Private myGestorParametrosSelect As New Recursos.Comun.Datos.MultiDataParametrosSelect
     Private bUsarCustomTable As Boolean
     Private bSeleccionadoShift As Boolean = False
+    Private iAnclaShift As Integer = -1
 
 #Region "Propiedades"
     <Browsable(False), Description("Obtiene el control ListBox del filtro.")> _
@@ -285,23 +286,24 @@ Public Class FiltroList
 
 
     ''' <summary>
-    ''' Extends a Shift-click into a range. It selects every index from the second-to-last to the
-    ''' last entry of SelectedIndices. For example, with 2 and 6 selected, indices 2 through 6 end
-    ''' up selected.
+    ''' Extends a Shift-click into a range. It selects every index from the item clicked last
+    ''' without Shift (the anchor) to the item under the pointer. For example, with 6 clicked and
+    ''' then 2 Shift-clicked, indices 2 through 6 end up selected.
     ''' </summary>
     Private Sub SeleccionarVariosShift()
         Dim myKey As New Microsoft.VisualBasic.Devices.Keyboard
+        Dim iPulsado As Integer = ListBox.IndexFromPoint(ListBox.PointToClient(MousePosition))
         If myKey.ShiftKeyDown Then
             Dim mySeleccionados As ListBox.SelectedObjectCollection
             Dim myListBox As ListBox = ListBox
             Dim i, iAnterior, iActual, tmp As Integer
             mySeleccionados = myListBox.SelectedItems
 
-            ' A range needs at least two selected items. With one or none, a Shift-click behaves
-            ' like a normal click.
-            If mySeleccionados.Count > 1 Then
-                iAnterior = myListBox.SelectedIndices(mySeleccionados.Count - 2)
-                iActual = myListBox.SelectedIndices(mySeleccionados.Count - 1)
+            ' A range needs at least two selected items, an anchor and an item under the pointer.
+            ' Otherwise a Shift-click behaves like a normal click.
+            If mySeleccionados.Count > 1 AndAlso iAnclaShift >= 0 AndAlso iPulsado >= 0 Then
+                iAnterior = iAnclaShift
+                iActual = iPulsado
 
                 'Cambiar valores de iAnterior y iActual si están invertidos
                 If iAnterior > iActual Then
@@ -319,6 +321,8 @@ Public Class FiltroList
                 Next
             End If
             mySeleccionados = Nothing
+        Else
+            iAnclaShift = iPulsado
         End If
     End Sub
 End Class

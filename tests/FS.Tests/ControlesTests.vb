@@ -156,6 +156,46 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A list filter with 8 clicked, then 2, then 5 clicked with Shift held: the range runs from 2,
+    ' the item clicked before, to 5, and 8 stays as it was.
+    <Fact>
+    Public Sub ClicConMayusculasEnUnaListaEligeDesdeElClicAnterior()
+        Using formulario As New Form With {.Height = 400}, filtro As New FiltroList With {.Height = 300, .Checked = True}
+            formulario.Controls.Add(filtro)
+            formulario.Show()
+            Dim lista As ListBox = filtro.ListBox
+            For i As Integer = 0 To 9
+                lista.Items.Add("Elemento " & i)
+            Next
+            Application.DoEvents()
+
+            Dim puntero As Point = Cursor.Position
+            Pulsar(lista, 8)
+            Pulsar(lista, 2)
+            ' Shift held, as Mono's keyboard keeps it (its X11 key table).
+            Dim teclas = CType(GetType(Form).Assembly.GetType("System.Windows.Forms.X11Keyboard").GetField("key_state_table", Privado).GetValue(
+                GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing)), Byte())
+            teclas(Keys.ShiftKey) = &H80
+            Try
+                Pulsar(lista, 5)
+            Finally
+                teclas(Keys.ShiftKey) = 0
+                ' The pointer goes back where it was, away from the windows the next tests open.
+                Cursor.Position = puntero
+            End Try
+
+            Assert.Equal({2, 3, 4, 5, 8}, lista.SelectedIndices.Cast(Of Integer))
+        End Using
+    End Sub
+
+    ''' <summary>A click on the list's item: the pointer over it, then the item selected.</summary>
+    Private Shared Sub Pulsar(lista As ListBox, indice As Integer)
+        Dim rectangulo As Rectangle = lista.GetItemRectangle(indice)
+        Cursor.Position = lista.PointToScreen(New Point(rectangulo.X + 5, rectangulo.Y + rectangulo.Height \ 2))
+        EsperarHasta(Function() lista.IndexFromPoint(lista.PointToClient(Control.MousePosition)) = indice)
+        lista.SetSelected(indice, True)
+    End Sub
+
     ' Assign-all on an assignment panel whose assigned list was never loaded: the rows show there.
     <Fact>
     Public Sub AsignarTodoSinAsignadosCargadosLosMuestra()
