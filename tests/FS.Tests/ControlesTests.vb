@@ -87,6 +87,24 @@ Public Class ControlesTests
         Assert.Equal("Vigo", tabla(1).Nombre)
     End Sub
 
+    ' A form's button and tool-tip collections are sorted by their texts: two rows come back in
+    ' order.
+    <Fact>
+    Public Sub OrdenarLasColeccionesDelFormularioLasPoneEnOrden()
+        Dim botones As New Comun.ControlUX.ToolStripButtonColeccion
+        botones.Add(New Comun.ControlUX.ToolStripButtonRow(New ToolStripButton("Vigo")))
+        botones.Add(New Comun.ControlUX.ToolStripButtonRow(New ToolStripButton("Lugo")))
+        Dim ayudas As New Comun.ControlUX.ToolTipRowColeccion
+        ayudas.Add(New Comun.ControlUX.ToolTipRow(Nothing, "Vigo"))
+        ayudas.Add(New Comun.ControlUX.ToolTipRow(Nothing, "Lugo"))
+
+        botones.Sort(Nothing)
+        ayudas.Sort(Nothing)
+
+        Assert.Equal({"Lugo", "Vigo"}, {botones(0).Control.Text, botones(1).Control.Text})
+        Assert.Equal({"Lugo", "Vigo"}, {ayudas(0).Texto, ayudas(1).Texto})
+    End Sub
+
     ' Under the Spanish settings the form works in, coordinates taken from the map keep the comma:
     ' 42,229 is 42 degrees, not a number read with the comma as a thousands mark.
     <Fact>

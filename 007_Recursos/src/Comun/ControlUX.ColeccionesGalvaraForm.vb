@@ -47,7 +47,7 @@ Partial Public Class ControlUX
     End Function
 
     Public Sub Sort(ByVal value As ToolStripButtonRow)
-      InnerList.Sort()
+      InnerList.Sort(New ComparadorFilas)
     End Sub
 
     Public Function Contains(ByVal value As ToolStripButtonRow) As Integer
@@ -58,6 +58,13 @@ Partial Public Class ControlUX
     Public Function IndexOf(ByVal value As ToolStripButtonRow) As Integer
       Return List.IndexOf(value)
     End Function
+
+    Private NotInheritable Class ComparadorFilas
+      Implements IComparer
+      Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Return String.Compare(CType(x, ToolStripButtonRow).Control.Text, CType(y, ToolStripButtonRow).Control.Text)
+      End Function
+    End Class
   End Class
 #End Region
 
@@ -120,7 +127,7 @@ Partial Public Class ControlUX
     End Function
 
     Public Sub Sort(ByVal value As ToolTipRow)
-      InnerList.Sort()
+      InnerList.Sort(New ComparadorFilas)
     End Sub
 
     Public Function Contains(ByVal value As ToolTipRow) As Integer
@@ -130,6 +137,13 @@ Partial Public Class ControlUX
     Public Function IndexOf(ByVal value As ToolTipRow) As Integer
       Return List.IndexOf(value)
     End Function
+
+    Private NotInheritable Class ComparadorFilas
+      Implements IComparer
+      Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Return String.Compare(CType(x, ToolTipRow).Texto, CType(y, ToolTipRow).Texto)
+      End Function
+    End Class
   End Class
 #End Region
 
