@@ -9,6 +9,11 @@ Partial Class LabelVerticalImagen
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' A hover timer still running stops with the control.
+            If disposing AndAlso myTimer IsNot Nothing Then
+                myTimer.Dispose()
+                myTimer = Nothing
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try

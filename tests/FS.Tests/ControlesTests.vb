@@ -155,6 +155,32 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A vertical tab disposed while the pointer keeps it highlighted: its hover timer stops with
+    ' it, so no tick reaches the disposed control.
+    <Fact>
+    Public Sub PestanaVerticalDesechadaResaltadaNoSigueComprobandoElPuntero()
+        Dim errores As New List(Of Exception)
+        Dim anotar As New Threading.ThreadExceptionEventHandler(Sub(origen, e) errores.Add(e.Exception))
+        AddHandler Application.ThreadException, anotar
+        Try
+            Using formulario As New Form
+                Dim pestana As New LabelVerticalImagen
+                formulario.Controls.Add(pestana)
+                formulario.Show()
+                Invocar(pestana, "uxgbx_MouseEnter", pestana.GroupBox, EventArgs.Empty)
+                pestana.Dispose()
+                Dim limite As DateTime = DateTime.Now.AddMilliseconds(600)
+                Do While DateTime.Now < limite
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(10)
+                Loop
+            End Using
+        Finally
+            RemoveHandler Application.ThreadException, anotar
+        End Try
+        Assert.Empty(errores)
+    End Sub
+
     ' A search box over loaded rows, typed into: a name with brackets lists its row.
     <Fact>
     Public Sub BuscarUnNombreConCorchetesListaSuFila()
