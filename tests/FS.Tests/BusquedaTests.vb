@@ -44,6 +44,22 @@ Public Class BusquedaTests
         Throw New Xunit.Sdk.XunitException(columna & " " & valor & " is not in the grid")
     End Sub
 
+    ''' <summary>
+    ''' The UI thread's context, but what a worker started under it posts (its progress and its end)
+    ''' waits until Seguir is set.
+    ''' </summary>
+    Private Class ContextoRetenido
+        Inherits Threading.SynchronizationContext
+
+        Public ReadOnly Original As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+        Public ReadOnly Seguir As New Threading.ManualResetEventSlim
+
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            Seguir.Wait(30000)
+            Original.Post(d, state)
+        End Sub
+    End Class
+
     Private Shared Function Abierto(Of T As Form)() As T
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
@@ -374,6 +390,37 @@ Public Class BusquedaTests
             Assert.True(tipos > 0)
             Assert.Equal(tipos, hilo.RegistrosUltimaEjecucion)
             Assert.StartsWith("Registros: " & tipos & " ", etiqueta.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Buscar pressed twice at once on a query thread built without a table: the second press
+    ''' cancels the search before its query runs, and the search ends cancelled and stopped. (Under
+    ''' Mono an exception in the completed handler is lost instead of reaching the unhandled-error
+    ''' dialog, so without an end the search just stays running.)
+    ''' </summary>
+    <Fact>
+    Public Sub UnaBusquedaCanceladaAntesDeSuConsultaTerminaCancelada()
+        Conectar()
+        Using formulario As New Form, grid As New DataGridView
+            formulario.Controls.Add(grid)
+            Dim hilo As New Threads.ThreadConsulta(formulario, "up_ArbolConsulta_DocumentacionConsulta_Partes")
+            hilo.GestorParametros = New Datos.GestorParametros
+            hilo.GestorParametros.Add("@IdCurso", 0)
+            hilo.DataGridView = grid
+            Dim cancelada As Boolean
+            AddHandler hilo.FinCancelacion, Sub() cancelada = True
+            ' The worker is held at its first progress report, before its query, until the
+            ' second press has asked to cancel.
+            Dim contexto As New ContextoRetenido
+            Threading.SynchronizationContext.SetSynchronizationContext(contexto)
+            hilo.Ejecuta()
+            Threading.SynchronizationContext.SetSynchronizationContext(contexto.Original)
+            hilo.Ejecuta()
+            contexto.Seguir.Set()
+            EsperarHasta(Function() cancelada)
+            Assert.True(cancelada)
+            Assert.Equal(Threads.ThreadConsulta.EstadoThread.Parado, hilo.Estado)
         End Using
     End Sub
 

@@ -539,7 +539,8 @@ Public Class Threads
 
             ' On cancel the bar is set to 80, and the result is cleared so the grid below is
             ' reloaded empty rather than showing partial data. If the cancel arrived after the
-            ' query, this clears the table the query returned.
+            ' query, this clears the table the query returned; if it arrived before, the result
+            ' may still be Nothing (no table given), and the grid is then loaded with no table.
             If e.Cancelled = True Then
                 If myToolStripProgressBar IsNot Nothing Then
                     If myToolStripProgressBar.Owner.InvokeRequired Then
@@ -551,9 +552,9 @@ Public Class Threads
 
                 Select Case iTipoResultado
                     Case TipoResultadoConsulta.DataTable
-                        myDataTable.Clear()
+                        If myDataTable IsNot Nothing Then myDataTable.Clear()
                     Case TipoResultadoConsulta.DataSet
-                        myDataSet.Clear()
+                        If myDataSet IsNot Nothing Then myDataSet.Clear()
                 End Select
 
                 bCancelar = True
@@ -564,7 +565,13 @@ Public Class Threads
                     Case TipoResultadoConsulta.DataTable
                         ControlUX.CargaGrid(myDataTable, myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
                     Case TipoResultadoConsulta.DataSet
-                        ControlUX.CargaGrid(myDataSet.Tables(iTablaPrincipalDataSet), myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
+                        ' A DataSet the query never filled (cancelled before it ran, or failed)
+                        ' has no main table, so the grid is loaded with no table as above.
+                        If myDataSet IsNot Nothing AndAlso myDataSet.Tables.Count > iTablaPrincipalDataSet Then
+                            ControlUX.CargaGrid(myDataSet.Tables(iTablaPrincipalDataSet), myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
+                        Else
+                            ControlUX.CargaGrid(Nothing, myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
+                        End If
                 End Select
 
                 myDataGridView.GridColor = myColorGrid
