@@ -1222,9 +1222,7 @@ System.ComponentModel.Description("Obtiene o establece si el boton modificar abr
                 If Not IsNothing(myWebBrowser) Then
                     quitaweb()
                 End If
-            End If
-
-            If myThreadConsulta.Estado = Comun.Threads.ThreadBasico.EstadoThread.Trabajando Then
+            ElseIf myThreadConsulta.Estado = Comun.Threads.ThreadBasico.EstadoThread.Trabajando Then
                 myThreadConsulta.Cancela()
             End If
 

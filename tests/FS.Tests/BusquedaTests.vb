@@ -437,4 +437,20 @@ Public Class BusquedaTests
         End Using
     End Sub
 
+    ''' <summary>A basic thread reports itself working from the moment its task starts until it ends.</summary>
+    <Fact>
+    Public Sub UnHiloBasicoEstaTrabajandoMientrasCorreSuTarea()
+        Using formulario As New Form, seguir As New Threading.ManualResetEventSlim
+            Dim hilo As New Threads.ThreadBasico(formulario, New Threads.TareaBasica(Sub() seguir.Wait(30000)))
+            Dim terminada As Boolean
+            AddHandler hilo.FinTarea, Sub() terminada = True
+            hilo.Ejecuta()
+            Dim estado As Threads.ThreadBasico.EstadoThread = hilo.Estado
+            seguir.Set()
+            EsperarHasta(Function() terminada)
+            Assert.Equal(Threads.ThreadBasico.EstadoThread.Trabajando, estado)
+            Assert.Equal(Threads.ThreadBasico.EstadoThread.Parado, hilo.Estado)
+        End Using
+    End Sub
+
 End Class

@@ -903,11 +903,13 @@ Public Class Threads
 
         ''' <summary>
         ''' Toggles like ThreadConsulta.Ejecuta. Here InicioTarea is raised after RunWorkerAsync,
-        ''' while Inicia raises it before.
+        ''' while Inicia raises it before. Both set Estado to Trabajando before the worker starts;
+        ''' RunWorkerCompleted sets it back to Parado.
         ''' </summary>
         Public Sub Ejecuta()
             Select Case myBackgroundWorker.IsBusy
                 Case Is = False
+                    myEstado = EstadoThread.Trabajando
                     myBackgroundWorker.RunWorkerAsync()
                     RaiseEvent InicioTarea(Me, New EventArgs)
                 Case Is = True
@@ -921,6 +923,7 @@ Public Class Threads
         ''' InvalidOperationException.
         ''' </summary>
         Public Sub Inicia()
+            myEstado = EstadoThread.Trabajando
             RaiseEvent InicioTarea(Me, New EventArgs)
             myBackgroundWorker.RunWorkerAsync()
         End Sub
