@@ -453,4 +453,22 @@ Public Class BusquedaTests
         End Using
     End Sub
 
+    ''' <summary>A basic thread whose task fails shows the task's error, and still ends its task.</summary>
+    <Fact>
+    Public Sub UnHiloBasicoCuyaTareaFallaMuestraElError()
+        Using formulario As New Form
+            Dim hilo As New Threads.ThreadBasico(formulario, New Threads.TareaBasicaRetorno(Function() As Object
+                                                                                               Throw New InvalidOperationException("La tarea de prueba ha fallado")
+                                                                                           End Function))
+            Dim terminada As Boolean
+            AddHandler hilo.FinTarea, Sub() terminada = True
+            Dim mensajes As List(Of String) = CerrandoMensajes(Sub()
+                                                                   hilo.Ejecuta()
+                                                                   EsperarHasta(Function() terminada)
+                                                               End Sub)
+            Assert.True(terminada)
+            Assert.Contains(mensajes, Function(m) m.Contains("La tarea de prueba ha fallado"))
+        End Using
+    End Sub
+
 End Class

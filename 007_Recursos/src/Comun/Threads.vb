@@ -968,11 +968,15 @@ Public Class Threads
         End Sub
 
         ''' <summary>
-        ''' Only Cancelled is checked here: a run that ended with an exception still raises
-        ''' FinTarea.
+        ''' A run that ended with an exception shows and logs the task's own exception (the one
+        ''' DynamicInvoke wrapped), and then still raises FinTarea, so callers reset their controls.
         ''' </summary>
         Private Sub myBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles myBackgroundWorker.RunWorkerCompleted
             Me.myEstado = EstadoThread.Parado
+
+            If e.Error IsNot Nothing Then
+                ControlErrores.LogModulo(If(TypeOf e.Error Is Reflection.TargetInvocationException, e.Error.InnerException, e.Error), Me)
+            End If
 
             If e.Cancelled = True Then
                 RaiseEvent FinCancelacion(Me, New EventArgs)
