@@ -344,7 +344,7 @@ Partial Public Class ExportacionesUsuarioModiForm
 
     ''' <summary>
     ''' Stored fields and values are replaced wholesale: everything is deleted, then every row is
-    ''' inserted again.
+    ''' inserted again. A failure stops the save with the rows still in the form, to be saved again.
     ''' </summary>
     Public Overrides Sub GuardarOtrosDatos()
         Dim oGestorParam As New Datos.GestorParametros
@@ -383,7 +383,8 @@ Partial Public Class ExportacionesUsuarioModiForm
                 Datos.Execute("up_ExportacionesUsuario_Valores_Insert", oGestorParam)
             Next
         Catch ex As Exception
-            Recursos.Comun.ControlErrores.Log(ex, Me)
+            ' Errors are passed to the caller, which logs them and stops the save.
+            Throw
         End Try
     End Sub
 

@@ -89,6 +89,34 @@ Public Class MenuGridEntradasTests
         Assert.Equal("Tareas de prueba", Datos.SelectRegistro("up_ExportacionesUsuario_Select", "@Nombre", nombre)("Formulario"))
     End Sub
 
+    ' Exportaciones de usuario saved with a column header longer than its stored field: the field
+    ' is not stored, so the save reports the error and does not count as done.
+    <Fact>
+    Public Sub ExportacionConUnCampoQueNoSeGuardaNoDaPorGuardada()
+        Conectar()
+        Dim nombre As String = "Exportación " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim guardada As Boolean = True
+
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form With {.Text = "Tareas de prueba"}, menu As New MenuGrid
+                    CrearGrid(formulario, menu)
+                    GetType(MenuGrid).GetMethod("Exportaciones_Click", Privado).Invoke(menu, {New ToolStripMenuItem, EventArgs.Empty})
+                    Using exportacion = Application.OpenForms.OfType(Of ExportacionesUsuarioModiForm).Single()
+                        Application.DoEvents()
+                        exportacion.PreguntarAlGuardar = False
+                        CType(GetType(ExportacionesUsuarioModiForm).GetProperty("uxtxtNombreAgrupado", Privado).GetValue(exportacion, Nothing), LabelText).Valor = nombre
+                        CType(GetType(ExportacionesUsuarioModiForm).GetField("myTableCampos", Privado).GetValue(exportacion), DataTable).Rows.Add("Descripcion", "Descripcion", Nothing, New String("x"c, 201))
+                        exportacion.GuardarDatosInterno()
+                        guardada = exportacion.ResultadoValidacion
+                    End Using
+                End Using
+            End Sub)
+
+        Assert.Single(mensajes)
+        Assert.False(guardada)
+    End Sub
+
     ' Informes generados > Nuevo informe con plantilla, three columns chosen and saved; reopened
     ' from Gestión de informes (Modificar, con plantilla), the three are marked again.
     <Fact>
