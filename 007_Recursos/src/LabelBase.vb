@@ -332,9 +332,9 @@ Public Class LabelBase
 
     Public Sub Inicializacion()
         Try
-            ' bCargado is set only after Cargar returns. If Cargar throws, the empty Catch
-            ' swallows it, bCargado stays False, and the next Load or BeforeLoad tries again. The
-            ' error provider settings below are skipped on that pass.
+            ' bCargado is set only after Cargar returns. If Cargar throws, the error is logged and
+            ' shown, bCargado stays False, and the next Load or BeforeLoad tries again. The error
+            ' provider settings below are skipped on that pass.
             If Not bCargado Then
                 'Debemos coger el formulario del control antes de cargarlo,
                 'ya que en la carga puede que suceda un fallo o salga un
@@ -348,7 +348,8 @@ Public Class LabelBase
             Me.myErrorProvider.SetIconAlignment(Me, ErrorIconAlignment.BottomRight)
             Me.myErrorProvider.SetIconPadding(Me, -8)
             Me.myErrorProvider.BlinkStyle = ErrorBlinkStyle.NeverBlink
-        Catch
+        Catch ex As Exception
+            Comun.ControlErrores.LogModulo(ex, Me)
         End Try
     End Sub
 #End Region

@@ -200,6 +200,29 @@ Public Class ControlesTests
         End Using
     End Sub
 
+    ' A label control whose own load fails on its form: the error is shown, not dropped.
+    <Fact>
+    Public Sub EtiquetaCuyaCargaFallaMuestraElError()
+        Declaraciones.GLOBAL_TiempoDiseno = False
+        Dim mensajes = CerrandoMensajes(
+            Sub()
+                Using formulario As New Form, etiqueta As New EtiquetaQueNoCarga
+                    formulario.Controls.Add(etiqueta)
+                    formulario.Show()
+                    Application.DoEvents()
+                End Using
+            End Sub)
+        Assert.Contains(mensajes, Function(m) m.Contains("Origen de datos no disponible"))
+    End Sub
+
+    Private Class EtiquetaQueNoCarga
+        Inherits LabelBase
+
+        Protected Overrides Sub Cargar()
+            Throw New InvalidOperationException("Origen de datos no disponible")
+        End Sub
+    End Class
+
     ' A list filter with 8 clicked, then 2, then 5 clicked with Shift held: the range runs from 2,
     ' the item clicked before, to 5, and 8 stays as it was.
     <Fact>
