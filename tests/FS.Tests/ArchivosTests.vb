@@ -139,6 +139,49 @@ Public Class ArchivosTests
         IO.Directory.Delete(carpeta, True)
     End Sub
 
+    ''' <summary>
+    ''' A file on the web server renamed without a new file: the record takes the new name and the
+    ''' server gets the stored bytes under it, with no error.
+    ''' </summary>
+    <Fact>
+    Public Sub ArchivoWebRenombradoSinArchivoNuevoSeGuardaConElNombreNuevo()
+        Conectar()
+        Dim puerto As Integer = New Random().Next(20000, 30000)
+        Dim contenido As String = "Acta firmada " & puerto
+        Dim subidas As New Concurrent.ConcurrentQueue(Of String)
+        Using servidor As New Net.HttpListener
+            servidor.Prefixes.Add("http://127.0.0.1:" & puerto & "/")
+            servidor.Start()
+            ' The web file server: it gives the stored viejo.txt and keeps what is uploaded.
+            Dim atender As New Threading.Thread(Sub()
+                                                   Try
+                                                       Do
+                                                           Dim contexto = servidor.GetContext()
+                                                           If contexto.Request.HttpMethod = "POST" Then
+                                                               subidas.Enqueue(New IO.StreamReader(contexto.Request.InputStream).ReadToEnd())
+                                                           ElseIf contexto.Request.Url.AbsolutePath.EndsWith("/viejo.txt") Then
+                                                               Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(contenido)
+                                                               contexto.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                                                           End If
+                                                           contexto.Response.Close()
+                                                       Loop
+                                                   Catch
+                                                       ' The listener stopped.
+                                                   End Try
+                                               End Sub) With {.IsBackground = True}
+            atender.Start()
+            Dim archivo As New Archivo With {.IdTipoPropietario = 15, .IdPropietario = New Random().Next(100000, Integer.MaxValue), .ModoGuardado = TipoModoGuardado.ServidorWeb, .DireccionWeb = "http://127.0.0.1:" & puerto & "/archivos/", .Documento = "viejo.txt"}
+            Dim gestor As New GestorArchivos2
+            gestor.CrearArchivo(archivo, Nothing, False)
+
+            archivo.Documento = "nuevo.txt"
+            Assert.Empty(CerrandoMensajes(Sub() gestor.ModificarArchivo(archivo, False)))
+            Assert.Equal("nuevo.txt", Datos.SelectRegistro("up_Archivos_Select", "@IdArchivo", archivo.IdArchivo)("Documento"))
+            Assert.Contains(subidas, Function(cuerpo) cuerpo.Contains("filename=""nuevo.txt""") AndAlso cuerpo.Contains(contenido))
+            IO.File.Delete(archivo.RutaOrigenAlSubir)
+        End Using
+    End Sub
+
     ''' <summary>A short file stored in a folder in the background arrives whole, last byte included.</summary>
     <Fact>
     Public Sub ArchivoCortoGuardadoEnCarpetaLlegaEntero()

@@ -246,7 +246,9 @@ Public Class GestorArchivos2
 
 					' The storage mode is unchanged but the document name differs. With a new
 					' source file the old physical file is deleted once the upload finishes.
-					' Without one, the stored file is renamed under RutaDestino.
+					' Without one, a file under RutaDestino is renamed in place; a web or FTP
+					' file is downloaded under the new name, uploaded again below, and its old
+					' copy deleted the same way.
 					If (CInt(dr("ModoGuardado")) = TipoModoGuardado.RutaDestino AndAlso archivo.ModoGuardado = TipoModoGuardado.RutaDestino) OrElse
 						(CInt(dr("ModoGuardado")) = TipoModoGuardado.ServidorWeb AndAlso archivo.ModoGuardado = TipoModoGuardado.ServidorWeb) OrElse
 						(CInt(dr("ModoGuardado")) = TipoModoGuardado.Ftp AndAlso archivo.ModoGuardado = TipoModoGuardado.Ftp) Then
@@ -257,7 +259,13 @@ Public Class GestorArchivos2
 							Else
 								bCambiarRutas = True
 								If CStr(IsNullOrNothing(dr("Documento"), "")) <> "" Then
-									Rename(archivo.RutaDestino & CStr(dr("Documento")), archivo.RutaDestino & archivo.Documento)
+									If archivo.ModoGuardado = TipoModoGuardado.RutaDestino Then
+										Rename(archivo.RutaDestino & CStr(dr("Documento")), archivo.RutaDestino & archivo.Documento)
+									Else
+										archivo.RutaOrigenAlSubir = WindowsAPI.CogerCarpetaTemporalGalvara & "\ARCHIVOS\" & archivo.Documento
+										Call New GestorArchivos2().DescargarArchivo(archivo.IdArchivo, archivo.RutaOrigenAlSubir, Nothing, False)
+										bEliminarArchivoRutaDestino = IO.File.Exists(archivo.RutaOrigenAlSubir)
+									End If
 								End If
 							End If
 						End If
