@@ -639,9 +639,10 @@ Public Class LabelCombo
         If CType(Comun.Datos.IsNullOrNothing(Me.Valor, 0), Integer) > 0 Then
             Try
                 If myFormularioLink IsNot Nothing Then
-                    ' The same form instance is reused on every click. It opens read-only as an
-                    ' MDI child of the main form, showing the record whose Id is the selected
-                    ' value.
+                    ' The same form instance is reused while it lives; once closed (disposed) a
+                    ' new one of its type takes its place. It opens read-only as an MDI child of
+                    ' the main form, showing the record whose Id is the selected value.
+                    If myFormularioLink.IsDisposed Then myFormularioLink = CType(Activator.CreateInstance(myFormularioLink.GetType()), Comun.ControlUX.GalvaraFormModi20)
                     myFormularioLink.ModoVer = True
                     myFormularioLink.MdiParent = GLOBAL_FormularioPrincipalInstancia
                     myFormularioLink.Id = CType(Me.Valor, Integer)

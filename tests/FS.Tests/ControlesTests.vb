@@ -223,6 +223,36 @@ Public Class ControlesTests
         End Sub
     End Class
 
+    ' A combo shown as a link, its form opened and closed, then the link clicked again: the form
+    ' opens again, a new one in place of the closed (disposed) one.
+    <Fact>
+    Public Sub EnlaceDelComboAbreOtraVezSuFormularioCerrado()
+        Conectar()
+        Declaraciones.GLOBAL_TiempoDiseno = False
+        Using formulario As New Form, combo As New LabelCombo With {.EstiloLink = True, .FormularioLink = New ObservacionesModiForm}
+            Dim tabla As New DataTable
+            tabla.Columns.Add("Id", GetType(Integer))
+            tabla.Columns.Add("Nombre", GetType(String))
+            tabla.Rows.Add(7, "Vigo")
+            formulario.Controls.Add(combo)
+            formulario.Show()
+            combo.ComboBox.DisplayMember = "Nombre"
+            combo.ComboBox.ValueMember = "Id"
+            combo.ComboBox.DataSource = tabla
+            combo.Valor = 7
+
+            Assert.Empty(CerrandoMensajes(Sub()
+                                              Invocar(combo, "Link", combo, EventArgs.Empty)
+                                              combo.FormularioLink.Close()
+                                              Invocar(combo, "Link", combo, EventArgs.Empty)
+                                          End Sub))
+            ' Mono shows a disposed form again (Windows throws), so the form shown must be a live one.
+            Assert.False(combo.FormularioLink.IsDisposed)
+            Assert.True(combo.FormularioLink.Visible)
+            combo.FormularioLink.Close()
+        End Using
+    End Sub
+
     ' A list filter with 8 clicked, then 2, then 5 clicked with Shift held: the range runs from 2,
     ' the item clicked before, to 5, and 8 stays as it was.
     <Fact>
