@@ -48,9 +48,9 @@ Public Class DocumentosGestionModiForm
                     uxcmbTipoDocumento.SelectedValue = CStr(.Item("idtipodocumento"))
                     If Not String.IsNullOrEmpty(.Item("ruta")) Then
                         ' The shown path is rebuilt from the stored base name, version and
-                        ' extension name. For example, "Contrato" & "3" & ".pdf" gives
-                        ' "Contrato3.pdf". The version is saved as an integer, so a picked "03"
-                        ' comes back as 3.
+                        ' extension name. For example, "Contrato" & "03" & ".pdf" gives
+                        ' "Contrato03.pdf". The version is saved as its text, so a picked "03"
+                        ' comes back as 03.
                         uxtxtArchivo.Text = CStr(.Item("ruta")) & CStr(.Item("versiondocumento")) & CStr(.Item("nombreextension"))
                         uxtxtArchivo.Tag = CStr(.Item("ruta"))
 
@@ -214,9 +214,11 @@ Public Class DocumentosGestionModiForm
                 .Item("tipodatosmuestra") = uxcmbTipoDato.SelectedValue
                 .Item("ruta") = CStr(uxtxtArchivo.Tag)
                 .Item("idextension") = uxcmbExtension.SelectedValue
-                ' A version that is not numeric, including an empty one, is saved as 0.
+                ' A numeric version is saved as its text, so "03" keeps the zero that the
+                ' uploaded file name has. One that is not numeric, including an empty one, is
+                ' saved as 0.
                 If IsNumeric(uxtxtVersion.Text) Then
-                    .Item("versiondocumento") = CInt(uxtxtVersion.Text)
+                    .Item("versiondocumento") = uxtxtVersion.Text
                 Else
                     .Item("versiondocumento") = 0
                 End If
@@ -300,8 +302,9 @@ Public Class DocumentosGestionModiForm
                 With myDataTable.Rows(0)
 
                     ' This name is built from the row after the fields above were written into it.
-                    ' Ruta and versiondocumento now hold the values just saved, while
-                    ' nombreextension is not set by this form.
+                    ' Ruta and versiondocumento now hold the values just saved, the version as its
+                    ' text (for example "Contrato" & "03"), while nombreextension is not set by
+                    ' this form.
                     EliminarDeFtp(CStr(.Item("ruta")) & CStr(.Item("versiondocumento")) & CStr(.Item("nombreextension")))
                 End With
             End If

@@ -138,4 +138,46 @@ Public Class DocumentosTests
         Assert.Equal(titulo, CInt(Sql("SELECT IdDocumentacionNecesariaCursoSegunda FROM DocumentosGestion WHERE IdDocumentoGestion = @p0", documento)))
     End Sub
 
+    ''' <summary>
+    ''' Keeps the address of each FTP request the code creates for the host it is registered for,
+    ''' and hands back no request, so nothing leaves the process.
+    ''' </summary>
+    Private Class PeticionesFtp
+        Implements System.Net.IWebRequestCreate
+        Public ReadOnly Direcciones As New List(Of String)
+        Public Function Create(uri As Uri) As System.Net.WebRequest Implements System.Net.IWebRequestCreate.Create
+            Direcciones.Add(uri.AbsoluteUri)
+            Return Nothing
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A document uploaded as "Contrato03.pdf" and saved again with its portal box unticked is
+    ''' deleted from the portals' FTP under that same name.
+    ''' </summary>
+    <Fact>
+    Public Sub AlQuitarloDelPortalSeBorraElArchivoSubidoConSuVersion()
+        Conectar()
+        Declaraciones.GLOBAL_UsuarioNombre = "demo"
+        Dim ruta As String = "Contrato" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim tipo As Integer = Insertar("INSERT INTO TiposDocumentos (Nombre, TipoDocumento) VALUES ('Contratos', 'Contratos')")
+        Dim ambito As Integer = Insertar("INSERT INTO DocumentosAmbito (NombreAmbito) VALUES ('Interno')")
+        Dim extension As Integer = Insertar("INSERT INTO Extensiones (Extension) VALUES ('.pdf')")
+        Sql("REPLACE INTO DocumentosGestionConfiguracionFtp (IdDocumentoGestionConfiguracionFtp, RutaFtp, Usuario, `Contraseña`) VALUES (1, 'portales.invalid/docs', 'u', 'c')")
+        Dim documento As Integer = Insertar("INSERT INTO DocumentosGestion (NombreDocumento, IdTipoDocumento, IdDocumentoGestionAmbito, Observaciones, Ruta, IdExtension, VersionDocumento, TiposPlanesValor, DocumentoSubidoFtpPortales) VALUES (@p0, @p1, @p2, '', @p0, @p3, '03', '', 1)",
+                                            ruta, tipo, ambito, extension)
+        Dim peticiones As New PeticionesFtp
+        System.Net.WebRequest.RegisterPrefix("ftp://u:c@portales.invalid/", peticiones)
+
+        Using formulario As New DocumentosGestionModiForm With {.Id = documento}
+            formulario.Show()
+            For Each eleccion In {Tuple.Create("uxcmbTipoDocumento", tipo), Tuple.Create("uxcmbAmbito", ambito), Tuple.Create("uxcmbExtension", extension)}
+                Miembro(Of ComboBox)(formulario, eleccion.Item1).SelectedValue = eleccion.Item2
+            Next
+            Miembro(Of CheckBox)(formulario, "uxchkDocumentoSubidoFtpPortales").Checked = False
+            Assert.Empty(CerrandoMensajes(Sub() Invocar(formulario, "uxButtonGuardar_Click", Nothing, EventArgs.Empty)))
+        End Using
+        Assert.Equal({"ftp://u:c@portales.invalid/docs/" & ruta & "03.pdf"}, peticiones.Direcciones)
+    End Sub
+
 End Class
