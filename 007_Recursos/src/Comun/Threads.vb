@@ -567,11 +567,7 @@ Public Class Threads
                     Case TipoResultadoConsulta.DataSet
                         ' A DataSet the query never filled (cancelled before it ran, or failed)
                         ' has no main table, so the grid is loaded with no table as above.
-                        If myDataSet IsNot Nothing AndAlso myDataSet.Tables.Count > iTablaPrincipalDataSet Then
-                            ControlUX.CargaGrid(myDataSet.Tables(iTablaPrincipalDataSet), myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
-                        Else
-                            ControlUX.CargaGrid(Nothing, myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
-                        End If
+                        ControlUX.CargaGrid(If(myDataSet IsNot Nothing AndAlso myDataSet.Tables.Count > iTablaPrincipalDataSet, myDataSet.Tables(iTablaPrincipalDataSet), Nothing), myDataGridView, bFormatearColumnas, ControlUX.MetodoFormato.Nuevo)
                 End Select
 
                 myDataGridView.GridColor = myColorGrid
