@@ -64,13 +64,10 @@ Public Class MenuGridEntradasTests
         End Using
     End Sub
 
-    ' Exportaciones de usuario > Nueva exportación, named and saved, is stored for the window it
-    ' came from, with no error box (its file type is a choice of the export, not a stored field).
-    <Fact>
-    Public Sub GuardarExportacionDeUsuarioLaAlmacena()
-        Conectar()
-        Dim nombre As String = "Exportación " & Guid.NewGuid().ToString("N").Substring(0, 8)
-
+    ' Exportaciones de usuario > Nueva exportación from a grid of "Tareas de prueba", named, changed
+    ' by preparar and saved. Gives back the messages shown and whether the save counted as done.
+    Private Function GuardarNuevaExportacion(nombre As String, preparar As Action(Of ExportacionesUsuarioModiForm), ByRef guardada As Boolean) As List(Of String)
+        Dim resultado As Boolean
         Dim mensajes = CerrandoMensajes(
             Sub()
                 Using formulario As New Form With {.Text = "Tareas de prueba"}, menu As New MenuGrid
@@ -80,10 +77,26 @@ Public Class MenuGridEntradasTests
                         Application.DoEvents()
                         exportacion.PreguntarAlGuardar = False
                         CType(GetType(ExportacionesUsuarioModiForm).GetProperty("uxtxtNombreAgrupado", Privado).GetValue(exportacion, Nothing), LabelText).Valor = nombre
+                        preparar(exportacion)
                         exportacion.GuardarDatosInterno()
+                        resultado = exportacion.ResultadoValidacion
                     End Using
                 End Using
             End Sub)
+        guardada = resultado
+        Return mensajes
+    End Function
+
+    ' Exportaciones de usuario > Nueva exportación, named and saved, is stored for the window it
+    ' came from, with no error box (its file type is a choice of the export, not a stored field).
+    <Fact>
+    Public Sub GuardarExportacionDeUsuarioLaAlmacena()
+        Conectar()
+        Dim nombre As String = "Exportación " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim guardada As Boolean
+
+        Dim mensajes = GuardarNuevaExportacion(nombre, Sub(exportacion)
+                                                       End Sub, guardada)
 
         Assert.Empty(mensajes)
         Assert.Equal("Tareas de prueba", Datos.SelectRegistro("up_ExportacionesUsuario_Select", "@Nombre", nombre)("Formulario"))
@@ -97,21 +110,7 @@ Public Class MenuGridEntradasTests
         Dim nombre As String = "Exportación " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim guardada As Boolean = True
 
-        Dim mensajes = CerrandoMensajes(
-            Sub()
-                Using formulario As New Form With {.Text = "Tareas de prueba"}, menu As New MenuGrid
-                    CrearGrid(formulario, menu)
-                    GetType(MenuGrid).GetMethod("Exportaciones_Click", Privado).Invoke(menu, {New ToolStripMenuItem, EventArgs.Empty})
-                    Using exportacion = Application.OpenForms.OfType(Of ExportacionesUsuarioModiForm).Single()
-                        Application.DoEvents()
-                        exportacion.PreguntarAlGuardar = False
-                        CType(GetType(ExportacionesUsuarioModiForm).GetProperty("uxtxtNombreAgrupado", Privado).GetValue(exportacion, Nothing), LabelText).Valor = nombre
-                        CType(GetType(ExportacionesUsuarioModiForm).GetField("myTableCampos", Privado).GetValue(exportacion), DataTable).Rows.Add("Descripcion", "Descripcion", Nothing, New String("x"c, 201))
-                        exportacion.GuardarDatosInterno()
-                        guardada = exportacion.ResultadoValidacion
-                    End Using
-                End Using
-            End Sub)
+        Dim mensajes = GuardarNuevaExportacion(nombre, Sub(exportacion) CType(GetType(ExportacionesUsuarioModiForm).GetField("myTableCampos", Privado).GetValue(exportacion), DataTable).Rows.Add("Descripcion", "Descripcion", Nothing, New String("x"c, 201)), guardada)
 
         Assert.Single(mensajes)
         Assert.False(guardada)
